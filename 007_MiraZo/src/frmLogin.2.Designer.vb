@@ -1,0 +1,4 @@
+Partial Class frmLogin
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,61 @@
+Partial Class frmMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Label68 As System.Windows.Forms.Label
+    Friend WithEvents pnlAddress As System.Windows.Forms.FlowLayoutPanel
+    Friend WithEvents pnlBad As System.Windows.Forms.Panel
+    Friend WithEvents Button150 As System.Windows.Forms.Button
+    Friend WithEvents Button151 As System.Windows.Forms.Button
+    Friend WithEvents Label69 As System.Windows.Forms.Label
+    Friend WithEvents Label70 As System.Windows.Forms.Label
+    Friend WithEvents lblReason As System.Windows.Forms.Label
+    Friend WithEvents Label71 As System.Windows.Forms.Label
+    Friend WithEvents Button152 As System.Windows.Forms.Button
+    Friend WithEvents Label72 As System.Windows.Forms.Label
+    Friend WithEvents btnMethodSel3 As System.Windows.Forms.Button
+    Friend WithEvents btnMethodSel2 As System.Windows.Forms.Button
+    Friend WithEvents btnMethodSel1 As System.Windows.Forms.Button
+    Friend WithEvents btnTicketsPrev As System.Windows.Forms.Button
+    Friend WithEvents btnTicketsNext As System.Windows.Forms.Button
+    Friend WithEvents btnPicked4 As System.Windows.Forms.Button
+    Friend WithEvents Button110 As System.Windows.Forms.Button
+    Friend WithEvents Button101 As System.Windows.Forms.Button
+    Friend WithEvents btnTicket4 As System.Windows.Forms.Button
+    Friend WithEvents Button85 As System.Windows.Forms.Button
+    Friend WithEvents btnBottom4 As System.Windows.Forms.Button
+    Friend WithEvents btnDown4 As System.Windows.Forms.Button
+    Friend WithEvents btnUp4 As System.Windows.Forms.Button
+    Friend WithEvents btnTop4 As System.Windows.Forms.Button
+    Friend WithEvents btnTax4 As System.Windows.Forms.Button
+    Friend WithEvents btnEditTicket4 As System.Windows.Forms.Button
+    Friend WithEvents btnPrint4 As System.Windows.Forms.Button
+    Friend WithEvents btnSettle4 As System.Windows.Forms.Button
+    Friend WithEvents btnTransfer4 As System.Windows.Forms.Button
+    Friend WithEvents btnGrat4 As System.Windows.Forms.Button
+    Friend WithEvents btnPicked3 As System.Windows.Forms.Button
+    Friend WithEvents Button108 As System.Windows.Forms.Button
+    Friend WithEvents Button88 As System.Windows.Forms.Button
+    Friend WithEvents btnTicket3 As System.Windows.Forms.Button
+    Friend WithEvents Button82 As System.Windows.Forms.Button
+    Friend WithEvents btnBottom3 As System.Windows.Forms.Button
+    Friend WithEvents btnDown3 As System.Windows.Forms.Button
+    Friend WithEvents btnUp3 As System.Windows.Forms.Button
+    Friend WithEvents btnTop3 As System.Windows.Forms.Button
+    Friend WithEvents btnTax3 As System.Windows.Forms.Button
+    Friend WithEvents btnEditTicket3 As System.Windows.Forms.Button
+    Friend WithEvents btnPrint3 As System.Windows.Forms.Button
+    Friend WithEvents btnSettle3 As System.Windows.Forms.Button
+    Friend WithEvents btnTransfer3 As System.Windows.Forms.Button
+    Friend WithEvents btnGrat3 As System.Windows.Forms.Button
+    Friend WithEvents btnPicked2 As System.Windows.Forms.Button
+    Friend WithEvents Button106 As System.Windows.Forms.Button
+    Friend WithEvents Button87 As System.Windows.Forms.Button
+    Friend WithEvents btnTicket2 As System.Windows.Forms.Button
+    Friend WithEvents Button76 As System.Windows.Forms.Button
+    Friend WithEvents btnBottom2 As System.Windows.Forms.Button
+    Friend WithEvents btnDown2 As System.Windows.Forms.Button
+    Friend WithEvents btnUp2 As System.Windows.Forms.Button
+    Friend WithEvents btnTop2 As System.Windows.Forms.Button
+    Friend WithEvents btnTax2 As System.Windows.Forms.Button
+
+End Class

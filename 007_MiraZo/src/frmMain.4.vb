@@ -1,0 +1,7 @@
+Partial Public Class frmMain
+    Inherits System.Windows.Forms.Form
+
+#Region "Delivery"
+#End Region
+
+End Class

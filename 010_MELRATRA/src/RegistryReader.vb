@@ -1,0 +1,48 @@
+Imports Microsoft.Win32
+
+Public Class RegistryReader
+  Dim key As String = "SOFTWARE"
+  Dim subKey As String = "MELRATRA"
+
+  ''' <summary>
+  ''' Opens HKCU\SOFTWARE for writing and creates the MELRATRA subkey on first use. Returns Nothing
+  ''' when the value is missing or on any logged exception.
+  ''' </summary>
+  Function ReadValue(ByVal value As String)
+    Dim softwareKey As RegistryKey = Registry.CurrentUser.OpenSubKey(key, True)
+    Dim retValue As String
+    Try
+      Dim myKey As RegistryKey = softwareKey.OpenSubKey(subKey, True)
+      If IsNothing(myKey) Then
+        myKey = softwareKey.CreateSubKey(subKey)
+      End If
+      retValue = myKey.GetValue(value)
+      softwareKey.Close()
+      myKey.Close()
+    Catch ex As Exception
+      ErrorLog.AppEventLog(ex, "")
+    End Try
+    Return retValue
+  End Function
+
+  Sub SetValue(ByVal value As String, content As String)
+    Dim softwareKey As RegistryKey = Registry.CurrentUser.OpenSubKey(key, True)
+
+    Try
+      Dim myKey As RegistryKey = softwareKey.OpenSubKey(subKey, True)
+
+      If IsNothing(myKey) Then
+        myKey = softwareKey.CreateSubKey(subKey)
+      End If
+      ' The value is stored as a registry string.
+      myKey.SetValue(value, content)
+
+      softwareKey.Close()
+      myKey.Close()
+    Catch ex As Exception
+      ErrorLog.AppEventLog(ex, "")
+    End Try
+
+  End Sub
+
+End Class

@@ -1,0 +1,3 @@
+Public Class VIP
+
+End Class
