@@ -173,14 +173,14 @@ Public Class VIPCard
         If custID = 0 Then
             ' The local side stores names, phone and email with ENCRYPTBYPASSPHRASE, while the
             ' hosted side uses AES_ENCRYPT; each is read back with its own server's function.
-            mSQL = "INSERT INTO customers (fname, lname, phone, email, regdate, vip_customer_id) VALUES (ENCRYPTBYPASSPHRASE('ENCRYPTION_KEY','" & mQueryPOS.EscapeString(fName) & "'),ENCRYPTBYPASSPHRASE('ENCRYPTION_KEY','" & mQueryPOS.EscapeString(lName) & "'),ENCRYPTBYPASSPHRASE('ENCRYPTION_KEY','" & mQueryPOS.EscapeString(phone) & "'),ENCRYPTBYPASSPHRASE('ENCRYPTION_KEY','" & mQueryPOS.EscapeString(email) & "'),'" & Format(Now, "yyyyMMddHHmmss") & "'," & vipCustID & ")"
+            mSQL = "INSERT INTO customers (fname, lname, phone, email, regdate, vip_customer_id) VALUES (ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE','" & mQueryPOS.EscapeString(fName) & "'),ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE','" & mQueryPOS.EscapeString(lName) & "'),ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE','" & mQueryPOS.EscapeString(phone) & "'),ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE','" & mQueryPOS.EscapeString(email) & "'),'" & Format(Now, "yyyyMMddHHmmss") & "'," & vipCustID & ")"
             mQueryPOS.NonQuery(mSQL)
 
             ' The local id is read back so the address row can point at it.
             mSQL = "SELECT customer_id FROM customers WHERE vip_customer_id = " & vipCustID
             custID = mQueryPOS.SelectInteger(mSQL, 0)
 
-            mSQL = "INSERT INTO customers_addresses (customer_id, address1, address2, city, state, zipcode, phone) VALUES (" & custID & ",ENCRYPTBYPASSPHRASE('ENCRYPTION_KEY','" & mQueryPOS.EscapeString(address1) & "'),ENCRYPTBYPASSPHRASE('ENCRYPTION_KEY','" & mQueryPOS.EscapeString(address2) & "'),'" & mQueryPOS.EscapeString(city) & "','" & mQueryPOS.EscapeString(state) & "','" & mQueryPOS.EscapeString(zipcode) & "',ENCRYPTBYPASSPHRASE('ENCRYPTION_KEY','" & mQueryPOS.EscapeString(phone) & "'))"
+            mSQL = "INSERT INTO customers_addresses (customer_id, address1, address2, city, state, zipcode, phone) VALUES (" & custID & ",ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE','" & mQueryPOS.EscapeString(address1) & "'),ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE','" & mQueryPOS.EscapeString(address2) & "'),'" & mQueryPOS.EscapeString(city) & "','" & mQueryPOS.EscapeString(state) & "','" & mQueryPOS.EscapeString(zipcode) & "',ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE','" & mQueryPOS.EscapeString(phone) & "'))"
             mQueryPOS.NonQuery(mSQL)
         End If
 

@@ -73,10 +73,10 @@ Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.Event
         mSQL = "SELECT account_id, account_name FROM accounts WHERE " & _
             "account_name LIKE '%' + @search + '%' OR " & _
             "customer_id IN (SELECT customer_id FROM customers WHERE " & _
-                "CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',fname)) LIKE '%' + @search + '%' OR " & _
-                "CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',lname)) LIKE '%' + @search + '%' OR " & _
-                "CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',fname)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',lname)) LIKE '%' + @search + '%' OR " & _
-                "CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',phone)) LIKE '%' + @search + '%') " & _
+                "CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',fname)) LIKE '%' + @search + '%' OR " & _
+                "CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',lname)) LIKE '%' + @search + '%' OR " & _
+                "CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',fname)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',lname)) LIKE '%' + @search + '%' OR " & _
+                "CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',phone)) LIKE '%' + @search + '%') " & _
                 "ORDER BY account_name"
 
         Try
@@ -132,7 +132,7 @@ Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.Event
 	End Sub
 
 	Private Sub PopulateCustomer(customerID As Integer)
-		mSQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',fname)), CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',lname)), CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',phone)), CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',phone2)), CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',email)), business FROM customers WHERE customer_id = " & customerID
+		mSQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',fname)), CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',lname)), CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',phone)), CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',phone2)), CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',email)), business FROM customers WHERE customer_id = " & customerID
 
 		txtInfoFName.Text = mQuery.SelectString(mSQL, 0)
 		txtInfoLName.Text = mQuery.SelectString(mSQL, 1)
@@ -142,7 +142,7 @@ Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.Event
 		txtBusiness.Text = mQuery.SelectString(mSQL, 5)
 
 		' Only one address row is read, even when the customer has several.
-		mSQL = "SELECT TOP 1 CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',address1)), CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',address2)), city, state, zipcode FROM customers_addresses WHERE customer_id = " & customerID
+		mSQL = "SELECT TOP 1 CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',address1)), CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',address2)), city, state, zipcode FROM customers_addresses WHERE customer_id = " & customerID
 
 		txtInfoAdd1.Text = mQuery.SelectString(mSQL, 0)
 		txtInfoAdd2.Text = mQuery.SelectString(mSQL, 1)

@@ -19,7 +19,7 @@ Public Class frmApplyTrans
     End Sub
 
     Private Sub frmApplyTrans_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
-        mSQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',fname)) FROM employees WHERE employee_id = " & serverID
+        mSQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',fname)) FROM employees WHERE employee_id = " & serverID
         ' Button reads e.g. "Ann's Funds" for the assigned server's decrypted first name.
         btnServer.Text = mQuery.SelectString(mSQL, 0) & "'s Funds"
 
@@ -42,8 +42,8 @@ Public Class frmApplyTrans
     Private Sub PopulateUsers()
         ' Lists only active employees other than employee_id 1, shown as "last, first" and sorted
         ' by decrypted last name.
-        mSQL = "SELECT employee_id, CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',lname)) + ', ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',fname)) AS name " & _
-               "FROM employees WHERE employee_id != 1 AND active = 'Y' ORDER BY CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',lname))"
+        mSQL = "SELECT employee_id, CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',lname)) + ', ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',fname)) AS name " & _
+               "FROM employees WHERE employee_id != 1 AND active = 'Y' ORDER BY CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',lname))"
 
         Dim empList As Category
 

@@ -83,9 +83,9 @@ Partial Public Class frmCheckout
 
             Case "T" 'takeout
                 'get customer info
-                mSQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',fname)) + ' ' + " & _
-                "CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',lname)) AS name, " & _
-                "CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',phone)) AS phone " & _
+                mSQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',fname)) + ' ' + " & _
+                "CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',lname)) AS name, " & _
+                "CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',phone)) AS phone " & _
                     "FROM   customers " & _
                     "WHERE  customer_id = '" & customerID & "'"
 
@@ -96,9 +96,9 @@ Partial Public Class frmCheckout
 
             Case "V" 'delivery
                 'get customer info
-                mSQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',fname)) + ' ' + " & _
-                "CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',lname)) AS name, " & _
-                "CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',phone)) AS phone " & _
+                mSQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',fname)) + ' ' + " & _
+                "CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',lname)) AS name, " & _
+                "CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',phone)) AS phone " & _
                     "FROM   customers " & _
                     "WHERE  customer_id = '" & customerID & "'"
 
@@ -106,7 +106,7 @@ Partial Public Class frmCheckout
                 Dim custPhone As String = mQuery.SelectString(mSQL, 1)
 
                 'get the address info
-                mSQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',address1)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',address2)), city + ', ' + state + ' ' + CONVERT(varchar(5), zipcode) " & _
+                mSQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',address1)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',address2)), city + ', ' + state + ' ' + CONVERT(varchar(5), zipcode) " & _
                        "FROM   customers_addresses " & _
                        "WHERE  address_id = '" & Replace(CStr(formMain._AddressID), "'", "''") & "'"
 
@@ -154,7 +154,7 @@ Partial Public Class frmCheckout
         ' number is printed in its place.
         If formMain.tableID <> 0 Then
             'get table server name
-            mSQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',fname)) AS name " & _
+            mSQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',fname)) AS name " & _
                "FROM employees " & _
                "WHERE employee_id IN (SELECT server_id FROM tables_info WHERE table_id = '" & formMain.tableID & "')"
             Dim tableServer As String = mQuery.SelectString(mSQL, 0)
@@ -359,7 +359,7 @@ Partial Public Class frmCheckout
         End If
 
         'get server name
-        mSQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',fname)) AS fname " & _
+        mSQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',fname)) AS fname " & _
            "FROM employees " & _
            "WHERE employee_id = '" & employeeID & "'"
 

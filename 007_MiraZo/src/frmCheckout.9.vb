@@ -224,7 +224,7 @@ Partial Public Class frmCheckout
         Else
             serverNum = formMain._UserID
         End If
-        mSQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',fname)) AS fname FROM employees WHERE employee_id = '" & serverNum & "'"
+        mSQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',fname)) AS fname FROM employees WHERE employee_id = '" & serverNum & "'"
         server = mQuery.SelectString(mSQL, 0)
 
         'header info
@@ -249,17 +249,17 @@ Partial Public Class frmCheckout
         ' one.
         Select Case formMain._Method
             Case "T"
-                mSQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',fname)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',lname)) AS name, CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',phone)) AS phone FROM customers WHERE customer_id = '" & customerID & "'"
+                mSQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',fname)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',lname)) AS name, CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',phone)) AS phone FROM customers WHERE customer_id = '" & customerID & "'"
                 custFName = mQuery.SelectString(mSQL, 0)
                 custPhone = mQuery.SelectString(mSQL, 1)
 
                 orderTypeLine = fl.Value & "|NTakeout Order" & vbNewLine & custFName & vbNewLine & custPhone & vbNewLine & vbNewLine
             Case "V"
-                mSQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',fname)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',lname)) AS name, CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',phone)) AS phone FROM customers WHERE customer_id = '" & customerID & "'"
+                mSQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',fname)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',lname)) AS name, CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',phone)) AS phone FROM customers WHERE customer_id = '" & customerID & "'"
                 custFName = mQuery.SelectString(mSQL, 0)
                 custPhone = mQuery.SelectString(mSQL, 1)
 
-                mSQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',address1)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',address2)), city + ', ' + state + ' ' + CONVERT(varchar(5), zipcode) FROM customers_addresses WHERE address_id = '" & formMain._AddressID & "'"
+                mSQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',address1)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',address2)), city + ', ' + state + ' ' + CONVERT(varchar(5), zipcode) FROM customers_addresses WHERE address_id = '" & formMain._AddressID & "'"
                 fullAddress1 = mQuery.SelectString(mSQL, 0)
                 fullAddress2 = mQuery.SelectString(mSQL, 1)
 

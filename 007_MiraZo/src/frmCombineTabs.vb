@@ -71,7 +71,7 @@ Public Class frmCombineTabs
 
     Private Sub dgvDelivery_CellFormatting(sender As Object, e As System.Windows.Forms.DataGridViewCellFormattingEventArgs) Handles dgvDelivery.CellFormatting
         If dgvDelivery.Columns(e.ColumnIndex).Name = "Employee" Then
-            SQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('DB_PASSPHRASE_PLACEHOLDER',fname)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('DB_PASSPHRASE_PLACEHOLDER',lname)) FROM employees WHERE employee_id = '" & e.Value & "'"
+            SQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',fname)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',lname)) FROM employees WHERE employee_id = '" & e.Value & "'"
             e.Value = Query.SelectString(SQL, 0)
         End If
     End Sub

@@ -340,7 +340,7 @@ L0:
         Dim userid As Integer
         FixedLen.Value = Chr(27)
         userid = formMain._UserID
-        mSQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',fname)) AS fname FROM employees WHERE employee_id = '" & userid & "'"
+        mSQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',fname)) AS fname FROM employees WHERE employee_id = '" & userid & "'"
         Dim userName As String = mQuery.SelectString(mSQL, 0)
         ' The columns are read by position 0 to 4, so the SELECT list order must stay as it is.
         mSQL = "SELECT restName, address1 + ' ' + address2 AS address1, city + ', ' + state + ' ' + CONVERT(varchar(5), zipcode) AS address2, options, receiptLine FROM settings_pos"

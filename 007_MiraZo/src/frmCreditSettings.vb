@@ -34,7 +34,7 @@ Public Class frmCreditSettings
         txtTerm.Text = My.Settings.ocps_term
 
         'get VIP settings
-        mSQL = "SELECT TOP 1 hosted_vip, CONVERT(VARCHAR(MAX), DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',hosted_server)), CONVERT(VARCHAR(MAX), DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',hosted_user)), CONVERT(VARCHAR(MAX), DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',hosted_pass)), CONVERT(VARCHAR(MAX), DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',hosted_db)), hosted_location FROM settings_vip"
+        mSQL = "SELECT TOP 1 hosted_vip, CONVERT(VARCHAR(MAX), DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',hosted_server)), CONVERT(VARCHAR(MAX), DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',hosted_user)), CONVERT(VARCHAR(MAX), DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',hosted_pass)), CONVERT(VARCHAR(MAX), DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',hosted_db)), hosted_location FROM settings_vip"
         ' The VIP boxes are filled only when hosted_vip is "Y"; otherwise they load empty.
         ' Checking the box and saving then stores whatever is typed, including blanks.
         If mQuery.SelectString(mSQL, 0) = "Y" Then
@@ -76,7 +76,7 @@ Public Class frmCreditSettings
             ' This UPDATE has no WHERE, so every settings_vip row is written, while Load reads
             ' only TOP 1. The passphrase must match the one in Load's DECRYPTBYPASSPHRASE, or the
             ' values come back NULL. hosted_location is stored unencrypted.
-            mSQL = "UPDATE settings_vip SET hosted_vip = 'Y', hosted_server = ENCRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER','" & mQuery.EscapeString(txtVIPServer.Text) & "'), hosted_user = ENCRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER','" & mQuery.EscapeString(txtVIPUser.Text) & "'), hosted_pass = ENCRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER','" & mQuery.EscapeString(txtVIPPass.Text) & "'), hosted_db = ENCRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER','" & mQuery.EscapeString(txtVIPDB.Text) & "'), hosted_location = '" & mQuery.EscapeString(txtVIPLocation.Text) & "'"
+            mSQL = "UPDATE settings_vip SET hosted_vip = 'Y', hosted_server = ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE','" & mQuery.EscapeString(txtVIPServer.Text) & "'), hosted_user = ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE','" & mQuery.EscapeString(txtVIPUser.Text) & "'), hosted_pass = ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE','" & mQuery.EscapeString(txtVIPPass.Text) & "'), hosted_db = ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE','" & mQuery.EscapeString(txtVIPDB.Text) & "'), hosted_location = '" & mQuery.EscapeString(txtVIPLocation.Text) & "'"
             mQuery.NonQuery(mSQL)
         Else
             ' Only the flag changes here; the stored server details stay in the table.

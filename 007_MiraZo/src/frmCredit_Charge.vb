@@ -556,7 +556,7 @@ L0:
         End Select
 
         If Not formMain.tableID = 0 Then
-            mSQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('DB_PASSPHRASE_PLACEHOLDER',fname)) AS name FROM employees WHERE employee_id IN " & _
+            mSQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',fname)) AS name FROM employees WHERE employee_id IN " & _
                 "(SELECT server_id FROM tables_info WHERE table_id = '" & formMain.tableID & "')"
 
             Dim svrName As String = mQuery.SelectString(mSQL, 0)
@@ -689,7 +689,7 @@ L0:
         Else
             serverID = formMain._UserID
         End If
-        mSQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('DB_PASSPHRASE_PLACEHOLDER',fname)) AS fname FROM employees WHERE employee_id = '" & serverID & "'"
+        mSQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',fname)) AS fname FROM employees WHERE employee_id = '" & serverID & "'"
         Dim servName As String = mQuery.SelectString(mSQL, 0)
 
         address3 = address3 & vbNewLine
@@ -933,7 +933,7 @@ L0:
         Else
             serverID = formMain._UserID
         End If
-        mSQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('DB_PASSPHRASE_PLACEHOLDER',fname)) AS fname FROM employees WHERE employee_id = '" & serverID & "'"
+        mSQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',fname)) AS fname FROM employees WHERE employee_id = '" & serverID & "'"
         servName = mQuery.SelectString(mSQL, 0)
 
         Dim restName, address1, address2, address3 As String

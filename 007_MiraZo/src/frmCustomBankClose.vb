@@ -33,8 +33,8 @@ Public Class frmCustomBankClose
 
     Private Sub frmCustomBankClose_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         'Get the name of the person who is logging into the bank mgr
-        mSQL = "SELECT CONVERT(varchar(max), DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',fname)), " & _
-        "CONVERT(varchar(max), DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',lname)) FROM employees WHERE employee_id = " & mEmployeeID
+        mSQL = "SELECT CONVERT(varchar(max), DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',fname)), " & _
+        "CONVERT(varchar(max), DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',lname)) FROM employees WHERE employee_id = " & mEmployeeID
         ' The name columns are decrypted inside the query itself.
         lblBank.Text = "Personal Bank: " & mQuery.SelectString(mSQL, 0) & " " & mQuery.SelectString(mSQL, 1)
 

@@ -46,7 +46,7 @@ Public Class frmCustomer_Search
         ' first because column 0 is hidden and read back. Name and contact columns come back null
         ' and are filled in per cell. Doubled quotes keep typed text inside the LIKE literal, and
         ' the % on both sides matches anywhere, so "555" finds any phone containing 555.
-        mSQL = "SELECT customer_id, null AS 'First Name', null AS 'Last Name', null AS 'Phone Number', null AS 'Email Address' FROM customers WHERE CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_DB_PASSPHRASE',phone)) LIKE '%" & txtPhoneLookup.Text.Replace("'", "''") & "%' ORDER BY CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_DB_PASSPHRASE',lname))"
+        mSQL = "SELECT customer_id, null AS 'First Name', null AS 'Last Name', null AS 'Phone Number', null AS 'Email Address' FROM customers WHERE CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',phone)) LIKE '%" & txtPhoneLookup.Text.Replace("'", "''") & "%' ORDER BY CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',lname))"
         Dim dt As New DataTable
         dt = mQuery.SelectAll(mSQL)
         With dgvCustomer
@@ -61,16 +61,16 @@ Public Class frmCustomer_Search
         If dgvCustomer.Columns(e.ColumnIndex).Name = "First Name" Then
             ' Runs one query per formatted cell, so each repaint queries once for every visible
             ' name or contact cell.
-            mSQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_DB_PASSPHRASE',fname)) FROM customers WHERE customer_id = " & dgvCustomer.Rows(e.RowIndex).Cells(0).Value
+            mSQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',fname)) FROM customers WHERE customer_id = " & dgvCustomer.Rows(e.RowIndex).Cells(0).Value
             e.Value = mQuery.SelectString(mSQL, 0)
         ElseIf dgvCustomer.Columns(e.ColumnIndex).Name = "Last Name" Then
-            mSQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_DB_PASSPHRASE',lname)) FROM customers WHERE customer_id = " & dgvCustomer.Rows(e.RowIndex).Cells(0).Value
+            mSQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',lname)) FROM customers WHERE customer_id = " & dgvCustomer.Rows(e.RowIndex).Cells(0).Value
             e.Value = mQuery.SelectString(mSQL, 0)
         ElseIf dgvCustomer.Columns(e.ColumnIndex).Name = "Phone Number" Then
-            mSQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_DB_PASSPHRASE',phone)) FROM customers WHERE customer_id = " & dgvCustomer.Rows(e.RowIndex).Cells(0).Value
+            mSQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',phone)) FROM customers WHERE customer_id = " & dgvCustomer.Rows(e.RowIndex).Cells(0).Value
             e.Value = mQuery.SelectString(mSQL, 0)
         ElseIf dgvCustomer.Columns(e.ColumnIndex).Name = "Email Address" Then
-            mSQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_DB_PASSPHRASE',email)) FROM customers WHERE customer_id = " & dgvCustomer.Rows(e.RowIndex).Cells(0).Value
+            mSQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',email)) FROM customers WHERE customer_id = " & dgvCustomer.Rows(e.RowIndex).Cells(0).Value
             e.Value = mQuery.SelectString(mSQL, 0)
         End If
     End Sub

@@ -124,7 +124,7 @@ Public Class frmDeposits
             ' A non-numeric value becomes the literal NULL, so the IN matches no row.
             Dim reservationId As String = If(IsNumeric(e.Value), CStr(CLng(e.Value)), "NULL")
 
-            mSQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',fname)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',lname)) FROM customers WHERE customer_id IN (SELECT customer_id FROM customers_reservations WHERE reservation_id = " & reservationId & ")"
+            mSQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',fname)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',lname)) FROM customers WHERE customer_id IN (SELECT customer_id FROM customers_reservations WHERE reservation_id = " & reservationId & ")"
             e.Value = mQuery.SelectString(mSQL, 0)
 
         End If

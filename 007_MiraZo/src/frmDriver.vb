@@ -22,11 +22,11 @@ Public Class frmDriver
 
     Private Sub frmDriver_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         '#### POPULATE DRIVER COMBO
-        mSQL = "SELECT employee_id, CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',lname)) + ', ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',fname)) " _
+        mSQL = "SELECT employee_id, CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',lname)) + ', ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',fname)) " _
             & "FROM employees " _
             & "WHERE employee_id != 1 " _
             & "AND active = 'Y' " _
-            & "ORDER BY CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',lname))"
+            & "ORDER BY CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',lname))"
         Try
             mConn = New SqlConnection(MELRATRA.Security.returnConnStr(""))
             mConn.Open()

@@ -35,7 +35,7 @@ Public Class frmDriver_Confirm
 
     Private Sub frmDriver_Confirm_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
-        mSQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',fname)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',lname)) FROM employees WHERE " & _
+        mSQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',fname)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',lname)) FROM employees WHERE " & _
                "employee_id = " & formMain.driverID
 
         ' formMain must be set before the form loads, because Load and CellFormatting both read
@@ -132,12 +132,12 @@ Public Class frmDriver_Confirm
 
         ElseIf dgvDelivery.Columns(e.ColumnIndex).Name = "Customer Name" Then
 
-            mSQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',fname)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',lname)) FROM customers WHERE customer_id = " & dgvDelivery.Rows(e.RowIndex).Cells("Customer Name").Value
+            mSQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',fname)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',lname)) FROM customers WHERE customer_id = " & dgvDelivery.Rows(e.RowIndex).Cells("Customer Name").Value
             e.Value = mQuery.SelectString(mSQL, 0)
 
         ElseIf dgvDelivery.Columns(e.ColumnIndex).Name = "Address" Then
 
-            mSQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',address1)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',address2)) FROM customers_addresses WHERE address_id = " & dgvDelivery.Rows(e.RowIndex).Cells("Address").Value
+            mSQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',address1)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',address2)) FROM customers_addresses WHERE address_id = " & dgvDelivery.Rows(e.RowIndex).Cells("Address").Value
             e.Value = mQuery.SelectString(mSQL, 0)
 
         End If

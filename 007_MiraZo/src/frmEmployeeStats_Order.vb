@@ -135,7 +135,7 @@ Public Class frmEmployeeStats_Order
                 qty = mQuery.SelectDecimal(sql, 2)
 
                 'get emp name
-                sql = "SELECT CONVERT(VARCHAR(MAX), DECRYPTBYPASSPHRASE('<passphrase>', fname)) + ' ' + CONVERT(VARCHAR(MAX), DECRYPTBYPASSPHRASE('<passphrase>', lname)) FROM employees WHERE employee_id = " & empID
+                sql = "SELECT CONVERT(VARCHAR(MAX), DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE', fname)) + ' ' + CONVERT(VARCHAR(MAX), DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE', lname)) FROM employees WHERE employee_id = " & empID
                 empName = mQuery.SelectString(sql, 0)
                 'get time added
                 sql = "SELECT timestamp FROM pending_order WHERE unique_id = " & unique_id
@@ -196,10 +196,10 @@ Public Class frmEmployeeStats_Order
             comp = mQuery.SelectDecimal(sql, 2)
 
             'get emp name from empID
-            sql = "SELECT CONVERT(VARCHAR(MAX), DECRYPTBYPASSPHRASE('<passphrase>', fname)) + ' ' + CONVERT(VARCHAR(MAX), DECRYPTBYPASSPHRASE('<passphrase>', lname)) FROM employees WHERE employee_id = " & empID
+            sql = "SELECT CONVERT(VARCHAR(MAX), DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE', fname)) + ' ' + CONVERT(VARCHAR(MAX), DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE', lname)) FROM employees WHERE employee_id = " & empID
             empName = mQuery.SelectString(sql, 0)
             'get manager name from managerID
-            sql = "SELECT CONVERT(VARCHAR(MAX), DECRYPTBYPASSPHRASE('<passphrase>', fname)) + ' ' + CONVERT(VARCHAR(MAX), DECRYPTBYPASSPHRASE('<passphrase>', lname)) FROM employees WHERE employee_id = " & managerID
+            sql = "SELECT CONVERT(VARCHAR(MAX), DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE', fname)) + ' ' + CONVERT(VARCHAR(MAX), DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE', lname)) FROM employees WHERE employee_id = " & managerID
             empNameManager = mQuery.SelectString(sql, 0)
 
             timeAdded_full = row.Cells(5).Value
@@ -257,10 +257,10 @@ Public Class frmEmployeeStats_Order
             comp = mQuery.SelectDecimal(sql, 2)
 
             'get emp name from empID
-            sql = "SELECT CONVERT(VARCHAR(MAX), DECRYPTBYPASSPHRASE('<passphrase>', fname)) + ' ' + CONVERT(VARCHAR(MAX), DECRYPTBYPASSPHRASE('<passphrase>', lname)) FROM employees WHERE employee_id = " & empID
+            sql = "SELECT CONVERT(VARCHAR(MAX), DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE', fname)) + ' ' + CONVERT(VARCHAR(MAX), DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE', lname)) FROM employees WHERE employee_id = " & empID
             empName = mQuery.SelectString(sql, 0)
             'get manager name from managerID
-            sql = "SELECT CONVERT(VARCHAR(MAX), DECRYPTBYPASSPHRASE('<passphrase>', fname)) + ' ' + CONVERT(VARCHAR(MAX), DECRYPTBYPASSPHRASE('<passphrase>', lname)) FROM employees WHERE employee_id = " & managerID
+            sql = "SELECT CONVERT(VARCHAR(MAX), DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE', fname)) + ' ' + CONVERT(VARCHAR(MAX), DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE', lname)) FROM employees WHERE employee_id = " & managerID
             empNameManager = mQuery.SelectString(sql, 0)
 
             timeAdded_full = row.Cells(5).Value

@@ -165,7 +165,7 @@ Public Class frmEndofDay
                 If Query.GetSetting("fee_group", "settings_pos", False, "") = "Y" Then
                     ' This builds the server's display name for the fee group prompt from the
                     ' employees table.
-                    SQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',fname)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',lname)) FROM employees WHERE employee_id = " & myReader.GetValue(0)
+                    SQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',fname)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',lname)) FROM employees WHERE employee_id = " & myReader.GetValue(0)
                     Using frmFeeGroup As New frmFeeGroup("Server: " + Query.SelectString(SQL, 0))
                         frmFeeGroup.formMain = formMain
                         ' Cancelling here also aborts the remaining steps, but the tills and till

@@ -53,7 +53,7 @@ Public Class frmFingerPrint_EmpInfo
         ' An ID of 0 means a new employee. Nothing is loaded and the print list stays empty until
         ' the first save.
         If mEmployeeID <> 0 Then
-            SQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',fname)), CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',lname)), CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',address1)),CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',address2)), city, state, zipcode, CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',phone)) FROM employees WHERE employee_id = " & mEmployeeID
+            SQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',fname)), CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',lname)), CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',address1)),CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',address2)), city, state, zipcode, CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',phone)) FROM employees WHERE employee_id = " & mEmployeeID
             ' The same statement is passed with column indexes 0-7 in SELECT order. City, state
             ' and zipcode are stored unencrypted.
             txtInfoFName.Text = mQuery.SelectString(SQL, 0)
@@ -160,7 +160,7 @@ Public Class frmFingerPrint_EmpInfo
             ' Cells(2) is the raw manager_id, because setting e.Value changes only what is shown.
             ' The index counts the inserted Del column at 0, so Date Added is 1, Added By is 2 and
             ' finger_id is 3. The name lookup runs every time this cell is formatted.
-            SQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',fname)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',lname)) FROM employees WHERE employee_id = " & dgvFingers.Rows(e.RowIndex).Cells(2).Value
+            SQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',fname)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',lname)) FROM employees WHERE employee_id = " & dgvFingers.Rows(e.RowIndex).Cells(2).Value
             e.Value = mQuery.SelectString(SQL, 0)
         ElseIf dgvFingers.Columns(e.ColumnIndex).Name = "Date Added" Then
             ' Expects the stored value as a digit string laid out YYYYMMDDhhmm (year in characters
@@ -211,7 +211,7 @@ Public Class frmFingerPrint_EmpInfo
     Public Sub SaveEmployee()
         If mEmployeeID = 0 Then
             ' Text is passed through EscapeString before it is placed inside the quoted literals.
-            SQL = "INSERT INTO employees (fname, lname, address1, address2, city, state, zipcode, phone) VALUES (ENCRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER','" & mQuery.EscapeString(txtInfoFName.Text) & "'),ENCRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER','" & mQuery.EscapeString(txtInfoLName.Text) & "'),ENCRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER','" & mQuery.EscapeString(txtInfoAdd1.Text) & "'),ENCRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER','" & mQuery.EscapeString(txtInfoAdd2.Text) & "'),'" & mQuery.EscapeString(txtInfoCity.Text) & "','" & mQuery.EscapeString(cmbInfoState.Text) & "','" & mQuery.EscapeString(txtInfoZipcode.Text) & "',ENCRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER','" & mQuery.EscapeString(txtInfoPhone.Text) & "'))"
+            SQL = "INSERT INTO employees (fname, lname, address1, address2, city, state, zipcode, phone) VALUES (ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE','" & mQuery.EscapeString(txtInfoFName.Text) & "'),ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE','" & mQuery.EscapeString(txtInfoLName.Text) & "'),ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE','" & mQuery.EscapeString(txtInfoAdd1.Text) & "'),ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE','" & mQuery.EscapeString(txtInfoAdd2.Text) & "'),'" & mQuery.EscapeString(txtInfoCity.Text) & "','" & mQuery.EscapeString(cmbInfoState.Text) & "','" & mQuery.EscapeString(txtInfoZipcode.Text) & "',ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE','" & mQuery.EscapeString(txtInfoPhone.Text) & "'))"
             mQuery.NonQuery(SQL)
             SQL = "SELECT @@IDENTITY"
             ' Keeping the new ID means later saves from this form run the UPDATE branch instead of
@@ -219,7 +219,7 @@ Public Class frmFingerPrint_EmpInfo
             mEmployeeID = mQuery.SelectInteger(SQL, 0)
 
         Else
-            SQL = "UPDATE employees SET fname = ENCRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER','" & mQuery.EscapeString(txtInfoFName.Text) & "'), lname = ENCRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER','" & mQuery.EscapeString(txtInfoLName.Text) & "'), address1 = ENCRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER','" & mQuery.EscapeString(txtInfoAdd1.Text) & "'), address2 = ENCRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER','" & mQuery.EscapeString(txtInfoAdd2.Text) & "'), city = '" & mQuery.EscapeString(txtInfoCity.Text) & "', state = '" & mQuery.EscapeString(cmbInfoState.Text) & "', zipcode = '" & mQuery.EscapeString(txtInfoZipcode.Text) & "', phone = ENCRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER','" & mQuery.EscapeString(txtInfoPhone.Text) & "') WHERE employee_id = " & mEmployeeID
+            SQL = "UPDATE employees SET fname = ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE','" & mQuery.EscapeString(txtInfoFName.Text) & "'), lname = ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE','" & mQuery.EscapeString(txtInfoLName.Text) & "'), address1 = ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE','" & mQuery.EscapeString(txtInfoAdd1.Text) & "'), address2 = ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE','" & mQuery.EscapeString(txtInfoAdd2.Text) & "'), city = '" & mQuery.EscapeString(txtInfoCity.Text) & "', state = '" & mQuery.EscapeString(cmbInfoState.Text) & "', zipcode = '" & mQuery.EscapeString(txtInfoZipcode.Text) & "', phone = ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE','" & mQuery.EscapeString(txtInfoPhone.Text) & "') WHERE employee_id = " & mEmployeeID
             mQuery.NonQuery(SQL)
         End If
     End Sub

@@ -58,7 +58,7 @@ Public Class frmGiftcardOnline_History
             ' This runs a query against the POS database each time an Employee cell is formatted,
             ' including on every repaint. Quotes in the id are doubled before it goes into the SQL
             ' string.
-            mSQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',fname)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',lname)) FROM employees WHERE employee_id = '" & Replace(Convert.ToString(e.Value), "'", "''") & "'"
+            mSQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',fname)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',lname)) FROM employees WHERE employee_id = '" & Replace(Convert.ToString(e.Value), "'", "''") & "'"
             e.Value = mQueryPOS.SelectString(mSQL, 0)
         End If
     End Sub

@@ -33,7 +33,7 @@ Public Class frmGiftcard_Activate
 
             ' Numbers are stored encrypted, so each row is decrypted before comparing. Single
             ' quotes are doubled to keep the SQL literal intact. Only inactive cards match.
-            mSQL = "SELECT giftcard_id, group_id FROM giftcards WHERE CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',giftcard_num)) = '" & giftcard_num.Replace("'", "''") & "' AND active = 'N'"
+            mSQL = "SELECT giftcard_id, group_id FROM giftcards WHERE CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',giftcard_num)) = '" & giftcard_num.Replace("'", "''") & "' AND active = 'N'"
 
             If mQuery.NumRows(mSQL) > 0 Then
                 ' Column 0 is giftcard_id, which is handed back to the main screen.

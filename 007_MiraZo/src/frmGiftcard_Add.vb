@@ -53,7 +53,7 @@ Public Class frmGiftcard_Add
 
             ' Card numbers are stored encrypted, so each row is decrypted before comparing.
             ' Doubling quotes keeps an apostrophe in the number from ending the SQL literal.
-            mSQL = "SELECT giftcard_id FROM giftcards WHERE CONVERT(varchar(max),DECRYPTBYPASSPHRASE('<PASSPHRASE>',giftcard_num)) = '" & pGiftcardNumber.Replace("'", "''") & "'"
+            mSQL = "SELECT giftcard_id FROM giftcards WHERE CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',giftcard_num)) = '" & pGiftcardNumber.Replace("'", "''") & "'"
 
             ' No match means a new card; otherwise the amount is added to the existing card's
             ' balance.

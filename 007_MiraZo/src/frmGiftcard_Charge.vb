@@ -231,7 +231,7 @@ L0:
                         End If
                         Dim dt2 As String = Format(Now, "yyyyMMddHHmmss")
 
-                        mSQL = "INSERT INTO orders_credit (order_id, invoice_id, date, amount, cardholder, issuer, approved, trans_id, auth_code, user_id, receipt1, receipt2, giftcard, giftcard_num) VALUES ('" & mOrderID & "','" & My.Settings.terminal & "','" & dt2 & "','" & txtAmount.Text.Trim & "','" & mQuery.EscapeString("") & "','" & mQuery.EscapeString(txtissuer.Text) & "','A','" & mQuery.EscapeString(.GetTroutD) & "','" & mQuery.EscapeString(.GetAuth) & "','" & _server & "','" & mQuery.EscapeString(slip) & "','" & mQuery.EscapeString(merchantSlip) & "','Y',ENCRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER','" & mQuery.EscapeString(txtCard.Text.Trim) & "'))"
+                        mSQL = "INSERT INTO orders_credit (order_id, invoice_id, date, amount, cardholder, issuer, approved, trans_id, auth_code, user_id, receipt1, receipt2, giftcard, giftcard_num) VALUES ('" & mOrderID & "','" & My.Settings.terminal & "','" & dt2 & "','" & txtAmount.Text.Trim & "','" & mQuery.EscapeString("") & "','" & mQuery.EscapeString(txtissuer.Text) & "','A','" & mQuery.EscapeString(.GetTroutD) & "','" & mQuery.EscapeString(.GetAuth) & "','" & _server & "','" & mQuery.EscapeString(slip) & "','" & mQuery.EscapeString(merchantSlip) & "','Y',ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE','" & mQuery.EscapeString(txtCard.Text.Trim) & "'))"
                         mQuery.NonQuery(mSQL)
 
                         .DeleteUserFiles()
@@ -291,7 +291,7 @@ L0:
         Else
             _server = formMain._UserID
         End If
-        mSQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',fname)) AS fname FROM employees WHERE employee_id = '" & _server & "'"
+        mSQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',fname)) AS fname FROM employees WHERE employee_id = '" & _server & "'"
         Dim serverName As String = mQuery.SelectString(mSQL, 0)
         mSQL = "SELECT restName, address1 + ' ' + address2 AS address1, city + ', ' + state + ' ' + CONVERT(varchar(5), zipcode) AS address2 FROM settings_pos"
         Dim restName = mQuery.SelectString(mSQL, 0)

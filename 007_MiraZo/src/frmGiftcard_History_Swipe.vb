@@ -27,7 +27,7 @@ Public Class frmGiftcard_History_Swipe
             str = str.Replace("?", "")
             str = str.Replace("'", "''")
 
-            mSQL = "SELECT giftcard_id FROM giftcards WHERE CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',giftcard_num)) = '" & str & "'"
+            mSQL = "SELECT giftcard_id FROM giftcards WHERE CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',giftcard_num)) = '" & str & "'"
             If mQuery.NumRows(mSQL) = 0 Then
                 Dim frm As New frmDialog("Giftcard not found.")
                 Try

@@ -339,7 +339,7 @@ message:
             serverID = formMain._UserID
         End If
 
-        mSQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',fname)) AS fname FROM employees WHERE employee_id = '" & serverID & "'"
+        mSQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',fname)) AS fname FROM employees WHERE employee_id = '" & serverID & "'"
         Dim mServer As String = mQuery.SelectString(mSQL, 0)
 
         mSQL = "SELECT restName, address1 + ' ' + address2 AS address1, city + ', ' + state + ' ' + CONVERT(varchar(5), zipcode) AS address2 FROM settings_pos"

@@ -36,7 +36,7 @@ Partial Public Class frmLogin
         ' With no ORDER BY, TOP 1 picks an arbitrary match if two active employees share a PIN.
         ' Inactive employees never match.
         Dim sel As String = "SELECT TOP 1 employee_id FROM employees_passwords " & _
-                                        "WHERE CONVERT(varchar(max),DECRYPTBYPASSPHRASE('<passphrase>',password)) = @password " & _
+                                        "WHERE CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',password)) = @password " & _
                                         "AND employee_id IN (SELECT employee_id FROM employees WHERE active = 'Y')"
         If txtInput.Text <> "" Then
             ' Zero means no login. No match, a NULL id and any database exception all return 0, so

@@ -105,7 +105,7 @@ Partial Public Class frmLogin
 
     Private Sub btnLogin_Click(sender As System.Object, e As System.EventArgs) Handles btnLogin.Click, btnSubmit.Click
         Dim password As String = txtInput.Text.Replace("'", "''").Replace("[", "[[]").Replace("%", "[%]").Replace("_", "[_]")
-        Dim sSQLCommand As String = "SELECT TOP 1 employee_id FROM employees_passwords WHERE CONVERT(varchar(max),DECRYPTBYPASSPHRASE('ENCRYPTION_PASSPHRASE',password)) LIKE '" & password & "' AND employee_id IN (SELECT employee_id FROM employees WHERE active = 'Y')"
+        Dim sSQLCommand As String = "SELECT TOP 1 employee_id FROM employees_passwords WHERE CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',password)) LIKE '" & password & "' AND employee_id IN (SELECT employee_id FROM employees WHERE active = 'Y')"
 
         If txtInput.Text <> "" Then
             userID = qry.SelectInteger(sSQLCommand, 0)
@@ -218,7 +218,7 @@ Partial Public Class frmLogin
 
             mainForm.Location = New Point(pos_x, pos_y)
 
-            sSQLCommand = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('ENCRYPTION_PASSPHRASE',fname)),  CONVERT(varchar(max),DECRYPTBYPASSPHRASE('ENCRYPTION_PASSPHRASE',lname)) FROM employees WHERE employee_id = '" & userID & "'"
+            sSQLCommand = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',fname)),  CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',lname)) FROM employees WHERE employee_id = '" & userID & "'"
             Dim fname As String = qry.SelectString(sSQLCommand, 0)
             Dim lname As String = qry.SelectString(sSQLCommand, 1)
             If lname <> "" Then
@@ -275,7 +275,7 @@ Partial Public Class frmLogin
                 mainForm2.StartPosition = FormStartPosition.Manual
                 mainForm2.Location = monitor.Bounds.Location
 
-                sSQLCommand = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('ENCRYPTION_PASSPHRASE',fname)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('ENCRYPTION_PASSPHRASE',lname)) FROM employees WHERE employee_id = '" & userID & "'"
+                sSQLCommand = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',fname)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',lname)) FROM employees WHERE employee_id = '" & userID & "'"
                 Me.Name = qry.SelectString(sSQLCommand, 0)
 
                 mainForm2.lblLogged.Text = "Logged in as: " & Me.Name

@@ -118,10 +118,10 @@ Partial Public Class frmLogin
 
                             SQL3 = "INSERT INTO customers (fname, lname, email, phone, regdate, online_id" &
                                    ") VALUES (" &
-                                   "ENCRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER','" & Query.EscapeString(My_Query_cust.SelectString(strTMP, 0)) & "')," &
-                                   "ENCRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER','" & Query.EscapeString(My_Query_cust.SelectString(strTMP, 1)) & "')," &
-                                   "ENCRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER','" & Query.EscapeString(My_Query_cust.SelectString(strTMP, 2)) & "')," &
-                                   "ENCRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER','" & Query.EscapeString(My_Query_cust.SelectString(strTMP, 3)) & "')," &
+                                   "ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE','" & Query.EscapeString(My_Query_cust.SelectString(strTMP, 0)) & "')," &
+                                   "ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE','" & Query.EscapeString(My_Query_cust.SelectString(strTMP, 1)) & "')," &
+                                   "ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE','" & Query.EscapeString(My_Query_cust.SelectString(strTMP, 2)) & "')," &
+                                   "ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE','" & Query.EscapeString(My_Query_cust.SelectString(strTMP, 3)) & "')," &
                                    "'" & Query.EscapeString(My_Query_cust.SelectString(strTMP, 4)) & "'," & CustID & ")"
                             Query.NonQuery(SQL3)
 
@@ -148,12 +148,12 @@ Partial Public Class frmLogin
 
                             strTMP = "SELECT AES_DECRYPT(address1,'PASSPHRASE_PLACEHOLDER'), AES_DECRYPT(address2," & "'PASSPHRASE_PLACEHOLDER'), city, state, zipcode, AES_DECRYPT(phone,'PASSPHRASE_PLACEHOLDER') FROM customers_addresses WHERE address_id = " & AddrID
                             SQL4 = "INSERT INTO customers_addresses (address1, address2, city, state, zipcode, phone, customer_id, online_id) VALUES (" &
-                                   "ENCRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER','" & Query.EscapeString(My_Query_cust.SelectString(strTMP, 0)) & "')," &
-                                   "ENCRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER','" & Query.EscapeString(My_Query_cust.SelectString(strTMP, 1)) & "')," &
+                                   "ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE','" & Query.EscapeString(My_Query_cust.SelectString(strTMP, 0)) & "')," &
+                                   "ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE','" & Query.EscapeString(My_Query_cust.SelectString(strTMP, 1)) & "')," &
                                    "'" & Query.EscapeString(My_Query_cust.SelectString(strTMP, 2)) & "'," &
                                    "'" & Query.EscapeString(My_Query_cust.SelectString(strTMP, 3)) & "'," &
                                    "'" & Query.EscapeString(My_Query_cust.SelectString(strTMP, 4)) & "'," &
-                                   "ENCRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER','" & Query.EscapeString(My_Query_cust.SelectString(strTMP, 5)) & "')," &
+                                   "ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE','" & Query.EscapeString(My_Query_cust.SelectString(strTMP, 5)) & "')," &
                                    CustLocalID & "," & AddrID & ")"
                             Query.NonQuery(SQL4)
 
@@ -182,12 +182,12 @@ Partial Public Class frmLogin
                             strTMP = "SELECT AES_DECRYPT(address1,'PASSPHRASE_PLACEHOLDER'), AES_DECRYPT(address2," & "'PASSPHRASE_PLACEHOLDER'), city, state, zipcode, AES_DECRYPT(phone,'PASSPHRASE_PLACEHOLDER') FROM customers_addresses WHERE address_id = " & AddrID
                             SQL4 = "INSERT INTO customers_addresses (address1, address2, city, state, zipcode, phone, customer_id, online_id" &
                                    ") VALUES (" &
-                                   "ENCRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER','" & Query.EscapeString(My_Query_cust.SelectString(strTMP, 0)) & "')," &
-                                   "ENCRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER','" & Query.EscapeString(My_Query_cust.SelectString(strTMP, 1)) & "')," &
+                                   "ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE','" & Query.EscapeString(My_Query_cust.SelectString(strTMP, 0)) & "')," &
+                                   "ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE','" & Query.EscapeString(My_Query_cust.SelectString(strTMP, 1)) & "')," &
                                    "'" & Query.EscapeString(My_Query_cust.SelectString(strTMP, 2)) & "'," &
                                    "'" & Query.EscapeString(My_Query_cust.SelectString(strTMP, 3)) & "'," &
                                    "'" & Query.EscapeString(My_Query_cust.SelectString(strTMP, 4)) & "'," &
-                                   "ENCRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER','" & Query.EscapeString(My_Query_cust.SelectString(strTMP, 5)) & "')," &
+                                   "ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE','" & Query.EscapeString(My_Query_cust.SelectString(strTMP, 5)) & "')," &
                                    CustLocalID & "," & AddrID & ")"
                             Query.NonQuery(SQL4)
 

@@ -200,7 +200,7 @@ Partial Public Class frmMain
             ' This takes the user_id of one pending_order row for the order. That id then goes
             ' into the name lookup, which decrypts the stored first and last names.
             SQL = "SELECT TOP 1 user_id FROM pending_order WHERE id = " & dgvDineIn.Rows(e.RowIndex).Cells(0).Value
-            SQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',fname)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',lname)) FROM employees WHERE employee_id = " & Query.SelectInteger(SQL)
+            SQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',fname)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',lname)) FROM employees WHERE employee_id = " & Query.SelectInteger(SQL)
             e.Value = Query.SelectString(SQL)
 
         ElseIf dgvDineIn.Columns(e.ColumnIndex).Name = "Total Due" Then
@@ -300,14 +300,14 @@ Partial Public Class frmMain
         ElseIf dgvTakeout.Columns(e.ColumnIndex).Name = "Employee" Then
 
             SQL = "SELECT TOP 1 user_id FROM pending_order WHERE id = " & dgvTakeout.Rows(e.RowIndex).Cells(0).Value
-            SQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',fname)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',lname)) FROM employees WHERE employee_id = " & Query.SelectInteger(SQL)
+            SQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',fname)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',lname)) FROM employees WHERE employee_id = " & Query.SelectInteger(SQL)
             e.Value = Query.SelectString(SQL)
 
         ElseIf dgvTakeout.Columns(e.ColumnIndex).Name = "Customer" Then
 
             ' Cells("Customer").Value is still the raw customer_id, because CellFormatting changes
             ' only the displayed value.
-            SQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',fname)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',lname)) FROM customers WHERE customer_id = " & dgvTakeout.Rows(e.RowIndex).Cells("Customer").Value
+            SQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',fname)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',lname)) FROM customers WHERE customer_id = " & dgvTakeout.Rows(e.RowIndex).Cells("Customer").Value
             e.Value = Query.SelectString(SQL)
 
         ElseIf dgvTakeout.Columns(e.ColumnIndex).Name = "Phone" Then

@@ -47,15 +47,15 @@ Partial Public Class frmMain
             e.Value = Format(total, "c")
 
         ElseIf dgvDelivery.Columns(e.ColumnIndex).Name = "Customer Name" Then
-            SQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',fname)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',lname)) FROM customers WHERE customer_id = " & dgvDelivery.Rows(e.RowIndex).Cells("Customer Name").Value
+            SQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',fname)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',lname)) FROM customers WHERE customer_id = " & dgvDelivery.Rows(e.RowIndex).Cells("Customer Name").Value
             e.Value = Query.SelectString(SQL, 0)
 
         ElseIf dgvDelivery.Columns(e.ColumnIndex).Name = "Employee" Then
             SQL = "SELECT TOP 1 user_id FROM pending_order WHERE id = " & dgvDelivery.Rows(e.RowIndex).Cells(1).Value
-            SQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',fname)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',lname)) FROM employees WHERE employee_id = " & Query.SelectInteger(SQL, 0)
+            SQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',fname)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',lname)) FROM employees WHERE employee_id = " & Query.SelectInteger(SQL, 0)
             e.Value = Query.SelectString(SQL, 0)
         ElseIf dgvDelivery.Columns(e.ColumnIndex).Name = "Address" Then
-            SQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',address1)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',address2)) FROM customers_addresses WHERE address_id = " & dgvDelivery.Rows(e.RowIndex).Cells("Address").Value
+            SQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',address1)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',address2)) FROM customers_addresses WHERE address_id = " & dgvDelivery.Rows(e.RowIndex).Cells("Address").Value
             e.Value = Query.SelectString(SQL, 0)
         End If
     End Sub
@@ -95,13 +95,13 @@ Partial Public Class frmMain
             Dim start As DateTime = DateTime.Parse("1/1/1970")
             e.Value = Format(start.AddSeconds(e.Value).AddHours(-6), "hh:mm:ss tt")
         ElseIf dgvOut.Columns(e.ColumnIndex).Name = "Driver Name" Then
-            SQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',fname)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',lname)) FROM employees WHERE employee_id = '" & e.Value & "'"
+            SQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',fname)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',lname)) FROM employees WHERE employee_id = '" & e.Value & "'"
             e.Value = Query.SelectString(SQL, 0)
         ElseIf dgvOut.Columns(e.ColumnIndex).Name = "Customer Name" Then
-            SQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',fname)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',lname)) FROM customers WHERE customer_id = " & dgvOut.Rows(e.RowIndex).Cells("Customer Name").Value
+            SQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',fname)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',lname)) FROM customers WHERE customer_id = " & dgvOut.Rows(e.RowIndex).Cells("Customer Name").Value
             e.Value = Query.SelectString(SQL, 0)
         ElseIf dgvOut.Columns(e.ColumnIndex).Name = "Address" Then
-            SQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',address1)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',address2)) FROM customers_addresses WHERE address_id = " & dgvOut.Rows(e.RowIndex).Cells("Address").Value
+            SQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',address1)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',address2)) FROM customers_addresses WHERE address_id = " & dgvOut.Rows(e.RowIndex).Cells("Address").Value
             e.Value = Query.SelectString(SQL, 0)
         End If
     End Sub

@@ -80,7 +80,7 @@ Partial Public Class frmMain
 
         ' Employee names are stored encrypted. DECRYPTBYPASSPHRASE returns varbinary, so each part
         ' is converted to varchar before the two are joined.
-        SQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',fname)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',lname)) AS name FROM employees WHERE employee_id = '" & employeeID & "'"
+        SQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',fname)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',lname)) AS name FROM employees WHERE employee_id = '" & employeeID & "'"
         lblEmployee.Text = Query.SelectString(SQL, 0)
 
         Dim orderCash As Decimal

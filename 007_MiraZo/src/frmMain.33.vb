@@ -380,12 +380,12 @@ Partial Public Class frmMain
             ' ENCRYPTBYPASSPHRASE gives different bytes on every call, so a saved name can't be
             ' found by comparing ciphertext. The lookup below decrypts each row instead, and both
             ' statements must use the same passphrase.
-            SQL = "INSERT INTO customers (fname, lname, phone, active, regdate, discard) VALUES(ENCRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',@p0),ENCRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',@p1),ENCRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',@p2),'Y',@p3,@p4)"
+            SQL = "INSERT INTO customers (fname, lname, phone, active, regdate, discard) VALUES(ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE',@p0),ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE',@p1),ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE',@p2),'Y',@p3,@p4)"
             NonQueryWithParameters(SQL, txtAddFName.Text, txtAddLName.Text, txtPhone.Text, regDate, discard)
             ' The decrypted bytes are turned back into varchar. This only matches because
             ' AddParameters sends strings as VarChar; sending them as NVarChar would change the
             ' encrypted bytes and this lookup would find nothing.
-            SQL = "SELECT customer_id FROM customers WHERE CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',fname)) = @p0 AND CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',lname)) = @p1 AND CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',phone)) = @p2"
+            SQL = "SELECT customer_id FROM customers WHERE CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',fname)) = @p0 AND CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',lname)) = @p1 AND CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',phone)) = @p2"
             newCustomerID = SelectIntegerWithParameters(SQL, txtAddFName.Text, txtAddLName.Text, txtPhone.Text)
 
             ' An address is saved only when all four fields are filled. Otherwise newAddressID
@@ -393,7 +393,7 @@ Partial Public Class frmMain
             If txtAdd1.Text <> "" And txtCity.Text <> "" And cmbState.Text <> "" And txtZipcode.Text <> "" Then
                 ' The street lines and phone are encrypted; city, state, zipcode and notes are
                 ' stored as plain text.
-                SQL = "INSERT INTO customers_addresses (customer_id, address1, address2, city, state, zipcode, phone, notes) VALUES (@p0,ENCRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',@p1),ENCRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',@p2),@p3,@p4,@p5,ENCRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',@p6), @p7)"
+                SQL = "INSERT INTO customers_addresses (customer_id, address1, address2, city, state, zipcode, phone, notes) VALUES (@p0,ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE',@p1),ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE',@p2),@p3,@p4,@p5,ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE',@p6), @p7)"
                 NonQueryWithParameters(SQL, newCustomerID, txtAdd1.Text, txtAdd2.Text, txtCity.Text, cmbState.Text, txtZipcode.Text, txtPhone.Text, txtAddressNotes.Text)
                 SQL = "SELECT address_id FROM customers_addresses WHERE customer_id = '" & newCustomerID & "'"
                 newAddressID = Query.SelectInteger(SQL, 0)

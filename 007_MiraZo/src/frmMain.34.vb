@@ -16,7 +16,7 @@ Partial Public Class frmMain
         customerID = custID
 
         'Basic Information
-        SQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',fname)), CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',lname)), CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',phone)), CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',email)), business FROM customers WHERE customer_id = '" & custID & "'"
+        SQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',fname)), CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',lname)), CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',phone)), CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',email)), business FROM customers WHERE customer_id = '" & custID & "'"
         ' Fields are read by column index, so the SELECT column order must match the indexes 0 to
         ' 4. The first four columns are stored encrypted and decrypted in the query; business is
         ' read as stored.
@@ -29,9 +29,9 @@ Partial Public Class frmMain
         ' Both branches return the same seven columns in the same order, so the reads below work
         ' for either query.
         If addID = 0 Then
-            SQL = "SELECT TOP 1 CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',address1)), CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',address2)), city, state, zipcode, address_id, notes FROM customers_addresses WHERE customer_id = '" & custID & "' "
+            SQL = "SELECT TOP 1 CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',address1)), CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',address2)), city, state, zipcode, address_id, notes FROM customers_addresses WHERE customer_id = '" & custID & "' "
         Else
-            SQL = "SELECT TOP 1 CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',address1)), CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',address2)), city, state, zipcode, address_id, notes FROM customers_addresses WHERE customer_id = '" & custID & "' AND address_id = '" & addID & "' "
+            SQL = "SELECT TOP 1 CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',address1)), CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',address2)), city, state, zipcode, address_id, notes FROM customers_addresses WHERE customer_id = '" & custID & "' AND address_id = '" & addID & "' "
         End If
 
         txtInfoNotes.Text = Query.SelectString(SQL, 6)

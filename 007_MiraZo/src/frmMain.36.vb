@@ -90,7 +90,7 @@ Partial Public Class frmMain
         ' A row matches when its last name starts with the input or its ID number equals it
         ' exactly. customer_id 1 is the default customer given to new orders, so it is never
         ' listed. An empty input matches every last name, so the first 20 rows come back.
-        SQL = "SELECT TOP 20 CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',fname)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',lname)) AS name, customer_id FROM customers WHERE (CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',lname)) LIKE @lastName + '%' OR CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',id_number)) = @lastName) AND customer_id != 1 ORDER BY lname"
+        SQL = "SELECT TOP 20 CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',fname)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',lname)) AS name, customer_id FROM customers WHERE (CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',lname)) LIKE @lastName + '%' OR CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',id_number)) = @lastName) AND customer_id != 1 ORDER BY lname"
 
         Try
             conn = New SqlConnection(myConnString)

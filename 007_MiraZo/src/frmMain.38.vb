@@ -540,7 +540,7 @@ Partial Public Class frmMain
         Query.NonQuery(SQL)
         ' Employee names are stored encrypted and are decrypted in the query. The tab's first-name
         ' field is set to "Started By" followed by the name.
-        SQL = "SELECT CONVERT(VARCHAR(MAX), DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',fname)), CONVERT(VARCHAR(MAX), DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',lname)) FROM employees WHERE employee_id = " & userID & ""
+        SQL = "SELECT CONVERT(VARCHAR(MAX), DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',fname)), CONVERT(VARCHAR(MAX), DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',lname)) FROM employees WHERE employee_id = " & userID & ""
         Dim SQLM As String = "Started By " & Query.SelectString(SQL, 0) & " " & Query.SelectString(SQL, 1)
         ' The date is written as an unquoted 14-digit yyyyMMddHHmmss number.
         SQL = "INSERT INTO orders_tabs (order_id, status, total, customer_fname, customer_lname, customer_id, troutID, numGuests, employee_id, date, terminal) VALUES ('" & orderID & "','O',0,'" & SQLM.Replace("'", "''") & "','','0','0','" & numGuests & "'," & userID & "," & Format(Now, "yyyyMMddHHmmss") & ",'" & My.Settings.terminal & "')"

@@ -297,7 +297,7 @@ Partial Public Class frmMain
         Dim empID As Integer = userID
 
         ' First names are stored encrypted and are decrypted inside the query.
-        SQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',fname)) AS fname FROM employees WHERE employee_id = '" & empID & "'"
+        SQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',fname)) AS fname FROM employees WHERE employee_id = '" & empID & "'"
         empName = Query.SelectString(SQL, 0)
 
         ' The index passed with each call below picks the column in SELECT order, so keep the list

@@ -373,7 +373,7 @@ Partial Public Class frmMain
         If dgvTabs.Columns(e.ColumnIndex).Name = "Date Opened" Then
             e.Value = Mid(e.Value, 5, 2) & "/" & Mid(e.Value, 7, 2) & "/" & Mid(e.Value, 1, 4) & " " & Mid(e.Value, 9, 2) & ":" & Mid(e.Value, 11, 2)
         ElseIf dgvTabs.Columns(e.ColumnIndex).Name = "Employee" Then
-            SQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',fname)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',lname)) FROM employees WHERE employee_id = " & e.Value
+            SQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',fname)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',lname)) FROM employees WHERE employee_id = " & e.Value
             e.Value = Query.SelectString(SQL, 0)
         End If
     End Sub

@@ -467,7 +467,7 @@ Partial Public Class frmMain
             ' The name goes into a new customers row marked discard 'Y', encrypted with a
             ' passphrase. Anything reading fname back needs DECRYPTBYPASSPHRASE with the same
             ' passphrase.
-            SQL = "INSERT INTO customers (fname, discard) VALUES (ENCRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',@fname),'Y')"
+            SQL = "INSERT INTO customers (fname, discard) VALUES (ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE',@fname),'Y')"
             ExecuteWithParameters(SQL, New SqlParameter("@fname", System.Data.SqlDbType.VarChar) With {.Value = txtAddFName.Text})
 
             ' customerID is taken as the highest customer_id and linked to the pending order.

@@ -143,7 +143,7 @@ Partial Public Class frmMain
 
                 ' The entered name is stored encrypted, and the new customer row is flagged
                 ' discard = 'Y'.
-                SQL = "INSERT INTO customers (fname, discard) VALUES (ENCRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',@fname),'Y')"
+                SQL = "INSERT INTO customers (fname, discard) VALUES (ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE',@fname),'Y')"
                 ExecuteNonQueryWithParameters(SQL, VarCharParameter("@fname", txtAddFName.Text))
                 ' The new customer's id is read back as the highest customer_id and then linked to
                 ' the pending order.
@@ -377,7 +377,7 @@ Partial Public Class frmMain
         Dim idValue As Object = dgvDelivery.Rows(CInt(btnCancelDelivery.Tag)).Cells(1).Value
         addressID = SelectIntegerWithParameters(SQL, New SqlParameter("@id", If(idValue, DBNull.Value)))
 
-        SQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',address1)), city + ', ' + state + ' ' + CONVERT(varchar(5), zipcode) FROM customers_addresses WHERE address_id = " & addressID
+        SQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',address1)), city + ', ' + state + ' ' + CONVERT(varchar(5), zipcode) FROM customers_addresses WHERE address_id = " & addressID
         ' Joins the decrypted street line with "city, state zip" into one destination.
         Dim destadd As String = Query.SelectString(SQL, 0) & ", " & Query.SelectString(SQL, 1)
 

@@ -330,13 +330,13 @@ Partial Public Class frmMain
             ' The employee shown is the user_id on the first pending_order row for this id.
             SQL = "SELECT TOP 1 user_id FROM pending_order WHERE id = " & dgvDrive.Rows(e.RowIndex).Cells(0).Value
             empID = Query.SelectInteger(SQL, 0)
-            SQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',fname)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',lname)) FROM employees WHERE employee_id = " & empID
+            SQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',fname)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',lname)) FROM employees WHERE employee_id = " & empID
             e.Value = Query.SelectString(SQL, 0)
         End If
         If dgvDrive.Columns(e.ColumnIndex).Name = "Customer" Then
             ' Before formatting, the Customer cell holds the customer id, and this replaces it
             ' with the name.
-            SQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',fname)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',lname)) FROM customers WHERE customer_id = " & dgvDrive.Rows(e.RowIndex).Cells("Customer").Value
+            SQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',fname)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',lname)) FROM customers WHERE customer_id = " & dgvDrive.Rows(e.RowIndex).Cells("Customer").Value
             e.Value = Query.SelectString(SQL, 0)
         End If
 

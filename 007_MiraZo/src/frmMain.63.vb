@@ -205,7 +205,7 @@ Partial Public Class frmMain
             ' This query's result is read by SelectInteger while the next statement is built, so
             ' the SQL variable can be reused for the second query.
             SQL = "SELECT TOP 1 user_id FROM pending_order WHERE id = " & dgvDriveThruPending.Rows(e.RowIndex).Cells(0).Value
-            SQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',fname)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',lname)) FROM employees WHERE employee_id = " & Query.SelectInteger(SQL, 0)
+            SQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',fname)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',lname)) FROM employees WHERE employee_id = " & Query.SelectInteger(SQL, 0)
             e.Value = Query.SelectString(SQL, 0)
         End If
 

@@ -54,7 +54,7 @@ Public Class frmMemberships
     ''' </summary>
     Private Sub PopulateMembers(ByVal membershipID As Integer)
         lbxMembers.Items.Clear()
-        mSQL = "SELECT customer_id, CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',fname)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',lname)) FROM customers WHERE customer_id IN (SELECT customer_id FROM memberships_customer2membership WHERE membership_id = '" & membershipID & "') ORDER BY CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',lname))"
+        mSQL = "SELECT customer_id, CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',fname)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',lname)) FROM customers WHERE customer_id IN (SELECT customer_id FROM memberships_customer2membership WHERE membership_id = '" & membershipID & "') ORDER BY CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',lname))"
 
         Try
             mConn = New SqlClient.SqlConnection(mConnString)

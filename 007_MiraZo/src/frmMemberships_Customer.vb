@@ -13,7 +13,7 @@ Public Class frmMemberships_Customer
         lbxCustomer.Items.Clear()
         ' The phone number may match anywhere in the decrypted phone, so an empty search lists
         ' every customer whose phone decrypts. Customer_id 1 is always left out of the results.
-        mSQL = "SELECT customer_id, CONVERT(varchar(max),DECRYPTBYPASSPHRASE('<PASSPHRASE>',fname)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('<PASSPHRASE>',lname)) AS name FROM customers WHERE CONVERT(varchar(max),DECRYPTBYPASSPHRASE('<PASSPHRASE>',phone)) LIKE '%' + @phone + '%' AND customer_id != '1'"
+        mSQL = "SELECT customer_id, CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',fname)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',lname)) AS name FROM customers WHERE CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',phone)) LIKE '%' + @phone + '%' AND customer_id != '1'"
         Try
             ' A new connection is opened for each search because the previous one was disposed at
             ' the end of the last search.
@@ -42,7 +42,7 @@ Public Class frmMemberships_Customer
         lbxCustomer.Items.Clear()
         ' The last name must start with the search text, so an empty search lists every customer
         ' whose last name decrypts.
-        mSQL = "SELECT customer_id, CONVERT(varchar(max),DECRYPTBYPASSPHRASE('<PASSPHRASE>',fname)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('<PASSPHRASE>',lname)) AS name FROM customers WHERE CONVERT(varchar(max),DECRYPTBYPASSPHRASE('<PASSPHRASE>',lname)) LIKE @name + '%' AND customer_id != '1'"
+        mSQL = "SELECT customer_id, CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',fname)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',lname)) AS name FROM customers WHERE CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',lname)) LIKE @name + '%' AND customer_id != '1'"
         Try
             mConn = New SqlClient.SqlConnection(MELRATRA.Security.returnConnStr(""))
             mConn.Open()

@@ -56,7 +56,7 @@ Public Class frmReservations
         If dgvReservations.Columns(e.ColumnIndex).Name = "Customer Name" Then
             ' Runs one query each time a name cell is formatted. The customer_id is replaced by
             ' the name.
-            mSQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('<passphrase>',fname)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('<passphrase>',lname)) FROM customers WHERE customer_id = '" & Replace(Convert.ToString(e.Value), "'", "''") & "'"
+            mSQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',fname)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',lname)) FROM customers WHERE customer_id = '" & Replace(Convert.ToString(e.Value), "'", "''") & "'"
             e.Value = mQuery.SelectString(mSQL, 0)
         ElseIf dgvReservations.Columns(e.ColumnIndex).Name = "Date" Then
             ' date_from holds a yyyyMMddHHmm string. Characters 5-6 give the month, 7-8 the day

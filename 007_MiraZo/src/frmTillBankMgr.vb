@@ -309,8 +309,8 @@ Public Class frmTillBankMgr
             lbxUsers.Items.Add(category)
         Else
 
-            mSQL = "SELECT employee_id, CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',lname)) + ', ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',fname)) AS name FROM employees " & _
-                "WHERE employee_id != 1 AND employee_id IN (SELECT user_id FROM tills_register_users WHERE till_id = '" & till1 & "' AND active = 'Y') ORDER BY CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',lname))"
+            mSQL = "SELECT employee_id, CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',lname)) + ', ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',fname)) AS name FROM employees " & _
+                "WHERE employee_id != 1 AND employee_id IN (SELECT user_id FROM tills_register_users WHERE till_id = '" & till1 & "' AND active = 'Y') ORDER BY CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',lname))"
             Try
                 mConn = New SqlClient.SqlConnection(MELRATRA.Security.returnConnStr(""))
                 mConn.Open()
@@ -342,8 +342,8 @@ Public Class frmTillBankMgr
             lbxUsers2.Items.Add(category)
         Else
 
-            mSQL = "SELECT employee_id, CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',lname)) + ', ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',fname)) AS name FROM employees " & _
-                "WHERE employee_id != 1 AND employee_id IN (SELECT user_id FROM tills_register_users WHERE till_id = '" & till2 & "' AND active = 'Y') ORDER BY CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',lname))"
+            mSQL = "SELECT employee_id, CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',lname)) + ', ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',fname)) AS name FROM employees " & _
+                "WHERE employee_id != 1 AND employee_id IN (SELECT user_id FROM tills_register_users WHERE till_id = '" & till2 & "' AND active = 'Y') ORDER BY CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',lname))"
             Try
                 mConn = New SqlClient.SqlConnection(MELRATRA.Security.returnConnStr(""))
                 mConn.Open()
@@ -525,7 +525,7 @@ Public Class frmTillBankMgr
             mSQL = "SELECT TOP 1 trans_date FROM tills_employees WHERE status = 'O' AND employee_id = " & dgvBanks.Rows(e.RowIndex).Cells(1).Value & " ORDER BY trans_date "
             e.Value = Mid(mQuery.SelectString(mSQL, 0), 5, 2) & "/" & Mid(mQuery.SelectString(mSQL, 0), 7, 2) & "/" & Mid(mQuery.SelectString(mSQL, 0), 1, 4) & " " & Mid(mQuery.SelectString(mSQL, 0), 9, 2) & ":" & Mid(mQuery.SelectString(mSQL, 0), 11, 2)
         ElseIf dgvBanks.Columns(e.ColumnIndex).Name = "Employee" Then
-            mSQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',fname)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',lname)) FROM employees WHERE employee_id = " & e.Value
+            mSQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',fname)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',lname)) FROM employees WHERE employee_id = " & e.Value
             e.Value = mQuery.SelectString(mSQL, 0)
         ElseIf dgvBanks.Columns(e.ColumnIndex).Name = "Cash" Then
             ' "$##.##" is the text PopulateBanks puts in every amount column when the user may not

@@ -64,7 +64,7 @@ Public Class frmTransferBank
             pswdFrm.Dispose()
         End Try
 
-        mSQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',fname)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',lname)) FROM employees WHERE employee_id = " & formMain.managerID
+        mSQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',fname)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',lname)) FROM employees WHERE employee_id = " & formMain.managerID
         Dim mUserName As String = mQuery.SelectString(mSQL, 0)
 
         Dim mTills As New MELRATRA.Tills(MELRATRA.Security.returnConnStr(""))

@@ -17,7 +17,7 @@ Public Class frmVIPHosted_Add
     Public Sub New(customerID As Integer)
         InitializeComponent()
 
-        mSQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',fname)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',lname)) FROM customers WHERE customer_id = " & customerID
+        mSQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',fname)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',lname)) FROM customers WHERE customer_id = " & customerID
         lblCustomer.Text = "Customer: " & mQuery.SelectString(mSQL, 0)
         mCustomerID = customerID
     End Sub
@@ -34,14 +34,14 @@ Public Class frmVIPHosted_Add
             ' Only a result of 0 counts as a free card; anything else is treated as already
             ' active.
             If cardCheck.CheckCard(card) = 0 Then
-                mSQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',fname)), CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',lname)), CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',email)), CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',phone))  FROM customers WHERE customer_id = " & mCustomerID
+                mSQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',fname)), CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',lname)), CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',email)), CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',phone))  FROM customers WHERE customer_id = " & mCustomerID
                 ' The same query runs once per column.
                 Dim firstname As String = mQuery.SelectString(mSQL, 0)
                 Dim lastname As String = mQuery.SelectString(mSQL, 1)
                 Dim email As String = mQuery.SelectString(mSQL, 2)
                 Dim phone As String = mQuery.SelectString(mSQL, 3)
                 ' Only one address row is copied, even if the customer has several.
-                mSQL = "SELECT TOP 1 CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',address1)), CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',address2)), city, state, zipcode FROM customers_addresses WHERE customer_id = " & mCustomerID
+                mSQL = "SELECT TOP 1 CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',address1)), CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',address2)), city, state, zipcode FROM customers_addresses WHERE customer_id = " & mCustomerID
                 Dim address1 As String = mQuery.SelectString(mSQL, 0)
                 Dim address2 As String = mQuery.SelectString(mSQL, 1)
                 Dim city As String = mQuery.SelectString(mSQL, 2)

@@ -14,7 +14,7 @@ Public Class frmVIP_Add
         frmLogin.setFormBackground(Me, True)
         frmLogin.applyTheme(Me.Controls)
 
-        mSQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',fname)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',lname)) FROM customers WHERE customer_id = " & customerID
+        mSQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',fname)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',lname)) FROM customers WHERE customer_id = " & customerID
         lblCustomer.Text = "Customer: " & mQuery.SelectString(mSQL, 0)
 
         mCustomerID = customerID

@@ -2411,8 +2411,8 @@ Public Class hourlyDataCalculator
                              "orders_comps.employee_id, " + _
                              "orders_comps.comp, (CONVERT(varchar(max),YEAR(orders_comps.datetime_inserted)) + '-' + " + _
                 "CONVERT(varchar(max),MONTH(orders_comps.datetime_inserted)) + '-' + CONVERT(varchar(max),DAY(orders_comps.datetime_inserted)) + ' 00:00:00'), " + _
-                             "(CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',employees.fname))+' '+CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',employees.lname))) AS empName, " + _
-                               "ISNULL((CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',emp2.fname))+' '+CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',emp2.lname))), '') AS mgrName " + _
+                             "(CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',employees.fname))+' '+CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',employees.lname))) AS empName, " + _
+                               "ISNULL((CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',emp2.fname))+' '+CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',emp2.lname))), '') AS mgrName " + _
                              "FROM orders_comps LEFT JOIN employees ON employees.employee_id = orders_comps.employee_id " + _
                              "LEFT JOIN employees AS emp2 ON " + _
                              " emp2.employee_id = orders_comps.manager_id " + _
@@ -2652,8 +2652,8 @@ Public Class hourlyDataCalculator
                              "orders_removals.employee_id, " + _
                              "orders_removals.price, (CONVERT(varchar(max),YEAR(orders_removals.datetime_removed)) + '-' + " + _
                 "CONVERT(varchar(max),MONTH(orders_removals.datetime_removed)) + '-' + CONVERT(varchar(max),DAY(orders_removals.datetime_removed)) + ' 00:00:00'), " + _
-                             "COALESCE(CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',employees.fname))+' '+CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',employees.lname)), '') AS empName, " + _
-                               "COALESCE(CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',emp2.fname))+' '+CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',emp2.lname)), '') AS mgrName " + _
+                             "COALESCE(CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',employees.fname))+' '+CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',employees.lname)), '') AS empName, " + _
+                               "COALESCE(CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',emp2.fname))+' '+CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',emp2.lname)), '') AS mgrName " + _
                              "FROM orders_removals LEFT JOIN employees ON employees.employee_id = orders_removals.employee_id " + _
                              "LEFT JOIN employees AS emp2 ON " + _
                              " emp2.employee_id = orders_removals.manager_id " + _
@@ -2909,8 +2909,8 @@ Public Class hourlyDataCalculator
                              "orders_removals.employee_id, " + _
                              "orders_removals.price, (CONVERT(varchar(max),YEAR(orders_removals.datetime_removed)) + '-' + " + _
                 "CONVERT(varchar(max),MONTH(orders_removals.datetime_removed)) + '-' + CONVERT(varchar(max),DAY(orders_removals.datetime_removed)) + ' 00:00:00'), " + _
-                             "COALESCE(CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',employees.fname))+' '+CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',employees.lname)), '') AS empName, " + _
-                               "COALESCE(CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',emp2.fname))+' '+CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',emp2.lname)), '') AS mgrName " + _
+                             "COALESCE(CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',employees.fname))+' '+CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',employees.lname)), '') AS empName, " + _
+                               "COALESCE(CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',emp2.fname))+' '+CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',emp2.lname)), '') AS mgrName " + _
                              "FROM orders_removals LEFT JOIN employees ON employees.employee_id = orders_removals.employee_id " + _
                              "LEFT JOIN employees AS emp2 ON " + _
                              " emp2.employee_id = orders_removals.manager_id " + _
