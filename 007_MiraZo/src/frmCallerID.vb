@@ -33,6 +33,18 @@ Public Class frmCallerID
         AddHandler Me.Load, AddressOf frmCallerID_Load
     End Sub
 
+    Private Sub frmCallerID_Load(ByVal sender As Object, ByVal e As System.EventArgs)
+        ' A record's line number is the index of its row.
+        panels(1) = panLine1 : panels(2) = panLine2 : panels(3) = panLine3 : panels(4) = panLine4
+        panels(5) = panLine5 : panels(6) = panLine6 : panels(7) = panLine7 : panels(8) = panLine8
+        For i As Integer = 1 To 8
+            panels(i).Line = i
+        Next
+        UdpReceiverThread = New Thread(AddressOf UdpReceiver.UdpIdleReceive)
+        UdpReceiverThread.IsBackground = True
+        UdpReceiverThread.Start()
+    End Sub
+
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         ' Hiding keeps the receiver running; only closing the form stops its thread.
         Me.Hide()
