@@ -21,13 +21,27 @@ Partial Public Class frmLogin
     End Sub
 
 
-    Private Sub Button10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnNumPadClear.Click
         txtInput.Text = ""
         txtCard.Text = ""
     End Sub
 
-    Private Sub Button11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button23.Click
         txtInput.Text &= "0"
+    End Sub
+
+    ''' <summary>
+    ''' Digits 1 to 9 of the PIN keypad: each appends its own Text.
+    ''' </summary>
+    Private Sub Button13_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button13.Click, Button14.Click, Button15.Click, Button16.Click, Button17.Click, Button18.Click, Button19.Click, Button20.Click, Button21.Click
+        txtInput.Text &= CType(sender, Button).Text
+        txtInput.Focus()
+    End Sub
+
+    Private Sub btnBackspace_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBackspace.Click
+        If txtInput.TextLength > 0 Then
+            txtInput.Text = txtInput.Text.Substring(0, txtInput.TextLength - 1)
+        End If
     End Sub
 
     Private Sub Button12_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)

@@ -246,6 +246,30 @@ Partial Public Class frmLogin
     End Sub
 #End Region
 #Region "Printer Locked"
+    ''' <summary>
+    ''' A row of this terminal still open two minutes after it was written means the spooler is
+    ''' stuck: it is ended so tmrPrintServer starts it again, and tmrPrintLockedRestart re-arms
+    ''' this check after its delay.
+    ''' </summary>
+    Private Sub tmrPrintLocked_Tick(sender As Object, e As EventArgs) Handles tmrPrintLocked.Tick
+        Dim sql As String = "SELECT COUNT(*) FROM printer_receipts WHERE status = 'O' AND terminal = @terminal AND time < @time"
+        Try
+            Using c As New SqlConnection(connStrQk), cmdLocked As New SqlCommand(sql, c)
+                cmdLocked.Parameters.AddWithValue("@terminal", My.Settings.terminal)
+                cmdLocked.Parameters.AddWithValue("@time", Format(Now.AddMinutes(-2), "yyyyMMddHHmmss"))
+                c.Open()
+                If CInt(cmdLocked.ExecuteScalar()) > 0 Then
+                    For Each p As Process In Process.GetProcessesByName("winprtspl")
+                        p.Kill()
+                    Next
+                    tmrPrintLocked.Enabled = False
+                    tmrPrintLockedRestart.Enabled = True
+                End If
+            End Using
+        Catch ex As Exception
+            AppEventLog(ex, sql)
+        End Try
+    End Sub
 #End Region
 #Region "Scheduled Orders"
     Private Sub tmrAllSched_Tick(sender As Object, e As EventArgs) Handles tmrAllSched.Tick

@@ -433,6 +433,34 @@ Partial Public Class frmLogin
         End Try
     End Sub
 
+    Private Sub tmrSGPunch_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles tmrSGPunch.Tick
+        Try
+            bgwSGPunch.RunWorkerAsync()
+        Catch ex As Exception
+            AppEventLog(ex, "")
+        End Try
+    End Sub
+
+    Private Sub tmrSGPunchRetry_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles tmrSGPunchRetry.Tick
+        Try
+            bgwSGPunchRetry.RunWorkerAsync()
+        Catch ex As Exception
+            AppEventLog(ex, "")
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' The pole display's idle message, shown once when the display has been left alone.
+    ''' </summary>
+    Private Sub tmrDemo_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles tmrDemo.Tick
+        tmrDemo.Enabled = False
+        Try
+            VFDDisplay.DisplayDemo(My.Settings.pole_display_line1, My.Settings.pole_display_line2, My.Settings.pole_display_blink)
+        Catch ex As Exception
+            AppEventLog(ex, "")
+        End Try
+    End Sub
+
     Private Sub bgwSG_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles bgwSG.DoWork
         ' Only terminal "0001" syncs, so schedules are not pushed from several terminals.
         If qry.GetSetting("schedule", "settings_pos", False, "") = "Y" And My.Settings.terminal = "0001" Then

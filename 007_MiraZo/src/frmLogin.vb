@@ -59,4 +59,77 @@ Partial Public Class frmLogin
     Private fingerSample As DPFP.Sample
     Private contEnd As String
     Public mainLoaded As Boolean
+
+    Public Sub New()
+        InitializeComponent()
+        connStr = Security.returnConnStr("")
+        ' The quick connection gives up soon, so the connection check does not hang the screen.
+        connStrQk = Security.returnConnStr("Connect Timeout=3;")
+        qry = New Query(connStr)
+        qryQk = New Query(connStrQk)
+        Till = New Tills(connStr)
+        Printers = New Printer(connStr)
+        Order = New Orders(connStr)
+        Time = New MELRATRA.Time()
+        Theme = New MELRATRA.Theme("default")
+        fonts = New PrivateFontCollection()
+        setFormBackground(Me, False)
+        applyTheme(Me.Controls)
+    End Sub
+
+    ''' <summary>
+    ''' Gives a form the theme's background: the popup one for dialogs, else the main one.
+    ''' </summary>
+    Public Sub setFormBackground(ByVal frm As Form, ByVal popup As Boolean)
+        Dim image As Image = ThemeImage(Theme.getBackground(If(popup, "popup", "main")))
+        If image IsNot Nothing Then
+            frm.BackgroundImage = image
+            frm.BackgroundImageLayout = ImageLayout.Stretch
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Themes every control below the given ones: buttons by their tag, and controls tagged with
+    ''' a background name (panelBG, boxBG, diagramBG) by that background.
+    ''' </summary>
+    Public Sub applyTheme(ByVal controls As Control.ControlCollection)
+        For Each c As Control In controls
+            If TypeOf c Is Button Then
+                applyButtonTheme(CType(c, Button))
+            ElseIf c.Tag IsNot Nothing AndAlso c.Tag.ToString.EndsWith("BG") Then
+                Dim image As Image = ThemeImage(Theme.getBackground(c.Tag.ToString))
+                If image IsNot Nothing Then c.BackgroundImage = image
+            End If
+            If c.HasChildren Then applyTheme(c.Controls)
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' A button's tag (a string or a ButtonTag) names its look in the theme: its image and its
+    ''' text colour.
+    ''' </summary>
+    Public Sub applyButtonTheme(ByVal btn As Button)
+        If btn.Tag Is Nothing Then Exit Sub
+        Dim name As String = btn.Tag.ToString
+        Dim image As Image = ThemeImage(Theme.getButton(name))
+        If image IsNot Nothing Then
+            btn.BackgroundImage = image
+            btn.BackgroundImageLayout = ImageLayout.Stretch
+        End If
+        Dim color As String = Theme.getButtonText(name)
+        If color <> "" Then btn.ForeColor = ColorTranslator.FromHtml("#" & color)
+    End Sub
+
+    ''' <summary>
+    ''' Fills the reason list of removed, comped and repriced items.
+    ''' </summary>
+    Public Sub PopulateReasons(ByVal list As ComboBox)
+        list.Items.AddRange(New Object() {"Customer Request", "Wrong Item", "Quality", "Wait Time", "Manager Decision", "Other"})
+    End Sub
+
+    Private Function ThemeImage(ByVal file As String) As Image
+        Dim path As String = (Theme.themePath & file).Replace("\", IO.Path.DirectorySeparatorChar)
+        If file = "" OrElse Not IO.File.Exists(path) Then Return Nothing
+        Return Image.FromFile(path)
+    End Function
 End Class

@@ -1318,7 +1318,8 @@ Public Class frmSplash
         End If
 
         'show login screen
-        formLogin = New frmLogin
+        ' The default instance, which every other form themes itself through.
+        formLogin = My.Forms.frmLogin
         ' The login form is handed a reference to this form before Me.Close runs below.
         formLogin.formSplash = Me
         formLogin.Show()
