@@ -31,6 +31,8 @@ namespace AxGiftCard
         public AxOCXGiftCard() :
                 base("9b4d248f-de83-466c-9cd5-a364d8b56954")
         {
+            // Mono's AxHost cannot host an ActiveX control: the control's managed stand-in, found by its ProgId, takes its place.
+            if (System.Type.GetType("Mono.Runtime") != null) try { this.ocx = (GiftCard._OCXGiftCard)Microsoft.VisualBasic.Interaction.CreateObject("GiftCard.OCXGiftCard"); this.CreateSink(); } catch (System.Exception) { }
         }
 
 
@@ -1890,9 +1892,9 @@ namespace AxGiftCard
             {
                 throw new System.Windows.Forms.AxHost.InvalidActiveXStateException("Send", System.Windows.Forms.AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            // The parameterless Send always passes GiftCard.FileType.CancelFile as the file type.
+            // The parameterless Send passes the interface's default file type, GiftCard.FileType.TTYPE_INP.
             // Callers that need any other file type must use the ref overload.
-            object[] _args = new object[] { GiftCard.FileType.CancelFile };
+            object[] _args = new object[] { GiftCard.FileType.TTYPE_INP };
             System.Type _type = typeof(GiftCard._OCXGiftCard);
             // Name-only lookup; adding a second Send to the interface would make this throw an
             // ambiguous-match error.
@@ -2262,7 +2264,10 @@ namespace AxGiftCard
                 this.eventMulticaster = new AxOCXGiftCardEventMulticaster(this);
                 // The cookie holds the connection-point registration. DetachSink needs it later to
                 // disconnect, so it must stay in the field rather than a local.
+                if (System.Runtime.InteropServices.Marshal.IsComObject(this.ocx))
                 this.cookie = new System.Windows.Forms.AxHost.ConnectionPointCookie(this.ocx, this.eventMulticaster, typeof(GiftCard.__OCXGiftCard));
+                // A managed control (no COM): the sink is advised on its connection point directly, as the cookie does through COM.
+                else { System.Guid iid = typeof(GiftCard.__OCXGiftCard).GUID; ((System.Runtime.InteropServices.ComTypes.IConnectionPointContainer)this.ocx).FindConnectionPoint(ref iid, out var point); point.Advise(this.eventMulticaster, out _); }
             }
             catch (System.Exception)
             {

@@ -41,5 +41,7 @@ namespace CASSCALELib
         public extern virtual int ZeroScale();
         [DispId(44)]
         public extern virtual int Close();
+        public extern virtual event _DCasScaleEvents_DataEventEventHandler DataEvent;
+        public extern virtual event _DCasScaleEvents_ErrorEventEventHandler ErrorEvent;
     }
 }

@@ -212,6 +212,9 @@ namespace CASSCALELib
             }
         }
 
+        event _DCasScaleEvents_DataEventEventHandler _DCasScaleEvents_Event.DataEvent { add { add_DataEvent(value); } remove { remove_DataEvent(value); } }
+        event _DCasScaleEvents_ErrorEventEventHandler _DCasScaleEvents_Event.ErrorEvent { add { add_ErrorEvent(value); } remove { remove_ErrorEvent(value); } }
+
         public _DCasScaleEvents_EventProvider(object container)
         {
             // The cast queries the COM object for IConnectionPointContainer and throws

@@ -191,7 +191,7 @@ namespace GiftCard {
     ///The Interface.
     ///</summary>
     [ComImport, Guid("530E9B14-AA11-44DC-98B4-424A8C9158AD"), TypeLibType((short)0x10D0)]
-    public interface _OCXGiftCard {
+    public partial interface _OCXGiftCard {
 
         /// <summary>
         ///GetAuth - Retrieves the Auth - legacy code to support Response Application

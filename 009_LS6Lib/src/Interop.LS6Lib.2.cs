@@ -813,6 +813,21 @@ namespace LS6Lib
             }
         }
 
+        event _DLS6Events_OnKsReturnKeyEventHandler _DLS6Events_Event.OnKsReturnKey { add { add_OnKsReturnKey(value); } remove { remove_OnKsReturnKey(value); } }
+        event _DLS6Events_OnKsReturnStringEventHandler _DLS6Events_Event.OnKsReturnString { add { add_OnKsReturnString(value); } remove { remove_OnKsReturnString(value); } }
+        event _DLS6Events_OnKsReturnRS232DataEventHandler _DLS6Events_Event.OnKsReturnRS232Data { add { add_OnKsReturnRS232Data(value); } remove { remove_OnKsReturnRS232Data(value); } }
+        event _DLS6Events_OnKsRS232BufferFullEventHandler _DLS6Events_Event.OnKsRS232BufferFull { add { add_OnKsRS232BufferFull(value); } remove { remove_OnKsRS232BufferFull(value); } }
+        event _DLS6Events_OnKSReturnTouchDownEventHandler _DLS6Events_Event.OnKSReturnTouchDown { add { add_OnKSReturnTouchDown(value); } remove { remove_OnKSReturnTouchDown(value); } }
+        event _DLS6Events_OnKSReturnTouchUpEventHandler _DLS6Events_Event.OnKSReturnTouchUp { add { add_OnKSReturnTouchUp(value); } remove { remove_OnKSReturnTouchUp(value); } }
+        event _DLS6Events_OnKSReturnRS232PortStatusEventHandler _DLS6Events_Event.OnKSReturnRS232PortStatus { add { add_OnKSReturnRS232PortStatus(value); } remove { remove_OnKSReturnRS232PortStatus(value); } }
+        event _DLS6Events_OnKSReturnRS232COM2DataEventHandler _DLS6Events_Event.OnKSReturnRS232COM2Data { add { add_OnKSReturnRS232COM2Data(value); } remove { remove_OnKSReturnRS232COM2Data(value); } }
+        event _DLS6Events_OnKSRS232COM2BufferFullEventHandler _DLS6Events_Event.OnKSRS232COM2BufferFull { add { add_OnKSRS232COM2BufferFull(value); } remove { remove_OnKSRS232COM2BufferFull(value); } }
+        event _DLS6Events_OnKSReturnRS232DriverSettingEventHandler _DLS6Events_Event.OnKSReturnRS232DriverSetting { add { add_OnKSReturnRS232DriverSetting(value); } remove { remove_OnKSReturnRS232DriverSetting(value); } }
+        event _DLS6Events_OnKSReturnTimerEventHandler _DLS6Events_Event.OnKSReturnTimer { add { add_OnKSReturnTimer(value); } remove { remove_OnKSReturnTimer(value); } }
+        event _DLS6Events_OnKsConnectedEventHandler _DLS6Events_Event.OnKsConnected { add { add_OnKsConnected(value); } remove { remove_OnKsConnected(value); } }
+        event _DLS6Events_OnKsDisconnectedEventHandler _DLS6Events_Event.OnKsDisconnected { add { add_OnKsDisconnected(value); } remove { remove_OnKsDisconnected(value); } }
+        event _DLS6Events_OnKSReturnKbStatusEventHandler _DLS6Events_Event.OnKSReturnKbStatus { add { add_OnKSReturnKbStatus(value); } remove { remove_OnKSReturnKbStatus(value); } }
+
         /// <summary>
         /// The container must implement IConnectionPointContainer, or the cast throws
         /// InvalidCastException here. No connection point is looked up until the first handler is
@@ -825,7 +840,7 @@ namespace LS6Lib
 
         public void Dispose()
         {
-            this.Finalize();
+            typeof(object).GetMethod("Finalize", System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.NonPublic).Invoke(this, null);
             System.GC.SuppressFinalize(this);
         }
     }

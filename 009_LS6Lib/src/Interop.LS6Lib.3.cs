@@ -772,5 +772,22 @@ namespace LS6Lib
         [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
         [PreserveSig]
         public virtual extern void AboutBox();
+
+        [DispId(1)]
+        public virtual extern uint BackColor { [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)] get; [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)] set; }
+        public virtual extern event _DLS6Events_OnKsReturnKeyEventHandler OnKsReturnKey;
+        public virtual extern event _DLS6Events_OnKsReturnStringEventHandler OnKsReturnString;
+        public virtual extern event _DLS6Events_OnKsReturnRS232DataEventHandler OnKsReturnRS232Data;
+        public virtual extern event _DLS6Events_OnKsRS232BufferFullEventHandler OnKsRS232BufferFull;
+        public virtual extern event _DLS6Events_OnKSReturnTouchDownEventHandler OnKSReturnTouchDown;
+        public virtual extern event _DLS6Events_OnKSReturnTouchUpEventHandler OnKSReturnTouchUp;
+        public virtual extern event _DLS6Events_OnKSReturnRS232PortStatusEventHandler OnKSReturnRS232PortStatus;
+        public virtual extern event _DLS6Events_OnKSReturnRS232COM2DataEventHandler OnKSReturnRS232COM2Data;
+        public virtual extern event _DLS6Events_OnKSRS232COM2BufferFullEventHandler OnKSRS232COM2BufferFull;
+        public virtual extern event _DLS6Events_OnKSReturnRS232DriverSettingEventHandler OnKSReturnRS232DriverSetting;
+        public virtual extern event _DLS6Events_OnKSReturnTimerEventHandler OnKSReturnTimer;
+        public virtual extern event _DLS6Events_OnKsConnectedEventHandler OnKsConnected;
+        public virtual extern event _DLS6Events_OnKsDisconnectedEventHandler OnKsDisconnected;
+        public virtual extern event _DLS6Events_OnKSReturnKbStatusEventHandler OnKSReturnKbStatus;
     }
 }

@@ -402,5 +402,7 @@ namespace LS6Lib
 		[MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
 		[DispId(-552)]
 		void AboutBox();
+		[DispId(1)]
+		uint BackColor { get; set; }
 	}
 }

@@ -56,6 +56,8 @@ namespace AxLS6Lib
         {
             // Lets the host's About box command call into the control's own AboutBox method.
             base.SetAboutBoxDelegate(new AboutBoxDelegate(this.AboutBox));
+            // Mono's AxHost cannot host an ActiveX control: the control's managed stand-in, found by its ProgId, takes its place.
+            if (Type.GetType("Mono.Runtime") != null) try { this.ocx = (LS6Lib._DLS6)Microsoft.VisualBasic.Interaction.CreateObject("LS6Lib.LS6"); this.CreateSink(); } catch (Exception) { }
         }
 
         /// <summary>
@@ -73,7 +75,7 @@ namespace AxLS6Lib
                 {
                     throw new InvalidActiveXStateException("CtlBackColor", ActiveXInvokeKind.PropertyGet);
                 }
-                return AxHost.GetColorFromOleColor(this.ocx.BackColor);
+                return ColorTranslator.FromOle((int)this.ocx.BackColor);
             }
             // Converts the Color back to an OLE color before storing it on the control.
             set
@@ -82,7 +84,7 @@ namespace AxLS6Lib
                 {
                     throw new InvalidActiveXStateException("CtlBackColor", ActiveXInvokeKind.PropertySet);
                 }
-                this.ocx.BackColor = AxHost.GetOleColorFromColor(value);
+                this.ocx.BackColor = (uint)ColorTranslator.ToOle(value);
             }
         }
 
@@ -1790,7 +1792,10 @@ namespace AxLS6Lib
                 this.eventMulticaster = new AxLS6EventMulticaster(this);
                 // The cookie holds the connection-point subscription against the _DLS6Events
                 // interface. DetachSink needs it to unsubscribe.
+                if (Marshal.IsComObject(this.ocx))
                 this.cookie = new AxHost.ConnectionPointCookie(this.ocx, this.eventMulticaster, typeof(LS6Lib._DLS6Events));
+                // A managed control (no COM): the sink is advised on its connection point directly, as the cookie does through COM.
+                else { Guid iid = typeof(LS6Lib._DLS6Events).GUID; ((System.Runtime.InteropServices.ComTypes.IConnectionPointContainer)this.ocx).FindConnectionPoint(ref iid, out var point); point.Advise(this.eventMulticaster, out _); }
             }
             catch (Exception)
             {

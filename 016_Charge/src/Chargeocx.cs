@@ -1033,6 +1033,18 @@ namespace Charge
 		}
 
 
+		event __OCXCharge_ResizeEventHandler __OCXCharge_Event.Resize { add { add_Resize(value); } remove { remove_Resize(value); } }
+		event __OCXCharge_ClickEventHandler __OCXCharge_Event.Click { add { add_Click(value); } remove { remove_Click(value); } }
+		event __OCXCharge_DblClickEventHandler __OCXCharge_Event.DblClick { add { add_DblClick(value); } remove { remove_DblClick(value); } }
+		event __OCXCharge_KeyDownEventHandler __OCXCharge_Event.KeyDown { add { add_KeyDown(value); } remove { remove_KeyDown(value); } }
+		event __OCXCharge_KeyPressEventHandler __OCXCharge_Event.KeyPress { add { add_KeyPress(value); } remove { remove_KeyPress(value); } }
+		event __OCXCharge_KeyUpEventHandler __OCXCharge_Event.KeyUp { add { add_KeyUp(value); } remove { remove_KeyUp(value); } }
+		event __OCXCharge_MouseDownEventHandler __OCXCharge_Event.MouseDown { add { add_MouseDown(value); } remove { remove_MouseDown(value); } }
+		event __OCXCharge_MouseMoveEventHandler __OCXCharge_Event.MouseMove { add { add_MouseMove(value); } remove { remove_MouseMove(value); } }
+		event __OCXCharge_MouseUpEventHandler __OCXCharge_Event.MouseUp { add { add_MouseUp(value); } remove { remove_MouseUp(value); } }
+		event __OCXCharge_FinishEventHandler __OCXCharge_Event.Finish { add { add_Finish(value); } remove { remove_Finish(value); } }
+		event __OCXCharge_ErrorEventHandler __OCXCharge_Event.Error { add { add_Error(value); } remove { remove_Error(value); } }
+
 		/// <summary>
 		/// Constructor. Keep a reference to the connection point container for later.
 		/// </summary>
