@@ -5,6 +5,10 @@ set -u
 cd "$(dirname "$0")/.."
 export MONO_IOMAP=all
 dotnet build POS.slnx -m -nologo -v q || { echo "0 passed, 1 failed"; exit 1; }
+# A Windows-printer ('W') receipt prints through CUPS: a queue named Kitchen that prints to nowhere.
+pgrep -x cupsd >/dev/null || cupsd
+for i in $(seq 50); do lpstat -r >/dev/null 2>&1 && break; sleep 0.2; done
+lpstat -p Kitchen >/dev/null 2>&1 || lpadmin -p Kitchen -E -v file:///dev/null
 runner="$HOME/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe"
 passed=0; failed=0
 for dll in tests/VB/bin/Debug/Tests.dll tests/CS/bin/Debug/CsTests.dll; do

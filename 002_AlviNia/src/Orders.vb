@@ -12,6 +12,7 @@ Partial Public Class Orders
     Private mError As String
     Private red As String = ""
     Sub New(ByVal myConnString As String)
+        MyBase.New(myConnString)
         mConnString = myConnString
         mConn = New MySql.Data.MySqlClient.MySqlConnection(mConnString)
         mQuery = New Query(mConnString)

@@ -43,7 +43,7 @@ Public Class frmGiftcardOnline_Balance
             strInput = strInput.Replace(";", "")
             strInput = strInput.Replace("?", "")
             'End of Parse Credit Card
-            mSQL = "SELECT balance FROM giftcards WHERE AES_DECRYPT(giftcard_num,'GIFTCARD_KEY_PLACEHOLDER') = '" & MySqlHelper.EscapeString(strInput) & "'"
+            mSQL = "SELECT balance FROM giftcards WHERE AES_DECRYPT(giftcard_num,'YOUR_AES_KEY') = '" & MySqlHelper.EscapeString(strInput) & "'"
             ' A zero row count means no match, and the balance query is then not run.
             If mQuery.NumRows(mSQL) = 0 Then
                 Using __frmPopUp As New frmDialog("Giftcard not found.")

@@ -41,7 +41,7 @@ Public Class frmGiftcardOnline_History_Swipe
 
             ' Numbers are stored encrypted, so each row is decrypted in the query; EscapeString
             ' keeps a quote in the input from ending the literal.
-            mSQL = "SELECT giftcard_id FROM giftcards WHERE AES_DECRYPT(giftcard_num,'YOUR_GIFTCARD_KEY') = '" & MySqlHelper.EscapeString([cStr]) & "'"
+            mSQL = "SELECT giftcard_id FROM giftcards WHERE AES_DECRYPT(giftcard_num,'YOUR_AES_KEY') = '" & MySqlHelper.EscapeString([cStr]) & "'"
             If mQuery.NumRows(mSQL) = 0 Then
                 Dim fDialog As New frmDialog("Giftcard not found.")
                 Try

@@ -661,7 +661,7 @@ Partial Public Class frmMain
 
     Private Sub Button228_Click(sender As System.Object, e As System.EventArgs)
 
-        Dim pform As New frmAccounts
+        Dim pform As New frmAccountPayment
         pform.formMain = Me
 
         Try

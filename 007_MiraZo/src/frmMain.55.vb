@@ -396,7 +396,7 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub Button74_Click_2(sender As System.Object, e As System.EventArgs)
-        Using form As New frmInventoryTransfer
+        Using form As New frmTransferInventory
             form.ShowDialog()
         End Using
     End Sub

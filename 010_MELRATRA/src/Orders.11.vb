@@ -63,7 +63,7 @@ Partial Public Class Orders
                 orderTypeString = "Dine In Order"
             Case "T"
                 ' Customer name and phone are stored encrypted and are decrypted inside the query.
-                sql = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',fname)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',lname)) AS name, CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',phone)) AS phone FROM customers WHERE customer_id = '" & customerID & "'"
+                sql = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',fname)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',lname)) AS name, CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',phone)) AS phone FROM customers WHERE customer_id = '" & customerID & "'"
                 Dim takeoutName As String
                 Dim takeoutPhone As String
 
@@ -72,7 +72,7 @@ Partial Public Class Orders
 
                 orderTypeString = binaryTop.Value & "|NTakeout Order" & vbCrLf & takeoutName & vbCrLf & takeoutPhone & vbCrLf & vbCrLf
             Case "V"
-                sql = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',fname)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',lname)) AS name, CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',phone)) AS phone FROM customers WHERE customer_id = '" & customerID & "'"
+                sql = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',fname)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',lname)) AS name, CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',phone)) AS phone FROM customers WHERE customer_id = '" & customerID & "'"
                 Dim deliveryName As String
                 Dim deliveryPhone As String
 
@@ -108,7 +108,7 @@ Partial Public Class Orders
         ' printed.
         If tableID <> 0 Then
             ''GET TABLE AND SERVER NUMBERS FOR DINE IN
-            sql = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',fname)) AS name FROM employees WHERE employee_id IN (SELECT server_id FROM tables_info WHERE table_id = '" & tableID & "')"
+            sql = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',fname)) AS name FROM employees WHERE employee_id IN (SELECT server_id FROM tables_info WHERE table_id = '" & tableID & "')"
             server = mQuery.SelectString(sql, 0)
             sql = "SELECT table_number FROM tables_info WHERE table_id = '" & tableID & "'"
             orderNumFormatted = MakePrintString(chars, "", "Table #: " & mQuery.SelectString(sql, 0)) & vbCrLf & "Server: " & server & vbCrLf + vbCrLf

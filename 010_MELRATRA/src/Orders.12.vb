@@ -87,7 +87,7 @@ Partial Public Class Orders
         Select Case (method)
             Case "T"
                 ' takeout, add name and phone
-                sql = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_DB_PASSPHRASE',fname)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_DB_PASSPHRASE',lname)) AS name, CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_DB_PASSPHRASE',phone)) AS phone FROM customers WHERE customer_id = '" & customerID & "'"
+                sql = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',fname)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',lname)) AS name, CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',phone)) AS phone FROM customers WHERE customer_id = '" & customerID & "'"
                 Dim cName As String = mQuery.SelectString(sql, 0),
                     cPhone As String = mQuery.SelectString(sql, 1)
 
@@ -95,11 +95,11 @@ Partial Public Class Orders
             Case "V"
                 ' delivery, add name, phone, address
                 Dim cName As String, cPhone As String, cAddress As String, cAddress2 As String
-                sql = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_DB_PASSPHRASE',fname)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_DB_PASSPHRASE',lname)) AS name, CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_DB_PASSPHRASE',phone)) AS phone FROM customers WHERE customer_id = '" & customerID & "'"
+                sql = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',fname)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',lname)) AS name, CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',phone)) AS phone FROM customers WHERE customer_id = '" & customerID & "'"
                 cName = mQuery.SelectString(sql, 0)
                 cPhone = mQuery.SelectString(sql, 1)
 
-                sql = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_DB_PASSPHRASE',address1)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_DB_PASSPHRASE',address2)), city + ', ' + state + ' ' + CONVERT(varchar(5), zipcode) FROM customers_addresses WHERE address_id = '" & addressID & "'"
+                sql = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',address1)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',address2)), city + ', ' + state + ' ' + CONVERT(varchar(5), zipcode) FROM customers_addresses WHERE address_id = '" & addressID & "'"
                 cAddress = mQuery.SelectString(sql, 0)
                 cAddress2 = mQuery.SelectString(sql, 1)
 

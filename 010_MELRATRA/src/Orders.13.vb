@@ -84,7 +84,7 @@ Partial Public Class Orders
         tableNumber = mQuery.SelectString(strQuery, 0)
 
         'get the server name
-        strQuery = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',fname)) AS name FROM employees WHERE employee_id IN (SELECT server_id FROM tables_info WHERE table_id = '" & tableID & "')"
+        strQuery = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',fname)) AS name FROM employees WHERE employee_id IN (SELECT server_id FROM tables_info WHERE table_id = '" & tableID & "')"
         sServer = mQuery.SelectString(strQuery, 0)
 
         ' The table and server line prints only for table tickets, although both lookups run for
@@ -99,7 +99,7 @@ Partial Public Class Orders
 
         'print the customer name for orders done through a quick service. If they get a table we will handle that later.
         If customerID <> Nothing Then
-            strQuery = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',fname)) +' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',lname)) AS name FROM customers WHERE customer_id = '" & customerID & "'"
+            strQuery = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',fname)) +' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',lname)) AS name FROM customers WHERE customer_id = '" & customerID & "'"
             Dim sCustomer As String = mQuery.SelectString(strQuery, 0)
 
             receipt &= ESC.Value & "|NCustomer: " & sCustomer & vbNewLine & vbNewLine

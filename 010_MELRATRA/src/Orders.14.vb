@@ -66,7 +66,7 @@ Partial Public Class Orders
 
         ' The server of the table is printed, not employeeID. Both lookups run even for tableID 0,
         ' but their results are only printed when a table is set.
-        sql = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',fname)) AS name FROM employees WHERE employee_id IN (SELECT server_id FROM tables_info WHERE table_id = '" & tableID & "')"
+        sql = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',fname)) AS name FROM employees WHERE employee_id IN (SELECT server_id FROM tables_info WHERE table_id = '" & tableID & "')"
         Dim employeeName As String = mQuery.SelectString(sql, 0)
         If tableID <> 0 Then
             printOut = printOut & cmd.Value & "|N" & MakePrintString(chars, "Table #: " & tableNum, "Server: " & employeeName)
@@ -75,7 +75,7 @@ Partial Public Class Orders
         printOut = printOut & cmd.Value & "|N" & "Order ID: " & DisplayOrderID(orderID) & vbCrLf & vbCrLf  'print the reference number as the order number
 
         If customerID <> 0 Then             'print the customer name
-            sql = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',fname)) +' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',lname)) AS name FROM customers WHERE customer_id = '" & customerID & "'"
+            sql = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',fname)) +' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',lname)) AS name FROM customers WHERE customer_id = '" & customerID & "'"
             Dim customerName As String = mQuery.SelectString(sql, 0)
             printOut = printOut & cmd.Value & "|N" & "Customer: " & customerName & vbCrLf & vbCrLf
         End If
@@ -223,7 +223,7 @@ Partial Public Class Orders
             printOut = printOut & vbCrLf & cmd.Value & "|cA*** TRAINING MODE ***" & vbCrLf & vbCrLf & cmd.Value & "|N"
         End If
 
-        sql = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',fname)) AS name FROM employees WHERE employee_id = '" & managerID & "'"
+        sql = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',fname)) AS name FROM employees WHERE employee_id = '" & managerID & "'"
 
         Dim managerName As String = mQuery.SelectString(sql, 0)
 

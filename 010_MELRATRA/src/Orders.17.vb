@@ -19,7 +19,7 @@ Partial Public Class Orders
 		End If
 
 		'get employee name for report
-		Dim p As String = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('ENCRYPTION_PASSPHRASE',fname)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('ENCRYPTION_PASSPHRASE',lname)) AS name FROM employees WHERE employee_id = '" & serverID & "'"
+		Dim p As String = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',fname)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',lname)) AS name FROM employees WHERE employee_id = '" & serverID & "'"
 		Dim mLookup As String = mQuery.SelectString(p, 0)
 
 		' The timestamp is taken once at the start and printed at the foot of the report.

@@ -54,7 +54,7 @@ Partial Public Class Orders
         Dim remove_count_post As Integer
         Dim guests As Integer
 
-        str = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',fname)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',lname)) AS name FROM employees WHERE employee_id = '" & serverID & "'"
+        str = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',fname)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',lname)) AS name FROM employees WHERE employee_id = '" & serverID & "'"
         serverName = mQuery.SelectString(str, 0)
         ' Chr(27) is ESC. Every "|xx" code after it forms a receipt printer escape sequence: |cA
         ' centres, |bC is bold, |3C is large text, |N resets to normal and |fP cuts the paper.

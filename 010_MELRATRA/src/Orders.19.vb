@@ -12,7 +12,7 @@ Partial Public Class Orders
     ''' Builds the end-of-day report as one printer string and then sends the sales notifications.
     ''' calc is late-bound and must expose the compile methods and every today* member read here.
     ''' </summary>
-    Public Function CreateEndOfDayReport(ByVal managerID As Integer, ByVal header As Boolean, ByVal calc) As Object
+    Public Function CreateEndOfDayReport(ByVal managerID As Integer, ByVal header As Boolean, ByVal calc As Object) As Object
 
         'this will run the calculations and total all the data into proper fields
         calc.compileSalesData()

@@ -66,7 +66,7 @@ Partial Public Class Orders
         customerPhone = ""
 
         'Select customer information, and if a delivery address is given, select the address info.
-        sqlQuery = "SELECT TOP 1 CONVERT(varchar(max),DECRYPTBYPASSPHRASE('DB_PASSPHRASE_PLACEHOLDER',fname)) AS fname, CONVERT(varchar(max),DECRYPTBYPASSPHRASE('DB_PASSPHRASE_PLACEHOLDER',lname)) AS lname, CONVERT(varchar(max),DECRYPTBYPASSPHRASE('DB_PASSPHRASE_PLACEHOLDER',phone)) AS phone FROM customers WHERE customer_id = '" & customerID & "'"
+        sqlQuery = "SELECT TOP 1 CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',fname)) AS fname, CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',lname)) AS lname, CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',phone)) AS phone FROM customers WHERE customer_id = '" & customerID & "'"
         ' The same query runs once per column, and each call reads a single column by index.
         name = mQuery.SelectString(sqlQuery, 0)
         name2 = mQuery.SelectString(sqlQuery, 1)
@@ -75,7 +75,7 @@ Partial Public Class Orders
         ' An addressID of 0 means no address, and the address fields stay empty. Otherwise the
         ' address phone replaces the customer's phone.
         If Not addressID = 0 Then
-            sqlQuery = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('DB_PASSPHRASE_PLACEHOLDER',address1)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('DB_PASSPHRASE_PLACEHOLDER',address2)) AS address, city, state, zipcode, CONVERT(varchar(max),DECRYPTBYPASSPHRASE('DB_PASSPHRASE_PLACEHOLDER',phone)) AS phone FROM customers_addresses WHERE address_id = '" & addressID & "'"
+            sqlQuery = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',address1)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',address2)) AS address, city, state, zipcode, CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',phone)) AS phone FROM customers_addresses WHERE address_id = '" & addressID & "'"
 
             addr_address = mQuery.SelectString(sqlQuery, 0)
             addr_city = mQuery.SelectString(sqlQuery, 1)
@@ -336,7 +336,7 @@ Partial Public Class Orders
             red = ""
         End If
 
-        sqlQuery = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('DB_PASSPHRASE_PLACEHOLDER',fname)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('DB_PASSPHRASE_PLACEHOLDER',lname)) AS name FROM employees WHERE employee_id = '" & employeeID & "'"
+        sqlQuery = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',fname)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',lname)) AS name FROM employees WHERE employee_id = '" & employeeID & "'"
         employeeName = mQuery.SelectString(sqlQuery, 0)
 
         sBuf2 = red & redCommand.Value & "|3CDrive Thru" & redCommand.Value & "|N"

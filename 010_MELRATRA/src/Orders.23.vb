@@ -114,7 +114,7 @@ Partial Public Class Orders
                 ' Under Option Strict Off the Decimal converts to Boolean, so only nonzero comps
                 ' are printed and summed.
                 If (mReader.GetDecimal(0)) Then
-                    query = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',fname)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',lname)) AS name FROM employees WHERE employee_id = '" _
+                    query = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',fname)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',lname)) AS name FROM employees WHERE employee_id = '" _
                     & mReader.GetValue(1) _
                     & "'"
 

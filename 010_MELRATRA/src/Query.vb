@@ -49,7 +49,7 @@ Public Class Query
   ''' Reads column index on every row, so the last non-NULL value wins. Returns "" when there are no
   ''' rows or only NULLs, and Nothing on a SqlException.
   ''' </summary>
-  Function SelectString(ByVal SQL As String, ByVal index As Integer) As String
+  Function SelectString(ByVal SQL As String, Optional ByVal index As Integer = 0) As String
     Dim result As String = ""
     Dim Query As SqlConnection
     Try
@@ -122,7 +122,7 @@ Public Class Query
 
   End Function
 
-  Function SelectInteger(ByVal SQL As String, ByVal index As Integer) As Integer
+  Function SelectInteger(ByVal SQL As String, Optional ByVal index As Integer = 0) As Integer
     Dim result As Integer
     Dim Query As SqlConnection
     Try

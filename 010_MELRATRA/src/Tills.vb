@@ -270,7 +270,7 @@ Public Class Tills
         esc = New VB6.FixedLengthString(1)
         esc.Value = Chr(27)
 
-        mSQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',fname)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',lname)) AS name FROM employees WHERE employee_id = '" & employeeID & "'"
+        mSQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',fname)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',lname)) AS name FROM employees WHERE employee_id = '" & employeeID & "'"
         Dim employeeName As String = mQuery.SelectString(mSQL, 0)
 
         mSQL = "SELECT SUM(cash_paid) AS cash_paid, SUM(credit_paid) AS credit_paid, SUM(check_paid) AS check_paid, SUM(giftcard_paid) AS giftcard_paid, SUM(giftcert_paid) AS giftcert_paid, SUM(ebt_paid) AS ebt_paid FROM tills_register_trans WHERE " & _
@@ -683,7 +683,7 @@ Public Class Tills
         esc = New VB6.FixedLengthString(1)
         esc.Value = Chr(27)
 
-        mSQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',fname)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',lname)) AS name FROM employees WHERE employee_id = '" & employeeID & "'"
+        mSQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',fname)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',lname)) AS name FROM employees WHERE employee_id = '" & employeeID & "'"
         Dim employeeName As String = mQuery.SelectString(mSQL, 0)
 
         mSQL = "SELECT SUM(cash_paid) AS cash_paid, SUM(credit_paid) AS credit_paid, SUM(check_paid) AS check_paid, SUM(giftcard_paid) AS giftcard_paid, SUM(giftcert_paid) AS giftcert_paid, SUM(ebt_paid) AS ebt_paid FROM tills_register_trans WHERE " & _
@@ -894,10 +894,10 @@ Public Class Tills
         esc = New VB6.FixedLengthString(1)
         esc.Value = Chr(27)
 
-        mSQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',fname)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',lname)) AS name FROM employees WHERE employee_id = '" & transferFrom & "'"
+        mSQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',fname)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',lname)) AS name FROM employees WHERE employee_id = '" & transferFrom & "'"
         Dim employeeFromName As String = mQuery.SelectString(mSQL, 0)
 
-        mSQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',fname)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER',lname)) AS name FROM employees WHERE employee_id = '" & transferTo & "'"
+        mSQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',fname)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',lname)) AS name FROM employees WHERE employee_id = '" & transferTo & "'"
         Dim employeeToName As String = mQuery.SelectString(mSQL, 0)
         ' For an Integer, Nothing compares as 0.
         If tillID <> Nothing Then

@@ -44,7 +44,7 @@ Public Class uAPI
             ' Step 1: 
             ' Build the endpoint url
             sql = "SELECT [api_url] FROM [settings_api]"
-            Dim endpointURL As String = "http://api.service.example/api/" & filename
+            Dim endpointURL As String = "http://" + qry.SelectString(sql, 0) + filename
 
             Dim webResult As String
 
@@ -114,7 +114,7 @@ Public Class uAPI
     End Function
 
     Function Login() As String
-        sql = "SELECT [api_url], [api_id], CONVERT(VARCHAR(MAX), DECRYPTBYPASSPHRASE('PASSPHRASE_PLACEHOLDER', [api_key])) FROM [settings_api]"
+        sql = "SELECT [api_url], [api_id], CONVERT(VARCHAR(MAX), DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE', [api_key])) FROM [settings_api]"
 
         Dim endpointURL As String = "http://" + qry.SelectString(sql, 0) + "auth.php"
         Dim APIID As String = qry.SelectString(sql, 1)

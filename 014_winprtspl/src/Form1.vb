@@ -1339,7 +1339,7 @@ Public Class Form1
         Dim printed As String = ""
         Dim numItems As Integer = 0
         Dim rtfString As String = ""
-        Dim dbpass As String = "<DB_PASSPHRASE>"
+        Dim dbpass As String = "YOUR_PASSPHRASE"
         mSQL = "SELECT CONVERT(varchar(max), DECRYPTBYPASSPHRASE('" & dbpass & "',fname)) + ' ' + CONVERT(varchar(max), DECRYPTBYPASSPHRASE('" & dbpass & "',lname)) AS name FROM employees WHERE employee_id = '" & employeeID & "'"
         Dim employeeName As String = mQuery.SelectString(mSQL, 0)
         Dim customerName As String
@@ -1709,7 +1709,7 @@ Public Class Form1
         Dim orderInfoStr As String = ""
         Dim tableInfoStr As String = ""
         Dim numItems As Integer = 0
-        Dim dbpass As String = "<DB_PASSPHRASE>"
+        Dim dbpass As String = "YOUR_PASSPHRASE"
         mSQL = "SELECT CONVERT(varchar(max), DECRYPTBYPASSPHRASE('" & dbpass & "',fname)) +  ' ' + CONVERT(varchar(max), DECRYPTBYPASSPHRASE('" & dbpass & "',lname)) AS name FROM employees WHERE employee_id = '" & employeeID & "'"
         Dim employeeName As String = mQuery.SelectString(mSQL, 0)
         Dim customerName As String

@@ -22,4 +22,8 @@ Public Module ErrorLog
 
     End Sub
 
+    Public Sub AppEventLog(ByVal message As String)
+        AppEventLog(New Exception(message))
+    End Sub
+
 End Module

@@ -1,0 +1,132 @@
+Imports System.Configuration
+Imports System.Drawing.Printing
+Imports System.IO
+Imports System.Reflection
+Imports Xunit
+
+''' <summary>
+''' winprtspl's polling pass (Form1.tmrPrinters_Tick) on printer_receipts rows in the SQL Server stand-in,
+''' printing to the OPOS printer and drawer stand-ins (a device is there when its file is in OPOS_STANDIN_DIR)
+''' and, for 'W' rows, to a CUPS printer named Kitchen.
+''' </summary>
+<Collection("HKCU\SOFTWARE\MELRATRA")>
+Public Class WinprtsplTests
+    Implements IDisposable
+
+    Private Shared ReadOnly connStr As String = SqlStandIn.CreateDatabase("winprtspl_tests")
+    Private ReadOnly devices As String = Path.Combine(Path.GetTempPath(), "opos-" & Guid.NewGuid().ToString("N"))
+    Private ReadOnly db As New MELRATRA.Query(connStr)
+
+    Public Sub New()
+        Directory.CreateDirectory(devices)
+        Directory.CreateDirectory("logs")
+        Environment.SetEnvironmentVariable("OPOS_STANDIN_DIR", devices)
+        ' The tables winprtspl reads and writes, with the columns it uses.
+        db.NonQuery("IF OBJECT_ID('printer_receipts') IS NULL CREATE TABLE printer_receipts (receipt_id INT IDENTITY(1,1) PRIMARY KEY, printer_name VARCHAR(50), receipt VARCHAR(MAX), type VARCHAR(1), status VARCHAR(1), barcode VARCHAR(50), redirect VARCHAR(1), retry INT, image VARCHAR(1))")
+        db.NonQuery("IF OBJECT_ID('notifications') IS NULL CREATE TABLE notifications (id INT IDENTITY(1,1) PRIMARY KEY, description VARCHAR(50), type VARCHAR(1), date VARCHAR(14), text VARCHAR(MAX))")
+        db.NonQuery("IF OBJECT_ID('printers') IS NULL CREATE TABLE printers (printer_name VARCHAR(50), type VARCHAR(1))")
+        ' Form1 takes its connection from MELRATRA's registry key.
+        Using key As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.CreateSubKey("SOFTWARE\MELRATRA")
+            key.SetValue("server", SqlStandIn.ServerName)
+            key.SetValue("database", "winprtspl_tests")
+            key.SetValue("uid", "sa")
+            key.SetValue("pwd", "standin")
+        End Using
+    End Sub
+
+    ''' <summary>Names the spooler's printers 1-8 and drawer 1 (My.Settings), plugs in the devices named in
+    ''' plugged, makes the form and runs its start-up tick.</summary>
+    Private Function StartSpooler(ByVal printers As String(), ByVal drawer As String, ParamArray plugged As String()) As winprtspl.Form1
+        Dim settings As ApplicationSettingsBase = Type.GetType("winprtspl.My.MySettings, winprtspl").GetProperty("Default").GetValue(Nothing)
+        For i As Integer = 1 To 8
+            settings("printer" & i) = If(i <= printers.Length, printers(i - 1), "")
+        Next
+        settings("drawer1") = drawer
+        settings("drawer2") = ""
+        For Each name As String In plugged
+            File.WriteAllText(Path.Combine(devices, name & ".txt"), "")
+        Next
+        Dim form As New winprtspl.Form1
+        Tick(form, "tmrStartUp_Tick")
+        Return form
+    End Function
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Directory.Delete(devices, True)
+    End Sub
+
+    Private Shared Sub Tick(ByVal form As winprtspl.Form1, ByVal handler As String)
+        GetType(winprtspl.Form1).GetMethod(handler, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(form, {form, EventArgs.Empty})
+    End Sub
+
+    Private Function AddRow(ByVal printer As String, ByVal type As String, ByVal receipt As String) As Integer
+        db.NonQuery("INSERT INTO printer_receipts (printer_name, receipt, type, status, barcode, redirect, retry, image) VALUES ('" & printer & "', '" & db.EscapeString(receipt) & "', '" & type & "', 'O', '0', 'N', 0, 'N')")
+        Return db.SelectInteger("SELECT MAX(receipt_id) FROM printer_receipts", 0)
+    End Function
+
+    Private Function Status(ByVal id As Integer) As String
+        Return db.SelectString("SELECT status FROM printer_receipts WHERE receipt_id = " & id, 0)
+    End Function
+
+    Private Function Output(ByVal device As String) As String
+        Return File.ReadAllText(Path.Combine(devices, device & ".txt"))
+    End Function
+
+    <Fact>
+    Public Sub ReceiptIsPrintedAndMarkedDone()
+        Using form As winprtspl.Form1 = StartSpooler({"Receipt1"}, "", "Receipt1")
+            Dim id As Integer = AddRow("Receipt1", "R", "Table 4" & vbCrLf & "2 Coffee   5.00" & vbCrLf)
+            Tick(form, "tmrPrinters_Tick")
+            Assert.Equal("C", Status(id))
+            Assert.Contains("2 Coffee   5.00", Output("Receipt1"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub DrawerRowOpensTheDrawer()
+        Using form As winprtspl.Form1 = StartSpooler({"Receipt2"}, "Drawer2", "Receipt2", "Drawer2")
+            Dim id As Integer = AddRow("Drawer2", "D", "")
+            Tick(form, "tmrPrinters_Tick")
+            Assert.Equal("C", Status(id))
+            Assert.Contains("[drawer opened", Output("Drawer2"))
+        End Using
+    End Sub
+
+    ' A kitchen ticket for a printer that is not there fails three passes (retry 1-3); the fourth adds a
+    ' notification and moves it to the other kitchen printer, which prints it under a REDIRECT heading.
+    <Fact>
+    Public Sub KitchenTicketIsRetriedThenRedirected()
+        db.NonQuery("INSERT INTO printers (printer_name, type) VALUES ('KitchenGone', 'K')")
+        db.NonQuery("INSERT INTO printers (printer_name, type) VALUES ('KitchenB', 'K')")
+        Using form As winprtspl.Form1 = StartSpooler({"KitchenGone", "KitchenB"}, "", "KitchenB")
+            Dim id As Integer = AddRow("KitchenGone", "K", "1 Burger" & vbCrLf)
+            For pass As Integer = 1 To 3
+                Tick(form, "tmrPrinters_Tick")
+                Assert.Equal(pass, db.SelectInteger("SELECT retry FROM printer_receipts WHERE receipt_id = " & id, 0))
+            Next
+            Assert.Equal(0, db.SelectInteger("SELECT COUNT(*) FROM notifications WHERE text = 'Printer KitchenGone failed to print.'", 0))
+            Tick(form, "tmrPrinters_Tick")
+            Assert.Equal("KitchenB", db.SelectString("SELECT printer_name FROM printer_receipts WHERE receipt_id = " & id, 0))
+            Assert.Equal(1, db.SelectInteger("SELECT COUNT(*) FROM notifications WHERE text = 'Printer KitchenGone failed to print.'", 0))
+            Tick(form, "tmrPrinters_Tick")
+            Assert.Equal("C", Status(id))
+            Assert.Matches("REDIRECT.*\r\n1 Burger", Output("KitchenB"))
+        End Using
+    End Sub
+
+    ' A 'W' row is RTF for a printer of the system's printing (CUPS here), drawn by RichTextBoxPrintCtrl; the
+    ' page goes to a file so that it can be looked at.
+    <Fact>
+    Public Sub RtfRowIsPrintedOnAWindowsPrinter()
+        Using form As winprtspl.Form1 = StartSpooler({"Kitchen"}, "")
+            Dim page As String = Path.Combine(devices, "Kitchen.ps")
+            Dim doc As PrintDocument = GetType(winprtspl.Form1).GetProperty("PrintDocument1", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(form)
+            doc.PrinterSettings.PrintToFile = True
+            doc.PrinterSettings.PrintFileName = page
+            Dim id As Integer = AddRow("Kitchen", "W", "{\rtf1\ansi{\fonttbl{\f0 Arial;}}\f0\fs28 Table 7\par 1 Soup\par}")
+            Tick(form, "tmrPrinters_Tick")
+            Assert.Equal("C", Status(id))
+            Assert.StartsWith("%!PS", File.ReadAllText(page))
+        End Using
+    End Sub
+End Class
