@@ -54,7 +54,7 @@ Public Class frmBatch
                 conn.Close()
                 conn.Dispose()
             Catch ex As Exception
-                MELRATRA.ErrorLog.AppEventLog(ex, SQL)
+                ErrorLog.AppEventLog(ex, SQL)
                 conn.Dispose()
             End Try
             If connected Then
@@ -274,7 +274,7 @@ Public Class frmBatch
                                     conn3.Close()
                                     conn3.Dispose()
                                 Catch ex As Exception
-                                    MELRATRA.ErrorLog.AppEventLog(ex, SQL)
+                                    ErrorLog.AppEventLog(ex, SQL)
                                     conn3.Dispose()
                                 End Try
                                 ' When nobody clocks in for the job, its share is not paid here
@@ -311,7 +311,7 @@ Public Class frmBatch
                                         conn3.Close()
                                         conn3.Dispose()
                                     Catch ex As Exception
-                                        MELRATRA.ErrorLog.AppEventLog(ex, SQL)
+                                        ErrorLog.AppEventLog(ex, SQL)
                                         conn3.Dispose()
                                     End Try
                                 End If
@@ -321,7 +321,7 @@ Public Class frmBatch
                             conn2.Close()
                             conn2.Dispose()
                         Catch ex As Exception
-                            MELRATRA.ErrorLog.AppEventLog(ex, SQL)
+                            ErrorLog.AppEventLog(ex, SQL)
                             conn2.Dispose()
                         End Try
                         ' Whatever the splits did not pay goes to the employee who rang the sale.
@@ -350,7 +350,7 @@ Public Class frmBatch
         Catch ex As Exception
             ' One error stops tip entry for every row that remains, and the caller still goes on
             ' to mark all rows batched.
-            MELRATRA.ErrorLog.AppEventLog(ex, SQL)
+            ErrorLog.AppEventLog(ex, SQL)
             conn.Dispose()
         End Try
 

@@ -110,12 +110,12 @@ Partial Public Class frmCheckout
                        "FROM   customers_addresses " & _
                        "WHERE  address_id = '" & Replace(CStr(formMain._AddressID), "'", "''") & "'"
 
-                Dim Address1 As String = mQuery.SelectString(mSQL, 0)
-                Dim Address2 As String = mQuery.SelectString(mSQL, 1)
+                Dim fullAddress1 As String = mQuery.SelectString(mSQL, 0)
+                Dim fullAddress2 As String = mQuery.SelectString(mSQL, 1)
 
                 orderTypeLine = value.Value & "|NDelivery Order" & vbNewLine & _
                     custName1 & vbNewLine & custPhone & vbNewLine & _
-                Address1 & vbNewLine & Address2 & vbNewLine & vbNewLine
+                fullAddress1 & vbNewLine & fullAddress2 & vbNewLine & vbNewLine
 
             Case "D" 'dine in
                 orderTypeLine = value.Value & "|NDine In Order" & vbNewLine & vbNewLine

@@ -48,6 +48,13 @@ Public Class frmFinger_Capture
         DrawPicture(ConvertSampleToBitmap(Sample))
     End Sub
 
+    Protected Function ConvertSampleToBitmap(ByVal Sample As DPFP.Sample) As Bitmap
+        Dim convertor As New DPFP.Capture.SampleConversion()
+        Dim bitmap As Bitmap = Nothing
+        convertor.ConvertToPicture(Sample, bitmap)
+        Return bitmap
+    End Function
+
     ''' <summary>
     ''' Returns Nothing unless the extractor reports Good feedback, so callers must check for
     ''' Nothing before using the result.

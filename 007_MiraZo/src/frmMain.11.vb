@@ -11,7 +11,7 @@ Partial Public Class frmMain
                                     btnMenu11.Click, btnMenu12.Click, btnMenu13.Click, btnMenu14.Click, btnMenu15.Click, _
                                     btnMenu16.Click, btnMenu17.Click, btnMenu18.Click, btnMenu19.Click, btnMenu20.Click, _
                                     btnMenu21.Click, btnMenu22.Click, btnMenu23.Click, btnMenu24.Click, btnMenu25.Click, _
-                                    btnMenu26.Click, btnMenu28.Click, btnMenu29.Click, btnMenu30.Click, btnMenu31.Click, _
+                                    btnMenu26.Click, btnMenu27.Click, btnMenu28.Click, btnMenu29.Click, btnMenu30.Click, btnMenu31.Click, _
                                     btnMenu32.Click, btnMenu33.Click, btnMenu34.Click, btnMenu35.Click
 
 

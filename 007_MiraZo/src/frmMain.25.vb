@@ -88,6 +88,93 @@ Partial Public Class frmMain
 
     End Sub
 
+    Private Sub btnPendDelivery_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPendDelivery.Click
+
+        ' As for takeout: a terminal with a till opens delivery only for its assigned user, unless
+        ' bank_delivery allows a personal bank.
+        If My.Settings.has_till Then
+            If Till.GetTillUser(userID, My.Settings.terminal) = 0 And Not Query.GetSetting("bank_delivery", "settings_pos") = "Y" Then
+                Using frmDiag As New frmDialog("You are not assigned to this till and personal banks are not allowed on this order type.")
+                    frmDiag.ShowDialog()
+                End Using
+                Exit Sub
+            End If
+        ElseIf Not Query.GetSetting("bank_delivery", "settings_pos") = "Y" Then
+            Using frmDiag As New frmDialog("Till not configured on this terminal and personal banks are not allowed on this order type.")
+                frmDiag.ShowDialog()
+            End Using
+            Exit Sub
+        End If
+
+        tabID = 0
+        pnlOrderType.Visible = False
+        pnlPendingOrders.Visible = False
+        pnlOrder.Visible = False
+        btnSaveOrder.Visible = False
+        btnSendForHere.Visible = False
+        btnSendDT.Visible = False
+        btnSendKit.Visible = False
+        btnCurrentOrder.Visible = True
+        pnlCart.Visible = False
+        pnlTakeoutPending.Visible = False
+        pnlDrivePending.Visible = False
+        pnlDelivery.Visible = True
+        pnlDeliveryOut.Visible = False
+        pnlDeliveryPending.Visible = True
+
+        ticketID = 1
+        btnTIcket.Text = 1
+        btnTicketShow.Text = "Ticket #" & ticketID
+
+        PopulateDelivery()
+    End Sub
+
+    ''' <summary>
+    ''' Delivery orders waiting for a driver. Column 0 marks the rows chosen for the next driver;
+    ''' Customer Name and Address carry ids that CellFormatting turns into text.
+    ''' </summary>
+    Public Sub PopulateDelivery()
+
+        btnDriverOut.Visible = False
+        btnCancelDelivery.Visible = False
+
+        With dgvDelivery.RowTemplate
+            .Height = 40
+        End With
+
+        SQL = "SELECT 0 AS 'Select', id AS 'Order ID', customer_id AS 'Customer Name', address_id AS 'Address'," & _
+              " null AS 'Total', null AS 'Employee', ready_date AS 'Ready Date / Time'" & _
+              " FROM orders_pending WHERE method = 'V' AND status = 'P' ORDER BY ready_date"
+
+        dgvDelivery.DataSource = Query.SelectAll(SQL)
+        dgvDelivery.ClearSelection()
+        dgvDelivery.DefaultCellStyle.Font = New Font("Microsoft Sans Serif", 14, FontStyle.Bold)
+
+    End Sub
+
+    ''' <summary>
+    ''' Delivery orders out with a driver: the driver and the time out come from orders_delivery.
+    ''' </summary>
+    Public Sub PopulateDeliveryOut()
+
+        btnFailed.Visible = False
+        btnComplete.Visible = False
+
+        With dgvOut.RowTemplate
+            .Height = 40
+        End With
+
+        SQL = "SELECT id AS 'Order ID', customer_id AS 'Customer Name', address_id AS 'Address', null AS 'Total'," & _
+              " (SELECT TOP 1 driver_id FROM orders_delivery WHERE invoice_id = orders_pending.id ORDER BY timestamp DESC) AS 'Driver Name'," & _
+              " (SELECT TOP 1 timestamp FROM orders_delivery WHERE invoice_id = orders_pending.id ORDER BY timestamp DESC) AS 'Time Out'" & _
+              " FROM orders_pending WHERE method = 'V' AND status = 'D' ORDER BY ready_date"
+
+        dgvOut.DataSource = Query.SelectAll(SQL)
+        dgvOut.ClearSelection()
+        dgvOut.DefaultCellStyle.Font = New Font("Microsoft Sans Serif", 14, FontStyle.Bold)
+
+    End Sub
+
     Public Sub PopulateDrive()
 
         btnDrivePayout.Visible = False

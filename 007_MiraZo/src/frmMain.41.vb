@@ -13,7 +13,7 @@ Partial Public Class frmMain
 
     Private Sub Button190_Click_1(sender As Object, e As EventArgs) Handles btnSumbitTip.Click
         If txtTipAmount.Text <> "" Then
-            If GetSetting("tip_confirm", "settings_pos", False, "") = "Y" Then
+            If Query.GetSetting("tip_confirm", "settings_pos", False, "") = "Y" Then
                 Dim frmC As New frmConfirm("Enter a " & txtTipAmount.Text & " on Trans ID " & transID & "?", False, "", "")
                 Try
                     If frmC.ShowDialog <> Windows.Forms.DialogResult.Yes Then
@@ -25,8 +25,8 @@ Partial Public Class frmMain
             End If
             If dgvUntipped.SelectedRows(0).Cells(5).Value = "C" Then
                 SQL = "SELECT amount, ocpp_term FROM orders_credit WHERE trans_id = " & transID
-                Dim strTermOne As String = SelectString(SQL, 1)
-                If ((CDbl(txtTipAmount.Text) / Convert.ToDouble(SelectDecimal(SQL, 0))) * 100) > GetSettingNum("tip_percentage_over", "settings_pos") Then
+                Dim strTermOne As String = Query.SelectString(SQL, 1)
+                If ((CDbl(txtTipAmount.Text) / Convert.ToDouble(Query.SelectDecimal(SQL, 0))) * 100) > Query.GetSettingNum("tip_percentage_over", "settings_pos") Then
                     Dim frmP As New frmPassword("Enter tip of " & txtTipAmount.Text & "?", 0, "main", "all_tips", True, "")
                     frmP.formLogin = formLogin
                     frmP.formMain = Me
@@ -76,43 +76,43 @@ Partial Public Class frmMain
                                 Dim orderIDTips As Integer
 
                                 SQL = "SELECT invoice_id, user_id, fee_group, order_id FROM orders_credit WHERE trans_id = '" & transID & "'"
-                                userID = SelectInteger(SQL, 1)
-                                strInvoiceOne = SelectInteger(SQL, 0)
-                                feeGroup = SelectInteger(SQL, 2)
-                                orderIDTips = SelectInteger(SQL, 3)
+                                userID = Query.SelectInteger(SQL, 1)
+                                strInvoiceOne = Query.SelectInteger(SQL, 0)
+                                feeGroup = Query.SelectInteger(SQL, 2)
+                                orderIDTips = Query.SelectInteger(SQL, 3)
 
                                 'see if tip should be added to a till
                                 SQL = "SELECT null FROM orders_pending WHERE id = " & orderIDTips & " AND status NOT IN ('C', 'X', 'F') AND method = 'V'"
-                                If NumRows(SQL) = 0 Or GetSetting("driver_banks", "settings_pos", False, "") <> "Y" Then
+                                If Query.NumRows(SQL) = 0 Or Query.GetSetting("driver_banks", "settings_pos", False, "") <> "Y" Then
                                     Dim intTillID As Integer
                                     SQL = "SELECT till_id FROM tills_register_trans WHERE invoice_id = '" & strInvoiceOne & "'"
-                                    intTillID = SelectInteger(SQL, 0)
+                                    intTillID = Query.SelectInteger(SQL, 0)
                                     If intTillID <> 0 Then
                                         SQL = "SELECT status FROM tills_register WHERE till_id = " & intTillID
-                                        If SelectString(SQL, 0) = "L" Then
+                                        If Query.SelectString(SQL, 0) = "L" Then
                                             intTillID = 0
                                         End If
                                     End If
 
-                                    If intTillID <> 0 And (My.Settings.always_till = True Or (GetSetting("group_till", "settings_pos", False, "") = "N" And GetTillUser(userID, My.Settings.terminal) = True)) Then
+                                    If intTillID <> 0 And (My.Settings.always_till = True Or (Query.GetSetting("group_till", "settings_pos", False, "") = "N" And Till.GetTillUser(userID, My.Settings.terminal) = True)) Then
                                         SQL = "SELECT tip_added, tip, user_id FROM orders_credit WHERE trans_id = '" & transID & "'"
-                                        If SelectString(SQL, 0) = "Y" Then
-                                            AddTipsTill(intTillID, SelectInteger(SQL, 2), My.Settings.terminal, 0, CDbl(txtTipAmount.Text) - SelectDecimal(SQL, 1), 0, 0, False, feeGroup)
+                                        If Query.SelectString(SQL, 0) = "Y" Then
+                                            Till.AddTipsTill(intTillID, Query.SelectInteger(SQL, 2), My.Settings.terminal, 0, CDbl(txtTipAmount.Text) - Query.SelectDecimal(SQL, 1), 0, 0, False, feeGroup)
                                         Else
-                                            AddTipsTill(intTillID, SelectInteger(SQL, 2), My.Settings.terminal, 0, CDec(txtTipAmount.Text), 0, 0, False, feeGroup)
+                                            Till.AddTipsTill(intTillID, Query.SelectInteger(SQL, 2), My.Settings.terminal, 0, CDec(txtTipAmount.Text), 0, 0, False, feeGroup)
                                         End If
                                     Else
                                         SQL = "SELECT tip_added, tip, user_id FROM orders_credit WHERE trans_id = '" & transID & "'"
-                                        If SelectString(SQL, 0) = "Y" Then
-                                            AddTipsUntilled(SelectInteger(SQL, 2), My.Settings.terminal, 0, CDbl(txtTipAmount.Text) - SelectDecimal(SQL, 1), 0, 0, 0, False, feeGroup)
+                                        If Query.SelectString(SQL, 0) = "Y" Then
+                                            Till.AddTipsUntilled(Query.SelectInteger(SQL, 2), My.Settings.terminal, 0, CDbl(txtTipAmount.Text) - Query.SelectDecimal(SQL, 1), 0, 0, 0, False, feeGroup)
                                         Else
-                                            AddTipsUntilled(SelectInteger(SQL, 2), My.Settings.terminal, 0, CDec(txtTipAmount.Text), 0, 0, 0, False, feeGroup)
+                                            Till.AddTipsUntilled(Query.SelectInteger(SQL, 2), My.Settings.terminal, 0, CDec(txtTipAmount.Text), 0, 0, 0, False, feeGroup)
                                         End If
                                     End If
                                 End If
 
                                 SQL = "UPDATE orders_credit SET tip_added = 'Y', tip = '" & CDec(Format(CDec(txtTipAmount.Text), "c")) & "' WHERE trans_id = '" & transID & "'"
-                                NonQuery(SQL)
+                                Query.NonQuery(SQL)
 
                                 Dim frmD As New frmDialog("The tip has been added to the transaction.")
                                 Try
@@ -121,7 +121,7 @@ Partial Public Class frmMain
                                     frmD.Dispose()
                                 End Try
 
-                                If GetSetting("tip_receipt", "settings_pos", False, "") = "Y" Then
+                                If Query.GetSetting("tip_receipt", "settings_pos", False, "") = "Y" Then
                                     Print(My.Settings.station_printer, CreateTipSlip(transID, CDec(txtTipAmount.Text)), My.Settings.terminal, "", "N", 0)
                                 End If
 
@@ -146,8 +146,8 @@ Partial Public Class frmMain
                     Dim strCardnum As String
 
                     SQL = "SELECT giftcard, CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',giftcard_num)) FROM orders_credit WHERE trans_id = " & transID
-                    If SelectString(SQL, 0) = "Y" And GetSetting("valutec", "settings_pos", False, "") = "Y" Then
-                        strCardnum = SelectString(SQL, 1)
+                    If Query.SelectString(SQL, 0) = "Y" And Query.GetSetting("valutec", "settings_pos", False, "") = "Y" Then
+                        strCardnum = Query.SelectString(SQL, 1)
 
                         btnSumbitTip.Visible = False
                         Timer1.Enabled = False
@@ -187,7 +187,7 @@ Partial Public Class frmMain
                             'insert a record to track this transaction
                             Dim strTime As String = Format(Now, "yyyyMMddHHmmss")
                             SQL = "INSERT INTO orders_credit_response (date, amount, terminal) VALUES ('" & strTime & "'," & CDec(Format(CDec(txtTipAmount.Text), "c")) & ",'" & My.Settings.terminal & "')"
-                            NonQuery(SQL)
+                            Query.NonQuery(SQL)
 
                             .Send()
                             Select Case Trim(CStr(.GetResult))
@@ -198,45 +198,45 @@ Partial Public Class frmMain
                                     Dim orderIDTips As Integer
 
                                     SQL = "SELECT invoice_id, user_id, fee_group, order_id FROM orders_credit WHERE trans_id = '" & transID & "'"
-                                    userID = SelectInteger(SQL, 1)
-                                    strInvoiceOne = SelectInteger(SQL, 0)
-                                    feeGroup = SelectInteger(SQL, 2)
-                                    orderIDTips = SelectInteger(SQL, 3)
+                                    userID = Query.SelectInteger(SQL, 1)
+                                    strInvoiceOne = Query.SelectInteger(SQL, 0)
+                                    feeGroup = Query.SelectInteger(SQL, 2)
+                                    orderIDTips = Query.SelectInteger(SQL, 3)
 
                                     SQL = "SELECT null FROM orders_pending WHERE id = " & orderIDTips & " AND status NOT IN ('C', 'X', 'F') AND method = 'V'"
-                                    If NumRows(SQL) = 0 Or GetSetting("driver_banks", "settings_pos", False, "") <> "Y" Then
-                                        SQL = "UPDATE orders SET tips = (tips + " & txtTipAmount.Text & ") WHERE invoice_id = " & SelectInteger(SQL, 0)
+                                    If Query.NumRows(SQL) = 0 Or Query.GetSetting("driver_banks", "settings_pos", False, "") <> "Y" Then
+                                        SQL = "UPDATE orders SET tips = (tips + " & txtTipAmount.Text & ") WHERE invoice_id = " & Query.SelectInteger(SQL, 0)
 
                                         Dim intTillID As Integer
                                         SQL = "SELECT till_id FROM tills_register_trans WHERE invoice_id = '" & strInvoiceOne & "'"
-                                        intTillID = SelectInteger(SQL, 0)
+                                        intTillID = Query.SelectInteger(SQL, 0)
                                         If intTillID <> 0 Then
                                             SQL = "SELECT status FROM tills_register WHERE till_id = " & intTillID
-                                            If SelectString(SQL, 0) = "L" Then
+                                            If Query.SelectString(SQL, 0) = "L" Then
                                                 intTillID = 0
                                             End If
                                         End If
 
-                                        If intTillID <> 0 And (My.Settings.always_till = True Or (GetSetting("group_till", "settings_pos", False, "") = "N" And GetTillUser(userID, My.Settings.terminal) = True)) Then
+                                        If intTillID <> 0 And (My.Settings.always_till = True Or (Query.GetSetting("group_till", "settings_pos", False, "") = "N" And Till.GetTillUser(userID, My.Settings.terminal) = True)) Then
                                             'add to this till
                                             SQL = "SELECT tip_added, tip, user_id FROM orders_credit WHERE trans_id = '" & transID & "'"
-                                            If SelectString(SQL, 0) = "Y" Then
-                                                AddTipsTill(intTillID, SelectInteger(SQL, 2), My.Settings.terminal, 0, 0, 0, CDbl(txtTipAmount.Text) - SelectDecimal(SQL, 1), False, feeGroup)
+                                            If Query.SelectString(SQL, 0) = "Y" Then
+                                                Till.AddTipsTill(intTillID, Query.SelectInteger(SQL, 2), My.Settings.terminal, 0, 0, 0, CDbl(txtTipAmount.Text) - Query.SelectDecimal(SQL, 1), False, feeGroup)
                                             Else
-                                                AddTipsTill(intTillID, SelectInteger(SQL, 2), My.Settings.terminal, 0, 0, 0, CDec(txtTipAmount.Text), False, feeGroup)
+                                                Till.AddTipsTill(intTillID, Query.SelectInteger(SQL, 2), My.Settings.terminal, 0, 0, 0, CDec(txtTipAmount.Text), False, feeGroup)
                                             End If
                                         Else
                                             SQL = "SELECT tip_added, tip, user_id FROM orders_credit WHERE trans_id = '" & transID & "'"
-                                            If SelectString(SQL, 0) = "Y" Then
-                                                AddTipsUntilled(SelectInteger(SQL, 2), My.Settings.terminal, 0, 0, 0, CDbl(txtTipAmount.Text) - SelectDecimal(SQL, 1), 0, False, feeGroup)
+                                            If Query.SelectString(SQL, 0) = "Y" Then
+                                                Till.AddTipsUntilled(Query.SelectInteger(SQL, 2), My.Settings.terminal, 0, 0, 0, CDbl(txtTipAmount.Text) - Query.SelectDecimal(SQL, 1), 0, False, feeGroup)
                                             Else
-                                                AddTipsUntilled(SelectInteger(SQL, 2), My.Settings.terminal, 0, 0, 0, CDec(txtTipAmount.Text), 0, False, feeGroup)
+                                                Till.AddTipsUntilled(Query.SelectInteger(SQL, 2), My.Settings.terminal, 0, 0, 0, CDec(txtTipAmount.Text), 0, False, feeGroup)
                                             End If
                                         End If
                                     End If
 
                                     SQL = "UPDATE orders_credit SET tip_added = 'Y', tip = '" & CDec(Format(CDec(txtTipAmount.Text), "c")) & "' WHERE trans_id = '" & transID & "'"
-                                    NonQuery(SQL)
+                                    Query.NonQuery(SQL)
 
                                     Dim frmD As New frmDialog("The tip has been added to the transaction.")
                                     Try
@@ -273,52 +273,52 @@ Partial Public Class frmMain
                         btnSumbitTip.Visible = False
                         Timer1.Enabled = False
                         SQL = "SELECT offline FROM orders_credit WHERE trans_id = " & transID
-                        If SelectString(SQL, 0) = "Y" Then
+                        If Query.SelectString(SQL, 0) = "Y" Then
                             Dim userID As Integer
                             Dim strInvoiceOne As String
                             Dim feeGroup As Integer
                             Dim orderIDTips As Integer
 
                             SQL = "SELECT invoice_id, user_id, fee_group, order_id FROM orders_credit WHERE trans_id = '" & transID & "'"
-                            userID = SelectInteger(SQL, 1)
-                            strInvoiceOne = SelectInteger(SQL, 0)
-                            feeGroup = SelectInteger(SQL, 2)
-                            orderIDTips = SelectInteger(SQL, 3)
+                            userID = Query.SelectInteger(SQL, 1)
+                            strInvoiceOne = Query.SelectInteger(SQL, 0)
+                            feeGroup = Query.SelectInteger(SQL, 2)
+                            orderIDTips = Query.SelectInteger(SQL, 3)
 
                             'see if tip should be added to a till
                             SQL = "SELECT null FROM orders_pending WHERE id = " & orderIDTips & " AND status NOT IN ('C', 'X', 'F') AND method = 'V'"
-                            If NumRows(SQL) = 0 Or GetSetting("driver_banks", "settings_pos", False, "") <> "Y" Then
+                            If Query.NumRows(SQL) = 0 Or Query.GetSetting("driver_banks", "settings_pos", False, "") <> "Y" Then
                                 Dim intTillID As Integer
                                 SQL = "SELECT till_id FROM tills_register_trans WHERE invoice_id = '" & strInvoiceOne & "'"
-                                intTillID = SelectInteger(SQL, 0)
+                                intTillID = Query.SelectInteger(SQL, 0)
                                 If intTillID <> 0 Then
                                     SQL = "SELECT status FROM tills_register WHERE till_id = " & intTillID
-                                    If SelectString(SQL, 0) = "L" Then
+                                    If Query.SelectString(SQL, 0) = "L" Then
                                         intTillID = 0
                                     End If
                                 End If
 
-                                If intTillID <> 0 And (My.Settings.always_till = True Or (GetSetting("group_till", "settings_pos", False, "") = "N" And GetTillUser(userID, My.Settings.terminal) = True)) Then
+                                If intTillID <> 0 And (My.Settings.always_till = True Or (Query.GetSetting("group_till", "settings_pos", False, "") = "N" And Till.GetTillUser(userID, My.Settings.terminal) = True)) Then
                                     SQL = "SELECT tip_added, tip, user_id FROM orders_credit WHERE trans_id = '" & transID & "'"
-                                    If SelectString(SQL, 0) = "Y" Then
-                                        AddTipsTill(intTillID, SelectInteger(SQL, 2), My.Settings.terminal, 0, CDbl(txtTipAmount.Text) - SelectDecimal(SQL, 1), 0, 0, False, feeGroup)
+                                    If Query.SelectString(SQL, 0) = "Y" Then
+                                        Till.AddTipsTill(intTillID, Query.SelectInteger(SQL, 2), My.Settings.terminal, 0, CDbl(txtTipAmount.Text) - Query.SelectDecimal(SQL, 1), 0, 0, False, feeGroup)
                                     Else
-                                        AddTipsTill(intTillID, SelectInteger(SQL, 2), My.Settings.terminal, 0, CDec(txtTipAmount.Text), 0, 0, False, feeGroup)
+                                        Till.AddTipsTill(intTillID, Query.SelectInteger(SQL, 2), My.Settings.terminal, 0, CDec(txtTipAmount.Text), 0, 0, False, feeGroup)
                                     End If
                                 Else
                                     SQL = "SELECT tip_added, tip, user_id FROM orders_credit WHERE trans_id = '" & transID & "'"
-                                    If SelectString(SQL, 0) = "Y" Then
-                                        AddTipsUntilled(SelectInteger(SQL, 2), My.Settings.terminal, 0, CDbl(txtTipAmount.Text) - SelectDecimal(SQL, 1), 0, 0, 0, False, feeGroup)
+                                    If Query.SelectString(SQL, 0) = "Y" Then
+                                        Till.AddTipsUntilled(Query.SelectInteger(SQL, 2), My.Settings.terminal, 0, CDbl(txtTipAmount.Text) - Query.SelectDecimal(SQL, 1), 0, 0, 0, False, feeGroup)
                                     Else
-                                        AddTipsUntilled(SelectInteger(SQL, 2), My.Settings.terminal, 0, CDec(txtTipAmount.Text), 0, 0, 0, False, feeGroup)
+                                        Till.AddTipsUntilled(Query.SelectInteger(SQL, 2), My.Settings.terminal, 0, CDec(txtTipAmount.Text), 0, 0, 0, False, feeGroup)
                                     End If
                                 End If
                             End If
 
                             SQL = "UPDATE orders_credit SET tip_added = 'Y', tip = '" & CDec(Format(CDec(txtTipAmount.Text), "c")) & "' WHERE trans_id = '" & transID & "'"
-                            NonQuery(SQL)
+                            Query.NonQuery(SQL)
 
-                            NonQuery(SQL)
+                            Query.NonQuery(SQL)
 
                             Dim frmD As New frmDialog("The tip has been added to the transaction.")
                             Try
@@ -327,7 +327,7 @@ Partial Public Class frmMain
                                 frmD.Dispose()
                             End Try
 
-                            If GetSetting("tip_receipt", "settings_pos", False, "") = "Y" Then
+                            If Query.GetSetting("tip_receipt", "settings_pos", False, "") = "Y" Then
                                 Print(My.Settings.station_printer, CreateTipSlip(transID, CDec(txtTipAmount.Text)), My.Settings.terminal, "", "N", 0)
                             End If
 
@@ -370,44 +370,44 @@ Partial Public Class frmMain
                                         Dim orderIDTips As Integer
 
                                         SQL = "SELECT invoice_id, user_id, fee_group, order_id FROM orders_credit WHERE trans_id = '" & transID & "'"
-                                        userID = SelectInteger(SQL, 1)
-                                        strInvoiceOne = SelectInteger(SQL, 0)
-                                        feeGroup = SelectInteger(SQL, 2)
-                                        orderIDTips = SelectInteger(SQL, 3)
+                                        userID = Query.SelectInteger(SQL, 1)
+                                        strInvoiceOne = Query.SelectInteger(SQL, 0)
+                                        feeGroup = Query.SelectInteger(SQL, 2)
+                                        orderIDTips = Query.SelectInteger(SQL, 3)
 
                                         'see if tip should be added to a till
                                         SQL = "SELECT null FROM orders_pending WHERE id = " & orderIDTips & " AND status NOT IN ('C', 'X', 'F') AND method = 'V'"
-                                        If NumRows(SQL) = 0 Or GetSetting("driver_banks", "settings_pos", False, "") <> "Y" Then
+                                        If Query.NumRows(SQL) = 0 Or Query.GetSetting("driver_banks", "settings_pos", False, "") <> "Y" Then
                                             Dim intTillID As Integer
                                             SQL = "SELECT till_id FROM tills_register_trans WHERE invoice_id = '" & strInvoiceOne & "'"
-                                            intTillID = SelectInteger(SQL, 0)
+                                            intTillID = Query.SelectInteger(SQL, 0)
                                             If intTillID <> 0 Then
                                                 SQL = "SELECT status FROM tills_register WHERE till_id = " & intTillID
-                                                If SelectString(SQL, 0) = "L" Then
+                                                If Query.SelectString(SQL, 0) = "L" Then
                                                     intTillID = 0
                                                 End If
                                             End If
 
-                                            If intTillID <> 0 And (My.Settings.always_till = True Or (GetSetting("group_till", "settings_pos", False, "") = "N" And GetTillUser(userID, My.Settings.terminal) = True)) Then
+                                            If intTillID <> 0 And (My.Settings.always_till = True Or (Query.GetSetting("group_till", "settings_pos", False, "") = "N" And Till.GetTillUser(userID, My.Settings.terminal) = True)) Then
                                                 SQL = "SELECT tip_added, tip, user_id FROM orders_credit WHERE trans_id = '" & transID & "'"
-                                                If SelectString(SQL, 0) = "Y" Then
-                                                    AddTipsTill(intTillID, SelectInteger(SQL, 2), My.Settings.terminal, 0, CDbl(txtTipAmount.Text) - SelectDecimal(SQL, 1), 0, 0, False, feeGroup)
+                                                If Query.SelectString(SQL, 0) = "Y" Then
+                                                    Till.AddTipsTill(intTillID, Query.SelectInteger(SQL, 2), My.Settings.terminal, 0, CDbl(txtTipAmount.Text) - Query.SelectDecimal(SQL, 1), 0, 0, False, feeGroup)
                                                 Else
-                                                    AddTipsTill(intTillID, SelectInteger(SQL, 2), My.Settings.terminal, 0, CDec(txtTipAmount.Text), 0, 0, False, feeGroup)
+                                                    Till.AddTipsTill(intTillID, Query.SelectInteger(SQL, 2), My.Settings.terminal, 0, CDec(txtTipAmount.Text), 0, 0, False, feeGroup)
                                                 End If
                                             Else
                                                 SQL = "SELECT tip_added, tip, user_id FROM orders_credit WHERE trans_id = '" & transID & "'"
-                                                If SelectString(SQL, 0) = "Y" Then
-                                                    AddTipsUntilled(SelectInteger(SQL, 2), My.Settings.terminal, 0, CDbl(txtTipAmount.Text) - SelectDecimal(SQL, 1), 0, 0, 0, False, feeGroup)
+                                                If Query.SelectString(SQL, 0) = "Y" Then
+                                                    Till.AddTipsUntilled(Query.SelectInteger(SQL, 2), My.Settings.terminal, 0, CDbl(txtTipAmount.Text) - Query.SelectDecimal(SQL, 1), 0, 0, 0, False, feeGroup)
                                                 Else
-                                                    AddTipsUntilled(SelectInteger(SQL, 2), My.Settings.terminal, 0, CDec(txtTipAmount.Text), 0, 0, 0, False, feeGroup)
+                                                    Till.AddTipsUntilled(Query.SelectInteger(SQL, 2), My.Settings.terminal, 0, CDec(txtTipAmount.Text), 0, 0, 0, False, feeGroup)
                                                 End If
                                             End If
                                         End If
 
                                         SQL = "UPDATE orders_credit SET tip_added = 'Y', tip = '" & CDec(Format(CDec(txtTipAmount.Text), "c")) & "' WHERE trans_id = '" & transID & "'"
-                                        NonQuery(SQL)
-                                        NonQuery(SQL)
+                                        Query.NonQuery(SQL)
+                                        Query.NonQuery(SQL)
 
                                         Dim frmD As New frmDialog("The tip has been added to the transaction.")
                                         Try
@@ -416,7 +416,7 @@ Partial Public Class frmMain
                                             frmD.Dispose()
                                         End Try
 
-                                        If GetSetting("tip_receipt", "settings_pos", False, "") = "Y" Then
+                                        If Query.GetSetting("tip_receipt", "settings_pos", False, "") = "Y" Then
                                             Print(My.Settings.station_printer, CreateTipSlip(transID, CDec(txtTipAmount.Text)), My.Settings.terminal, "", "N", 0)
                                         End If
 
@@ -453,7 +453,7 @@ Partial Public Class frmMain
                 Call PopulateUntipped()
             ElseIf dgvUntipped.SelectedRows(0).Cells(5).Value = "G" Then
                 SQL = "SELECT amount FROM giftcards_trans WHERE trans_id = " & transID
-                If ((CDbl(txtTipAmount.Text) / Convert.ToDouble(SelectDecimal(SQL, 0))) * 100) > GetSettingNum("tip_percentage_over", "settings_pos") Then
+                If ((CDbl(txtTipAmount.Text) / Convert.ToDouble(Query.SelectDecimal(SQL, 0))) * 100) > Query.GetSettingNum("tip_percentage_over", "settings_pos") Then
                     Dim frmP As New frmPassword("Enter tip of " & txtTipAmount.Text & "?", 0, "main", "all_tips", True, "")
                     frmP.formLogin = formLogin
                     frmP.formMain = Me
@@ -467,53 +467,53 @@ Partial Public Class frmMain
                 End If
 
                 SQL = "SELECT giftcard_id FROM giftcards_trans WHERE trans_id = " & transID
-                Dim intGiftcardID As Integer = SelectInteger(SQL, 0)
+                Dim intGiftcardID As Integer = Query.SelectInteger(SQL, 0)
 
                 'check for sufficient balance
                 SQL = "SELECT balance FROM giftcards WHERE giftcard_id = " & intGiftcardID
-                If SelectDecimal(SQL, 0) >= CDbl(txtTipAmount.Text) Then
+                If Query.SelectDecimal(SQL, 0) >= CDbl(txtTipAmount.Text) Then
 
                     btnSumbitTip.Visible = False
                     Dim intEmployeeID As Integer
                     SQL = "SELECT employee_id FROM giftcards_trans WHERE trans_id = '" & transID & "'"
-                    intEmployeeID = SelectInteger(SQL, 0)
+                    intEmployeeID = Query.SelectInteger(SQL, 0)
                     SQL = "SELECT invoice_id FROM orders LEFT JOIN orders_gc_trans ON orders_gc_trans.order_id = orders.order_id AND orders_gc_trans.ticket = orders.ticket WHERE orders_gc_trans.trans_id = " & transID
-                    Dim strInvoiceOne As String = SelectInteger(SQL, 0)
+                    Dim strInvoiceOne As String = Query.SelectInteger(SQL, 0)
 
                     Dim intTillID As Integer
                     SQL = "SELECT till_id FROM tills_register_trans WHERE invoice_id = '" & strInvoiceOne & "'"
-                    intTillID = SelectInteger(SQL, 0)
+                    intTillID = Query.SelectInteger(SQL, 0)
                     If intTillID <> 0 Then
                         SQL = "SELECT status FROM tills_register WHERE till_id = " & intTillID
-                        If SelectString(SQL, 0) = "L" Then
+                        If Query.SelectString(SQL, 0) = "L" Then
                             intTillID = 0
                         End If
                     End If
 
-                    If intTillID <> 0 And (My.Settings.always_till = True Or (GetSetting("group_till", "settings_pos", False, "") = "N" And GetTillUser(intEmployeeID, My.Settings.terminal) = True)) Then
+                    If intTillID <> 0 And (My.Settings.always_till = True Or (Query.GetSetting("group_till", "settings_pos", False, "") = "N" And Till.GetTillUser(intEmployeeID, My.Settings.terminal) = True)) Then
                         SQL = "SELECT tip_added, tip, employee_id FROM giftcards_trans WHERE trans_id = '" & transID & "'"
-                        If SelectString(SQL, 0) = "Y" Then
-                            AddTipsTill(intTillID, SelectInteger(SQL, 2), My.Settings.terminal, 0, 0, 0, CDbl(txtTipAmount.Text) - SelectDecimal(SQL, 1), False, feeGroup)
+                        If Query.SelectString(SQL, 0) = "Y" Then
+                            Till.AddTipsTill(intTillID, Query.SelectInteger(SQL, 2), My.Settings.terminal, 0, 0, 0, CDbl(txtTipAmount.Text) - Query.SelectDecimal(SQL, 1), False, feeGroup)
                         Else
-                            AddTipsTill(intTillID, SelectInteger(SQL, 2), My.Settings.terminal, 0, 0, 0, CDec(txtTipAmount.Text), False, feeGroup)
+                            Till.AddTipsTill(intTillID, Query.SelectInteger(SQL, 2), My.Settings.terminal, 0, 0, 0, CDec(txtTipAmount.Text), False, feeGroup)
                         End If
                     Else
                         SQL = "SELECT tip_added, tip, employee_id FROM giftcards_trans WHERE trans_id = '" & transID & "'"
-                        If SelectString(SQL, 0) = "Y" Then
-                            AddTipsUntilled(SelectInteger(SQL, 2), My.Settings.terminal, 0, 0, 0, CDbl(txtTipAmount.Text) - SelectDecimal(SQL, 1), 0, False, feeGroup)
+                        If Query.SelectString(SQL, 0) = "Y" Then
+                            Till.AddTipsUntilled(Query.SelectInteger(SQL, 2), My.Settings.terminal, 0, 0, 0, CDbl(txtTipAmount.Text) - Query.SelectDecimal(SQL, 1), 0, False, feeGroup)
                         Else
-                            AddTipsUntilled(SelectInteger(SQL, 2), My.Settings.terminal, 0, 0, 0, CDec(txtTipAmount.Text), 0, False, feeGroup)
+                            Till.AddTipsUntilled(Query.SelectInteger(SQL, 2), My.Settings.terminal, 0, 0, 0, CDec(txtTipAmount.Text), 0, False, feeGroup)
                         End If
                     End If
 
                     SQL = "UPDATE giftcards_trans SET tip_added = 'Y', tip = '" & CDec(Format(CDec(txtTipAmount.Text), "c")) & "' WHERE trans_id = '" & transID & "'"
-                    NonQuery(SQL)
+                    Query.NonQuery(SQL)
 
 
                     Dim intGiftTransID As Integer
-                    intGiftTransID = GiftcardAdd(intGiftcardID, -CDbl(txtTipAmount.Text), userID, managerID, 0)
+                    intGiftTransID = Cart.GiftcardAdd(intGiftcardID, -CDbl(txtTipAmount.Text), userID, managerID, 0)
                     SQL = "UPDATE giftcards_trans SET type = 'T' WHERE trans_id = " & intGiftTransID
-                    NonQuery(SQL)
+                    Query.NonQuery(SQL)
 
                     Dim frmD As New frmDialog("The tip has been added to the transaction.")
                     Try
@@ -523,7 +523,7 @@ Partial Public Class frmMain
                     End Try
 
                 Else
-                    Dim frmD2 As New frmDialog("Insuffienct Balance- Tip NOT Added." + vbCrLf + "Balance: " & SelectDecimal(SQL, 0))
+                    Dim frmD2 As New frmDialog("Insuffienct Balance- Tip NOT Added." + vbCrLf + "Balance: " & Query.SelectDecimal(SQL, 0))
                     Try
                         frmD2.ShowDialog()
                     Finally

@@ -88,26 +88,26 @@ Partial Public Class frmMain
 
 
             Notifications.SendNotification("refund", txtAmount.Text, managerID, 0, 0D)
-            SQL = "INSERT INTO refunds (timestamp, admin_id, reason, type, amount, terminal) VALUES (" & returnTimeStamp(Now) & ",'" & managerID & "','" & EscapeString(txtReason.Text) & "','" & type & "','" & EscapeString(txtAmount.Text) & "','" & My.Settings.terminal & "')"
-            NonQuery(SQL)
+            SQL = "INSERT INTO refunds (timestamp, admin_id, reason, type, amount, terminal) VALUES (" & Time.returnTimeStamp(Now) & ",'" & managerID & "','" & Query.EscapeString(txtReason.Text) & "','" & type & "','" & Query.EscapeString(txtAmount.Text) & "','" & My.Settings.terminal & "')"
+            Query.NonQuery(SQL)
 
-            SQL = "INSERT INTO orders_credit (date, amount, approved, trans_id, auth_code,tip_added,receipt1, receipt2, applied) VALUES ('" & timestamp & "','" & -txtCreditAmount.Text & "','" & PCCharge.GetResult & "','" & PCCharge.GetTroutD & "','" & PCCharge.GetAuth & "','Y','" & EscapeString(receipt) & "','" & EscapeString(receipt2) & "','Y')"
-            NonQuery(SQL)
+            SQL = "INSERT INTO orders_credit (date, amount, approved, trans_id, auth_code,tip_added,receipt1, receipt2, applied) VALUES ('" & timestamp & "','" & -txtCreditAmount.Text & "','" & PCCharge.GetResult & "','" & PCCharge.GetTroutD & "','" & PCCharge.GetAuth & "','Y','" & Query.EscapeString(receipt) & "','" & Query.EscapeString(receipt2) & "','Y')"
+            Query.NonQuery(SQL)
 
             ''Ths code adds a voidpayment transaction to the till
             If My.Settings.has_till = True Then
-                tillID = GetTillUser(userID, My.Settings.terminal)
+                tillID = Till.GetTillUser(userID, My.Settings.terminal)
                 If tillID <> 0 Then
-                    AddTill(tillID, My.Settings.terminal, userID, 0, -txtCreditAmount.Text, 0, 0, 0, 0, 0, 0, 0)
+                    Till.AddTill(tillID, My.Settings.terminal, userID, 0, -txtCreditAmount.Text, 0, 0, 0, 0, 0, 0, 0)
                 Else
-                    AddEmployeeTill(My.Settings.terminal, userID, 0, -txtCreditAmount.Text, 0, 0, 0, 0, 0, 0, 0)
+                    Till.AddEmployeeTill(My.Settings.terminal, userID, 0, -txtCreditAmount.Text, 0, 0, 0, 0, 0, 0, 0)
                 End If
             Else
-                AddEmployeeTill(My.Settings.terminal, userID, 0, -txtCreditAmount.Text, 0, 0, 0, 0, 0, 0, 0)
+                Till.AddEmployeeTill(My.Settings.terminal, userID, 0, -txtCreditAmount.Text, 0, 0, 0, 0, 0, 0, 0)
             End If
 
-            Dim invoiceID As Integer = CreateInvoiceID(My.Settings.terminal)
-            CreateRefund(invoiceID, userID, -refundTotal, 0, -txtCreditAmount.Text, 0, 0, My.Settings.terminal, -taxAmt, -refundAmt)
+            Dim invoiceID As Integer = Order.CreateInvoiceID(My.Settings.terminal)
+            Order.CreateRefund(invoiceID, userID, -refundTotal, 0, -txtCreditAmount.Text, 0, 0, My.Settings.terminal, -taxAmt, -refundAmt)
 
             txtAmount.Text = ""
             pnlRefund.Visible = False
@@ -173,9 +173,9 @@ Partial Public Class frmMain
         CRT.Value = Chr(27)
 
         SQL = "SELECT restName, address1 + ' ' + address2 AS address1, city + ', ' + state + ' ' + CONVERT(varchar(5), zipcode) AS address2 FROM settings_pos"
-        Dim business_name As String = SelectString(SQL, 0)
-        Dim address1 As String = SelectString(SQL, 1)
-        Dim address2 As String = SelectString(SQL, 2)
+        Dim business_name As String = Query.SelectString(SQL, 0)
+        Dim address1 As String = Query.SelectString(SQL, 1)
+        Dim address2 As String = Query.SelectString(SQL, 2)
 
         Dim ticket As String = CRT.Value & "|cA" & CRT.Value & "|bC" & business_name & vbCrLf & address1 & vbCrLf & address2 & vbCrLf & vbCrLf
 
@@ -249,7 +249,7 @@ Partial Public Class frmMain
             End Try
         Else
             pnlCartReset()
-            uniqueID = GetUniqueID(My.Settings.terminal)
+            uniqueID = Order.GetUniqueID(My.Settings.terminal)
 
             If My.Settings.back_cat Then
                 pnlOptions.Visible = False
@@ -263,7 +263,7 @@ Partial Public Class frmMain
             btnSeat.Text = btnSeat.Text + 1
 
             SQL = "SELECT unique_id FROM pending_order WHERE seat = '" & btnSeat.Text & "' AND id='" & orderID & "'"
-            If SelectInteger(SQL, 0) = 0 Then
+            If Query.SelectInteger(SQL, 0) = 0 Then
                 i = 1
             End If
         Loop
@@ -283,7 +283,7 @@ Partial Public Class frmMain
             End Try
         Else
             pnlCartReset()
-            uniqueID = GetUniqueID(My.Settings.terminal)
+            uniqueID = Order.GetUniqueID(My.Settings.terminal)
 
             If My.Settings.back_cat Then
                 pnlOptions.Visible = False
@@ -297,14 +297,14 @@ Partial Public Class frmMain
             btnTIcket.Text = btnTIcket.Text + 1
 
             SQL = "SELECT unique_id FROM pending_order WHERE ticket = '" & btnTIcket.Text & "' AND id = '" & orderID & "'"
-            If SelectInteger(SQL, 0) = 0 Then
+            If Query.SelectInteger(SQL, 0) = 0 Then
                 i = 1
             End If
         Loop
 
         If method = "L" Then
             SQL = "INSERT INTO tables_orders (table_id, order_id, ticket_id) VALUES ('" & tableID & "','" & orderID & "','" & btnTIcket.Text & "')"
-            NonQuery(SQL)
+            Query.NonQuery(SQL)
         End If
 
     End Sub
@@ -318,15 +318,15 @@ Partial Public Class frmMain
 
             If method = "L" Then
                 SQL = "SELECT ticket_id FROM tables_orders WHERE table_id = '" & tableID & "' AND order_id = '" & orderID & "' AND ticket_id = '" & temp & "'"
-                If SelectInteger(SQL, 0) = 0 Then
+                If Query.SelectInteger(SQL, 0) = 0 Then
                     SQL = "INSERT INTO tables_orders (table_id, order_id, ticket_id) VALUES ('" & tableID & "','" & orderID & "','" & temp & "')"
-                    NonQuery(SQL)
+                    Query.NonQuery(SQL)
                 End If
             End If
 
             ticketID = temp
             SQL = "UPDATE pending_order SET ticket='" & ticketID & "' WHERE unique_id = '" & uniqueID & "'"
-            NonQuery(SQL)
+            Query.NonQuery(SQL)
 
             btnTIcket.Text = temp
             btnTicketShow.Text = "Ticket #" & ticketID
@@ -341,15 +341,15 @@ Partial Public Class frmMain
 
         If method = "L" Then
             SQL = "SELECT ticket_id FROM tables_orders WHERE table_id = '" & tableID & "' AND order_id = '" & orderID & "' AND ticket_id = '" & temp & "'"
-            If SelectInteger(SQL, 0) = 0 Then
+            If Query.SelectInteger(SQL, 0) = 0 Then
                 SQL = "INSERT INTO tables_orders (table_id, order_id, ticket_id) VALUES ('" & tableID & "','" & orderID & "','" & temp & "')"
-                NonQuery(SQL)
+                Query.NonQuery(SQL)
             End If
         End If
 
         ticketID = temp
         SQL = "UPDATE pending_order SET ticket='" & ticketID & "' WHERE unique_id = '" & uniqueID & "'"
-        NonQuery(SQL)
+        Query.NonQuery(SQL)
 
         btnTIcket.Text = temp
         btnTicketShow.Text = "Ticket #" & ticketID
@@ -358,7 +358,7 @@ Partial Public Class frmMain
 
     Private Sub Button251_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button251.Click
         btnSeat.Text = btnSeat.Text + 1
-        ChangeSeat(uniqueID, btnSeat.Text)
+        Cart.ChangeSeat(uniqueID, btnSeat.Text)
 
         btnShowSeat.Text = "Seat #" & btnSeat.Text
 
@@ -367,7 +367,7 @@ Partial Public Class frmMain
     Private Sub Button252_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button252.Click
         If btnSeat.Text > 1 Then
             btnSeat.Text = btnSeat.Text - 1
-            ChangeSeat(uniqueID, btnSeat.Text)
+            Cart.ChangeSeat(uniqueID, btnSeat.Text)
 
             btnShowSeat.Text = "Seat #" & btnSeat.Text
         End If
@@ -389,9 +389,9 @@ Partial Public Class frmMain
         showInfo = False
 
 
-        If My.Settings.remove_override = True Or GetSetting("override_remove_item", "settings_pos", False, "") = "I" Then
+        If My.Settings.remove_override = True Or Query.GetSetting("override_remove_item", "settings_pos", False, "") = "I" Then
             SQL = "UPDATE pending_order SET remove = 'Y' WHERE id = '" & orderID & "'"
-            NonQuery(SQL)
+            Query.NonQuery(SQL)
         End If
 
         If My.Settings.kitchen_selection = "Y" Then
@@ -414,7 +414,7 @@ Partial Public Class frmMain
         Else
             SendKitchen(orderID, "")
             pnlCartReset()
-            If GetSetting("kitchen_popup", "settings_pos", False, "") = "Y" Then
+            If Query.GetSetting("kitchen_popup", "settings_pos", False, "") = "Y" Then
                 Dim msg1 As String = "The order has been sent to the kitchen."
                 Dim frm As New frmDialog(msg1)
                 Try
@@ -424,9 +424,9 @@ Partial Public Class frmMain
                 End Try
             End If
 
-            If GetSetting("after_send_table", "settings_pos", False, "") = "S" Then
+            If Query.GetSetting("after_send_table", "settings_pos", False, "") = "S" Then
                 btnSignOff.PerformClick()
-            ElseIf GetSetting("after_send_table", "settings_pos", False, "") = "T" Then
+            ElseIf Query.GetSetting("after_send_table", "settings_pos", False, "") = "T" Then
                 btnTables.PerformClick()
             End If
 
@@ -444,7 +444,7 @@ Partial Public Class frmMain
 
     Private Sub Button261_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnReprint.Click
 
-        If GetSetting("override_credit_reprint", "settings_pos", False, "") = "Y" Then
+        If Query.GetSetting("override_credit_reprint", "settings_pos", False, "") = "Y" Then
             Dim frmP As New frmPassword("Reprint credit receipt.", 0, "Main", "credit_reprint", True, "")
             frmP.formLogin = formLogin
             frmP.formMain = Me
@@ -461,7 +461,7 @@ Partial Public Class frmMain
 
         i = 0
         Do While i = 0
-            msg = Printers.Print(My.Settings.station_printer, SelectString(SQL, 0) & SelectString(SQL, 1), My.Settings.terminal, "", "Y", 0)
+            msg = Printers.Print(My.Settings.station_printer, Query.SelectString(SQL, 0) & Query.SelectString(SQL, 1), My.Settings.terminal, "", "Y", 0)
             If msg = "" Then
                 i = 1
             Else

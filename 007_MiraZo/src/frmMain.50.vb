@@ -468,7 +468,7 @@ Partial Public Class frmMain
         ' The form is sent back so the opened page is not hidden behind it.
         Me.SendToBack()
     End Sub
-    Private Sub Button95_Click(sender As Object, e As EventArgs)
+    Private Sub Button95_Click(sender As Object, e As EventArgs) Handles btnTransferFunds.Click
         Using frm As New frmTransferBank(userID)
             frm.formLogin = formLogin
             frm.formMain = Me
@@ -592,13 +592,6 @@ Partial Public Class frmMain
         Me.pnlCart.Location = New System.Drawing.Point(660, 3)
         Me.pnlCart.Size = New System.Drawing.Size(361, 762)
     End Sub
-
-    Private Shared Function VarCharParameter(ByVal name As String, ByVal value As String) As SqlParameter
-        Dim parameter As New SqlParameter(name, SqlDbType.VarChar)
-        ' Nothing becomes DBNull. An empty string is sent as an empty string.
-        parameter.Value = If(value Is Nothing, CObj(DBNull.Value), CObj(value))
-        Return parameter
-    End Function
 
     ''' <summary>
     ''' Returns only the first row's values. It returns Nothing both when no row matches and when

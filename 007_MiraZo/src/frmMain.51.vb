@@ -89,7 +89,7 @@ Partial Public Class frmMain
 
 
         'override for admin
-        If GetSetting("override_credit_reprint", "settings_pos", False, "") = "Y" Then
+        If Query.GetSetting("override_credit_reprint", "settings_pos", False, "") = "Y" Then
 
             Dim pfrmOverride As New frmPassword("Reprint credit receipt.", 0, "Main", "credit_reprint", True, "")
             pfrmOverride.formLogin = formLogin
@@ -120,7 +120,7 @@ Partial Public Class frmMain
 
                 SQL = "SELECT receipt1, receipt2 FROM orders_credit WHERE trans_id = '" & Convert.ToString(myReader.GetValue(0)).Replace("'", "''") & "'"
                 ' The two receipt columns are joined into one print job.
-                Dim receipt As String = SelectString(SQL, 0) & SelectString(SQL, 1)
+                Dim receipt As String = Query.SelectString(SQL, 0) & Query.SelectString(SQL, 1)
 
                 ' print credit receipt
                 Print(My.Settings.station_printer, receipt, My.Settings.terminal, "", "Y", 0)
@@ -155,7 +155,7 @@ Partial Public Class frmMain
                 SQL = "SELECT paid FROM orders_tickets WHERE order_id = " & orderID & " AND ticket = " & x
 
                 ' if ticket was not paid set paid to 1 to stop the loop
-                If SelectString(SQL, 0) <> "Y" Then
+                If Query.SelectString(SQL, 0) <> "Y" Then
                     paid = 1
                 Else
 
@@ -172,13 +172,13 @@ Partial Public Class frmMain
                 Dim ticketExists As Integer
 
                 SQL = "SELECT ticket_id FROM tables_orders WHERE table_id = '" & tableID & "' AND order_id = '" & orderID & "' AND ticket_id = '" & x & "'"
-                ticketExists = SelectInteger(SQL, 0)
+                ticketExists = Query.SelectInteger(SQL, 0)
 
                 ' A link row is inserted only when none exists, so revisiting a ticket does not
                 ' duplicate it in tables_orders.
                 If ticketExists = 0 Then
                     SQL = "INSERT INTO tables_orders (table_id, order_id, ticket_id) VALUES ('" & tableID & "','" & orderID & "','" & x & "')"
-                    NonQuery(SQL)
+                    Query.NonQuery(SQL)
                 End If
 
             End If
@@ -205,7 +205,7 @@ Partial Public Class frmMain
         Dim paid As Integer = 0
 
         ' make sure we are only adding 1 ticket at a time
-        If SelectInteger(SQL, 0) + 1 <> x Then
+        If Query.SelectInteger(SQL, 0) + 1 <> x Then
             x += 1
         End If
 
@@ -215,7 +215,7 @@ Partial Public Class frmMain
             SQL = "SELECT paid FROM orders_tickets WHERE order_id = " & orderID & " AND ticket = " & x
 
             ' if ticket was not paid set paid to 1 to stop the loop
-            If SelectString(SQL, 0) <> "Y" Then
+            If Query.SelectString(SQL, 0) <> "Y" Then
                 paid = 1
             Else
 
@@ -230,11 +230,11 @@ Partial Public Class frmMain
             Dim ticketExists As Integer
 
             SQL = "SELECT ticket_id FROM tables_orders WHERE table_id = '" & tableID & "' AND order_id = '" & orderID & "' AND ticket_id = '" & x & "'"
-            ticketExists = SelectInteger(SQL, 0)
+            ticketExists = Query.SelectInteger(SQL, 0)
 
             If ticketExists = 0 Then
                 SQL = "INSERT INTO tables_orders (table_id, order_id, ticket_id) VALUES ('" & tableID & "','" & orderID & "','" & x & "')"
-                NonQuery(SQL)
+                Query.NonQuery(SQL)
             End If
 
         End If
@@ -295,7 +295,7 @@ Partial Public Class frmMain
 
                 ' Table links are cleared before the new method is chosen.
                 SQL = "DELETE FROM tables_orders WHERE order_id = " & orderID
-                NonQuery(SQL)
+                Query.NonQuery(SQL)
             End If
 
             ' change order method
@@ -312,7 +312,7 @@ Partial Public Class frmMain
 
             ' method is saved as it stands after the dialog closes.
             SQL = "UPDATE orders_pending SET method = '" & method & "' WHERE id = " & orderID
-            NonQuery(SQL)
+            Query.NonQuery(SQL)
 
             ' go through tables procedure
             If method <> "L" Then
@@ -323,7 +323,7 @@ Partial Public Class frmMain
                     SQL = "SELECT customer_id FROM orders_pending WHERE id = " & orderID
                     ' A customer_id of 0 or 1 counts as no customer, both in the database and in
                     ' customerID. The customer panel is shown only when both lack one.
-                    If (SelectInteger(SQL, 0) = 0 Or SelectInteger(SQL, 0) = 1) And (customerID = 0 Or customerID = 1) Then
+                    If (Query.SelectInteger(SQL, 0) = 0 Or Query.SelectInteger(SQL, 0) = 1) And (customerID = 0 Or customerID = 1) Then
 
                         ' clean form first
                         CleanCustomer()
@@ -345,7 +345,7 @@ Partial Public Class frmMain
                         pnlCart.Visible = False
 
                         ' if we want to use a default for walk ins 
-                        If GetSetting("default_customer", "settings_pos", False, "") = "Y" Then
+                        If Query.GetSetting("default_customer", "settings_pos", False, "") = "Y" Then
 
                             btnDefault.Visible = True
                             btnDefault2.Visible = True
@@ -354,7 +354,7 @@ Partial Public Class frmMain
                     End If
                 Else
                     If (customerID = 0 Or customerID = 1) Then
-                        customerID = SelectInteger(SQL, 0)
+                        customerID = Query.SelectInteger(SQL, 0)
                     End If
                 End If
 
@@ -362,7 +362,7 @@ Partial Public Class frmMain
 
                     SQL = "SELECT customer_id FROM orders_pending WHERE id = " & orderID
 
-                    If (SelectInteger(SQL, 0) = 0 Or SelectInteger(SQL, 0) = 1) And (customerID = 0 Or customerID = 1) Then
+                    If (Query.SelectInteger(SQL, 0) = 0 Or Query.SelectInteger(SQL, 0) = 1) And (customerID = 0 Or customerID = 1) Then
 
                         ' clean form first
                         CleanCustomer()
@@ -384,7 +384,7 @@ Partial Public Class frmMain
                         pnlCart.Visible = False
                     Else
                         If (customerID = 0 Or customerID = 1) Then
-                            customerID = SelectInteger(SQL, 0)
+                            customerID = Query.SelectInteger(SQL, 0)
                         End If
                     End If
 
@@ -392,7 +392,7 @@ Partial Public Class frmMain
                     SQL = "SELECT address_id FROM orders_pending WHERE id = " & orderID
 
                     ' is no address has been selected get address
-                    If (SelectInteger(SQL, 0) = 0 Or SelectInteger(SQL, 0) = 1) And (addressID = 0 Or addressID = 1) Then
+                    If (Query.SelectInteger(SQL, 0) = 0 Or Query.SelectInteger(SQL, 0) = 1) And (addressID = 0 Or addressID = 1) Then
 
                         ' clean form first
                         CleanCustomer()
@@ -432,7 +432,7 @@ Partial Public Class frmMain
                     Else
 
                         ' set address id if we don't need it
-                        addressID = SelectInteger(SQL, 0)
+                        addressID = Query.SelectInteger(SQL, 0)
                     End If
 
                 End If
@@ -441,16 +441,16 @@ Partial Public Class frmMain
                 If method = "B" Then
 
                     SQL = "SELECT CONVERT(VARCHAR(MAX), DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',fname)), CONVERT(VARCHAR(MAX), DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',lname)) FROM employees WHERE employee_id = " & userID
-                    Dim tabName As String = "Started By " & SelectString(SQL, 0) & " " & SelectString(SQL, 1)
+                    Dim tabName As String = "Started By " & Query.SelectString(SQL, 0) & " " & Query.SelectString(SQL, 1)
 
                     ' A new tab starts open ('O') with a zero total. The date is stored as a
                     ' 14-digit yyyyMMddHHmmss number, which sorts in time order.
                     SQL = "INSERT INTO orders_tabs (order_id, status, total, customer_fname, customer_lname, customer_id, troutID, numGuests, employee_id, date, terminal) VALUES ('" & orderID & "','O',0,'" & tabName.Replace("'", "''") & "','','0','0','" & numGuests & "'," & userID & "," & Format(Now, "yyyyMMddHHmmss") & ",'" & My.Settings.terminal & "')"
-                    NonQuery(SQL)
+                    Query.NonQuery(SQL)
 
                     ' get tab id and store it
                     SQL = "SELECT tab_id FROM orders_tabs WHERE order_id = " & orderID
-                    tabID = SelectInteger(SQL, 0)
+                    tabID = Query.SelectInteger(SQL, 0)
                 End If
 
                 btnSaveOrder.Visible = True
@@ -485,7 +485,7 @@ Partial Public Class frmMain
                 End Try
 
                 ' if we want to require numGuests do that now
-                If GetSetting("numGuests", "settings_pos", False, "") = "Y" Then
+                If Query.GetSetting("numGuests", "settings_pos", False, "") = "Y" Then
 
                     Dim pguests As New frmGuests
                     pguests.formMain = Me
@@ -497,7 +497,7 @@ Partial Public Class frmMain
                     End Try
 
                     SQL = "UPDATE tables_info SET numGuests = " & numGuests & " WHERE table_id = " & tableID
-                    NonQuery(SQL)
+                    Query.NonQuery(SQL)
 
                 End If
             End If
@@ -565,7 +565,7 @@ Partial Public Class frmMain
         End If
 
         ' Get uniqueID
-        uniqueID = GetUniqueID(My.Settings.terminal)
+        uniqueID = Order.GetUniqueID(My.Settings.terminal)
 
         ' custom giftcard
         giftcardID = 1
@@ -585,7 +585,7 @@ Partial Public Class frmMain
             ' Not binds looser than = but tighter than And, so this reads (valutec is not "Y") And
             ' (giftcard_proc is "Y"). Both settings are read because And does not short-circuit.
             ' When the test fails, the item is added with no sell dialog.
-            If Not GetSetting("valutec", "settings_pos", False, "") = "Y" And GetSetting("giftcard_proc", "settings_pos", False, "") = "Y" Then
+            If Not Query.GetSetting("valutec", "settings_pos", False, "") = "Y" And Query.GetSetting("giftcard_proc", "settings_pos", False, "") = "Y" Then
 
                 Dim pform As New frmGiftcard_Sell(txtPrices.Text, orderID, ticketID)
                 pform.formMain = Me
@@ -605,12 +605,12 @@ Partial Public Class frmMain
         ' The gift card fields are keyed by the uniqueID the new cart line was added with, so
         ' uniqueID must not change between the two calls.
         SQL = "UPDATE pending_order SET giftcard_id = " & giftcardID & ", giftcard_value = '" & CDec(txtPrices.Text) & "' WHERE unique_id = " & uniqueID
-        NonQuery(SQL)
+        Query.NonQuery(SQL)
 
         ShowItems(dgvCart, orderID, False, False)
 
         ' Get uniqueID
-        uniqueID = GetUniqueID(My.Settings.terminal)
+        uniqueID = Order.GetUniqueID(My.Settings.terminal)
 
     End Sub
 
@@ -695,11 +695,11 @@ Partial Public Class frmMain
         ' set driver variable
         SQL = "SELECT TOP 1 driver_id FROM orders_delivery WHERE invoice_id = " & orderID
         ' From here on userID holds the order's driver, not the user who pressed the button.
-        userID = SelectInteger(SQL, 0)
+        userID = Query.SelectInteger(SQL, 0)
 
         ' bigTicket is the lowest-numbered unpaid ticket of the order.
         SQL = "SELECT TOP 1 ticket FROM orders_tickets WHERE paid = 'N' AND order_id = " & orderID & " ORDER BY ticket "
-        bigTicket = SelectInteger(SQL, 0)
+        bigTicket = Query.SelectInteger(SQL, 0)
 
         ticket2 = 0
         ticket3 = 0
@@ -750,7 +750,7 @@ Partial Public Class frmMain
         If ticket2 = 0 Then
 
             SQL = "SELECT MAX(ticket) FROM orders_tickets WHERE order_id = " & orderID & ""
-            ticket2 = SelectInteger(SQL, 0) + 1
+            ticket2 = Query.SelectInteger(SQL, 0) + 1
             ticket3 = ticket2 + 1
             ticket4 = ticket2 + 2
         End If
@@ -760,14 +760,14 @@ Partial Public Class frmMain
         If ticket3 = 0 Then
 
             SQL = "SELECT MAX(ticket) FROM orders_tickets WHERE order_id = " & orderID & ""
-            ticket3 = SelectInteger(SQL, 0) + 1
+            ticket3 = Query.SelectInteger(SQL, 0) + 1
             ticket4 = ticket3 + 1
         End If
 
         If ticket4 = 0 Then
 
             SQL = "SELECT MAX(ticket) FROM orders_tickets WHERE order_id = " & orderID & ""
-            ticket4 = SelectInteger(SQL, 0) + 1
+            ticket4 = Query.SelectInteger(SQL, 0) + 1
         End If
 
         PopulateTickets()

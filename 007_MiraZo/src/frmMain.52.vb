@@ -254,7 +254,7 @@ Partial Public Class frmMain
         ShowItems(dgvCart, orderID, False, False)
     End Sub
 
-    Private Sub Button66_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button66_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button66.Click
         Dim firstRow As Integer = dgvOut.FirstDisplayedScrollingRowIndex
         If firstRow > 0 Then
             dgvOut.FirstDisplayedScrollingRowIndex = firstRow - 1

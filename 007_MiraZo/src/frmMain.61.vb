@@ -3,7 +3,9 @@ Imports System.Data.SqlClient
 Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
 
-    Private Sub btnDriveCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDriveCancel.Click
+    Private Sub btnDriveCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDriveCancel.Click, btnCancel.Click
+        ' The takeout list's cancel button works the same way on its own list.
+        Dim grid As DataGridView = If(sender Is btnCancel, dgvTakeout, dgvDrive)
         'Prompt the user if they're sure
         Using frmConfirm As New frmConfirm("Are you sure you want to cancel this order?", False, "", "")
             ' Nothing has been written yet, so backing out here leaves the order untouched.
@@ -33,10 +35,10 @@ Partial Public Class frmMain
 
         Dim newOrder As New Orders(myConnString)
         invoiceID = newOrder.CreateInvoiceID(My.Settings.terminal)
-        SQL = "SELECT customer_id, method FROM orders_pending WHERE id = " & dgvDrive.SelectedRows(0).Cells(0).Value
+        SQL = "SELECT customer_id, method FROM orders_pending WHERE id = " & grid.SelectedRows(0).Cells(0).Value
         ' The same SELECT is run twice, once for customer_id in column 0 and once for method in
         ' column 1.
-        newOrder.CreateOrder(dgvDrive.SelectedRows(0).Cells(0).Value, invoiceID, userID, Query.SelectInteger(SQL, 0), 0, 0, 0, 0, 0, 0, Query.SelectString(SQL, 1), My.Settings.terminal, 0, ticketID, addressID, 0, 0, 0, "", 0, 0, 0, 0, "")
+        newOrder.CreateOrder(grid.SelectedRows(0).Cells(0).Value, invoiceID, userID, Query.SelectInteger(SQL, 0), 0, 0, 0, 0, 0, 0, Query.SelectString(SQL, 1), My.Settings.terminal, 0, ticketID, addressID, 0, 0, 0, "", 0, 0, 0, 0, "")
 
         ' The invoice id just created is the only link used to find the new order rows and mark
         ' them cancelled.
@@ -44,15 +46,15 @@ Partial Public Class frmMain
         Query.NonQuery(SQL)
 
         ' The cancel date is stored in the same yyyyMMddHHmmss form used for ready times.
-        SQL = "INSERT INTO orders_cancelled (order_id, manager_id, date) VALUES (" & dgvDrive.SelectedRows(0).Cells(0).Value & "," & managerID & "," & Format(Now, "yyyyMMddHHmmss") & ")"
+        SQL = "INSERT INTO orders_cancelled (order_id, manager_id, date) VALUES (" & grid.SelectedRows(0).Cells(0).Value & "," & managerID & "," & Format(Now, "yyyyMMddHHmmss") & ")"
         Query.NonQuery(SQL)
         ' orders_pending, pending_order and pending_options are all keyed by the selected order
         ' id, and 'X' marks each one cancelled.
-        SQL = "UPDATE orders_pending SET status = 'X' WHERE id = '" & dgvDrive.SelectedRows(0).Cells(0).Value & "'"
+        SQL = "UPDATE orders_pending SET status = 'X' WHERE id = '" & grid.SelectedRows(0).Cells(0).Value & "'"
         Query.NonQuery(SQL)
-        SQL = "UPDATE pending_order SET status = 'X' WHERE id = '" & dgvDrive.SelectedRows(0).Cells(0).Value & "'"
+        SQL = "UPDATE pending_order SET status = 'X' WHERE id = '" & grid.SelectedRows(0).Cells(0).Value & "'"
         Query.NonQuery(SQL)
-        SQL = "UPDATE pending_options SET status = 'X' WHERE id = '" & dgvDrive.SelectedRows(0).Cells(0).Value & "'"
+        SQL = "UPDATE pending_options SET status = 'X' WHERE id = '" & grid.SelectedRows(0).Cells(0).Value & "'"
         Query.NonQuery(SQL)
 
         'LOAD RECEIPT PRINTER INFORMATION
@@ -74,8 +76,8 @@ Partial Public Class frmMain
                 Case 9 : stationName = Query.GetSetting("station9", "settings_pos", False, "")
                 Case 10 : stationName = Query.GetSetting("station10", "settings_pos", False, "")
             End Select
-            receipts(printerID) = newOrder.CreateCancelReceipt(chars, dgvDrive.SelectedRows(0).Cells(0).Value, _
-                                                            dgvDrive.SelectedRows(0).Cells(1).Value, stationID, _
+            receipts(printerID) = newOrder.CreateCancelReceipt(chars, grid.SelectedRows(0).Cells(0).Value, _
+                                                            grid.SelectedRows(0).Cells(1).Value, stationID, _
                                                             stationName, My.Settings.terminal)
         Next printerID
 
@@ -178,15 +180,17 @@ Partial Public Class frmMain
                               printer7, printer8, printer9, printer10, My.Settings.terminal, 0, 0)
 
         ' Reloads the list after the status changes.
-        PopulateDrive()
+        If sender Is btnCancel Then PopulateTakeout() Else PopulateDrive()
     End Sub
-    Private Sub btnDrivePayout_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDrivePayout.Click
+    Private Sub btnDrivePayout_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDrivePayout.Click, btnPayOut.Click
+        ' The takeout list's pay out button works the same way on its own list.
+        Dim grid As DataGridView = If(sender Is btnPayOut, dgvTakeout, dgvDrive)
         'Load a view of the tickets for this order
-        method = "U"
+        method = If(sender Is btnPayOut, "T", "U")
         ' Nothing assigned to an Integer sets it to 0.
         tabID = Nothing
-        If (dgvDrive.SelectedRows(0).Index >= 0) Then
-            orderID = dgvDrive.SelectedRows(0).Cells(0).Value
+        If (grid.SelectedRows(0).Index >= 0) Then
+            orderID = grid.SelectedRows(0).Cells(0).Value
             'Mark any active tickets as paid = N
             Cart.UpdateTickets(orderID)
 
@@ -257,6 +261,7 @@ Partial Public Class frmMain
             pnlTickets.Visible = True
             pnlTickets.BringToFront()
             pnlDrivePending.Visible = False
+            pnlTakeoutPending.Visible = False
         End If
     End Sub
 

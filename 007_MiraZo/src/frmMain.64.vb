@@ -284,7 +284,7 @@ Partial Public Class frmMain
         End Try
     End Sub
 
-    Private Sub Button221_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub Button221_Click(sender As System.Object, e As System.EventArgs) Handles Button221.Click
         pnlCreditRefund.Visible = False
     End Sub
 

@@ -21,7 +21,7 @@ Public Class frmPassword
     ''' altPrivilege when one is given ("" or "None" asks for none). The accepted employee becomes
     ''' managerID of formMain and formTillOpen. formName tells which screen asked.
     ''' </summary>
-    Public Sub New(ByVal message As String, ByVal userID As Integer, ByVal formName As String, ByVal privilege As String, _
+    Public Sub New(ByVal message As String, ByVal userID As Integer, Optional ByVal formName As String = "", Optional ByVal privilege As String = "", _
                    Optional ByVal checkPrivilege As Boolean = True, Optional ByVal altPrivilege As String = "")
         InitializeComponent()
 

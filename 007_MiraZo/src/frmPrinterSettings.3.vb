@@ -316,7 +316,7 @@ Partial Public Class frmPrinterSettings
                     "seatNum8 = '" & x8 & "', " & _
                     "seatNum9 = '" & x9 & "', " & _
                     "seatNum10 = '" & x10 & "'"
-        NonQuery(mSQL)
+        mQuery.NonQuery(mSQL)
 
         If chkWin1.CheckState = CheckState.Checked Then seat1 = "Y" Else seat1 = "N"
         If chkWin2.CheckState = CheckState.Checked Then seat2 = "Y" Else seat2 = "N"
@@ -343,12 +343,12 @@ Partial Public Class frmPrinterSettings
                     "win_drivers_8 = '" & seat8 & "', " & _
                     "win_drivers_9 = '" & seat9 & "', " & _
                     "win_drivers_10 = '" & seat10 & "'"
-        NonQuery(mSQL)
+        mQuery.NonQuery(mSQL)
 
         ' The upload runs last, after the local save and both table updates. Moving it earlier
         ' would run it before this screen's new values are stored.
-        Dim r As Integer = GetTerminalID(My.Settings.terminal)
-        UploadSettings(r)
+        Dim r As Integer = mQuery.GetTerminalID(My.Settings.terminal)
+        MiraZo.Settings.UploadSettings(r)
         Me.Close()
 
     End Sub

@@ -506,7 +506,7 @@ Public Class frmSettings
         My.Settings.Save()
         securitycheck = New MELRATRA.Query(MELRATRA.Security.returnConnStr(""))
         Dim myTermID As Integer = securitycheck.GetTerminalID(My.Settings.terminal)
-        UploadSettings(myTermID)
+        MiraZo.Settings.UploadSettings(myTermID)
         Me.Close()
     End Sub
 

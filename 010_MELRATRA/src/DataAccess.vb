@@ -1,8 +1,8 @@
 Imports System.Data.SqlClient
 
 ''' <summary>
-''' The unqualified data helpers that the Orders pieces and MiraZo call: each runs through a Query
-''' on the main connection string (modGlobalVariables.mConnString).
+''' The unqualified data helpers that the Orders pieces call: each runs through a Query on the
+''' main connection string (modGlobalVariables.mConnString).
 ''' </summary>
 Public Module DataAccess
 

@@ -1,12 +1,12 @@
 Partial Public Class Security
 
     ''' <summary>
-    ''' The password level frmPassword asks for: main is the everyday manager check (0, as the
-    ''' other callers pass it), vip the VIP card changes.
+    ''' Whose password frmPassword takes: 0 (as every other caller passes) is any active employee
+    ''' holding the privilege asked for; the privilege, not the level, tells VIP changes apart.
     ''' </summary>
     Public Enum password_level
         main = 0
-        vip = 1
+        vip = 0
     End Enum
 
 End Class

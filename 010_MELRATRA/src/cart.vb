@@ -275,7 +275,7 @@ Public Class Cart
         mQuery.NonQuery(query)
     End Sub
 
-    Public Function GiftcardAdd(ByVal giftcardID As Integer, ByVal amount As Decimal, ByVal employeeID As Integer, ByVal managerID As Integer, ByVal unique_id As Integer)
+    Public Function GiftcardAdd(ByVal giftcardID As Integer, ByVal amount As Decimal, ByVal employeeID As Integer, ByVal managerID As Integer, Optional ByVal unique_id As Integer = 0)
         Dim status As String = "O"
         If unique_id = 0 Then
             status = "C"
@@ -288,7 +288,7 @@ Public Class Cart
         Return transID
     End Function
 
-    Public Function GiftcardNew(ByVal giftcardNum As String, ByVal amount As Decimal, ByVal employeeID As Integer, ByVal managerID As Integer, ByVal customerID As Integer, ByVal unique_id As Integer)
+    Public Function GiftcardNew(ByVal giftcardNum As String, ByVal amount As Decimal, ByVal employeeID As Integer, ByVal managerID As Integer, Optional ByVal customerID As Integer = 0, Optional ByVal unique_id As Integer = 0)
         Dim query As String = "INSERT INTO giftcards (giftcard_num, starting_amount, date_activated, employee_id, customer_id, balance, manager_id) VALUES (ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE','" & mQuery.EscapeString(giftcardNum) & "')," & amount & "," & Format(Now, "yyyyMMddHHmmss") & "," & employeeID & "," & customerID & ",0," & managerID & ")"
         mQuery.NonQuery(query)
         query = "SELECT MAX(giftcard_id) FROM giftcards"

@@ -42,6 +42,21 @@ namespace DPFP.Capture
         void OnSampleQuality(object Capture, string ReaderSerialNumber, CaptureFeedback CaptureFeedback);
     }
 
+    /// <summary>Turns a sample into the picture a reader would show: its bytes as grey pixels.</summary>
+    public class SampleConversion
+    {
+        public void ConvertToPicture(DPFP.Sample Sample, ref System.Drawing.Bitmap Bitmap)
+        {
+            const int side = 64;
+            Bitmap = new System.Drawing.Bitmap(side, side);
+            for (int i = 0; i < side * side; i++)
+            {
+                int v = Sample.Data.Length == 0 ? 255 : Sample.Data[i % Sample.Data.Length];
+                Bitmap.SetPixel(i % side, i / side, System.Drawing.Color.FromArgb(v, v, v));
+            }
+        }
+    }
+
     public class Capture
     {
         public const string ReaderSerial = "STANDIN-0001";

@@ -12,25 +12,27 @@ Public Class MelratraTests
         IO.Directory.CreateDirectory("logs")
         Dim cs As String = SqlStandIn.CreateDatabase("melratra_tests")
         Dim q As New MELRATRA.Query(cs)
+        ' The tables these jobs use, as the schema script (MiraZo's txtScript) declares them with the
+        ' columns frmSplash's upgrade adds (random_order_id, open_grat, override).
         For Each ddl As String In {
-            "CREATE TABLE settings_pos (id int IDENTITY(1,1), restName varchar(50), receipt_size int, tax_rate decimal(10,4), random_order_id varchar(1), win_drivers_1 varchar(1), fire_send varchar(1), group_till varchar(1), gratuityTax varchar(1), open_grat varchar(1), gratuity_amt decimal(10,2))",
-            "CREATE TABLE settings_api (api_url varchar(200), api_id varchar(50), api_key varbinary(max), location_id varchar(20))",
-            "CREATE TABLE settings_terminals (terminal_id int IDENTITY(1,1), terminal varchar(50), till_terminal varchar(50))",
-            "CREATE TABLE pending_order (unique_id int, id int, itemID int, price decimal(10,2), quantity decimal(10,2), taxcode int, ticket int, seat int, status varchar(1), discounted varchar(1), special_id int, timestamp int)",
-            "CREATE TABLE pending_options (unique_id int, id int, optionID int, price decimal(10,2), status varchar(1), timestamp int)",
-            "CREATE TABLE menu_items (item_id int, taxable int, discountable varchar(1))",
-            "CREATE TABLE menu_taxcodes (taxcode_id int, taxrate decimal(10,4), reverse varchar(1), override varchar(1))",
-            "CREATE TABLE orders_coupons (coupon_id int, customer_id int, order_id int, ticket_id int, amount decimal(10,2))",
-            "CREATE TABLE coupons_advanced (coupon_id int, type varchar(1), type_variable decimal(10,2), maxvalue decimal(10,2), type_per varchar(1), taxable varchar(1))",
-            "CREATE TABLE orders_tickets (order_id int, ticket int, grat_amt decimal(10,2))",
-            "CREATE TABLE orders_kitchen_sequence (printer_name varchar(50), seq_num int)",
-            "CREATE TABLE printer_receipts (id int IDENTITY(1,1), time varchar(14), printer_name varchar(50), receipt varchar(max), barcode varchar(50), type varchar(1), terminal varchar(50), image varchar(1), kitchen_id int, status varchar(1) DEFAULT 'O')",
-            "CREATE TABLE api_tracking (tracking int IDENTITY(1,1), terminal varchar(50))",
-            "CREATE TABLE employees_schedules (schedule_id int IDENTITY(1,1), start_date varchar(8), status varchar(1), manager_approved int, date_approved varchar(14), manager_created int, date_created varchar(20))",
-            "CREATE TABLE employees_schedules_data (schedule_id int, day_of_week varchar(10), job_id int, employee_id int, start_hour varchar(2), start_min varchar(2), end_hour varchar(2), end_min varchar(2), status varchar(1), work_date varchar(10))",
-            "CREATE TABLE tills_register (till_id int IDENTITY(1,1), terminal varchar(50), register_id int, employee_id int, open_date varchar(14), close_date varchar(14), starting_funds decimal(10,2), status varchar(1) DEFAULT 'O')",
-            "CREATE TABLE tills_register_trans (till_id int, cash_paid decimal(10,2), credit_paid decimal(10,2), check_paid decimal(10,2), giftcard_paid decimal(10,2), credit_tips decimal(10,2), check_tips decimal(10,2), giftcard_tips decimal(10,2))",
-            "CREATE TABLE tills_register_log (till_id int, employee_id int, date varchar(14), cash_read decimal(10,2), credit_read decimal(10,2), check_read decimal(10,2), giftcard_read decimal(10,2), cash_act decimal(10,2), credit_act decimal(10,2), check_act decimal(10,2), giftcard_act decimal(10,2))"}
+            "CREATE TABLE settings_pos (restName varchar(255) NOT NULL DEFAULT '', receipt_size varchar(255) NOT NULL DEFAULT '', win_drivers_1 varchar(255) NOT NULL DEFAULT '', fire_send varchar(255) NOT NULL DEFAULT 'N', group_till varchar(255) NOT NULL DEFAULT 'N', gratuityTax varchar(255) NOT NULL DEFAULT '', gratuity_amt varchar(255) NOT NULL DEFAULT '0', random_order_id varchar(1) NOT NULL DEFAULT('N'), open_grat varchar(1) NOT NULL DEFAULT('N'))",
+            "CREATE TABLE settings_api (api_id varchar(255) NOT NULL DEFAULT '', api_key varbinary(max) NULL, api_url varchar(255) NOT NULL DEFAULT '', location_id varchar(255) NOT NULL DEFAULT '')",
+            "CREATE TABLE settings_terminals (terminal_id int IDENTITY(1,1) NOT NULL PRIMARY KEY, terminal varchar(255) NOT NULL DEFAULT '', till_terminal varchar(255) NOT NULL DEFAULT '')",
+            "CREATE TABLE pending_order (unique_id int NOT NULL DEFAULT 0, id int NOT NULL DEFAULT 0, itemid int NOT NULL DEFAULT 0, price decimal(18,2) NOT NULL DEFAULT 0, quantity decimal(18,2) NOT NULL DEFAULT 0, taxcode int NOT NULL DEFAULT 0, ticket int NOT NULL DEFAULT 0, seat int NOT NULL DEFAULT 0, status varchar(255) NOT NULL DEFAULT '', discounted varchar(255) NOT NULL DEFAULT '', special_id int NOT NULL DEFAULT 0, timestamp bigint NOT NULL DEFAULT 0)",
+            "CREATE TABLE pending_options (unique_id int NOT NULL DEFAULT 0, id int NOT NULL DEFAULT 0, optionid int NOT NULL DEFAULT 0, price decimal(18,2) NOT NULL DEFAULT 0, status varchar(255) NOT NULL DEFAULT '', timestamp bigint NOT NULL DEFAULT 0)",
+            "CREATE TABLE menu_items (item_id int NOT NULL DEFAULT 0, taxable varchar(2) NOT NULL DEFAULT '', discountable varchar(255) NOT NULL DEFAULT '')",
+            "CREATE TABLE menu_taxcodes (taxcode_id int IDENTITY(1,1) NOT NULL PRIMARY KEY, taxcode_name varchar(255) NOT NULL DEFAULT '', taxrate decimal(18,4) NOT NULL DEFAULT 0, reverse varchar(255) NOT NULL DEFAULT '', override varchar(1) NOT NULL DEFAULT('N'))",
+            "CREATE TABLE orders_coupons (coupon_id int NOT NULL DEFAULT 0, customer_id int NOT NULL DEFAULT 0, order_id int NOT NULL DEFAULT 0, ticket_id int NOT NULL DEFAULT 0, amount decimal(18,2) NOT NULL DEFAULT 0)",
+            "CREATE TABLE coupons_advanced (coupon_id int NOT NULL DEFAULT 0, type varchar(255) NOT NULL DEFAULT '', type_variable decimal(18,2) NOT NULL DEFAULT 0, maxvalue decimal(18,2) NOT NULL DEFAULT 0, type_per varchar(255) NOT NULL DEFAULT '', taxable varchar(255) NOT NULL DEFAULT '')",
+            "CREATE TABLE orders_tickets (order_id int NOT NULL DEFAULT 0, ticket int NOT NULL DEFAULT 0, grat_amt decimal(18,2) NOT NULL DEFAULT 0)",
+            "CREATE TABLE orders_kitchen_sequence (printer_name varchar(255) NOT NULL DEFAULT '', seq_num int NOT NULL DEFAULT 0)",
+            "CREATE TABLE printer_receipts (receipt_id int IDENTITY(1,1) NOT NULL PRIMARY KEY, time varchar(50) NOT NULL DEFAULT '', printer_name varchar(255) NOT NULL DEFAULT '', receipt varchar(max) NOT NULL DEFAULT '', barcode varchar(255) NOT NULL DEFAULT '', type varchar(255) NOT NULL DEFAULT '', terminal varchar(255) NOT NULL DEFAULT '', image varchar(max) NOT NULL DEFAULT '', kitchen_id int NOT NULL DEFAULT 0, status varchar(255) NOT NULL DEFAULT 'O')",
+            "CREATE TABLE api_tracking (tracking int NOT NULL DEFAULT 0, terminal varchar(255) NOT NULL DEFAULT '')",
+            "CREATE TABLE employees_schedules (schedule_id int IDENTITY(1,1) NOT NULL PRIMARY KEY, start_date varchar(50) NOT NULL DEFAULT '', status varchar(255) NOT NULL DEFAULT '', manager_approved varchar(255) NOT NULL DEFAULT '', date_approved varchar(50) NOT NULL DEFAULT '', manager_created varchar(255) NOT NULL DEFAULT '', date_created varchar(50) NOT NULL DEFAULT '')",
+            "CREATE TABLE employees_schedules_data (schedule_id int NOT NULL DEFAULT 0, day_of_week int NOT NULL DEFAULT 0, job_id int NOT NULL DEFAULT 0, employee_id int NOT NULL DEFAULT 0, start_hour int NOT NULL DEFAULT 0, start_min int NOT NULL DEFAULT 0, end_hour int NOT NULL DEFAULT 0, end_min int NOT NULL DEFAULT 0, status varchar(255) NOT NULL DEFAULT '', work_date varchar(50) NOT NULL DEFAULT '')",
+            "CREATE TABLE tills_register (till_id int IDENTITY(1,1) NOT NULL PRIMARY KEY, terminal varchar(255) NOT NULL DEFAULT '', register_id int NOT NULL DEFAULT 0, employee_id int NOT NULL DEFAULT 0, open_date varchar(50) NOT NULL DEFAULT '', close_date varchar(50) NOT NULL DEFAULT '', starting_funds decimal(18,2) NOT NULL DEFAULT 0, status varchar(255) NOT NULL DEFAULT 'O')",
+            "CREATE TABLE tills_register_trans (till_id int NOT NULL DEFAULT 0, cash_paid decimal(18,2) NOT NULL DEFAULT 0, credit_paid decimal(18,2) NOT NULL DEFAULT 0, check_paid decimal(18,2) NOT NULL DEFAULT 0, giftcard_paid decimal(18,2) NOT NULL DEFAULT 0, credit_tips decimal(18,2) NOT NULL DEFAULT 0, check_tips decimal(18,2) NOT NULL DEFAULT 0, giftcard_tips decimal(18,2) NOT NULL DEFAULT 0)",
+            "CREATE TABLE tills_register_log (till_id int NOT NULL DEFAULT 0, employee_id int NOT NULL DEFAULT 0, date varchar(50) NOT NULL DEFAULT '', cash_read decimal(18,2) NOT NULL DEFAULT 0, credit_read decimal(18,2) NOT NULL DEFAULT 0, check_read decimal(18,2) NOT NULL DEFAULT 0, giftcard_read decimal(18,2) NOT NULL DEFAULT 0, cash_act decimal(18,2) NOT NULL DEFAULT 0, credit_act decimal(18,2) NOT NULL DEFAULT 0, check_act decimal(18,2) NOT NULL DEFAULT 0, giftcard_act decimal(18,2) NOT NULL DEFAULT 0)"}
             Assert.True(q.NonQuery(ddl), ddl)
         Next
         Return cs
@@ -63,11 +65,11 @@ Public Class MelratraTests
     Public Sub QuerySelectInsertUpdateAndGetSetting()
         Dim q As New MELRATRA.Query(connStr)
         Assert.True(q.NonQuery("DELETE FROM settings_pos"))
-        Assert.True(q.NonQuery("INSERT INTO settings_pos (restName, receipt_size, tax_rate) VALUES ('" & q.EscapeString("Joe's Diner") & "', 2, 8.25)"))
+        Assert.True(q.NonQuery("INSERT INTO settings_pos (restName, receipt_size) VALUES ('" & q.EscapeString("Joe's Diner") & "', '2')"))
         Assert.Equal("Joe's Diner", q.GetSetting("restName"))
         Assert.Equal(2, q.SelectInteger("SELECT receipt_size FROM settings_pos"))
-        Assert.True(q.NonQuery("UPDATE settings_pos SET tax_rate = 9.5"))
-        Assert.Equal(9.5D, q.SelectDecimal("SELECT tax_rate FROM settings_pos", 0))
+        Assert.True(q.NonQuery("UPDATE settings_pos SET gratuity_amt = '9.5'"))
+        Assert.Equal(9.5D, q.SelectDecimal("SELECT gratuity_amt FROM settings_pos", 0))
         Assert.Equal(1D, q.NumRows("SELECT restName FROM settings_pos"))
         ' A failing statement is logged and reported, not thrown.
         Assert.False(q.NonQuery("UPDATE no_such_table SET x = 1"))
@@ -87,10 +89,11 @@ Public Class MelratraTests
     <Fact>
     Public Sub CartTotalsWithAddedAndIncludedTax()
         Dim q As New MELRATRA.Query(connStr)
-        q.NonQuery("DELETE FROM menu_taxcodes")
-        q.NonQuery("INSERT INTO menu_taxcodes (taxcode_id, taxrate, reverse, override) VALUES (1, 8.25, 'N', 'N'), (2, 10, 'Y', 'N')")
-        q.NonQuery("INSERT INTO pending_order (unique_id, id, itemID, price, quantity, taxcode, ticket, seat, status, special_id, timestamp) VALUES (501, 77, 1, 10, 2, 1, 1, 1, 'O', 0, 1), (502, 77, 2, 5, 1, 2, 1, 1, 'O', 0, 2)")
-        q.NonQuery("INSERT INTO pending_options (unique_id, id, optionID, price, status, timestamp) VALUES (501, 77, 9, 1.5, 'O', 1)")
+        q.NonQuery("INSERT INTO menu_taxcodes (taxcode_name, taxrate, reverse) VALUES ('Sales', 8.25, 'N'), ('Included', 10, 'Y')")
+        Dim added As Integer = q.SelectInteger("SELECT taxcode_id FROM menu_taxcodes WHERE taxcode_name = 'Sales'")
+        Dim included As Integer = q.SelectInteger("SELECT taxcode_id FROM menu_taxcodes WHERE taxcode_name = 'Included'")
+        q.NonQuery("INSERT INTO pending_order (unique_id, id, itemid, price, quantity, taxcode, ticket, seat, status, timestamp) VALUES (501, 77, 1, 10, 2, " & added & ", 1, 1, 'O', 1), (502, 77, 2, 5, 1, " & included & ", 1, 1, 'O', 2)")
+        q.NonQuery("INSERT INTO pending_options (unique_id, id, optionid, price, status, timestamp) VALUES (501, 77, 9, 1.5, 'O', 1)")
         Dim cart As New MELRATRA.Cart(connStr)
         Dim items As DataTable = Nothing, options As DataTable = Nothing
         cart.LoadCart(items, options, 77)
@@ -106,7 +109,7 @@ Public Class MelratraTests
     Public Sub KitchenFireSlipGoesToPrinterReceipts()
         Dim q As New MELRATRA.Query(connStr)
         q.NonQuery("DELETE FROM settings_pos")
-        q.NonQuery("INSERT INTO settings_pos (receipt_size, random_order_id, win_drivers_1, fire_send) VALUES (2, 'N', 'N', 'Y')")
+        q.NonQuery("INSERT INTO settings_pos (receipt_size, win_drivers_1, fire_send) VALUES ('2', 'N', 'Y')")
         Dim slip As String = New MELRATRA.Orders(connStr).CreateKitchenFire(4711)
         Assert.Contains("PICK UP TICKET", slip)
         Assert.Contains("Order ID: 4711", slip)
@@ -127,7 +130,7 @@ Public Class MelratraTests
         Assert.True(tillID > 0)
         Assert.Equal(tillID, CInt(tills.CheckTillOpen(1, "T9")))
         Dim q As New MELRATRA.Query(connStr)
-        q.NonQuery("INSERT INTO tills_register_trans VALUES (" & tillID & ", 500, 200, 30, 0, 40, 0, 10)")
+        q.NonQuery("INSERT INTO tills_register_trans (till_id, cash_paid, credit_paid, check_paid, giftcard_paid, credit_tips, check_tips, giftcard_tips) VALUES (" & tillID & ", 500, 200, 30, 0, 40, 0, 10)")
         tills.CloseTill(tillID)
         Assert.Equal(0, CInt(tills.CheckTillOpen(1, "T9")))
         ' Read cash is cash less the non-cash tips; each non-cash total adds its tips back.
@@ -170,7 +173,7 @@ Public Class MelratraTests
         Call New MELRATRA.ScheduleGofer(connStr, "T1").SyncSchedule()
         Dim scheduleID As Integer = q.SelectInteger("SELECT schedule_id FROM employees_schedules WHERE start_date = '20261214' AND date_approved = '20261210093000'")
         Assert.True(scheduleID > 0)
-        Assert.Equal("5|2|09:00-17:30", q.SelectString("SELECT CONVERT(varchar(5), employee_id) + '|' + CONVERT(varchar(5), job_id) + '|' + start_hour + ':' + start_min + '-' + end_hour + ':' + end_min FROM employees_schedules_data WHERE schedule_id = " & scheduleID))
+        Assert.Equal("5|2|9:0-17:30", q.SelectString("SELECT CONVERT(varchar(5), employee_id) + '|' + CONVERT(varchar(5), job_id) + '|' + CONVERT(varchar(5), start_hour) + ':' + CONVERT(varchar(5), start_min) + '-' + CONVERT(varchar(5), end_hour) + ':' + CONVERT(varchar(5), end_min) FROM employees_schedules_data WHERE schedule_id = " & scheduleID))
         ' The licence server refuses every serial.
         Dim api As New MELRATRA.uAPI(connStr, "T1")
         Dim serial As New Dictionary(Of String, String) From {{"serial", "1234-5678"}}
