@@ -136,11 +136,11 @@ Partial Public Class frmCheckout
                                     ' offline_credit 'Y' forces offline-only processing, 'A' lets
                                     ' the API choose, and any other value disables offline mode.
                                     If Query.GetSetting("offline_credit", "settings_pos", False, "") = "Y" Then
-                                        mOfflineMode = GalleTia.API.OfflineMode.OnlyOffline
+                                        mOfflineMode = GalleTia.API.OfflineMode.Enabled
                                     ElseIf Query.GetSetting("offline_credit", "settings_pos", False, "") = "A" Then
                                         mOfflineMode = GalleTia.API.OfflineMode.Auto
                                     Else
-                                        mOfflineMode = GalleTia.API.OfflineMode.No
+                                        mOfflineMode = GalleTia.API.OfflineMode.Disabled
                                     End If
 
                                     ' The invoice reference is the order ID, then "00", then the
@@ -396,11 +396,11 @@ Partial Public Class frmCheckout
                                 ' offline_credit 'Y' forces offline-only processing, 'A' lets the
                                 ' API choose, and anything else disables offline mode.
                                 If Query.GetSetting("offline_credit", "settings_pos", False, "") = "Y" Then
-                                    mOfflineMode = GalleTia.API.OfflineMode.OnlyOffline
+                                    mOfflineMode = GalleTia.API.OfflineMode.Enabled
                                 ElseIf Query.GetSetting("offline_credit", "settings_pos", False, "") = "A" Then
                                     mOfflineMode = GalleTia.API.OfflineMode.Auto
                                 Else
-                                    mOfflineMode = GalleTia.API.OfflineMode.No
+                                    mOfflineMode = GalleTia.API.OfflineMode.Disabled
                                 End If
 
                                 ' The invoice reference is the order ID, "00", then the ticket ID,

@@ -117,12 +117,12 @@ Partial Public Class frmMain
                 If connection = True Then
                     If Query.GetSetting("offline_credit", "settings_pos", False, "") = "Y" Then
                         'Official Offline Mode
-                        offlineMode = Global.GalleTia.API.OfflineMode.OFFICIAL_OFFLINE
+                        offlineMode = Global.GalleTia.API.OfflineMode.Enabled
                     ElseIf Query.GetSetting("offline_credit", "settings_pos", False, "") = "A" Then
                         'Automatic Offline Mode
-                        offlineMode = Global.GalleTia.API.OfflineMode.AUTOMATIC_OFFLINE
+                        offlineMode = Global.GalleTia.API.OfflineMode.Auto
                     Else
-                        offlineMode = Global.GalleTia.API.OfflineMode.NO_OFFLINE
+                        offlineMode = Global.GalleTia.API.OfflineMode.Disabled
                     End If
 
                     ' The reference is the order ID, then "00", then the ticket ID. For example,

@@ -474,11 +474,11 @@ Partial Public Class frmMain
 
             If connected Then
                 If Query.GetSetting("offline_credit", "settings_pos", False, "") = "Y" Then
-                    cMode = GalleTia.API.OfflineMode.OfflineOnly
+                    cMode = GalleTia.API.OfflineMode.Enabled
                 ElseIf Query.GetSetting("offline_credit", "settings_pos", False, "") = "A" Then
-                    cMode = GalleTia.API.OfflineMode.AllowOfflineSales
+                    cMode = GalleTia.API.OfflineMode.Auto
                 Else
-                    cMode = GalleTia.API.OfflineMode.OnlineOnly
+                    cMode = GalleTia.API.OfflineMode.Disabled
                 End If
 
                 Dim response As GalleTia.Response

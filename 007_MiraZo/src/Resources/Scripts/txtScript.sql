@@ -222,7 +222,8 @@ CREATE TABLE [customers_vip_points_qualifier] (
     [points_id] int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     [points_condition] decimal(18,2) NOT NULL DEFAULT 0,
     [points_received] decimal(18,2) NOT NULL DEFAULT 0,
-    [type] varchar(255) NOT NULL DEFAULT ''
+    [type] varchar(255) NOT NULL DEFAULT '',
+    [date] varchar(255) NOT NULL DEFAULT ''
 );
 
 CREATE TABLE [customers_vip_points_used] (
@@ -368,12 +369,12 @@ CREATE TABLE [employees_schedules] (
 CREATE TABLE [employees_schedules_data] (
     [day_of_week] int NOT NULL DEFAULT 0,
     [employee_id] int NOT NULL DEFAULT 0,
-    [end_hour] int NOT NULL DEFAULT 0,
-    [end_min] int NOT NULL DEFAULT 0,
+    [end_hour] varchar(255) NOT NULL DEFAULT '',
+    [end_min] varchar(255) NOT NULL DEFAULT '',
     [job_id] int NOT NULL DEFAULT 0,
     [schedule_id] int NOT NULL DEFAULT 0,
-    [start_hour] int NOT NULL DEFAULT 0,
-    [start_min] int NOT NULL DEFAULT 0,
+    [start_hour] varchar(255) NOT NULL DEFAULT '',
+    [start_min] varchar(255) NOT NULL DEFAULT '',
     [status] varchar(255) NOT NULL DEFAULT '',
     [work_date] varchar(50) NOT NULL DEFAULT ''
 );
@@ -978,35 +979,35 @@ CREATE TABLE [menu_taxcodes] (
 );
 
 CREATE TABLE [menu_times] (
-    [fri_end_hour] int NOT NULL DEFAULT 0,
-    [fri_end_min] int NOT NULL DEFAULT 0,
-    [fri_start_hour] int NOT NULL DEFAULT 0,
-    [fri_start_min] int NOT NULL DEFAULT 0,
-    [mon_end_hour] int NOT NULL DEFAULT 0,
-    [mon_end_min] int NOT NULL DEFAULT 0,
-    [mon_start_hour] int NOT NULL DEFAULT 0,
-    [mon_start_min] int NOT NULL DEFAULT 0,
-    [sat_end_hour] int NOT NULL DEFAULT 0,
-    [sat_end_min] int NOT NULL DEFAULT 0,
-    [sat_start_hour] int NOT NULL DEFAULT 0,
-    [sat_start_min] int NOT NULL DEFAULT 0,
-    [sun_end_hour] int NOT NULL DEFAULT 0,
-    [sun_end_min] int NOT NULL DEFAULT 0,
-    [sun_start_hour] int NOT NULL DEFAULT 0,
-    [sun_start_min] int NOT NULL DEFAULT 0,
-    [thur_end_hour] int NOT NULL DEFAULT 0,
-    [thur_end_min] int NOT NULL DEFAULT 0,
-    [thur_start_hour] int NOT NULL DEFAULT 0,
-    [thur_start_min] int NOT NULL DEFAULT 0,
+    [fri_end_hour] varchar(255) NOT NULL DEFAULT '',
+    [fri_end_min] varchar(255) NOT NULL DEFAULT '',
+    [fri_start_hour] varchar(255) NOT NULL DEFAULT '',
+    [fri_start_min] varchar(255) NOT NULL DEFAULT '',
+    [mon_end_hour] varchar(255) NOT NULL DEFAULT '',
+    [mon_end_min] varchar(255) NOT NULL DEFAULT '',
+    [mon_start_hour] varchar(255) NOT NULL DEFAULT '',
+    [mon_start_min] varchar(255) NOT NULL DEFAULT '',
+    [sat_end_hour] varchar(255) NOT NULL DEFAULT '',
+    [sat_end_min] varchar(255) NOT NULL DEFAULT '',
+    [sat_start_hour] varchar(255) NOT NULL DEFAULT '',
+    [sat_start_min] varchar(255) NOT NULL DEFAULT '',
+    [sun_end_hour] varchar(255) NOT NULL DEFAULT '',
+    [sun_end_min] varchar(255) NOT NULL DEFAULT '',
+    [sun_start_hour] varchar(255) NOT NULL DEFAULT '',
+    [sun_start_min] varchar(255) NOT NULL DEFAULT '',
+    [thur_end_hour] varchar(255) NOT NULL DEFAULT '',
+    [thur_end_min] varchar(255) NOT NULL DEFAULT '',
+    [thur_start_hour] varchar(255) NOT NULL DEFAULT '',
+    [thur_start_min] varchar(255) NOT NULL DEFAULT '',
     [timeset_id] int NOT NULL DEFAULT 0,
-    [tues_end_hour] int NOT NULL DEFAULT 0,
-    [tues_end_min] int NOT NULL DEFAULT 0,
-    [tues_start_hour] int NOT NULL DEFAULT 0,
-    [tues_start_min] int NOT NULL DEFAULT 0,
-    [wed_end_hour] int NOT NULL DEFAULT 0,
-    [wed_end_min] int NOT NULL DEFAULT 0,
-    [wed_start_hour] int NOT NULL DEFAULT 0,
-    [wed_start_min] int NOT NULL DEFAULT 0
+    [tues_end_hour] varchar(255) NOT NULL DEFAULT '',
+    [tues_end_min] varchar(255) NOT NULL DEFAULT '',
+    [tues_start_hour] varchar(255) NOT NULL DEFAULT '',
+    [tues_start_min] varchar(255) NOT NULL DEFAULT '',
+    [wed_end_hour] varchar(255) NOT NULL DEFAULT '',
+    [wed_end_min] varchar(255) NOT NULL DEFAULT '',
+    [wed_start_hour] varchar(255) NOT NULL DEFAULT '',
+    [wed_start_min] varchar(255) NOT NULL DEFAULT ''
 );
 
 CREATE TABLE [menu_timesets] (
@@ -1164,11 +1165,11 @@ CREATE TABLE [orders_credit_auth] (
 );
 
 CREATE TABLE [orders_credit_response] (
-    [trout_id] int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     [amount] decimal(18,2) NOT NULL DEFAULT 0,
     [date] varchar(50) NOT NULL DEFAULT '',
     [response] varchar(max) NOT NULL DEFAULT '',
-    [terminal] varchar(255) NOT NULL DEFAULT ''
+    [terminal] varchar(255) NOT NULL DEFAULT '',
+    [trout_id] varchar(255) NOT NULL DEFAULT ''
 );
 
 CREATE TABLE [orders_delivery] (
