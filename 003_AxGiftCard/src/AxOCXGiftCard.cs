@@ -2291,7 +2291,7 @@ namespace AxGiftCard
         }
 
         /// <summary>
-        /// This is the only place ocx is assigned. Every property and method checks ocx for null
+        /// Besides the constructor under Mono, this is the only place ocx is assigned. Every property and method checks ocx for null
         /// first. Until AxHost has created the control and run this method, they all throw
         /// InvalidActiveXStateException instead of reaching the COM object.
         /// </summary>
@@ -2307,6 +2307,26 @@ namespace AxGiftCard
             catch (System.Exception)
             {
             }
+        }
+
+        // Mono's AxHost makes no window (its CreateHandle and OnHandleCreated throw there): under Mono the wrapper
+        // takes a plain control's window, calling Control's own methods past AxHost's.
+        protected override void CreateHandle() { if (System.Type.GetType("Mono.Runtime") == null) base.CreateHandle(); else CallControl("CreateHandle"); }
+        protected override void OnHandleCreated(System.EventArgs e) { if (System.Type.GetType("Mono.Runtime") == null) base.OnHandleCreated(e); else CallControl("OnHandleCreated", e); }
+        private void CallControl(string name, params object[] args)
+        {
+            System.Reflection.MethodInfo method = typeof(System.Windows.Forms.Control).GetMethod(name, System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.NonPublic);
+            var types = new System.Collections.Generic.List<System.Type> { typeof(System.Windows.Forms.Control) };
+            foreach (System.Reflection.ParameterInfo p in method.GetParameters()) types.Add(p.ParameterType);
+            var call = new System.Reflection.Emit.DynamicMethod(name, null, types.ToArray(), typeof(AxOCXGiftCard), true);
+            System.Reflection.Emit.ILGenerator il = call.GetILGenerator();
+            for (short i = 0; i < types.Count; i++) il.Emit(System.Reflection.Emit.OpCodes.Ldarg, i);
+            il.Emit(System.Reflection.Emit.OpCodes.Call, method);
+            il.Emit(System.Reflection.Emit.OpCodes.Ret);
+            object[] all = new object[args.Length + 1];
+            all[0] = this;
+            args.CopyTo(all, 1);
+            call.Invoke(null, all);
         }
         // Delegates
         private System.EventHandler OnResizeEvent;

@@ -82,6 +82,9 @@ Public Class frmConnection
         ' cmbServer_SelectedIndexChanged ignores it.
         cmbServer.Items.Add("Select a Server")
 
+        ' Where the servers can't be listed (no SQL Browser to ask, as under Mono), only the
+        ' placeholder stays and the server is entered under Advanced.
+        If e.Error IsNot Nothing Then dtServers = New System.Data.DataTable()
         For Each row In dtServers.Rows
             ' Only named instances are listed. Rows with an empty InstanceName, such as default
             ' instances, never reach the list.

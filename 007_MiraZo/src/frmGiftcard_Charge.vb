@@ -178,7 +178,7 @@ L0:
                     Me.DialogResult = Windows.Forms.DialogResult.Cancel
                     Me.Close()
                 End If
-                .Action = 28
+                .Action = 25
                 If txtAmount.Text = "0.00" Or Len(txtAmount.Text) < 1 Then
                     MessageBox.Show("Amount Required", "Amount Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     pnlCredit.Visible = False

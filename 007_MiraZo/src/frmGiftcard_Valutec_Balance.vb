@@ -198,7 +198,7 @@ Out:
                 .Path = My.Settings.pccharge_path
                 .IPAddress = My.Settings.pccharge_ip
                 .Port = My.Settings.pccharge_port
-                If .PccSysExists = False Then
+                If .PccSysExists Then
                     Clear()
                     ' formCheckout must be set by the caller before this point, because every
                     ' failure path writes to it.

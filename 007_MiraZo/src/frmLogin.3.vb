@@ -516,9 +516,9 @@ Partial Public Class frmLogin
     Private Sub tmrPrintServer_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrPrintServer.Tick
         If qryQk.GetSetting("prt_server_restart", "settings_pos", False, "") = "Y" Then
             Try
-                If UBound(Process.GetProcessesByName("winprtspl")) < 0 Then
+                If UBound(Process.GetProcessesByName("winprtspl")) < 0 AndAlso (printSpooler Is Nothing OrElse printSpooler.HasExited) Then
                     Try
-                        Process.Start(".\winprtspl.exe")
+                        printSpooler = Process.Start(".\winprtspl.exe")
                     Catch ex As Exception
                         ErrorLog.AppEventLog(ex, "")
                     End Try

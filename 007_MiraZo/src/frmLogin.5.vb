@@ -262,6 +262,7 @@ Partial Public Class frmLogin
                     For Each p As Process In Process.GetProcessesByName("winprtspl")
                         p.Kill()
                     Next
+                    If printSpooler IsNot Nothing AndAlso Not printSpooler.HasExited Then printSpooler.Kill()
                     tmrPrintLocked.Enabled = False
                     tmrPrintLockedRestart.Enabled = True
                 End If
@@ -330,6 +331,7 @@ Partial Public Class frmLogin
         For Each pr In prs
             pr.Kill()
         Next
+        If printSpooler IsNot Nothing AndAlso Not printSpooler.HasExited Then printSpooler.Kill()
 
         prs = Process.GetProcessesByName("ObtaDorProc")
         For Each pr In prs

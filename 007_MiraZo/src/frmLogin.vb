@@ -48,6 +48,8 @@ Partial Public Class frmLogin
     Public mainForm2 As frmMain
     Private clocking As Boolean
     Public okToEnable As Boolean
+    ' The spooler this terminal started; under Mono a started .exe is named after the runtime, not found by name.
+    Private printSpooler As Process
     Friend Theme As MELRATRA.Theme
     Private fonts As PrivateFontCollection
     ''' <summary>

@@ -32,8 +32,8 @@ Partial Public Class frmMain
                 myReader = myCommand.ExecuteReader
                 While myReader.Read
 
-                    Cart.LoadCart(cartItems, cartOptions, dgvDelivery.Rows(e.RowIndex).Cells(0).Value)
-                    total += Cart.GetGrandTotal(dgvDelivery.Rows(e.RowIndex).Cells(0).Value, cartItems, cartOptions, myReader.GetValue(0))
+                    Cart.LoadCart(cartItems, cartOptions, dgvDelivery.Rows(e.RowIndex).Cells(1).Value)
+                    total += Cart.GetGrandTotal(dgvDelivery.Rows(e.RowIndex).Cells(1).Value, cartItems, cartOptions, myReader.GetValue(0))
 
                 End While
                 myReader.Close()

@@ -32,8 +32,8 @@ Partial Public Class frmMain
         Dim invoiceID As Integer = cOrder.CreateInvoiceID(My.Settings.terminal)
 
         '//Create Order
-        SQL = "SELECT customer_id, method FROM orders_pending WHERE id = " & dgvDelivery.SelectedRows(0).Cells(0).Value
-        cOrder.CreateOrder(dgvDelivery.SelectedRows(0).Cells(0).Value, invoiceID, userID, Query.SelectInteger(SQL, 0), 0, 0, 0, 0, 0, 0, Query.SelectString(SQL, 1), My.Settings.terminal, 0, ticketID, addressID, 0, 0, 0, "", 0, 0, 0, 0, "")
+        SQL = "SELECT customer_id, method FROM orders_pending WHERE id = " & dgvDelivery.SelectedRows(0).Cells(1).Value
+        cOrder.CreateOrder(dgvDelivery.SelectedRows(0).Cells(1).Value, invoiceID, userID, Query.SelectInteger(SQL, 0), 0, 0, 0, 0, 0, 0, Query.SelectString(SQL, 1), My.Settings.terminal, 0, ticketID, addressID, 0, 0, 0, "", 0, 0, 0, 0, "")
 
         SQL = "UPDATE orders SET status = 'X' WHERE invoice_id = " & invoiceID
         Query.NonQuery(SQL)
@@ -74,7 +74,7 @@ Partial Public Class frmMain
                 Case 9 : mySetting = Query.GetSetting("station9", "settings_pos", False, "")
                 Case 10 : mySetting = Query.GetSetting("station10", "settings_pos", False, "")
             End Select
-            tmpR(i) = cOrder.CreateCancelReceipt(chars, dgvDelivery.SelectedRows(0).Cells(0).Value, dgvDelivery.SelectedRows(0).Cells(1).Value, roundRobin, mySetting, My.Settings.terminal)
+            tmpR(i) = cOrder.CreateCancelReceipt(chars, dgvDelivery.SelectedRows(0).Cells(1).Value, invoiceID, roundRobin, mySetting, My.Settings.terminal)
         Next
 
         Dim Printer1 As String

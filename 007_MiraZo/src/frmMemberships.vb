@@ -157,7 +157,7 @@ Public Class frmMemberships
             mMemberNumber.formMemberships = Me
             mMemberNumber.ShowDialog()
         End Using
-        mSQL = "UPDATE memberships_customer2membership SET member_num = '" & mQuery.EscapeString(mSQL) & "' WHERE customer_id = '" & DirectCast(lbxMembers.SelectedItem, Category)._CatID & "' AND membership_id = '" & DirectCast(lbxMemberships.SelectedItem, Category)._CatID & "'"
+        mSQL = "UPDATE memberships_customer2membership SET member_num = '" & memberNum & "' WHERE customer_id = '" & DirectCast(lbxMembers.SelectedItem, Category)._CatID & "' AND membership_id = '" & DirectCast(lbxMemberships.SelectedItem, Category)._CatID & "'"
         mQuery.NonQuery(mSQL)
     End Sub
 End Class

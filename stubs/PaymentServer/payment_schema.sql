@@ -41,7 +41,8 @@ CREATE TABLE [dbo].[queue_api_response] (
     [response_id] [int] IDENTITY(1,1) NOT NULL,
     [api_id] [int] NOT NULL,
     [pk_id] [int] NULL,
-    [trans_id] [int] NULL,
+    -- ObtaDor writes the response's trans row as pk_id; GalleTia reads it as trans_id.
+    [trans_id] AS ([pk_id]),
     [status] [varchar](1) NOT NULL DEFAULT ('O'),
     [date_added] [datetime] NOT NULL DEFAULT (getdate()),
     CONSTRAINT [PK_queue_api_response] PRIMARY KEY CLUSTERED ([response_id] ASC)

@@ -96,6 +96,7 @@ static class TSql
     {
         var first = cur[0];
         if (first.Is("IF")) return cur.Count > 1 && cur.Skip(1).Any(x => x.K == 'W' && Starters.Contains(x.T) && !x.Is("SELECT")) ;
+        if (first.Is("SET")) return true; // SET IDENTITY_INSERT t ON / SET NOCOUNT ON end where the next statement starts
         if (prev != null && (prev.Is("ON") || prev.Is("UNION") || prev.Is("ALL") || prev.Is("EXCEPT") || prev.Is("INTERSECT") || prev.Is("FOR"))) return false;
         if (t.Is("SET")) return !first.Is("UPDATE") && !first.Is("ALTER");
         if (t.Is("SELECT") && (first.Is("CREATE") || first.Is("ALTER"))) return false;

@@ -139,7 +139,7 @@ Public Class MelratraTests
 
     ''' <summary>Starts the web stand-in (stubs/WebApi) on a free loopback port holding the given data;
     ''' it ends with the test process.</summary>
-    Private Shared Function StartWebApi(ByVal heldJson As String) As Integer
+    Friend Shared Function StartWebApi(ByVal heldJson As String) As Integer
         Dim dir As String = IO.Path.Combine(SqlStandIn.RepoRoot(), "stubs", "WebApi")
         Dim dll As String = IO.Path.Combine(dir, "bin", "Debug", "WebApiStandIn.dll")
         If Not IO.File.Exists(dll) Then Process.Start(New ProcessStartInfo("dotnet", "build """ & dir & """ -nologo -v q") With {.UseShellExecute = False}).WaitForExit()

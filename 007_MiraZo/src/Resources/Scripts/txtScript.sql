@@ -11,6 +11,11 @@
 -- The card-payment queue tables (queue_api, queue_api_response, queue_proc, trans, trans_sk) are
 -- not here: they live in the payment database.
 
+CREATE TABLE [menu_ingredients] (
+    [ingredient_id] int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    [ingredient_name] varchar(255) NOT NULL DEFAULT ''
+);
+
 CREATE TABLE [accounts] (
     [account_id] int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     [account_balance] decimal(18,2) NOT NULL DEFAULT 0,
@@ -21,7 +26,7 @@ CREATE TABLE [accounts] (
 
 CREATE TABLE [accounts_order2account] (
     [account_id] int NOT NULL DEFAULT 0,
-    [eod_status] varchar(255) NOT NULL DEFAULT '',
+    [eod_status] varchar(255) NOT NULL DEFAULT 'O',
     [invoice_id] int NOT NULL DEFAULT 0
 );
 
@@ -35,7 +40,7 @@ CREATE TABLE [accounts_payments] (
     [cash_paid] decimal(18,2) NOT NULL DEFAULT 0,
     [check_paid] decimal(18,2) NOT NULL DEFAULT 0,
     [credit_paid] decimal(18,2) NOT NULL DEFAULT 0,
-    [eod_status] varchar(255) NOT NULL DEFAULT '',
+    [eod_status] varchar(255) NOT NULL DEFAULT 'O',
     [giftcard_paid] decimal(18,2) NOT NULL DEFAULT 0
 );
 
@@ -137,9 +142,9 @@ CREATE TABLE [coupons_receive_items] (
 
 CREATE TABLE [customers] (
     [customer_id] int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    [active] varchar(255) NOT NULL DEFAULT '',
+    [active] varchar(255) NOT NULL DEFAULT 'Y',
     [business] varchar(255) NOT NULL DEFAULT '',
-    [discard] varchar(255) NOT NULL DEFAULT '',
+    [discard] varchar(255) NOT NULL DEFAULT 'N',
     [email] varbinary(max) NULL,
     [fname] varbinary(max) NULL,
     [id_number] varbinary(max) NULL,
@@ -190,16 +195,16 @@ CREATE TABLE [customers_reservations] (
     [date_to] varchar(50) NOT NULL DEFAULT '',
     [notes] varchar(max) NOT NULL DEFAULT '',
     [num_guests] int NOT NULL DEFAULT 0,
-    [status] varchar(255) NOT NULL DEFAULT ''
+    [status] varchar(255) NOT NULL DEFAULT 'O'
 );
 
 CREATE TABLE [customers_reservations_deposits] (
     [deposit_id] int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     [amount] decimal(18,2) NOT NULL DEFAULT 0,
-    [checked_out] varchar(255) NOT NULL DEFAULT '',
+    [checked_out] varchar(255) NOT NULL DEFAULT 'N',
     [date] varchar(50) NOT NULL DEFAULT '',
     [employee_id] int NOT NULL DEFAULT 0,
-    [redeemed] varchar(255) NOT NULL DEFAULT '',
+    [redeemed] varchar(255) NOT NULL DEFAULT 'N',
     [reservation_id] int NOT NULL DEFAULT 0,
     [terminal] varchar(255) NOT NULL DEFAULT ''
 );
@@ -272,7 +277,7 @@ CREATE TABLE [deposit] (
     [check_deposit] decimal(18,2) NOT NULL DEFAULT 0,
     [credit_deposit] decimal(18,2) NOT NULL DEFAULT 0,
     [deposit] decimal(18,2) NOT NULL DEFAULT 0,
-    [eod_status] varchar(255) NOT NULL DEFAULT '',
+    [eod_status] varchar(255) NOT NULL DEFAULT 'O',
     [giftcard_deposit] decimal(18,2) NOT NULL DEFAULT 0,
     [safe_end] decimal(18,2) NOT NULL DEFAULT 0,
     [safe_start] decimal(18,2) NOT NULL DEFAULT 0
@@ -280,7 +285,7 @@ CREATE TABLE [deposit] (
 
 CREATE TABLE [employees] (
     [employee_id] int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    [active] varchar(255) NOT NULL DEFAULT '',
+    [active] varchar(255) NOT NULL DEFAULT 'Y',
     [address1] varbinary(max) NULL,
     [address2] varbinary(max) NULL,
     [apply] varchar(255) NOT NULL DEFAULT '',
@@ -296,7 +301,7 @@ CREATE TABLE [employees_clock] (
     [clock_id] int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     [datetime_punch] datetime NULL,
     [employee_id] int NOT NULL DEFAULT 0,
-    [eod_status] varchar(255) NOT NULL DEFAULT '',
+    [eod_status] varchar(255) NOT NULL DEFAULT 'O',
     [job] varchar(255) NOT NULL DEFAULT '',
     [payrate] decimal(18,2) NOT NULL DEFAULT 0,
     [sg_sync] varchar(255) NOT NULL DEFAULT '',
@@ -426,7 +431,7 @@ CREATE TABLE [fee_groups_cats] (
 CREATE TABLE [fee_groups_data] (
     [cat_id] int NOT NULL DEFAULT 0,
     [date] varchar(50) NOT NULL DEFAULT '',
-    [eod_status] varchar(255) NOT NULL DEFAULT '',
+    [eod_status] varchar(255) NOT NULL DEFAULT 'O',
     [log_id] int NOT NULL DEFAULT 0,
     [till_type] varchar(255) NOT NULL DEFAULT '',
     [total] decimal(18,2) NOT NULL DEFAULT 0
@@ -442,7 +447,7 @@ CREATE TABLE [fee_groups_split] (
 
 CREATE TABLE [giftcards] (
     [giftcard_id] int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    [active] varchar(255) NOT NULL DEFAULT '',
+    [active] varchar(255) NOT NULL DEFAULT 'N',
     [balance] decimal(18,2) NOT NULL DEFAULT 0,
     [customer_id] int NOT NULL DEFAULT 0,
     [date_activated] varchar(50) NOT NULL DEFAULT '',
@@ -462,14 +467,14 @@ CREATE TABLE [giftcards_groups] (
 CREATE TABLE [giftcards_trans] (
     [trans_id] int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     [amount] decimal(18,2) NOT NULL DEFAULT 0,
-    [batched] varchar(255) NOT NULL DEFAULT '',
+    [batched] varchar(255) NOT NULL DEFAULT 'N',
     [date] varchar(255) NOT NULL DEFAULT '',
     [employee_id] int NOT NULL DEFAULT 0,
     [giftcard_id] int NOT NULL DEFAULT 0,
     [manager_id] int NOT NULL DEFAULT 0,
     [status] varchar(255) NOT NULL DEFAULT '',
     [tip] decimal(18,2) NOT NULL DEFAULT 0,
-    [tip_added] varchar(255) NOT NULL DEFAULT '',
+    [tip_added] varchar(255) NOT NULL DEFAULT 'N',
     [type] varchar(255) NOT NULL DEFAULT '',
     [unique_id] int NOT NULL DEFAULT 0
 );
@@ -640,7 +645,7 @@ CREATE TABLE [inventory_items] (
     [type_id] int NOT NULL DEFAULT 0,
     [unit_id] int NOT NULL DEFAULT 0,
     [unit_type] varchar(255) NOT NULL DEFAULT '',
-    [active] varchar(255) NOT NULL DEFAULT ''
+    [active] varchar(255) NOT NULL DEFAULT 'Y'
 );
 
 CREATE TABLE [inventory_items_count] (
@@ -750,7 +755,7 @@ CREATE TABLE [menu_item_ref] (
 
 CREATE TABLE [menu_items] (
     [item_id] int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    [active] varchar(255) NOT NULL DEFAULT '',
+    [active] varchar(255) NOT NULL DEFAULT 'Y',
     [allow_option] varchar(255) NOT NULL DEFAULT '',
     [barcode] varchar(255) NOT NULL DEFAULT '',
     [color] varchar(max) NOT NULL DEFAULT 'Blue',
@@ -803,7 +808,7 @@ CREATE TABLE [menu_menu2timeset] (
 
 CREATE TABLE [menu_menus] (
     [menu_id] int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    [active] varchar(255) NOT NULL DEFAULT '',
+    [active] varchar(255) NOT NULL DEFAULT 'Y',
     [cat_id] int NOT NULL DEFAULT 0,
     [color] varchar(255) NOT NULL DEFAULT '',
     [hasbar] varchar(255) NOT NULL DEFAULT '',
@@ -819,7 +824,7 @@ CREATE TABLE [menu_menus] (
     [menu_abb] varchar(255) NOT NULL DEFAULT '',
     [menu_name] varchar(255) NOT NULL DEFAULT '',
     [option_id] int NOT NULL DEFAULT 0,
-    [pos_image] varchar(255) NOT NULL DEFAULT '',
+    [pos_image] varchar(255) NOT NULL DEFAULT 'N',
     [print_priority] int NOT NULL DEFAULT 0,
     [set_order] int NOT NULL DEFAULT 0,
     [slot] int NOT NULL DEFAULT 0,
@@ -914,7 +919,7 @@ CREATE TABLE [menu_optionsets] (
     [has_togo] varchar(255) NOT NULL DEFAULT '',
     [max_multiple] int NOT NULL DEFAULT 0,
     [multiples] varchar(255) NOT NULL DEFAULT '',
-    [multiset] varchar(255) NOT NULL DEFAULT '',
+    [multiset] varchar(255) NOT NULL DEFAULT 'N',
     [online] varchar(255) NOT NULL DEFAULT '',
     [optionset_name] varchar(255) NOT NULL DEFAULT '',
     [print_options] varchar(255) NOT NULL DEFAULT '',
@@ -1030,7 +1035,7 @@ CREATE TABLE [notifications] (
     [id] int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     [date] varchar(50) NOT NULL DEFAULT '',
     [description] varchar(max) NOT NULL DEFAULT '',
-    [status] varchar(255) NOT NULL DEFAULT '',
+    [status] varchar(255) NOT NULL DEFAULT 'O',
     [text] varchar(max) NOT NULL DEFAULT '',
     [type] varchar(255) NOT NULL DEFAULT ''
 );
@@ -1062,7 +1067,7 @@ CREATE TABLE [orders] (
     [discount] decimal(18,2) NOT NULL DEFAULT 0,
     [ebt_paid] decimal(18,2) NOT NULL DEFAULT 0,
     [employee_id] int NOT NULL DEFAULT 0,
-    [eod_status] varchar(255) NOT NULL DEFAULT '',
+    [eod_status] varchar(255) NOT NULL DEFAULT 'O',
     [giftcard_paid] decimal(18,2) NOT NULL DEFAULT 0,
     [giftcard_redeemed] decimal(18,2) NOT NULL DEFAULT 0,
     [giftcert_paid] decimal(18,2) NOT NULL DEFAULT 0,
@@ -1094,7 +1099,7 @@ CREATE TABLE [orders] (
     [tips] decimal(18,2) NOT NULL DEFAULT 0,
     [trans_id] varchar(255) NOT NULL DEFAULT '',
     [vip_card_id] int NOT NULL DEFAULT 0,
-    [vip_points_used_d] varchar(255) NOT NULL DEFAULT ''
+    [vip_points_used_d] varchar(255) NOT NULL DEFAULT 'N'
 );
 
 CREATE TABLE [orders_cancelled] (
@@ -1109,7 +1114,7 @@ CREATE TABLE [orders_comps] (
     [date] varchar(50) NOT NULL DEFAULT '',
     [datetime_inserted] datetime NULL,
     [employee_id] int NOT NULL DEFAULT 0,
-    [eod_status] varchar(255) NOT NULL DEFAULT '',
+    [eod_status] varchar(255) NOT NULL DEFAULT 'O',
     [item_id] int NOT NULL DEFAULT 0,
     [manager_id] int NOT NULL DEFAULT 0,
     [notes] varchar(max) NOT NULL DEFAULT '',
@@ -1126,7 +1131,7 @@ CREATE TABLE [orders_coupons] (
     [date] varchar(50) NOT NULL DEFAULT '',
     [datetime_inserted] datetime NULL,
     [employee_id] int NOT NULL DEFAULT 0,
-    [eod_status] varchar(255) NOT NULL DEFAULT '',
+    [eod_status] varchar(255) NOT NULL DEFAULT 'O',
     [manager_id] int NOT NULL DEFAULT 0,
     [order_date] varchar(50) NOT NULL DEFAULT '',
     [order_id] int NOT NULL DEFAULT 0,
@@ -1139,22 +1144,22 @@ CREATE TABLE [orders_credit] (
     [applied] varchar(255) NOT NULL DEFAULT '',
     [approved] varchar(255) NOT NULL DEFAULT '',
     [auth_code] varchar(255) NOT NULL DEFAULT '',
-    [batched] varchar(255) NOT NULL DEFAULT '',
+    [batched] varchar(255) NOT NULL DEFAULT 'N',
     [cardholder] varchar(255) NOT NULL DEFAULT '',
     [date] varchar(255) NOT NULL DEFAULT '',
     [fee_group] varchar(255) NOT NULL DEFAULT '',
-    [giftcard] varchar(255) NOT NULL DEFAULT '',
+    [giftcard] varchar(255) NOT NULL DEFAULT 'N',
     [giftcard_num] varchar(255) NOT NULL DEFAULT '',
     [invoice_id] int NOT NULL DEFAULT 0,
     [issuer] varchar(255) NOT NULL DEFAULT '',
     [ocpp_term] varchar(255) NOT NULL DEFAULT '',
-    [offline] varchar(255) NOT NULL DEFAULT '',
-    [offline_processed] varchar(255) NOT NULL DEFAULT '',
+    [offline] varchar(255) NOT NULL DEFAULT 'N',
+    [offline_processed] varchar(255) NOT NULL DEFAULT 'N',
     [order_id] int NOT NULL DEFAULT 0,
     [receipt1] varchar(max) NOT NULL DEFAULT '',
     [receipt2] varchar(max) NOT NULL DEFAULT '',
     [tip] decimal(18,2) NOT NULL DEFAULT 0,
-    [tip_added] varchar(255) NOT NULL DEFAULT '',
+    [tip_added] varchar(255) NOT NULL DEFAULT 'N',
     [trans_id] varchar(255) NOT NULL DEFAULT '',
     [user_id] int NOT NULL DEFAULT 0
 );
@@ -1226,11 +1231,11 @@ CREATE TABLE [orders_kitchen_sequence] (
 );
 
 CREATE TABLE [orders_lookup] (
-    [eod_status] varchar(255) NOT NULL DEFAULT '',
+    [eod_status] varchar(255) NOT NULL DEFAULT 'O',
     [lookup_id] int NOT NULL DEFAULT 0,
     [method] varchar(255) NOT NULL DEFAULT '',
     [order_id] int NOT NULL DEFAULT 0,
-    [status] varchar(255) NOT NULL DEFAULT '',
+    [status] varchar(255) NOT NULL DEFAULT 'O',
     [table_id] int NOT NULL DEFAULT 0,
     [ticket_id] int NOT NULL DEFAULT 0
 );
@@ -1248,13 +1253,13 @@ CREATE TABLE [orders_pending] (
     [method] varchar(255) NOT NULL DEFAULT '',
     [online] varchar(255) NOT NULL DEFAULT '',
     [order_num] varchar(255) NOT NULL DEFAULT '',
-    [paid] varchar(255) NOT NULL DEFAULT '',
-    [picked_up] varchar(255) NOT NULL DEFAULT '',
+    [paid] varchar(255) NOT NULL DEFAULT 'N',
+    [picked_up] varchar(255) NOT NULL DEFAULT 'N',
     [ready_date] varchar(255) NOT NULL DEFAULT '',
     [sched_print] varchar(255) NOT NULL DEFAULT '',
-    [scheduled] varchar(255) NOT NULL DEFAULT '',
+    [scheduled] varchar(255) NOT NULL DEFAULT 'N',
     [status] varchar(255) NOT NULL DEFAULT '',
-    [tax_exempt] varchar(255) NOT NULL DEFAULT '',
+    [tax_exempt] varchar(255) NOT NULL DEFAULT 'N',
     [terminal] varchar(255) NOT NULL DEFAULT ''
 );
 
@@ -1267,7 +1272,7 @@ CREATE TABLE [orders_removals] (
     [date] varchar(50) NOT NULL DEFAULT '',
     [datetime_removed] datetime NULL,
     [employee_id] int NOT NULL DEFAULT 0,
-    [eod_status] varchar(255) NOT NULL DEFAULT '',
+    [eod_status] varchar(255) NOT NULL DEFAULT 'O',
     [item_id] int NOT NULL DEFAULT 0,
     [manager_id] int NOT NULL DEFAULT 0,
     [notes] varchar(max) NOT NULL DEFAULT '',
@@ -1294,7 +1299,7 @@ CREATE TABLE [orders_tabs] (
     [employee_id] int NOT NULL DEFAULT 0,
     [numguests] int NOT NULL DEFAULT 0,
     [order_id] int NOT NULL DEFAULT 0,
-    [saved] varchar(255) NOT NULL DEFAULT '',
+    [saved] varchar(255) NOT NULL DEFAULT 'N',
     [status] varchar(255) NOT NULL DEFAULT '',
     [terminal] varchar(255) NOT NULL DEFAULT '',
     [total] decimal(18,2) NOT NULL DEFAULT 0,
@@ -1304,7 +1309,7 @@ CREATE TABLE [orders_tabs] (
 CREATE TABLE [orders_taxes] (
     [date] varchar(50) NOT NULL DEFAULT '',
     [invoice_id] int NOT NULL DEFAULT 0,
-    [status] varchar(255) NOT NULL DEFAULT '',
+    [status] varchar(255) NOT NULL DEFAULT 'A',
     [taxcode_id] int NOT NULL DEFAULT 0,
     [taxtotal] decimal(18,2) NOT NULL DEFAULT 0,
     [total] decimal(18,2) NOT NULL DEFAULT 0
@@ -1317,11 +1322,11 @@ CREATE TABLE [orders_tickets] (
     [ebt_paid] decimal(18,2) NOT NULL DEFAULT 0,
     [giftcard_paid] decimal(18,2) NOT NULL DEFAULT 0,
     [giftcert_paid] decimal(18,2) NOT NULL DEFAULT 0,
-    [gratuity] varchar(255) NOT NULL DEFAULT '',
+    [gratuity] varchar(255) NOT NULL DEFAULT 'N',
     [order_id] int NOT NULL DEFAULT 0,
-    [paid] varchar(255) NOT NULL DEFAULT '',
-    [picked_up] varchar(255) NOT NULL DEFAULT '',
-    [tax_exempt] varchar(255) NOT NULL DEFAULT '',
+    [paid] varchar(255) NOT NULL DEFAULT 'N',
+    [picked_up] varchar(255) NOT NULL DEFAULT 'N',
+    [tax_exempt] varchar(255) NOT NULL DEFAULT 'N',
     [ticket] int NOT NULL DEFAULT 0
 );
 
@@ -1341,29 +1346,29 @@ CREATE TABLE [pending_options] (
     [oriuniqueid] int NOT NULL DEFAULT 0,
     [price] decimal(18,2) NOT NULL DEFAULT 0,
     [print_priority] int NOT NULL DEFAULT 0,
-    [qty_mod] varchar(255) NOT NULL DEFAULT '',
-    [status] varchar(255) NOT NULL DEFAULT '',
+    [qty_mod] varchar(255) NOT NULL DEFAULT '0',
+    [status] varchar(255) NOT NULL DEFAULT 'O',
     [terminal] varchar(255) NOT NULL DEFAULT '',
     [timestamp] bigint NOT NULL DEFAULT 0,
     [unique_id] int NOT NULL DEFAULT 0
 );
 
 CREATE TABLE [pending_order] (
-    [count_sales] varchar(255) NOT NULL DEFAULT '',
-    [coup_used] varchar(255) NOT NULL DEFAULT '',
+    [count_sales] varchar(255) NOT NULL DEFAULT 'Y',
+    [coup_used] varchar(255) NOT NULL DEFAULT 'N',
     [datetime_inserted] datetime NULL,
     [datetime_printed] datetime NULL,
     [datetime_sold] datetime NULL,
-    [discounted] varchar(255) NOT NULL DEFAULT '',
-    [eod_status] varchar(255) NOT NULL DEFAULT '',
-    [fired] varchar(255) NOT NULL DEFAULT '',
+    [discounted] varchar(255) NOT NULL DEFAULT 'N',
+    [eod_status] varchar(255) NOT NULL DEFAULT 'O',
+    [fired] varchar(255) NOT NULL DEFAULT 'N',
     [giftcard_id] int NOT NULL DEFAULT 0,
     [giftcard_value] decimal(18,2) NOT NULL DEFAULT 0,
     [group_id] int NOT NULL DEFAULT 0,
     [id] int NOT NULL DEFAULT 0,
     [invoice_id] int NOT NULL DEFAULT 0,
     [isapp] varchar(255) NOT NULL DEFAULT '',
-    [iscomped] varchar(255) NOT NULL DEFAULT '',
+    [iscomped] varchar(255) NOT NULL DEFAULT 'N',
     [item_id] int NOT NULL DEFAULT 0,
     [item_name] varchar(255) NOT NULL DEFAULT '',
     [item_price] decimal(18,2) NOT NULL DEFAULT 0,
@@ -1375,15 +1380,15 @@ CREATE TABLE [pending_order] (
     [oriuniqueid] int NOT NULL DEFAULT 0,
     [price] decimal(18,2) NOT NULL DEFAULT 0,
     [print_priority] int NOT NULL DEFAULT 0,
-    [printed] varchar(255) NOT NULL DEFAULT '',
+    [printed] varchar(255) NOT NULL DEFAULT 'N',
     [printer1] int NOT NULL DEFAULT 0,
     [printer2] int NOT NULL DEFAULT 0,
     [quantity] decimal(18,2) NOT NULL DEFAULT 0,
-    [remove] varchar(255) NOT NULL DEFAULT '',
-    [scanned] varchar(255) NOT NULL DEFAULT '',
+    [remove] varchar(255) NOT NULL DEFAULT 'N',
+    [scanned] varchar(255) NOT NULL DEFAULT 'N',
     [seat] int NOT NULL DEFAULT 0,
     [special_id] int NOT NULL DEFAULT 0,
-    [status] varchar(255) NOT NULL DEFAULT '',
+    [status] varchar(255) NOT NULL DEFAULT 'O',
     [taxcode] int NOT NULL DEFAULT 0,
     [terminal] varchar(255) NOT NULL DEFAULT '',
     [ticket] int NOT NULL DEFAULT 0,
@@ -1391,7 +1396,7 @@ CREATE TABLE [pending_order] (
     [time_printed] bigint NOT NULL DEFAULT 0,
     [time_to_fire] bigint NOT NULL DEFAULT 0,
     [timestamp] bigint NOT NULL DEFAULT 0,
-    [to_transfer] varchar(255) NOT NULL DEFAULT '',
+    [to_transfer] varchar(255) NOT NULL DEFAULT 'N',
     [unique_id] int NOT NULL DEFAULT 0,
     [user_id] int NOT NULL DEFAULT 0
 );
@@ -1403,9 +1408,9 @@ CREATE TABLE [printer_receipts] (
     [kitchen_id] int NOT NULL DEFAULT 0,
     [printer_name] varchar(255) NOT NULL DEFAULT '',
     [receipt] varchar(max) NOT NULL DEFAULT '',
-    [redirect] varchar(255) NOT NULL DEFAULT '',
+    [redirect] varchar(255) NOT NULL DEFAULT 'N',
     [retry] int NOT NULL DEFAULT 0,
-    [status] varchar(255) NOT NULL DEFAULT '',
+    [status] varchar(255) NOT NULL DEFAULT 'O',
     [terminal] varchar(255) NOT NULL DEFAULT '',
     [time] varchar(50) NOT NULL DEFAULT '',
     [type] varchar(255) NOT NULL DEFAULT ''
@@ -1434,7 +1439,7 @@ CREATE TABLE [printer_receipts_timed] (
     [kitchen_id] int NOT NULL DEFAULT 0,
     [printer_name] varchar(255) NOT NULL DEFAULT '',
     [receipt] varchar(max) NOT NULL DEFAULT '',
-    [status] varchar(255) NOT NULL DEFAULT '',
+    [status] varchar(255) NOT NULL DEFAULT 'O',
     [terminal] varchar(255) NOT NULL DEFAULT '',
     [time] varchar(50) NOT NULL DEFAULT '',
     [time_to_print] bigint NOT NULL DEFAULT 0,
@@ -1457,7 +1462,7 @@ CREATE TABLE [receipt_lines] (
 CREATE TABLE [refunds] (
     [admin_id] int NOT NULL DEFAULT 0,
     [amount] decimal(18,2) NOT NULL DEFAULT 0,
-    [eod_status] varchar(255) NOT NULL DEFAULT '',
+    [eod_status] varchar(255) NOT NULL DEFAULT 'O',
     [reason] varchar(255) NOT NULL DEFAULT '',
     [terminal] varchar(255) NOT NULL DEFAULT '',
     [timestamp] bigint NOT NULL DEFAULT 0,
@@ -1467,7 +1472,7 @@ CREATE TABLE [refunds] (
 CREATE TABLE [sales_items] (
     [date] varchar(50) NOT NULL DEFAULT '',
     [employee_id] int NOT NULL DEFAULT 0,
-    [eod_status] varchar(255) NOT NULL DEFAULT '',
+    [eod_status] varchar(255) NOT NULL DEFAULT 'O',
     [invoice_id] int NOT NULL DEFAULT 0,
     [item_id] int NOT NULL DEFAULT 0,
     [options] decimal(18,2) NOT NULL DEFAULT 0,
@@ -2047,7 +2052,7 @@ CREATE TABLE [tables_times] (
 CREATE TABLE [tables_users] (
     [server_id] int NOT NULL DEFAULT 0,
     [table_id] int NOT NULL DEFAULT 0,
-    [transfer] varchar(255) NOT NULL DEFAULT '',
+    [transfer] varchar(255) NOT NULL DEFAULT 'N',
     [user_id] int NOT NULL DEFAULT 0
 );
 
@@ -2096,7 +2101,7 @@ CREATE TABLE [tills_employees] (
     [credit_tips] decimal(18,2) NOT NULL DEFAULT 0,
     [ebt_paid] decimal(18,2) NOT NULL DEFAULT 0,
     [employee_id] int NOT NULL DEFAULT 0,
-    [eod_status] varchar(255) NOT NULL DEFAULT '',
+    [eod_status] varchar(255) NOT NULL DEFAULT 'O',
     [fee_group] varchar(255) NOT NULL DEFAULT '',
     [giftcard_paid] decimal(18,2) NOT NULL DEFAULT 0,
     [giftcard_tips] decimal(18,2) NOT NULL DEFAULT 0,
@@ -2105,7 +2110,7 @@ CREATE TABLE [tills_employees] (
     [log_id] int NOT NULL DEFAULT 0,
     [order_date] varchar(50) NOT NULL DEFAULT '',
     [order_id] int NOT NULL DEFAULT 0,
-    [status] varchar(255) NOT NULL DEFAULT '',
+    [status] varchar(255) NOT NULL DEFAULT 'O',
     [terminal] varchar(255) NOT NULL DEFAULT '',
     [ticket] int NOT NULL DEFAULT 0,
     [tips] decimal(18,2) NOT NULL DEFAULT 0,
@@ -2132,7 +2137,7 @@ CREATE TABLE [tills_employees_log] (
 CREATE TABLE [tills_employees_starting] (
     [employee_id] int NOT NULL DEFAULT 0,
     [starting_amount] decimal(18,2) NOT NULL DEFAULT 0,
-    [status] varchar(255) NOT NULL DEFAULT ''
+    [status] varchar(255) NOT NULL DEFAULT 'O'
 );
 
 CREATE TABLE [tills_register] (
@@ -2147,7 +2152,7 @@ CREATE TABLE [tills_register] (
     [open_date] varchar(50) NOT NULL DEFAULT '',
     [register_id] int NOT NULL DEFAULT 0,
     [starting_funds] decimal(18,2) NOT NULL DEFAULT 0,
-    [status] varchar(255) NOT NULL DEFAULT '',
+    [status] varchar(255) NOT NULL DEFAULT 'O',
     [terminal] varchar(255) NOT NULL DEFAULT '',
     [tips] decimal(18,2) NOT NULL DEFAULT 0,
     [trans_date] decimal(18,0) NOT NULL DEFAULT 0
@@ -2176,7 +2181,7 @@ CREATE TABLE [tills_register_trans] (
     [credit_tips] decimal(18,2) NOT NULL DEFAULT 0,
     [ebt_paid] decimal(18,2) NOT NULL DEFAULT 0,
     [employee_id] int NOT NULL DEFAULT 0,
-    [eod_status] varchar(255) NOT NULL DEFAULT '',
+    [eod_status] varchar(255) NOT NULL DEFAULT 'O',
     [fee_group] varchar(255) NOT NULL DEFAULT '',
     [giftcard_paid] decimal(18,2) NOT NULL DEFAULT 0,
     [giftcard_tips] decimal(18,2) NOT NULL DEFAULT 0,
@@ -2185,7 +2190,7 @@ CREATE TABLE [tills_register_trans] (
     [order_date] varchar(50) NOT NULL DEFAULT '',
     [order_id] int NOT NULL DEFAULT 0,
     [register_id] int NOT NULL DEFAULT 0,
-    [status] varchar(255) NOT NULL DEFAULT '',
+    [status] varchar(255) NOT NULL DEFAULT 'O',
     [terminal] varchar(255) NOT NULL DEFAULT '',
     [ticket] int NOT NULL DEFAULT 0,
     [till_id] int NOT NULL DEFAULT 0,
@@ -2195,9 +2200,27 @@ CREATE TABLE [tills_register_trans] (
 );
 
 CREATE TABLE [tills_register_users] (
-    [active] varchar(255) NOT NULL DEFAULT '',
+    [active] varchar(255) NOT NULL DEFAULT 'Y',
     [till_id] int NOT NULL DEFAULT 0,
     [user_id] int NOT NULL DEFAULT 0
+);
+
+CREATE TABLE [inventory_units_qty] (
+    [unit_id] int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    [name] varchar(255) NOT NULL DEFAULT '',
+    [abbr] varchar(255) NOT NULL DEFAULT ''
+);
+
+CREATE TABLE [inventory_units_vol_dry] (
+    [unit_id] int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    [name] varchar(255) NOT NULL DEFAULT '',
+    [abbr] varchar(255) NOT NULL DEFAULT ''
+);
+
+CREATE TABLE [inventory_units_vol_liquid] (
+    [unit_id] int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    [name] varchar(255) NOT NULL DEFAULT '',
+    [abbr] varchar(255) NOT NULL DEFAULT ''
 );
 
 

@@ -1,0 +1,207 @@
+Imports Xunit
+Imports MiraZo
+
+' MiraZo's back-office jobs driven from their forms as a user drives them, then checked in the rows
+' they write on the SQL Server stand-in.
+<Collection("HKCU\SOFTWARE\MELRATRA")>
+Public Class BackOfficeTests
+    Private Shared Function Db(ByVal name As String, ParamArray sql() As String) As MELRATRA.Query
+        Dim q As New MELRATRA.Query(PosDatabase.Create(name))
+        ' The schema as frmSplash's own migration leaves it at the program's start.
+        Using splash As New frmSplash()
+            splash.GetType().GetMethod("UpdateDatabase", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(splash, Nothing)
+        End Using
+        For Each s As String In {"INSERT INTO employees (active, fname, lname) VALUES ('Y', ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE', 'Ann'), ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE', 'Lee'))",
+                                 "INSERT INTO employees_passwords VALUES (1, ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE', '1234'))"}.Concat(sql)
+            Assert.True(q.NonQuery(s), s)
+        Next
+        FormDriver.Messages.Clear()
+        Return q
+    End Function
+
+    ' Cash at checkout for employee 1, who first opens a personal bank with the password (bank_open_own and
+    ' the 'O' default of a cart line's status are what the schema script lacks yet; see the report of issue 11).
+    Private Shared ReadOnly CashSetup As String() = {"ALTER TABLE employees_privaledges ADD bank_open_own varchar(1) NOT NULL DEFAULT 'N'",
+        "ALTER TABLE pending_order ADD CONSTRAINT df_pending_order_status DEFAULT 'O' FOR status",
+        "INSERT INTO employees_privaledges (employee_id, bank_open_own) VALUES (1, 'Y')", "UPDATE settings_pos SET accept_cash = 'Y'"}
+    Private Shared ReadOnly PayCash As Action() = {Press(Of frmPassword)("btn1"), Press(Of frmPassword)("btn2"), Press(Of frmPassword)("btn3"), Press(Of frmPassword)("btn4"),
+        Press(Of frmPassword)("btnOK"), Press(Of frmCheckout)("btnExact"), Press(Of frmCheckout)("btnCash"), Press(Of frmChange)("btnOK")}
+
+    <Fact>
+    Public Sub ClockInThenOutRecordsTheShift()
+        Dim q = Db("backoffice_clock", "INSERT INTO employees_jobs (job_title) VALUES ('Cook')",
+                   "INSERT INTO employees_employee2job (employee_id, job_id, payrate) VALUES (1, 1, 12.5)")
+        Dim login As frmLogin = FormDriver.Login()
+        login.Capturer = New DPFP.Capture.Capture()
+        login.Verificator = New DPFP.Verification.Verification()
+        Dim clock = Function(clockIn As Boolean) New frmClock(0, clockIn) With {.formLogin = login}
+
+        FormDriver.Drive(clock(False), Key(Of frmClock)("txtInput", "1234"), Press(Of frmClock)("btnSubmit"))
+        Assert.Equal({"You are not clocked in."}, FormDriver.Messages.ToArray())
+        FormDriver.Drive(clock(True), Key(Of frmClock)("txtInput", "1234"), Press(Of frmClock)("btnSubmit"), Press(Of frmClock_Job)("btnJob1"))
+        Threading.Thread.Sleep(1100)
+        FormDriver.Drive(clock(False), Key(Of frmClock)("txtInput", "1234"), Press(Of frmClock)("btnSubmit"))
+
+        Assert.Equal("I|1|12.50;O|0|0.00", q.SelectString("SELECT STRING_AGG(type + '|' + job + '|' + CONVERT(varchar(20), payrate), ';') FROM employees_clock WHERE employee_id = 1", 0))
+        Assert.True(q.SelectInteger("SELECT MAX(timestamp) - MIN(timestamp) FROM employees_clock", 0) >= 1)
+        Assert.StartsWith("Name: Ann Lee" & vbCrLf & "Clocked Out", FormDriver.Messages.Last())
+
+        ' A manager clocks Bo in (he may not be clocked in twice), and frmLogin's auto clock-out later
+        ' closes a shift that ran past auto_clock_out hours, stamping it five minutes long.
+        For Each sql As String In {"INSERT INTO employees (active, fname, lname) VALUES ('Y', ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE', 'Bo'), ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE', 'Ray'))",
+                                   "INSERT INTO employees_employee2job (employee_id, job_id, payrate) VALUES (2, 1, 11)", "UPDATE settings_pos SET auto_clock_out = '8'"}
+            Assert.True(q.NonQuery(sql), sql)
+        Next
+        FormDriver.Messages.Clear()
+        FormDriver.Drive(New frmClock_Mgr(True), Press(Of frmClock_Mgr)("Button1"), Press(Of frmClock_Job)("btnJob1"))
+        FormDriver.Drive(New frmClock_Mgr(True), Press(Of frmClock_Mgr)("Button1"))
+        Assert.Equal("Employee is already clocked in.", FormDriver.Messages.Last())
+        Dim start As Long = q.SelectInteger("SELECT timestamp FROM employees_clock WHERE employee_id = 2", 0) - 9 * 3600
+        Assert.True(q.NonQuery("UPDATE employees_clock SET timestamp = " & start & " WHERE employee_id = 2"))
+        CType(GetType(frmMain).Assembly.GetType("MiraZo.My.MySettings").GetProperty("Default", Reflection.BindingFlags.Static Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic).GetValue(Nothing), Configuration.ApplicationSettingsBase)("terminal") = "0001"
+        FormDriver.ResetLogin()
+        GetType(frmLogin).GetMethod("tmrAutoClockOut_Tick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(FormDriver.Login(), {Nothing, EventArgs.Empty})
+        Assert.Equal("1|11.00", q.SelectString("SELECT job + '|' + CONVERT(varchar(20), payrate) FROM employees_clock WHERE employee_id = 2 AND type = 'I'", 0))
+        Assert.Equal((start + 300) & "|auto", q.SelectString("SELECT CONVERT(varchar(20), timestamp) + '|' + terminal FROM employees_clock WHERE employee_id = 2 AND type = 'O'", 0))
+        Assert.Equal(2, q.SelectInteger("SELECT COUNT(*) FROM employees_clock WHERE employee_id = 1", 0))
+    End Sub
+
+    <Fact>
+    Public Sub FingerprintEnrolledForAnEmployee()
+        Dim q = Db("backoffice_finger", "INSERT INTO employees (active, fname, lname) VALUES ('Y', ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE', 'Bo'), ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE', 'Ray'))")
+        Dim login As frmLogin = FormDriver.Login()
+        login.Capturer = New DPFP.Capture.Capture()
+        login.Capturer.StartCapture()
+        Dim finger As New DPFP.Sample({1, 2, 3, 4, 5})
+        Dim touch As Action = Sub() DPFP.Capture.Capture.Present(finger)
+
+        FormDriver.Drive(New frmFingerPrint_Employees With {.formLogin = login, .formMain = New frmMain With {.managerID = 1}},
+                         Press(Of frmFingerPrint_Employees)("Button1"), Key(Of frmFingerPrint_EmpInfo)("txtInfoFName", ""), Press(Of frmFingerPrint_EmpInfo)("Button1"),
+                         Key(Of frmFingerPrint_EmpInfo)("txtInfoFName", "Bo"), Press(Of frmFingerPrint_EmpInfo)("Button1"), touch, touch, touch, touch, Press(Of frmFinger_Enroll)("Button1"), Press(Of frmFingerPrint_EmpInfo)("Button2"), Press(Of frmFingerPrint_Employees)("Button4"))
+        login.Capturer.StopCapture()
+
+        Assert.Equal({"Please enter employee information."}, FormDriver.Messages.ToArray())
+        Assert.Equal("2|1", q.SelectString("SELECT CONVERT(varchar(9), employee_id) + '|' + CONVERT(varchar(9), manager_id) FROM employees_finger", 0))
+        Assert.Equal(Security.Cryptography.SHA256.Create().ComputeHash(finger.Data), q.SelectAll("SELECT template FROM employees_finger").Rows(0)(0))
+    End Sub
+    <Fact>
+    Public Sub CustomerAddedEditedAndFoundByPhone()
+        Dim q = Db("backoffice_customer", "INSERT INTO customers (fname) VALUES (ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE', 'Walk-in'))")
+        Dim found As String = Nothing
+        FormDriver.Drive(New frmCustomer, Press(Of frmCustomer)("Button4"), Press(Of frmCustomer_Edit)("Button1"),
+                         Key(Of frmCustomer_Edit)("txtFName", "Ann"), Key(Of frmCustomer_Edit)("txtLName", "Lee"), Key(Of frmCustomer_Edit)("txtPhone", "5551234"), Press(Of frmCustomer_Edit)("Button4"),
+                         Key(Of frmCustomer_Edit)("txtLName", "Leigh"), Press(Of frmCustomer_Edit)("Button4"), Press(Of frmCustomer_Edit)("Button2"),
+                         Key(Of frmCustomer)("txtPhoneLookup", "1234"), Press(Of frmCustomer)("Button1"),
+                         Sub() found = String.Join(";", CType(Find(Of frmCustomer)("lbxCustomer"), ListBox).Items.Cast(Of Object)()), Press(Of frmCustomer)("Button3"))
+
+        Assert.Equal({"Must save customer first!", "Customer has been saved!", "Customer has been saved!"}, FormDriver.Messages.ToArray())
+        ' Her history, as frmMain's customer panel opens it through frmCustDialog.
+        Assert.Equal(DialogResult.No, FormDriver.Drive(New frmCustDialog, Press(Of frmCustDialog)("btnHistory")))
+        Assert.True(q.NonQuery("INSERT INTO orders (invoice_id, customer_id, grand_total, order_date, status) VALUES ('7', 2, 12.5, '20261214193000', 'C')"))
+        Dim history As String = Nothing
+        FormDriver.Drive(New frmCustHistory(2), Sub() history = Find(Of frmCustHistory)("txtOrderCnt").Text & "|" & Find(Of frmCustHistory)("txtOrderTtl").Text & "|" & Find(Of frmCustHistory)("cmbOrders").Text,
+                         Press(Of frmCustHistory)("Button2"))
+        Assert.Equal("1|" & Format(12.5D, "c") & "|12/14/2026 19:30 - " & Format(12.5D, "c"), history)
+        Assert.Equal("Ann Leigh", found)
+        Assert.Equal(2, q.SelectInteger("SELECT COUNT(*) FROM customers", 0))
+    End Sub
+    <Fact>
+    Public Sub CallerIdShowsTheCallersName()
+        Db("backoffice_callerid", "INSERT INTO customers (fname, lname, phone) VALUES (ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE', 'Ann'), ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE', 'Lee'), ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE', '5551234'))")
+        ' The unit's record: a 21-character header, then line, type, start/end, duration, checksum, rings, date, time, number, name.
+        Dim ring = Function(line As String, number As String, name As String) New Action(
+            Sub()
+                Dim record As String = "^^<U>000001<S>000001$" & line & " I S 0000 G A1 12/15 07:05 PM " & number.PadRight(15) & name.PadRight(15)
+                Using udp As New Net.Sockets.UdpClient()
+                    udp.Send(Text.Encoding.ASCII.GetBytes(record), record.Length, "127.0.0.1", callerIdReceiverClass.Port)
+                End Using
+            End Sub)
+        Dim shown As New List(Of String)
+        Dim look As Action = Sub()
+                                 For Each row As String In {"panLine1", "panLine2"}
+                                     Dim p As Control = Find(Of frmCallerID)(row)
+                                     shown.Add(p.Controls("lbName").Text & "|" & p.Controls("lbNumber").Text & "|" & p.Controls("lblFound").Text)
+                                 Next
+                             End Sub
+        Dim wait As Action = Sub() Threading.Thread.Sleep(100)
+        FormDriver.Drive(New frmCallerID, wait, ring("01", "5551234", "LEE ANN"), ring("02", "5559876", "SMITH BOB"), wait, wait, look,
+                         Sub() Application.OpenForms.OfType(Of frmCallerID)().Last().Close())
+
+        Assert.Equal({"Ann Lee|5551234|Existing Customer", "SMITH BOB|5559876|Not Found"}, shown.ToArray())
+    End Sub
+    <Fact>
+    Public Sub AccountPaymentLowersTheBalance()
+        Dim q = Db("backoffice_account", CashSetup.Concat({"INSERT INTO accounts (account_name, account_balance) VALUES ('Smith Co', 100)"}).ToArray())
+        Dim main As New frmMain With {.formLogin = Login()}
+        main._UserID = 1
+        FormDriver.Drive(New frmAccountPayment With {.formMain = main},
+                         {Press(Of frmAccountPayment)("Button3"), Pick(Of frmAccountPayment)("lbxAccounts", 0), Key(Of frmAccountPayment)("txtPayment", "25.00"),
+                          Press(Of frmAccountPayment)("Button3"), Press(Of frmConfirm)("btnYes")}.Concat(PayCash).ToArray())
+
+        Assert.Equal({"You must select an account."}, FormDriver.Messages.ToArray())
+        Assert.Equal(75D, q.SelectDecimal("SELECT account_balance FROM accounts", 0))
+        Assert.Equal(1, q.SelectInteger("SELECT COUNT(*) FROM accounts_payment2account WHERE account_id = 1 AND invoice_id IN (SELECT invoice_id FROM orders WHERE grand_total = 25)", 0))
+    End Sub
+    <Fact>
+    Public Sub MemberAddedWithANumberAndFoundByIt()
+        Dim q = Db("backoffice_members", "INSERT INTO customers (fname) VALUES (ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE', 'Walk-in'))",
+                   "INSERT INTO customers (fname, lname, phone) VALUES (ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE', 'Ann'), ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE', 'Lee'), ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE', '5551234'))")
+        Dim found As String = Nothing
+        FormDriver.Drive(New frmMemberships_Prompt, Press(Of frmMemberships_Prompt)("btnManage"),
+                         Press(Of frmMemberships)("Button1"), Press(Of frmMemberships_Edit)("btnSave"), Key(Of frmMemberships_Edit)("txtName", "Gold"), Press(Of frmMemberships_Edit)("btnSave"),
+                         Pick(Of frmMemberships)("lbxMemberships", 0), Press(Of frmMemberships)("Button3"),
+                         Key(Of frmMemberships_Customer)("txtPhoneLookup", "1234"), Press(Of frmMemberships_Customer)("Button1"), Pick(Of frmMemberships_Customer)("lbxCustomer", 0), Press(Of frmMemberships_Customer)("Button3"),
+                         Key(Of frmMemberNumber)("txtMemNum", "77"), Press(Of frmMemberNumber)("Button5"),
+                         Pick(Of frmMemberships)("lbxMembers", 0), Press(Of frmMemberships)("Button6"), Key(Of frmMemberNumber)("txtMemNum", "88"), Press(Of frmMemberNumber)("Button5"),
+                         CloseForm(Of frmMemberships)(), Press(Of frmMemberships_Prompt)("btnCheck"),
+                         Key(Of frmMemberships_Check)("txtNum", "77"), Press(Of frmMemberships_Check)("Button2"), Key(Of frmMemberships_Check)("txtNum", "88"), Press(Of frmMemberships_Check)("Button2"),
+                         Sub() found = String.Join(";", CType(Find(Of frmMemberships_Check)("lbxMemberships"), ListBox).Items.Cast(Of Object)()),
+                         Press(Of frmMemberships_Check)("Button1"), Press(Of frmMemberships_Prompt)("btnCancel"))
+
+        Assert.Equal({"You must enter a membership name.", "No memberships found."}, FormDriver.Messages.ToArray())
+        Assert.Equal("Gold", found)
+        Assert.Equal("2|88", q.SelectString("SELECT CONVERT(varchar(9), customer_id) + '|' + CONVERT(varchar(9), member_num) FROM memberships_customer2membership", 0))
+    End Sub
+
+    <Fact>
+    Public Sub ReservationTakesADeposit()
+        Dim q = Db("backoffice_reservation", CashSetup.Concat({"ALTER TABLE customers_reservations ADD CONSTRAINT df_reservation_status DEFAULT 'O' FOR status",
+                   "INSERT INTO customers (fname) VALUES (ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE', 'Walk-in'))",
+                   "INSERT INTO customers (fname, lname) VALUES (ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE', 'Ann'), ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE', 'Lee'))"}).ToArray())
+        Dim main As New frmMain With {.formLogin = Login()}
+        main._UserID = 1
+        FormDriver.Drive(New frmReservation_New(2) With {.formMain = main}, Key(Of frmReservation_New)("txtGuests", "4"),
+                         Sub() CType(Find(Of frmReservation_New)("cmbDate"), DateTimePicker).Value = Today.AddDays(1), Pick(Of frmReservation_New)("cmbFromAMPM", 1), Pick(Of frmReservation_New)("cmbToAMPM", 1),
+                         Press(Of frmReservation_New)("btnTransfer"))
+        FormDriver.Drive(New frmReservations With {.formMain = main},
+                         {Press(Of frmReservations)("Button2"), Press(Of frmReservation_New)("btnDeposits"), Press(Of frmReservations_Deposits)("Button2"),
+                          Press(Of frmReservation_Deposit_Amt)("btnOK"), Key(Of frmReservation_Deposit_Amt)("txtAmount", "20"), Press(Of frmReservation_Deposit_Amt)("btnOK")}.Concat(PayCash).Concat(
+                         {Press(Of frmReservations_Deposits)("Button3"), Press(Of frmReservation_New)("Button2"), Press(Of frmReservations)("Button3")}).ToArray())
+
+        Assert.Equal({"Reservation has been saved.", "Please enter an amount."}, FormDriver.Messages.ToArray())
+        Assert.Equal("2|4|O", q.SelectString("SELECT CONVERT(varchar(9), customer_id) + '|' + CONVERT(varchar(9), num_guests) + '|' + status FROM customers_reservations", 0))
+        Assert.Equal(20D, q.SelectDecimal("SELECT amount FROM customers_reservations_deposits WHERE reservation_id = 1 AND employee_id = 1", 0))
+        Assert.Equal(20D, q.SelectDecimal("SELECT SUM(cash_paid) FROM tills_employees WHERE employee_id = 1", 0))
+    End Sub
+    <Fact>
+    Public Sub VoidNeedsAReasonBacksOutThePaymentAndReRings()
+        Dim q = Db("backoffice_void", "INSERT INTO orders (invoice_id, order_id, ticket, employee_id, terminal, method, grand_total, order_date, status, eod_status) VALUES (1001, 5, 1, 1, '0001', 'T', 10, '" & Format(Now, "yyyyMMddHHmmss") & "', 'C', 'O')",
+                   "INSERT INTO tills_employees (invoice_id, order_id, ticket, employee_id, terminal, cash_paid) VALUES ('1001', 5, 1, 1, '0001', 10)",
+                   "INSERT INTO pending_order (unique_id, id, ticket, terminal, item_name, price, quantity, status) VALUES (1, 5, 1, '0001', 'Burger', 10, 1, 'C')",
+                   "INSERT INTO orders_receipts (invoice_id, receiptR) VALUES ('1001', 'Sale')",
+                   "INSERT INTO settings_terminals (terminal, station_printer) VALUES ('0001', 'Receipt')")
+        MiraZo.Settings.DownloadSettings(q.GetTerminalID("0001"))
+        Dim main As New frmMain With {.formLogin = Login(), .managerID = 1}
+        main._UserID = 1
+        FormDriver.Drive(main, Tap(Of frmMain)("btnViewTrans"), Sub() CType(Find(Of frmMain)("dgvVoid"), DataGridView).Rows(0).Selected = True, Tap(Of frmMain)("btnViewTransaction"),
+                         Tap(Of frmMain)("btnVoid"), Press(Of frmConfirm)("btnYes"), Press(Of frmReason)("btnOK"), Pick(Of frmReason)("txtReason", 0), Press(Of frmReason)("btnOK"),
+                         Tap(Of frmMain)("btnReprintReceipts"), Tap(Of frmMain)("btnRering"), Press(Of frmConfirm)("btnYes"), Press(Of frmRering)("btnCheckout"), CloseForm(Of frmMain)())
+
+        Assert.Equal({"Please select a reason."}, FormDriver.Messages.ToArray())
+        Assert.Equal("V|Customer Request", q.SelectString("SELECT status + '|' + notes FROM orders WHERE invoice_id = 1001", 0))
+        Assert.Equal(0D, q.SelectDecimal("SELECT SUM(cash_paid) FROM tills_employees WHERE invoice_id = '1001'", 0))
+        ' The void receipt, then its reprint; the re-rung order holds the voided order's line.
+        Assert.Equal("2|1|Y", q.SelectString("SELECT CONVERT(varchar(9), COUNT(*)) + '|' + CONVERT(varchar(9), COUNT(DISTINCT receipt)) + '|' + MAX(CASE WHEN receipt = (SELECT receiptR FROM orders_receipts WHERE invoice_id = '1001') THEN 'Y' ELSE 'N' END) FROM printer_receipts WHERE printer_name = 'Receipt'", 0))
+        Assert.Equal("Burger|10.00", q.SelectString("SELECT item_name + '|' + CONVERT(varchar(20), price) FROM pending_order WHERE id <> 5", 0))
+    End Sub
+End Class

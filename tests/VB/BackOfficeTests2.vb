@@ -1,0 +1,256 @@
+Imports Xunit
+Imports MiraZo
+Imports FormDriver
+
+' MiraZo's till, end-of-day, menu, backup, settings and background jobs, opened from frmMain's control
+' panel or frmLogin as a user opens them and checked in the rows they write on the SQL Server stand-in.
+<Collection("HKCU\SOFTWARE\MELRATRA")>
+Public Class BackOfficeTests2
+    ' Defaults the code relies on and the schema script does not give yet (see the report of issue 11).
+    Private Shared ReadOnly SchemaGaps As String() = {
+        "ALTER TABLE tills_register ADD CONSTRAINT df_till_status DEFAULT 'O' FOR status",
+        "ALTER TABLE menu_menus ADD CONSTRAINT df_menu_active DEFAULT 'Y' FOR active",
+        "ALTER TABLE tills_register_users ADD CONSTRAINT df_till_user_active DEFAULT 'Y' FOR active",
+        "ALTER TABLE employees_privaledges ADD till_open_own varchar(1) NOT NULL DEFAULT 'N', till_close_own varchar(1) NOT NULL DEFAULT 'N', till_bank_open_all varchar(1) NOT NULL DEFAULT 'N', till_bank_close_all varchar(1) NOT NULL DEFAULT 'N', petty varchar(1) NOT NULL DEFAULT 'N', settings varchar(1) NOT NULL DEFAULT 'N', backup_system varchar(1) NOT NULL DEFAULT 'N', transfer_inventory varchar(1) NOT NULL DEFAULT 'N', printer_error varchar(1) NOT NULL DEFAULT 'N'"}
+
+    Private Shared Function Db(ByVal name As String, ParamArray sql() As String) As MELRATRA.Query
+        Dim q As New MELRATRA.Query(PosDatabase.Create(name))
+        ' frmLogin reads its connection from the registry when made: a new one for the new database.
+        Login().Dispose()
+        ' The schema upgrade frmSplash runs on start.
+        Using splash As New frmSplash()
+            splash.GetType().GetMethod("UpdateDatabase", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(splash, Nothing)
+        End Using
+        For Each s As String In SchemaGaps.Concat({
+                "INSERT INTO employees (active, fname, lname) VALUES ('Y', ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE', 'Ann'), ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE', 'Lee'))",
+                "INSERT INTO employees_passwords VALUES (1, ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE', '1234'))",
+                "INSERT INTO settings_terminals (terminal, has_till, time_out, station_printer, drawer1) VALUES ('0001', 'Y', '300', 'Receipt', 'Drawer')"}).Concat(sql)
+            Assert.True(q.NonQuery(s), s)
+        Next
+        ' The terminal's settings as frmSplash takes them on start.
+        MiraZo.Settings.DownloadSettings(1)
+        Login().Capturer = New DPFP.Capture.Capture()
+        FormDriver.Messages.Clear()
+        Return q
+    End Function
+
+    ''' <summary>frmMain as the login leaves it for employee 1, not shown.</summary>
+    Private Shared Function Main() As frmMain
+        Dim m As New frmMain With {.formLogin = Login()}
+        m._UserID = 1
+        Return m
+    End Function
+
+    ''' <summary>One user step: a click (text Nothing) or keyed text on a control of the newest open form of type T.</summary>
+    Private Shared Function S(Of T As Form)(ByVal name As String, Optional ByVal text As String = Nothing) As Tuple(Of Type, String, String)
+        Return Tuple.Create(GetType(T), name, text)
+    End Function
+
+    ''' <summary>
+    ''' Runs open (which shows a form modally) while a timer plays the steps, each once its form is the newest
+    ''' visible one, closing and recording every frmDialog on the way; a form that waits 10 s for a step is closed.
+    ''' </summary>
+    Private Shared Sub Play(ByVal open As Action, ParamArray steps() As Tuple(Of Type, String, String))
+        Dim i As Integer = 0, idle As Integer = 0, last As Form = Nothing
+        Dim t As New Timer With {.Interval = 50}
+        AddHandler t.Tick, Sub()
+                               Dim top As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(x) x.Visible)
+                               Dim settled As Boolean = top Is last
+                               last = top
+                               If Not settled Then
+                               ElseIf TypeOf top Is frmDialog Then
+                                   Messages.Add(top.Controls.Find("lblMessage", True)(0).Text)
+                                   top.Close()
+                               ElseIf top.GetType().Name = "MessageBoxForm" Then
+                                   top.Close()
+                               ElseIf top IsNot Nothing AndAlso i < steps.Length AndAlso top.GetType() Is steps(i).Item1 Then
+                                   Dim c As Control = top.Controls.Find(steps(i).Item2, True)(0)
+                                   If steps(i).Item3 Is Nothing Then
+                                       top.BeginInvoke(New Action(AddressOf CType(c, Button).PerformClick))
+                                   ElseIf steps(i).Item3 = "?" Then
+                                       Messages.Add(c.Text)
+                                   Else
+                                       c.Text = steps(i).Item3
+                                   End If
+                                   i += 1 : idle = 0
+                               ElseIf top IsNot Nothing AndAlso i < steps.Length AndAlso steps(i).Item1 Is GetType(FolderBrowserDialog) AndAlso top.GetType().DeclaringType Is GetType(CommonDialog) Then
+                                   ' Mono's folder browser: the user picks the folder in its tree and presses OK.
+                                   Dim flags As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+                                   Dim dialog As Object = top.GetType().GetField("owner", flags).GetValue(top)
+                                   Dim tree As Object = GetType(FolderBrowserDialog).GetField("folderBrowserTreeView", flags).GetValue(dialog)
+                                   tree.GetType().GetProperty("SelectedPath").SetValue(tree, steps(i).Item3)
+                                   top.BeginInvoke(New Action(AddressOf CType(GetType(FolderBrowserDialog).GetField("okButton", flags).GetValue(dialog), Button).PerformClick))
+                                   i += 1 : idle = 0
+                               Else
+                                   idle += 1
+                                   If idle > 200 AndAlso top IsNot Nothing Then top.Close() : idle = 0
+                               End If
+                           End Sub
+        t.Start()
+        Try
+            open()
+        Finally
+            t.Dispose()
+        End Try
+        Assert.Equal(steps.Length, i)
+    End Sub
+
+    Private Shared Function Folder(ByVal path As String) As Tuple(Of Type, String, String)
+        Return Tuple.Create(GetType(FolderBrowserDialog), "", path)
+    End Function
+
+    ''' <summary>Clicks a button of a form that is not on screen (frmMain's control panel) as the user does.</summary>
+    Private Shared Sub ClickOn(ByVal f As Form, ByVal name As String, ParamArray steps() As Tuple(Of Type, String, String))
+        Play(Sub() GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.Controls.Find(name, True)(0), {EventArgs.Empty}), steps)
+    End Sub
+
+    Private Shared Function Password(ByVal pin As String) As Tuple(Of Type, String, String)()
+        Return {S(Of frmPassword)("txtPassword", pin), S(Of frmPassword)("btnOK")}
+    End Function
+
+    <Fact>
+    Public Sub TillOpenedPaidOutAndClosedWithItsTotals()
+        Dim q = Db("backoffice2_till", "INSERT INTO employees_privaledges (employee_id, till_open_own, till_close_own, petty) VALUES (1, 'Y', 'Y', 'Y')",
+                   "UPDATE settings_pos SET till_start = '100', print_close_till = 'Y'")
+        Dim m As frmMain = Main()
+        ClickOn(m, "btnTillManager", {S(Of frmTillBankMgr)("btnTill1"), S(Of frmTill_Open)("btnStandard")}.Concat(Password("1234")).Concat({S(Of frmTillBankMgr)("Button1")}).ToArray())
+        Assert.Equal("O", q.SelectString("SELECT status FROM tills_register WHERE register_id = 1", 0))
+        Assert.Equal(100D, q.SelectDecimal("SELECT starting_funds FROM tills_register WHERE register_id = 1", 0))
+
+        ClickOn(m, "btnPayInOut", S(Of frmPetty)("btnOut"), S(Of frmPetty2)("txtAmount", "20"), S(Of frmPetty2)("txtNotes", "ice"),
+                S(Of frmPetty2)("Button8"), S(Of frmPetty2)("Button3"))
+        Assert.Equal(-20D, q.SelectDecimal("SELECT SUM(cash_paid) FROM tills_register_trans WHERE till_id = 1", 0))
+        ClickOn(m, "btnNoSale")
+        Assert.Equal(1, q.SelectInteger("SELECT COUNT(*) FROM tills_register_trans WHERE till_id = 1 AND invoice_id = -5", 0))
+        Assert.Equal(2, q.SelectInteger("SELECT COUNT(*) FROM printer_receipts WHERE type = 'D' AND printer_name = 'Drawer'", 0))
+
+        ClickOn(m, "btnTillManager", {S(Of frmTillBankMgr)("btnTill1")}.Concat(Password("4321")).Concat(Password("1234")).Concat({S(Of frmTillBankMgr)("Button1")}).ToArray())
+        Assert.Equal({"Pay In / Out has been completed!", "You have entered an invalid password.  Please Try Again."}, Messages.ToArray())
+        Assert.Equal("L", q.SelectString("SELECT status FROM tills_register", 0))
+        Assert.Equal(-20D, q.SelectDecimal("SELECT cash_read FROM tills_register_log WHERE till_id = 1", 0))
+        Assert.Contains("100.00", q.SelectString("SELECT receipt FROM printer_receipts WHERE receipt LIKE '%Till%' ORDER BY receipt_id DESC", 0))
+    End Sub
+    ''' <summary>MiraZo's own My.Settings (Friend): what the program holds in memory and reloads from disk on start.</summary>
+    Private Shared Function Settings() As Configuration.ApplicationSettingsBase
+        Return CType(GetType(frmLogin).Assembly.GetType("MiraZo.My.MySettings").GetProperty("Default", Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing), Configuration.ApplicationSettingsBase)
+    End Function
+
+    <Fact>
+    Public Sub EndOfDayClosesTheDaysOrders()
+        Dim q = Db("backoffice2_eod", "ALTER TABLE orders ADD CONSTRAINT df_orders_eod DEFAULT 'O' FOR eod_status",
+                   "UPDATE settings_pos SET eod_print = 'Y'", "INSERT INTO tables_info (table_number, status) VALUES ('5', '1')",
+                   "INSERT INTO orders (status, order_id, invoice_id, method, subtotal, grand_total, cash_paid, order_date, order_datetime) VALUES ('C', 1, 1, 'T', 10, 10.8, 10.8, '" & Format(Now, "yyyyMMddHHmmss") & "', CURRENT_TIMESTAMP)")
+        ClickOn(Main(), "btnEOD")
+        Assert.Equal({"End of Day can not be performed:" & vbCrLf & "There is 1 table open." & vbCrLf}, Messages.ToArray())
+        Assert.Equal(1, q.SelectInteger("SELECT COUNT(*) FROM orders WHERE eod_status = 'O'", 0))
+
+        q.NonQuery("UPDATE tables_info SET status = '0'")
+        ClickOn(Main(), "btnEOD")
+        Assert.Equal(0, q.SelectInteger("SELECT COUNT(*) FROM orders WHERE eod_status = 'O'", 0))
+        Assert.Equal(1, q.SelectInteger("SELECT COUNT(*) FROM end_of_day", 0))
+    End Sub
+
+    <Fact>
+    Public Sub DataCompilerCompilesHourlySales()
+        Dim q = Db("backoffice2_compiler", "INSERT INTO employees_privaledges (employee_id, settings) VALUES (1, 'Y')",
+                   "INSERT INTO orders (status, order_id, invoice_id, method, subtotal, taxtotal, grand_total, cash_paid, order_datetime) VALUES ('C', 1, 1, 'T', 10, 0.8, 10.8, 10.8, CURRENT_TIMESTAMP)")
+        Dim lf As frmLogin = Login()
+        Dim keyDown As Reflection.MethodInfo = GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        Play(Sub()
+                 For Each k As Keys In {Keys.ControlKey, Keys.Menu, Keys.C}
+                     keyDown.Invoke(lf, {New KeyEventArgs(k)})
+                 Next
+             End Sub, Password("1234"))
+        Dim compiler As frmDataCompiler = Application.OpenForms.OfType(Of frmDataCompiler)().Single()
+        Dim reports As CheckedListBox = CType(compiler.Controls.Find("cklstReports", True)(0), CheckedListBox)
+        CType(compiler.Controls.Find("datetimeStart", True)(0), DateTimePicker).Value = Today
+        CType(compiler.Controls.Find("datetimeEnd", True)(0), DateTimePicker).Value = Today
+        CType(compiler.Controls.Find("btnRun", True)(0), Button).PerformClick()
+        Assert.Contains("No Reports Selected.", compiler.Controls.Find("txtboxResults", True)(0).Text)
+        reports.SetItemChecked(0, True)
+        CType(compiler.Controls.Find("btnRun", True)(0), Button).PerformClick()
+        compiler.Close()
+        Assert.Equal(10.8D, q.SelectDecimal("SELECT SUM(grosstotal) FROM hourly_gross", 0))
+    End Sub
+
+    <Fact>
+    Public Sub SettingSavedInFrmSettingsIsReadBackAfterRestart()
+        Dim q = Db("backoffice2_settings", "INSERT INTO employees_privaledges (employee_id, settings) VALUES (1, 'Y')")
+        ClickOn(Login(), "Button29", Password("4321").Concat(Password("1234")).Concat({S(Of frmSettings)("txtTimeOut", "15"), S(Of frmSettings)("btnTill")}).ToArray())
+        Assert.Equal("900", q.SelectString("SELECT time_out FROM settings_terminals WHERE terminal = '0001'", 0))
+        Settings()("time_out") = 0
+        Settings().Reload()
+        Assert.Equal(900, CInt(Settings()("time_out")))
+        Assert.Equal({"You have entered an invalid password.  Please Try Again."}, Messages.ToArray())
+        ' Printer and pole display settings (L.Button30), saved the same way.
+        ClickOn(Login(), "Button30", Password("1234").Concat({S(Of frmPrinterSettings)("txtDrawer1", "Drawer A"), S(Of frmPrinterSettings)("txtLine1", "Welcome"),
+                S(Of frmPrinterSettings)("btnTill")}).ToArray())
+        Assert.Equal("Drawer A|Welcome", q.SelectString("SELECT drawer1 + '|' + pole_display_line1 FROM settings_terminals WHERE terminal = '0001'", 0))
+    End Sub
+    <Fact>
+    Public Sub MenuItemAddedInFrmMenuShowsOnFrmMain()
+        Dim q = Db("backoffice2_menu", "UPDATE settings_terminals SET station_dinein = 'Y'",
+                   "INSERT INTO menu_category (cat_name, color, hasdinein, hastakeout, hasdelivery, hasbar, hastable, page, slot) VALUES ('Pizza', 'Blue', 'Y', 'Y', 'Y', 'Y', 'Y', 1, 0)")
+        Dim m As frmMain = Main()
+        ClickOn(m, "btnMenu", S(Of frmMenu)("Button14"), S(Of frmMenu)("btnCatItem1"), S(Of frmMenu)("btnMenu1"), S(Of frmMenu_Items)("Button1"),
+                S(Of frmMenu)("btnMenu1"), S(Of frmMenu_Items)("txtName", "Calzone"), S(Of frmMenu_Items)("txtPrice", "9.50"), S(Of frmMenu_Items)("Button1"), S(Of frmMenu)("Button13"))
+        Assert.Equal("You must enter a name for the item." & vbNewLine & "You must enter a price for this item." & vbNewLine & "Price must be a positive number.", Messages(0))
+        Assert.Equal(1, q.SelectInteger("SELECT COUNT(*) FROM menu_menus", 0))
+        Play(Sub() m.Show())
+        ClickOn(m, "btnDineIn")
+        ClickOn(m, "btnCat1")
+        Assert.Equal("Calzone", m.Controls.Find("btnMenu1", True)(0).Text)
+        m.Close()
+    End Sub
+
+    <Fact>
+    Public Sub BackupWritesTheDatabaseFile()
+        If CStr(Settings()("database")).Trim() = "" Then Settings()("database") = Settings().Properties("database").DefaultValue
+        ' The folder browser opens on the desktop: the user picks a folder there.
+        Dim dir As String = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Desktop), "backoffice2_backup")
+        IO.Directory.CreateDirectory(dir)
+        Dim file As String = IO.Path.Combine(dir, CStr(Settings()("database")) & ".bak")
+        IO.File.Delete(file)
+        Dim q = Db(CStr(Settings()("database")), "INSERT INTO employees_privaledges (employee_id, backup_system) VALUES (1, 'Y')",
+                   "INSERT INTO employees (active) VALUES ('Y')", "INSERT INTO employees_passwords VALUES (2, ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE', '5555'))")
+        ClickOn(Main(), "btnBackup", Password("5555").Concat({S(Of frmPassword)("btnCancel")}).ToArray())
+        Assert.False(IO.File.Exists(file))
+        ClickOn(Main(), "btnBackup", Password("1234").Concat({Folder(dir)}).ToArray())
+        Assert.Equal({"You do not have permission to do this.", "Backup Complete."}, Messages.ToArray())
+        Assert.True(IO.File.Exists(file))
+        Assert.Equal(Format(Now, "yyyyMMdd"), q.SelectString("SELECT last_backup FROM settings_pos", 0))
+        IO.Directory.Delete(dir, True)
+    End Sub
+
+    <Fact>
+    Public Sub PrinterErrorIsShownAndIgnored()
+        Dim q = Db("backoffice2_printer", "UPDATE settings_pos SET override_printer_error = 'Y'", "INSERT INTO employees_privaledges (employee_id, printer_error) VALUES (1, 'Y')",
+                   "INSERT INTO printer_receipts (time, printer_name, type, terminal, status, receipt) VALUES ('20261215093000', 'Kitchen1', 'K', '0001', 'E', 'Soup')")
+        Dim timer As Timer = CType(GetType(frmLogin).GetProperty("tmrPrintError", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Login()), Timer)
+        Play(Sub() GetType(Timer).GetMethod("OnTick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(timer, {EventArgs.Empty}),
+             {S(Of frmPrinterError)("lblPrinter", "?"), S(Of frmPrinterError)("lblType", "?"), S(Of frmPrinterError)("Button2")}.Concat(Password("4321")).Concat(Password("1234")).ToArray())
+        Assert.Equal({"Printer: Kitchen1", "Receipt Type: Kitchen", "You have entered an invalid password.  Please Try Again."}, Messages.ToArray())
+        Assert.Equal("I", q.SelectString("SELECT status FROM printer_receipts", 0))
+    End Sub
+    <Fact>
+    Public Sub InventoryTransferMovesTheScannedItems()
+        Dim q = Db("backoffice2_inventory", "INSERT INTO employees_privaledges (employee_id, transfer_inventory) VALUES (1, 'Y')",
+                   "INSERT INTO inventory_databases (name) VALUES ('Kitchen')", "INSERT INTO inventory_databases (name) VALUES ('Bar')",
+                   "INSERT INTO inventory_items (barcode, item_name, active) VALUES ('4711', 'Limes', 'Y')")
+        ClickOn(Main(), "btnTransferInventory", Password("1234").Concat({S(Of frmTransferInventory)("Button5"), S(Of frmTransferInventory)("txtInput", "4711"), S(Of frmTransferInventory)("btnEnter"),
+                S(Of frmTransferInventory)("cmbFrom", "Kitchen"), S(Of frmTransferInventory)("cmbTo", "Bar"), S(Of frmTransferInventory)("Button5"), S(Of frmConfirm)("btnYes")}).ToArray())
+        Assert.Equal({"You must select a database to transfer from." & vbNewLine & "You must select a database to transfer to."}, Messages.ToArray())
+        Assert.Equal("-1.00|1|1.00|2", q.SelectString("SELECT STRING_AGG(CONVERT(varchar(20), count) + '|' + CONVERT(varchar(20), database_id), '|') FROM inventory_items_count WHERE item_id = 1", 0))
+        Assert.Equal(0, q.SelectInteger("SELECT COUNT(*) FROM inventory_transfer_items", 0))
+    End Sub
+    <Fact>
+    Public Sub SignOffClosesTheOrderScreenAndExitAsksForAPassword()
+        Db("backoffice2_signoff", "UPDATE settings_pos SET override_exit = 'Y'")
+        Dim m As frmMain = Main()
+        Play(Sub() m.Show())
+        ClickOn(m, "btnSignOff")
+        Assert.True(m.IsDisposed)
+        ClickOn(Login(), "btnExit", Password("4321").Concat({S(Of frmPassword)("btnCancel")}).ToArray())
+        Assert.Equal({"You have entered an invalid password.  Please Try Again."}, Messages.ToArray())
+    End Sub
+End Class

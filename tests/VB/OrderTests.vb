@@ -1,0 +1,204 @@
+Imports System.Configuration
+Imports System.Reflection
+Imports Xunit
+Imports MiraZo
+
+' frmMain's order jobs, driven as a user drives them: the test clicks frmMain's buttons (through
+' their Click handlers) against a database made from the schema script, upgraded by frmSplash's
+' own migration, with a one-item menu entered through SQL. Dialogs that a click opens are answered
+' from a timer: frmDialog is closed (its message recorded), other dialogs get the queued button presses.
+<Collection("HKCU\SOFTWARE\MELRATRA")>
+Public Class OrderTests
+    Private ReadOnly messages As New List(Of String)
+    Private ReadOnly answers As New Queue(Of String)
+    Private ReadOnly q As MELRATRA.Query
+    Private ReadOnly main As frmMain
+    Private ReadOnly settings As ApplicationSettingsBase
+    Private Shared created As Integer
+
+    Public Sub New()
+        IO.Directory.CreateDirectory("logs")
+        IO.File.Delete("logs/obtador.log")
+        ' A database of its own per test: the stand-in keeps a used one open.
+        created += 1
+        Dim db As String = "mirazo_order_tests" & created
+        Dim cs As String = SqlStandIn.CreateDatabase(db, WithDefaults())
+        Dim reader As New MELRATRA.RegistryReader()
+        For Each kv As String() In {({"server", SqlStandIn.ServerName}), ({"database", db}), ({"uid", "sa"}), ({"pwd", "standin"}), ({"terminal", "0001"})}
+            reader.SetValue(kv(0), kv(1))
+        Next
+        q = New MELRATRA.Query(cs)
+        Using splash As New frmSplash()
+            splash.GetType().GetMethod("UpdateDatabase", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(splash, Nothing)
+        End Using
+        For Each sql As String In {
+            "INSERT INTO employees (active, fname, lname) VALUES ('Y', ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE','Ann'), ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE','Server'))",
+            "INSERT INTO employees (active, fname, lname) VALUES ('Y', ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE','Dan'), ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE','Driver'))",
+            "INSERT INTO settings_terminals (terminal, station_dinein, station_takeout, station_delivery, station_bartab, num_printers, printer1_dinein, printer1_takeout, printer1_delivery, printer1_bar) VALUES ('0001', 'Y', 'Y', 'Y', 'Y', '1', 'Kitchen', 'Kitchen', 'Kitchen', 'Kitchen')",
+            "UPDATE settings_pos SET bank_takeout = 'Y', bank_delivery = 'Y', bank_dinein = 'Y', bank_bar = 'Y', station1 = 'Kitchen', station1_active = 'Y'",
+            "INSERT INTO customers (fname, lname, phone) VALUES (ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE','Walk'), ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE','In'), ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE','0'))",
+            "INSERT INTO customers (fname, lname, phone) VALUES (ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE','Pat'), ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE','Pickup'), ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE','5550100'))",
+            "INSERT INTO employees_passwords (employee_id, password) VALUES (2, ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE','2222'))",
+            "INSERT INTO menu_taxcodes (taxcode_name, taxrate, selectable, reverse) VALUES ('Sales', 8, 'N', 'N')",
+            "INSERT INTO menu_modifiers (modifier_abb, modifier_name) VALUES ('XTRA', 'Extra')",
+            "INSERT INTO menu_category (cat_name, color, hasdinein, hastakeout, hasdelivery, hasbar, hastable, page, slot) VALUES ('Food', 'Blue', 'Y', 'Y', 'Y', 'Y', 'Y', 1, 0)",
+            "INSERT INTO menu_menus (cat_id, active, color, hasdinein, hastakeout, hasdelivery, hasbar, hastable, menu_name, slot, sub_items, unavailable, pos_image) VALUES (1, 'Y', 'Blue', 'Y', 'Y', 'Y', 'Y', 'Y', 'Burger', 0, 'N', 'N', 'N')",
+            "INSERT INTO menu_items (menu_id, active, item_name, item_price, taxable, printer) VALUES (1, 'Y', 'Burger', 10.00, '1', 1)",
+            "INSERT INTO menu_optionsets (optionset_name, type, has_dinein, has_takeout, has_delivery, has_bar, has_table) VALUES ('Toppings', 'O', 'Y', 'Y', 'Y', 'Y', 'Y')",
+            "INSERT INTO menu_item2optionset (item_id, optionset_id) VALUES (1, 1)",
+            "INSERT INTO menu_options (optionset_id, option_name, option_price, hasmod1, mod1) VALUES (1, 'Cheese', 1.00, 'Y', 0.50)"}
+            Assert.True(q.NonQuery(sql), sql)
+        Next
+        settings = CType(GetType(frmMain).Assembly.GetType("MiraZo.My.MySettings").GetProperty("Default", BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic).GetValue(Nothing), ApplicationSettingsBase)
+        settings("terminal") = "0001"
+        MiraZo.Settings.DownloadSettings(q.GetTerminalID("0001"))
+        main = New frmMain()
+        main._UserID = 1
+        ' The login form's default instance, which frmMain itself themes through.
+        Dim forms As Object = GetType(frmMain).Assembly.GetType("MiraZo.My.MyProject").GetProperty("Forms", BindingFlags.Static Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(Nothing)
+        main.formLogin = CType(forms.GetType().GetProperty("frmLogin").GetValue(forms), frmLogin)
+        Run(Sub() main.Show())
+    End Sub
+
+    ' Column defaults the order code relies on (its INSERTs leave these out and its SELECTs look for
+    ' them), which the schema script does not give yet: reported for txtScript.sql.
+    Private Shared ReadOnly Defaults As String() = {
+        "pending_order.status=O", "pending_order.printed=N", "pending_order.eod_status=O", "pending_order.remove=N",
+        "pending_order.iscomped=N", "pending_order.fired=N", "pending_order.discounted=N", "pending_order.coup_used=N",
+        "pending_order.scanned=N", "pending_order.count_sales=Y", "pending_options.status=O", "pending_options.qty_mod=0", "orders.eod_status=O",
+        "orders_lookup.eod_status=O", "orders_lookup.status=O", "orders_tickets.paid=N", "orders_tickets.picked_up=N",
+        "orders_pending.picked_up=N", "orders_tabs.saved=N", "orders_comps.eod_status=O", "orders_removals.eod_status=O",
+        "orders_removals.printed=N"}
+
+    Private Shared Function WithDefaults() As String
+        Dim text As String = IO.File.ReadAllText(IO.Path.Combine(SqlStandIn.RepoRoot(), PosDatabase.Script))
+        For Each d As String In Defaults
+            Dim parts As String() = d.Split("."c, "="c)
+            text = System.Text.RegularExpressions.Regex.Replace(text, "(CREATE TABLE \[" & parts(0) & "\] \((?:(?!\);)[\s\S])*?\[" & parts(1) & "\] varchar\(\d+\) NOT NULL DEFAULT )''", "$1'" & parts(2) & "'")
+        Next
+        Dim path As String = IO.Path.Combine(IO.Path.GetTempPath(), "mirazo_order_tests.sql")
+        IO.File.WriteAllText(path, text)
+        Return path
+    End Function
+
+    ''' <summary>Runs the action with the dialog answering timer going, then closes any leftovers.</summary>
+    Private Sub Run(ByVal action As Action)
+        Dim t As New Timer With {.Interval = 30}
+        AddHandler t.Tick, Sub()
+                               Dim open As List(Of Form) = Application.OpenForms.Cast(Of Form)().ToList()
+                               Dim d As frmDialog = open.OfType(Of frmDialog)().FirstOrDefault()
+                               If d IsNot Nothing Then
+                                   messages.Add(d.Controls.Find("lblMessage", True)(0).Text)
+                                   d.Close()
+                                   Return
+                               End If
+                               Dim top As Form = open.LastOrDefault(Function(f) f IsNot main AndAlso f.Modal)
+                               If top IsNot Nothing AndAlso answers.Count > 0 Then
+                                   Dim name As String = answers.Dequeue()
+                                   top.BeginInvoke(New Action(Sub() Press(top, name)))
+                               End If
+                           End Sub
+        t.Start()
+        Try
+            action()
+        Finally
+            t.Dispose()
+        End Try
+    End Sub
+
+    Private Shared Sub Press(ByVal f As Form, ByVal name As String)
+        Dim b As Button = CType(f.Controls.Find(name, True)(0), Button)
+        GetType(Button).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(b, {EventArgs.Empty})
+    End Sub
+
+    ''' <summary>Clicks a frmMain button by name, as the user's tap does, answering dialogs.</summary>
+    Private Sub Click(ByVal name As String, ParamArray confirm() As String)
+        For Each a As String In confirm
+            answers.Enqueue(a)
+        Next
+        Run(Sub() Press(main, name))
+    End Sub
+
+    Private Function Ctl(Of T As Control)(ByVal name As String) As T
+        Return CType(main.Controls.Find(name, True)(0), T)
+    End Function
+
+    Private Function Rows(ByVal sql As String) As Integer
+        Return q.NumRows(sql)
+    End Function
+
+    <Fact>
+    Public Sub DineInOrderTakesAnItemWithOptionAndModifierAndIsSaved()
+        Click("btnDineIn")
+        Dim orderID As Integer = CInt(main.orderID)
+        Assert.True(orderID > 0)
+        Click("btnCat1")
+        Click("btnMenu1")
+        Assert.Equal(1, Rows("SELECT null FROM pending_order WHERE id = " & orderID & " AND item_name = 'Burger'"))
+        Click("btnMod1")
+        Click("btnOptions1")
+        Dim opt As String = q.SelectString("SELECT option_name + '|' + modifier + '|' + CONVERT(varchar(20), price) FROM pending_options WHERE id = " & orderID)
+        Assert.Equal("Cheese|XTRA|0.50", opt)
+        Assert.Equal(Format(10.5D, "c"), Ctl(Of Label)("lblSubtotal").Text)
+        Assert.Equal(Format(0.84D, "c"), Ctl(Of Label)("lblTaxTotal").Text)
+        Assert.Equal(Format(11.34D, "c"), Ctl(Of Label)("lblTotal").Text)
+        Click("btnSaveOrder", "btnYes")
+        Assert.Equal({"Order Submitted."}, messages.ToArray())
+        Assert.Equal(1, Rows("SELECT null FROM orders_pending WHERE id = " & orderID & " AND method = 'D'"))
+        Assert.Equal(1, Rows("SELECT null FROM printer_receipts WHERE type = 'K' AND printer_name = 'Kitchen' AND receipt LIKE '%Burger%'"))
+    End Sub
+
+    <Fact>
+    Public Sub TakeoutOrderIsPaidOutAndCancelledFromThePendingList()
+        Click("btnTakeout")
+        Click("btnDefault")
+        Click("btnCheckout")
+        Assert.Equal({"In order to checkout, you must have at least 1 item in the order."}, messages.ToArray())
+        messages.Clear()
+        Dim orderID As Integer = CInt(main.orderID)
+        Click("btnCat1")
+        Click("btnMenu1")
+        Click("btnSaveOrder", "btnYes")
+        Assert.Equal({"Order Submitted."}, messages.ToArray())
+        Assert.Equal("T|2", q.SelectString("SELECT method + '|' + CONVERT(varchar(9), customer_id) FROM orders_pending WHERE id = " & orderID))
+
+        Click("btnPendTakeout")
+        Dim list As DataGridView = Ctl(Of DataGridView)("dgvTakeout")
+        Assert.Equal(orderID, CInt(list.SelectedRows(0).Cells(0).Value))
+        Click("btnPayOut")
+        Assert.True(Ctl(Of Panel)("pnlTickets").Visible)
+        Assert.Equal(1, Rows("SELECT null FROM orders_tickets WHERE paid = 'N' AND order_id = " & orderID))
+
+        Click("btnPendTakeout")
+        Click("btnCancel", "btnYes")
+        Assert.Equal("X", q.SelectString("SELECT status FROM orders_pending WHERE id = " & orderID))
+        Assert.Equal(1, Rows("SELECT null FROM orders_cancelled WHERE order_id = " & orderID))
+        Assert.Equal(0, Ctl(Of DataGridView)("dgvTakeout").Rows.Count)
+    End Sub
+
+    <Fact>
+    Public Sub DeliveryOrderGoesOutWithADriverAndIsCompleted()
+        ' A delivery order waiting for a driver, as a saved delivery order leaves it.
+        For Each sql As String In {
+            "INSERT INTO orders_pending (id, terminal, method, paid, status, customer_id, address_id, ready_date) VALUES (900, '0001', 'V', 'N', 'P', 2, 0, '20260101120000')",
+            "INSERT INTO pending_order (unique_id, id, terminal, itemID, price, quantity, item_name, ticket, printer1, taxcode) VALUES (9001, 900, '0001', 1, 10.00, 1, 'Burger', 1, 1, 1)"}
+            Assert.True(q.NonQuery(sql), sql)
+        Next
+        Click("btnPendDelivery")
+        Dim list As DataGridView = Ctl(Of DataGridView)("dgvDelivery")
+        Assert.Equal(900, CInt(list.Rows(0).Cells(1).Value))
+        main.GetType().GetMethod("dgvDelivery_CellClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(main, {list, New DataGridViewCellEventArgs(1, 0)})
+        ' A wrong driver PIN is refused; the driver's own PIN sends the order out.
+        Click("btnDriverOut", "btn9", "btnOK", "btn2", "btn2", "btn2", "btn2", "btnOK", "btnDriverOut")
+        Assert.Equal({"You have entered an invalid password.  Please Try Again."}, messages.ToArray())
+        Assert.Equal(1, Rows("SELECT null FROM orders_delivery WHERE invoice_id = 900 AND driver_id = 2"))
+        Assert.Equal("D", q.SelectString("SELECT status FROM orders_pending WHERE id = 900"))
+
+        Click("btnOutDeliveryOrders")
+        Dim out As DataGridView = Ctl(Of DataGridView)("dgvOut")
+        out.Rows(0).Selected = True
+        Click("btnComplete")
+        Assert.True(Ctl(Of Panel)("pnlTickets").Visible)
+        Assert.Equal(1, Rows("SELECT null FROM orders_tickets WHERE paid = 'N' AND order_id = 900"))
+    End Sub
+End Class
