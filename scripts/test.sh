@@ -9,6 +9,8 @@ dotnet build POS.slnx -m -nologo -v q || { echo "0 passed, 1 failed"; exit 1; }
 pgrep -x cupsd >/dev/null || cupsd
 for i in $(seq 50); do lpstat -r >/dev/null 2>&1 && break; sleep 0.2; done
 lpstat -p Kitchen >/dev/null 2>&1 || lpadmin -p Kitchen -E -v file:///dev/null
+# The tests' own My.Settings store starts empty on every run (Mono keeps it in the home folder).
+rm -rf "$HOME/.local/share/Mono development team"/Tests_*
 runner="$HOME/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe"
 passed=0; failed=0
 for dll in tests/VB/bin/Debug/Tests.dll tests/CS/bin/Debug/CsTests.dll; do

@@ -430,7 +430,7 @@ Partial Public Class Orders
         ' These averages use calc's own order count, not the local todayOrdersCount printed as
         ' "Transactions".
         todayAvgPayTrans = calc.todayTotalNe / calc.todayNumTrans
-        todayAvgNetTrans = calc.todayTotalNe / calc.todayOrdersCount
+        If calc.todayOrdersCount <> 0 Then todayAvgNetTrans = calc.todayTotalNe / calc.todayOrdersCount
 
         'add in average transaction
         rpt &= MakePrintString(My.Settings.register_chars, "Voided Transactions (" & todayVoidsCount & "):", Format(todayVoids, "c")) & vbCrLf

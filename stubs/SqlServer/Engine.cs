@@ -215,6 +215,8 @@ class Engine
         if (s.Conn == null) s.UseDatabase(s.Database, null);
         if (plan.Modifies == null && plan.ColumnTypes == null) s.Conn.SchemaChanged();
         long total = 0; bool isSelect = false;
+        // the subscription is in place before the query reads, so a change made while it runs is not missed
+        if (notify != null && plan.ColumnTypes != null) Broker.Subscribe(this, s.Database, stmt, notify);
         foreach (var sql in plan.Sql)
         {
             using var cmd = s.Conn.C.CreateCommand();
@@ -257,7 +259,6 @@ class Engine
             }
             else if (r.RecordsAffected > 0) total += r.RecordsAffected;
         }
-        if (notify != null && isSelect) Broker.Subscribe(this, s.Database, stmt, notify);
         if (plan.Modifies != null) Broker.Changed(this, s.Database, plan.Modifies, plan.ModifyKind);
         w.Done(doneToken, more | (plan.Count || isSelect ? 0x10 : 0), isSelect ? 0xC1 : 0xC3, total);
     }

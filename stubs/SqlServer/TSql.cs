@@ -202,6 +202,7 @@ static class TSql
                 int e = i;
                 if (e - start >= 2 && t[e - 2].Is("AS")) e -= 2;
                 else if (e - start >= 2 && t[e - 1].K is 'W' or 'Q' && !Keywords.Contains(t[e - 1].T) && (t[e - 2].Op(")") || t[e - 2].K is 'W' or 'Q')) e -= 1;
+                if (e > start && t[e - 1].Op("*") && (e - start == 1 || t[e - 2].Op("."))) return null; // * and t.* give columns of their own
                 res.Add(e > start ? StaticType(t, start, e) : null); start = i + 1;
                 if (end) break;
                 continue;
@@ -235,6 +236,7 @@ static class TSql
         if (b - a == 1 && t[a].K is 'W' or 'Q') return ctxTables.Values.Distinct().Select(tb => SqlType.FromDecl(ctx.Conn.DeclaredType(tb, t[a].Name))).FirstOrDefault(x => x != null);
         if (b - a == 3 && t[a + 1].Op(".") && ctxTables.TryGetValue(t[a].Name, out var table)) return SqlType.FromDecl(ctx.Conn.DeclaredType(table, t[a + 2].Name));
         if (b - a == 1 && t[a].K == 'V' && t[a].T.Equals("@@IDENTITY", StringComparison.OrdinalIgnoreCase)) return new SqlType('d') { Precision = 38, Scale = 0 };
+        if (Joined(t, a, b, out var joined)) return joined;
         if (t[a].K != 'W' || a + 1 >= b || !t[a + 1].Op("(") || Match(t, a + 1) != b - 1) return Arithmetic(t, a, b);
         switch (t[a].U)
         {
@@ -262,6 +264,38 @@ static class TSql
     }
 
     static readonly HashSet<string> NumericFunctions = new(StringComparer.OrdinalIgnoreCase) { "SUM", "MIN", "MAX", "AVG", "ABS", "ROUND", "ISNULL", "COALESCE", "CEILING", "FLOOR" };
+
+    /// <summary>Operands joined by + - * / % at the outer level (or one in parentheses), typed as SQL Server does:
+    /// varchar when one is a string (concatenation), else float, decimal or money when one is; false when not joined.</summary>
+    static bool Joined(List<Tok> t, int a, int b, out SqlType type)
+    {
+        type = null;
+        if (t[a].Op("(") && Match(t, a) == b - 1) { type = StaticType(t, a + 1, b - 1); return true; }
+        var parts = new List<(int, int, string)>(); int s = a, d = 0; string op = "+";
+        for (int i = a; i <= b; i++)
+        {
+            if (i < b && (t[i].Op("(") || t[i].Is("CASE"))) d++; else if (i < b && (t[i].Op(")") || t[i].Is("END"))) d--;
+            else if (i == b || d == 0 && t[i].K == 'O' && t[i].T is "+" or "-" or "*" or "/" or "%" && i > s) { if (i > s) parts.Add((s, i, op)); if (i < b) op = t[i].T; s = i + 1; }
+        }
+        if (parts.Count < 2) return false;
+        var types = parts.Select(x =>
+        {
+            var (f, e, o) = x; while (f < e - 1 && t[f].Op("-")) f++;
+            var ty = e - f == 1 && t[f].K == 'S' ? new SqlType('a') : e - f == 1 && t[f].K == 'N' ? (t[f].T.Contains('.') ? new SqlType('d') { Scale = t[f].T.Length - t[f].T.IndexOf('.') - 1 } : new SqlType('i', 4)) : StaticType(t, f, e);
+            return (ty, o);
+        }).ToList();
+        if (types.Any(x => x.Item1?.Kind is 'a' or 'n')) type = new SqlType('a');
+        else if (types.Any(x => x.Item1?.Kind == 'f')) type = new SqlType('f');
+        else if (types.Any(x => x.Item1?.Kind == 'd'))
+        {
+            int scale = 0;
+            foreach (var (ty, o) in types) { int sc = ty?.Kind == 'd' ? ty.Scale : ty?.Kind == 'm' ? 4 : 0; scale = o == "*" ? scale + sc : o == "/" ? Math.Max(6, scale) : Math.Max(scale, sc); }
+            type = new SqlType('d') { Precision = 38, Scale = Math.Min(scale, 18) };
+        }
+        else if (types.Any(x => x.Item1?.Kind == 'm')) type = new SqlType('m');
+        else type = Arithmetic(t, a, b);
+        return true;
+    }
 
     /// <summary>Arithmetic over columns: decimal (or money) when one of its columns is, as SQL Server's type precedence gives.</summary>
     static SqlType Arithmetic(List<Tok> t, int a, int b)

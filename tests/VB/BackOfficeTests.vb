@@ -19,11 +19,8 @@ Public Class BackOfficeTests
         Return q
     End Function
 
-    ' Cash at checkout for employee 1, who first opens a personal bank with the password (bank_open_own and
-    ' the 'O' default of a cart line's status are what the schema script lacks yet; see the report of issue 11).
-    Private Shared ReadOnly CashSetup As String() = {"ALTER TABLE employees_privaledges ADD bank_open_own varchar(1) NOT NULL DEFAULT 'N'",
-        "ALTER TABLE pending_order ADD CONSTRAINT df_pending_order_status DEFAULT 'O' FOR status",
-        "INSERT INTO employees_privaledges (employee_id, bank_open_own) VALUES (1, 'Y')", "UPDATE settings_pos SET accept_cash = 'Y'"}
+    ' Cash at checkout for employee 1, who first opens a personal bank with the password.
+    Private Shared ReadOnly CashSetup As String() = {"INSERT INTO employees_privaledges (employee_id, bank_open_own) VALUES (1, 'Y')", "UPDATE settings_pos SET accept_cash = 'Y'"}
     Private Shared ReadOnly PayCash As Action() = {Press(Of frmPassword)("btn1"), Press(Of frmPassword)("btn2"), Press(Of frmPassword)("btn3"), Press(Of frmPassword)("btn4"),
         Press(Of frmPassword)("btnOK"), Press(Of frmCheckout)("btnExact"), Press(Of frmCheckout)("btnCash"), Press(Of frmChange)("btnOK")}
 
@@ -86,7 +83,7 @@ Public Class BackOfficeTests
     End Sub
     <Fact>
     Public Sub CustomerAddedEditedAndFoundByPhone()
-        Dim q = Db("backoffice_customer", "INSERT INTO customers (fname) VALUES (ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE', 'Walk-in'))")
+        Dim q = Db("backoffice_customer")
         Dim found As String = Nothing
         FormDriver.Drive(New frmCustomer, Press(Of frmCustomer)("Button4"), Press(Of frmCustomer_Edit)("Button1"),
                          Key(Of frmCustomer_Edit)("txtFName", "Ann"), Key(Of frmCustomer_Edit)("txtLName", "Lee"), Key(Of frmCustomer_Edit)("txtPhone", "5551234"), Press(Of frmCustomer_Edit)("Button4"),
@@ -144,8 +141,7 @@ Public Class BackOfficeTests
     End Sub
     <Fact>
     Public Sub MemberAddedWithANumberAndFoundByIt()
-        Dim q = Db("backoffice_members", "INSERT INTO customers (fname) VALUES (ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE', 'Walk-in'))",
-                   "INSERT INTO customers (fname, lname, phone) VALUES (ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE', 'Ann'), ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE', 'Lee'), ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE', '5551234'))")
+        Dim q = Db("backoffice_members", "INSERT INTO customers (fname, lname, phone) VALUES (ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE', 'Ann'), ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE', 'Lee'), ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE', '5551234'))")
         Dim found As String = Nothing
         FormDriver.Drive(New frmMemberships_Prompt, Press(Of frmMemberships_Prompt)("btnManage"),
                          Press(Of frmMemberships)("Button1"), Press(Of frmMemberships_Edit)("btnSave"), Key(Of frmMemberships_Edit)("txtName", "Gold"), Press(Of frmMemberships_Edit)("btnSave"),
@@ -165,9 +161,7 @@ Public Class BackOfficeTests
 
     <Fact>
     Public Sub ReservationTakesADeposit()
-        Dim q = Db("backoffice_reservation", CashSetup.Concat({"ALTER TABLE customers_reservations ADD CONSTRAINT df_reservation_status DEFAULT 'O' FOR status",
-                   "INSERT INTO customers (fname) VALUES (ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE', 'Walk-in'))",
-                   "INSERT INTO customers (fname, lname) VALUES (ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE', 'Ann'), ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE', 'Lee'))"}).ToArray())
+        Dim q = Db("backoffice_reservation", CashSetup.Concat({"INSERT INTO customers (fname, lname) VALUES (ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE', 'Ann'), ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE', 'Lee'))"}).ToArray())
         Dim main As New frmMain With {.formLogin = Login()}
         main._UserID = 1
         FormDriver.Drive(New frmReservation_New(2) With {.formMain = main}, Key(Of frmReservation_New)("txtGuests", "4"),

@@ -6,12 +6,6 @@ Imports FormDriver
 ' panel or frmLogin as a user opens them and checked in the rows they write on the SQL Server stand-in.
 <Collection("HKCU\SOFTWARE\MELRATRA")>
 Public Class BackOfficeTests2
-    ' Defaults the code relies on and the schema script does not give yet (see the report of issue 11).
-    Private Shared ReadOnly SchemaGaps As String() = {
-        "ALTER TABLE tills_register ADD CONSTRAINT df_till_status DEFAULT 'O' FOR status",
-        "ALTER TABLE menu_menus ADD CONSTRAINT df_menu_active DEFAULT 'Y' FOR active",
-        "ALTER TABLE tills_register_users ADD CONSTRAINT df_till_user_active DEFAULT 'Y' FOR active",
-        "ALTER TABLE employees_privaledges ADD till_open_own varchar(1) NOT NULL DEFAULT 'N', till_close_own varchar(1) NOT NULL DEFAULT 'N', till_bank_open_all varchar(1) NOT NULL DEFAULT 'N', till_bank_close_all varchar(1) NOT NULL DEFAULT 'N', petty varchar(1) NOT NULL DEFAULT 'N', settings varchar(1) NOT NULL DEFAULT 'N', backup_system varchar(1) NOT NULL DEFAULT 'N', transfer_inventory varchar(1) NOT NULL DEFAULT 'N', printer_error varchar(1) NOT NULL DEFAULT 'N'"}
 
     Private Shared Function Db(ByVal name As String, ParamArray sql() As String) As MELRATRA.Query
         Dim q As New MELRATRA.Query(PosDatabase.Create(name))
@@ -21,10 +15,10 @@ Public Class BackOfficeTests2
         Using splash As New frmSplash()
             splash.GetType().GetMethod("UpdateDatabase", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(splash, Nothing)
         End Using
-        For Each s As String In SchemaGaps.Concat({
+        For Each s As String In New String() {
                 "INSERT INTO employees (active, fname, lname) VALUES ('Y', ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE', 'Ann'), ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE', 'Lee'))",
                 "INSERT INTO employees_passwords VALUES (1, ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE', '1234'))",
-                "INSERT INTO settings_terminals (terminal, has_till, time_out, station_printer, drawer1) VALUES ('0001', 'Y', '300', 'Receipt', 'Drawer')"}).Concat(sql)
+                "INSERT INTO settings_terminals (terminal, has_till, time_out, station_printer, drawer1) VALUES ('0001', 'Y', '300', 'Receipt', 'Drawer')"}.Concat(sql)
             Assert.True(q.NonQuery(s), s)
         Next
         ' The terminal's settings as frmSplash takes them on start.
@@ -137,8 +131,7 @@ Public Class BackOfficeTests2
 
     <Fact>
     Public Sub EndOfDayClosesTheDaysOrders()
-        Dim q = Db("backoffice2_eod", "ALTER TABLE orders ADD CONSTRAINT df_orders_eod DEFAULT 'O' FOR eod_status",
-                   "UPDATE settings_pos SET eod_print = 'Y'", "INSERT INTO tables_info (table_number, status) VALUES ('5', '1')",
+        Dim q = Db("backoffice2_eod", "UPDATE settings_pos SET eod_print = 'Y'", "INSERT INTO tables_info (table_number, status) VALUES ('5', '1')",
                    "INSERT INTO orders (status, order_id, invoice_id, method, subtotal, grand_total, cash_paid, order_date, order_datetime) VALUES ('C', 1, 1, 'T', 10, 10.8, 10.8, '" & Format(Now, "yyyyMMddHHmmss") & "', CURRENT_TIMESTAMP)")
         ClickOn(Main(), "btnEOD")
         Assert.Equal({"End of Day can not be performed:" & vbCrLf & "There is 1 table open." & vbCrLf}, Messages.ToArray())
@@ -186,6 +179,14 @@ Public Class BackOfficeTests2
         ClickOn(Login(), "Button30", Password("1234").Concat({S(Of frmPrinterSettings)("txtDrawer1", "Drawer A"), S(Of frmPrinterSettings)("txtLine1", "Welcome"),
                 S(Of frmPrinterSettings)("btnTill")}).ToArray())
         Assert.Equal("Drawer A|Welcome", q.SelectString("SELECT drawer1 + '|' + pole_display_line1 FROM settings_terminals WHERE terminal = '0001'", 0))
+        ' Credit settings (L Ctrl+Alt+\), kept on the terminal.
+        Play(Sub()
+                 For Each k As Keys In {Keys.ControlKey, Keys.Menu, Keys.OemPipe}
+                     GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Login(), {New KeyEventArgs(k)})
+                 Next
+             End Sub, S(Of frmCreditSettings)("txtMerchant", "880000"), S(Of frmCreditSettings)("btnTill"))
+        Settings().Reload()
+        Assert.Equal("880000", CStr(Settings()("pccharge_merchant")))
     End Sub
     <Fact>
     Public Sub MenuItemAddedInFrmMenuShowsOnFrmMain()

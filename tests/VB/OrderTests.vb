@@ -17,12 +17,11 @@ Public Class OrderTests
     Private Shared created As Integer
 
     Public Sub New()
-        IO.Directory.CreateDirectory("logs")
-        IO.File.Delete("logs/obtador.log")
+        IO.Directory.CreateDirectory("logs") ' ErrorLog writes logs\obtador.log here
         ' A database of its own per test: the stand-in keeps a used one open.
         created += 1
         Dim db As String = "mirazo_order_tests" & created
-        Dim cs As String = SqlStandIn.CreateDatabase(db, WithDefaults())
+        Dim cs As String = SqlStandIn.CreateDatabase(db, PosDatabase.Script)
         Dim reader As New MELRATRA.RegistryReader()
         For Each kv As String() In {({"server", SqlStandIn.ServerName}), ({"database", db}), ({"uid", "sa"}), ({"pwd", "standin"}), ({"terminal", "0001"})}
             reader.SetValue(kv(0), kv(1))
@@ -36,7 +35,6 @@ Public Class OrderTests
             "INSERT INTO employees (active, fname, lname) VALUES ('Y', ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE','Dan'), ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE','Driver'))",
             "INSERT INTO settings_terminals (terminal, station_dinein, station_takeout, station_delivery, station_bartab, num_printers, printer1_dinein, printer1_takeout, printer1_delivery, printer1_bar) VALUES ('0001', 'Y', 'Y', 'Y', 'Y', '1', 'Kitchen', 'Kitchen', 'Kitchen', 'Kitchen')",
             "UPDATE settings_pos SET bank_takeout = 'Y', bank_delivery = 'Y', bank_dinein = 'Y', bank_bar = 'Y', station1 = 'Kitchen', station1_active = 'Y'",
-            "INSERT INTO customers (fname, lname, phone) VALUES (ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE','Walk'), ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE','In'), ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE','0'))",
             "INSERT INTO customers (fname, lname, phone) VALUES (ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE','Pat'), ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE','Pickup'), ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE','5550100'))",
             "INSERT INTO employees_passwords (employee_id, password) VALUES (2, ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE','2222'))",
             "INSERT INTO menu_taxcodes (taxcode_name, taxrate, selectable, reverse) VALUES ('Sales', 8, 'N', 'N')",
@@ -59,27 +57,6 @@ Public Class OrderTests
         main.formLogin = CType(forms.GetType().GetProperty("frmLogin").GetValue(forms), frmLogin)
         Run(Sub() main.Show())
     End Sub
-
-    ' Column defaults the order code relies on (its INSERTs leave these out and its SELECTs look for
-    ' them), which the schema script does not give yet: reported for txtScript.sql.
-    Private Shared ReadOnly Defaults As String() = {
-        "pending_order.status=O", "pending_order.printed=N", "pending_order.eod_status=O", "pending_order.remove=N",
-        "pending_order.iscomped=N", "pending_order.fired=N", "pending_order.discounted=N", "pending_order.coup_used=N",
-        "pending_order.scanned=N", "pending_order.count_sales=Y", "pending_options.status=O", "pending_options.qty_mod=0", "orders.eod_status=O",
-        "orders_lookup.eod_status=O", "orders_lookup.status=O", "orders_tickets.paid=N", "orders_tickets.picked_up=N",
-        "orders_pending.picked_up=N", "orders_tabs.saved=N", "orders_comps.eod_status=O", "orders_removals.eod_status=O",
-        "orders_removals.printed=N"}
-
-    Private Shared Function WithDefaults() As String
-        Dim text As String = IO.File.ReadAllText(IO.Path.Combine(SqlStandIn.RepoRoot(), PosDatabase.Script))
-        For Each d As String In Defaults
-            Dim parts As String() = d.Split("."c, "="c)
-            text = System.Text.RegularExpressions.Regex.Replace(text, "(CREATE TABLE \[" & parts(0) & "\] \((?:(?!\);)[\s\S])*?\[" & parts(1) & "\] varchar\(\d+\) NOT NULL DEFAULT )''", "$1'" & parts(2) & "'")
-        Next
-        Dim path As String = IO.Path.Combine(IO.Path.GetTempPath(), "mirazo_order_tests.sql")
-        IO.File.WriteAllText(path, text)
-        Return path
-    End Function
 
     ''' <summary>Runs the action with the dialog answering timer going, then closes any leftovers.</summary>
     Private Sub Run(ByVal action As Action)
@@ -200,5 +177,35 @@ Public Class OrderTests
         Click("btnComplete")
         Assert.True(Ctl(Of Panel)("pnlTickets").Visible)
         Assert.Equal(1, Rows("SELECT null FROM orders_tickets WHERE paid = 'N' AND order_id = 900"))
+    End Sub
+
+    <Fact>
+    Public Sub CheckIsSplitIntoTwoTickets()
+        Click("btnDineIn")
+        Dim orderID As Integer = CInt(main.orderID)
+        Click("btnCat1")
+        Click("btnMenu1")
+        Click("btnTicketPlus")
+        Assert.Equal("Ticket #2", Ctl(Of Button)("btnTicketShow").Text)
+        Click("btnCat1")
+        Click("btnMenu1")
+        ' Each ticket carries its own item and its own total.
+        Assert.Equal(Format(10.8D, "c"), Ctl(Of Label)("lblTotal").Text)
+        Assert.Equal(2, Rows("SELECT null FROM pending_order WHERE id = " & orderID & " AND ticket IN (1, 2) GROUP BY ticket"))
+        Click("btnSaveOrder", "btnYes")
+        Assert.Equal(2, Rows("SELECT null FROM orders_tickets WHERE paid = 'N' AND order_id = " & orderID))
+    End Sub
+
+    <Fact>
+    Public Sub BarTabIsOpenedAndSavedUnderAName()
+        Click("btnBarTab")
+        Dim orderID As Integer = CInt(main.orderID)
+        Assert.Equal("O|N|Started By Ann Server", q.SelectString("SELECT status + '|' + saved + '|' + customer_fname FROM orders_tabs WHERE order_id = " & orderID))
+        Click("btnCat1")
+        Click("btnMenu1")
+        Click("btnSaveOrder", "btnB", "btnO", "btnB", "btnOK")
+        Assert.Equal({"The tab has been saved!"}, messages.ToArray())
+        Assert.Equal("O|Y|BOB|10.80", q.SelectString("SELECT status + '|' + saved + '|' + UPPER(customer_fname) + '|' + CONVERT(varchar(20), total) FROM orders_tabs WHERE order_id = " & orderID))
+        Assert.Equal(1, Rows("SELECT null FROM printer_receipts WHERE type = 'K' AND printer_name = 'Kitchen'"))
     End Sub
 End Class

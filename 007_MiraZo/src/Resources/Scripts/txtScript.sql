@@ -54,7 +54,7 @@ CREATE TABLE [accounts_taxes] (
 
 CREATE TABLE [api_tracking] (
     [terminal] varchar(255) NOT NULL DEFAULT '',
-    [tracking] int NOT NULL DEFAULT 0
+    [tracking] int IDENTITY(1,1) NOT NULL PRIMARY KEY
 );
 
 CREATE TABLE [barcodes] (
@@ -352,7 +352,73 @@ CREATE TABLE [employees_passwords] (
 
 CREATE TABLE [employees_privaledges] (
     [employee_id] int NOT NULL DEFAULT 0,
-    [terminal_clock] varchar(255) NOT NULL DEFAULT ''
+    [terminal_clock] varchar(255) NOT NULL DEFAULT '',
+    [activate_giftcard] varchar(1) NOT NULL DEFAULT 'N',
+    [add_fingerprint] varchar(1) NOT NULL DEFAULT 'N',
+    [add_tips] varchar(1) NOT NULL DEFAULT 'N',
+    [all_tables] varchar(1) NOT NULL DEFAULT 'N',
+    [all_tabs] varchar(1) NOT NULL DEFAULT 'N',
+    [all_tips] varchar(1) NOT NULL DEFAULT 'N',
+    [backup_system] varchar(1) NOT NULL DEFAULT 'N',
+    [bank_close_own] varchar(1) NOT NULL DEFAULT 'N',
+    [bank_close_table_open] varchar(1) NOT NULL DEFAULT 'N',
+    [bank_open_own] varchar(1) NOT NULL DEFAULT 'N',
+    [batch] varchar(1) NOT NULL DEFAULT 'N',
+    [cash_drawer] varchar(1) NOT NULL DEFAULT 'N',
+    [clock] varchar(1) NOT NULL DEFAULT 'N',
+    [comps] varchar(1) NOT NULL DEFAULT 'N',
+    [coupon] varchar(1) NOT NULL DEFAULT 'N',
+    [credit_reprint] varchar(1) NOT NULL DEFAULT 'N',
+    [credit_unapplied] varchar(1) NOT NULL DEFAULT 'N',
+    [credit_void] varchar(1) NOT NULL DEFAULT 'N',
+    [custom_item] varchar(1) NOT NULL DEFAULT 'N',
+    [custom_option] varchar(1) NOT NULL DEFAULT 'N',
+    [customers] varchar(1) NOT NULL DEFAULT 'N',
+    [delivery_address] varchar(1) NOT NULL DEFAULT 'N',
+    [delivery_cancel] varchar(1) NOT NULL DEFAULT 'N',
+    [delivery_fail] varchar(1) NOT NULL DEFAULT 'N',
+    [delivery_out] varchar(1) NOT NULL DEFAULT 'N',
+    [depleted] varchar(1) NOT NULL DEFAULT 'N',
+    [drinkperguest] varchar(1) NOT NULL DEFAULT 'N',
+    [drive_cancel] varchar(1) NOT NULL DEFAULT 'N',
+    [employee_control] varchar(1) NOT NULL DEFAULT 'N',
+    [end_of_day] varchar(1) NOT NULL DEFAULT 'N',
+    [exit] varchar(1) NOT NULL DEFAULT 'N',
+    [gratuity] varchar(1) NOT NULL DEFAULT 'N',
+    [menu] varchar(1) NOT NULL DEFAULT 'N',
+    [no_sale] varchar(1) NOT NULL DEFAULT 'N',
+    [no_sale_assigned] varchar(1) NOT NULL DEFAULT 'N',
+    [offline] varchar(1) NOT NULL DEFAULT 'N',
+    [override_auth] varchar(1) NOT NULL DEFAULT 'N',
+    [override_custom_item_price] varchar(1) NOT NULL DEFAULT 'N',
+    [pay_check] varchar(1) NOT NULL DEFAULT 'N',
+    [petty] varchar(1) NOT NULL DEFAULT 'N',
+    [price] varchar(1) NOT NULL DEFAULT 'N',
+    [printer_error] varchar(1) NOT NULL DEFAULT 'N',
+    [refunds] varchar(1) NOT NULL DEFAULT 'N',
+    [remove_item] varchar(1) NOT NULL DEFAULT 'N',
+    [reports_labor] varchar(1) NOT NULL DEFAULT 'N',
+    [reports_sales] varchar(1) NOT NULL DEFAULT 'N',
+    [reprint_kitchen] varchar(1) NOT NULL DEFAULT 'N',
+    [settings] varchar(1) NOT NULL DEFAULT 'N',
+    [showall_items] varchar(1) NOT NULL DEFAULT 'N',
+    [table_info] varchar(1) NOT NULL DEFAULT 'N',
+    [tablet_connections] varchar(1) NOT NULL DEFAULT 'N',
+    [takeout_cancel] varchar(1) NOT NULL DEFAULT 'N',
+    [tax_exempt] varchar(1) NOT NULL DEFAULT 'N',
+    [till_bank_close_all] varchar(1) NOT NULL DEFAULT 'N',
+    [till_bank_open_all] varchar(1) NOT NULL DEFAULT 'N',
+    [till_bank_view_all] varchar(1) NOT NULL DEFAULT 'N',
+    [till_bank_view_own] varchar(1) NOT NULL DEFAULT 'N',
+    [till_close_own] varchar(1) NOT NULL DEFAULT 'N',
+    [till_open_own] varchar(1) NOT NULL DEFAULT 'N',
+    [times] varchar(1) NOT NULL DEFAULT 'N',
+    [transfer] varchar(1) NOT NULL DEFAULT 'N',
+    [transfer_inventory] varchar(1) NOT NULL DEFAULT 'N',
+    [transfer_own] varchar(1) NOT NULL DEFAULT 'N',
+    [view_trans] varchar(1) NOT NULL DEFAULT 'N',
+    [vip_points] varchar(1) NOT NULL DEFAULT 'N',
+    [voids] varchar(1) NOT NULL DEFAULT 'N'
 );
 
 CREATE TABLE [employees_schedule_settings] (
@@ -1278,7 +1344,7 @@ CREATE TABLE [orders_removals] (
     [notes] varchar(max) NOT NULL DEFAULT '',
     [order_id] int NOT NULL DEFAULT 0,
     [price] decimal(18,2) NOT NULL DEFAULT 0,
-    [printed] varchar(255) NOT NULL DEFAULT '',
+    [printed] varchar(255) NOT NULL DEFAULT 'N',
     [reason] varchar(255) NOT NULL DEFAULT '',
     [ticket] int NOT NULL DEFAULT 0
 );
@@ -1346,7 +1412,7 @@ CREATE TABLE [pending_options] (
     [oriuniqueid] int NOT NULL DEFAULT 0,
     [price] decimal(18,2) NOT NULL DEFAULT 0,
     [print_priority] int NOT NULL DEFAULT 0,
-    [qty_mod] varchar(255) NOT NULL DEFAULT '0',
+    [qty_mod] int NOT NULL DEFAULT 0,
     [status] varchar(255) NOT NULL DEFAULT 'O',
     [terminal] varchar(255) NOT NULL DEFAULT '',
     [timestamp] bigint NOT NULL DEFAULT 0,
@@ -1852,7 +1918,11 @@ CREATE TABLE [settings_pos] (
     [after_send_table] varchar(255) NOT NULL DEFAULT '',
     [override_credit_reprint] varchar(255) NOT NULL DEFAULT 'N',
     [tip_confirm] varchar(255) NOT NULL DEFAULT 'N',
-    [tip_receipt] varchar(255) NOT NULL DEFAULT 'N'
+    [tip_receipt] varchar(255) NOT NULL DEFAULT 'N',
+    [dinein_number] varchar(255) NOT NULL DEFAULT 'N',
+    [takeout_number] varchar(255) NOT NULL DEFAULT 'N',
+    [delivery_number] varchar(255) NOT NULL DEFAULT 'N',
+    [bar_number] varchar(255) NOT NULL DEFAULT 'N'
 );
 
 CREATE TABLE [settings_tablet] (
@@ -2227,6 +2297,8 @@ CREATE TABLE [inventory_units_vol_liquid] (
 -- One settings row per single-row settings table; settings_terminals rows are written by
 -- frmSplash.LoadConfig for each terminal.
 INSERT INTO settings_pos (restname, receipt_chars, report_time) VALUES ('', '42', '000000');
+-- Customer 1 is the walk-in customer that the lookups leave out.
+INSERT INTO customers (fname, lname, phone) VALUES (ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE','Walk-in'), ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE',''), ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE',''));
 INSERT INTO settings_time (delivery, takeout) VALUES ('0', '0');
 INSERT INTO settings_vip (hosted_vip) VALUES ('N');
 INSERT INTO settings_tablet (max_connections) VALUES ('0');
