@@ -12,7 +12,6 @@ Partial Public Class frmMain
 
     Private Sub btnRefund_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRefund.Click
         Dim cash, creditAmt, giftcard, check As Decimal
-        Dim type As String
         ' Checks run in this order: empty, then not a number, then negative. Zero passes all
         ' three.
         If txtAmount.Text = "" Then

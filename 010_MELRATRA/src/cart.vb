@@ -1116,7 +1116,7 @@ Public Class Cart
             Do While mReader.Read()
                 Dim origPriceOption As Decimal = mReader.GetDecimal(0)
                 Dim newPriceOption As Decimal = (origPriceOption - (origPriceOption * (percentage / 100)))
-                Dim priceDifferenceOption As Decimal = origPriceOption - newPriceOption
+                Dim priceDifferenceOption As Decimal = newPriceOption - origPriceOption
                 priceDifference = priceDifference + priceDifferenceOption
                 query = "UPDATE pending_options SET price = '" & newPriceOption & "' WHERE unique_id = '" & uniqueID & "' AND optionID = '" & mReader.GetValue(1) & "'"
                 mQuery.NonQuery(query)

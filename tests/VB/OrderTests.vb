@@ -84,9 +84,29 @@ Public Class OrderTests
     End Sub
 
     Private Shared Sub Press(ByVal f As Form, ByVal name As String)
-        Dim b As Button = CType(f.Controls.Find(name, True)(0), Button)
+        If name.Contains("=") Then ' "control=value" picks value in a list, ticks a grid's first column, or types it
+            Dim c As Control = f.Controls.Find(name.Split("="c)(0), True)(0)
+            Dim v As String = name.Split("="c)(1)
+            If TypeOf c Is ComboBox Then
+                CType(c, ComboBox).SelectedItem = v
+            ElseIf TypeOf c Is DataGridView Then
+                For Each r As DataGridViewRow In CType(c, DataGridView).Rows
+                    r.Cells(0).Value = v
+                Next
+            Else
+                c.Text = v
+            End If
+            Return
+        End If
+        Dim found As Control() = f.Controls.Find(name, True)
+        ' A button made at run time has no name: it is found by its first line of text.
+        Dim b As Button = If(found.Length > 0, CType(found(0), Button), Descendants(f).First(Function(c) TypeOf c Is Button AndAlso c.Text.Split(ControlChars.Cr)(0) = name))
         GetType(Button).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(b, {EventArgs.Empty})
     End Sub
+
+    Private Shared Function Descendants(ByVal c As Control) As IEnumerable(Of Control)
+        Return c.Controls.Cast(Of Control)().SelectMany(Function(x) {x}.Concat(Descendants(x)))
+    End Function
 
     ''' <summary>Clicks a frmMain button by name, as the user's tap does, answering dialogs.</summary>
     Private Sub Click(ByVal name As String, ParamArray confirm() As String)
@@ -207,5 +227,86 @@ Public Class OrderTests
         Assert.Equal({"The tab has been saved!"}, messages.ToArray())
         Assert.Equal("O|Y|BOB|10.80", q.SelectString("SELECT status + '|' + saved + '|' + UPPER(customer_fname) + '|' + CONVERT(varchar(20), total) FROM orders_tabs WHERE order_id = " & orderID))
         Assert.Equal(1, Rows("SELECT null FROM printer_receipts WHERE type = 'K' AND printer_name = 'Kitchen'"))
+    End Sub
+
+    ' Adds one Burger to a new dine-in order and selects its cart line.
+    Private Function DineInWithBurger() As Integer
+        Click("btnDineIn")
+        Click("btnCat1")
+        Click("btnMenu1")
+        Dim cart As DataGridView = Ctl(Of DataGridView)("dgvCart")
+        Run(Sub() main.GetType().GetMethod("dgvCart_CellContentClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(main, {cart, New DataGridViewCellEventArgs(3, 0)}))
+        Return CInt(main.orderID)
+    End Function
+
+    <Fact>
+    Public Sub ItemIsRemovedOnlyWithAReason()
+        Assert.True(q.NonQuery("UPDATE settings_pos SET remove_reason = 'Y'"))
+        Dim orderID As Integer = DineInWithBurger()
+        Click("btnRemoveItems", "btnSubmitRemoval", "txtReason=Wrong Item", "btnSubmitRemoval")
+        Assert.Equal({"Please select a reason."}, messages.ToArray())
+        Assert.Equal(1, Rows("SELECT null FROM orders_removals WHERE reason = 'Wrong Item' AND price = 10 AND order_id = " & orderID))
+        Assert.Equal(0, Rows("SELECT null FROM pending_order WHERE id = " & orderID))
+    End Sub
+
+    <Fact>
+    Public Sub ItemIsCompedByHalf()
+        Dim orderID As Integer = DineInWithBurger()
+        Click("btnCompItems", "txtReason=Quality", "cmbComp=50%", "btnSubmitComp")
+        Assert.Equal("5.00|Y", q.SelectString("SELECT CONVERT(varchar(20), price) + '|' + isComped FROM pending_order WHERE id = " & orderID))
+        Assert.Equal(1, Rows("SELECT null FROM orders_comps WHERE reason = 'Quality' AND employee_id = 1 AND comp = -5"))
+    End Sub
+
+    <Fact>
+    Public Sub TableIsTransferredToAnotherServer()
+        For Each sql As String In {
+            "INSERT INTO employees_privaledges (employee_id, transfer) VALUES (2, 'Y')",
+            "INSERT INTO tables_sections (scale, section_name) VALUES (1, 'Main')",
+            "INSERT INTO tables_info (section, server_id, status, table_number, type, x, y) VALUES ('1', 1, '1', '5', 'A', 10, 10)",
+            "INSERT INTO tables_users (table_id, user_id) VALUES (1, 1)"}
+            Assert.True(q.NonQuery(sql), sql)
+        Next
+        ' The manager's PIN opens the floor; table 5 is marked and given to the first server listed.
+        Click("btnTransfer", "btn2", "btn2", "btn2", "btn2", "btnOK", "5", "Button1", "Button1")
+        Assert.Equal({"The selected tables have been transferred."}, messages.ToArray())
+        Assert.Equal("2|2|N", q.SelectString("SELECT CONVERT(varchar(9), i.server_id) + '|' + CONVERT(varchar(9), u.user_id) + '|' + u.transfer FROM tables_info i JOIN tables_users u ON u.table_id = i.table_id"))
+    End Sub
+
+    <Fact>
+    Public Sub BarTabsAreRenamedAndCombined()
+        For Each sql As String In {
+            "INSERT INTO orders_tabs (order_id, status, saved, employee_id, customer_fname, terminal, total) VALUES (901, 'O', 'Y', 1, 'Bob', '0001', 10.80)",
+            "INSERT INTO orders_tabs (order_id, status, saved, employee_id, customer_fname, terminal, total) VALUES (902, 'O', 'Y', 1, 'Sue', '0001', 10.80)",
+            "INSERT INTO pending_order (unique_id, id, terminal, itemID, price, quantity, item_name, ticket, printer1, taxcode) VALUES (9011, 901, '0001', 1, 10.00, 1, 'Burger', 1, 1, 1)",
+            "INSERT INTO pending_order (unique_id, id, terminal, itemID, price, quantity, item_name, ticket, printer1, taxcode) VALUES (9021, 902, '0001', 1, 10.00, 1, 'Burger', 1, 1, 1)"}
+            Assert.True(q.NonQuery(sql), sql)
+        Next
+        Click("btnPendBarTab")
+        Ctl(Of DataGridView)("dgvTabs").Rows(0).Selected = True
+        Click("btnRename", "txtInput=Al", "btnOK")
+        Assert.Equal("Al", q.SelectString("SELECT customer_fname FROM orders_tabs WHERE order_id = 901"))
+        ' Fewer than two ticked tabs are refused; both ticked become one tab under a new name.
+        Click("btnCombine", "btnCombine", "dgvDelivery=1", "btnCombine", "txtDisplay=Pair", "btnOK", "btnYes")
+        Assert.Equal({"Please check at least 2 tabs to combine."}, messages.ToArray())
+        Assert.Equal("Pair|21.60", q.SelectString("SELECT customer_fname + '|' + CONVERT(varchar(20), total) FROM orders_tabs WHERE status = 'O'"))
+        Assert.Equal(2, Rows("SELECT null FROM pending_order WHERE id = 901"))
+        Assert.Equal(1, Ctl(Of DataGridView)("dgvTabs").Rows.Count)
+    End Sub
+
+    <Fact>
+    Public Sub PendingDineInOrderIsCheckedAndCancelled()
+        Dim orderID As Integer = DineInWithBurger()
+        Click("btnSaveOrder", "btnYes")
+        Click("btnPendDineIn")
+        Assert.Equal(orderID, CInt(Ctl(Of DataGridView)("dgvDineIn").SelectedRows(0).Cells(0).Value))
+        Click("btnCheckDine")
+        Assert.True(Ctl(Of Panel)("pnlTickets").Visible)
+        Assert.Equal(1, Rows("SELECT null FROM orders_tickets WHERE paid = 'N' AND order_id = " & orderID))
+
+        Click("btnPendDineIn")
+        Click("btnCancelDine", "btnYes")
+        Assert.Equal("X|X", q.SelectString("SELECT p.status + '|' + o.status FROM orders_pending p JOIN pending_order o ON o.id = p.id WHERE p.id = " & orderID))
+        Assert.Equal(1, Rows("SELECT null FROM orders_cancelled WHERE order_id = " & orderID))
+        Assert.Equal(0, Ctl(Of DataGridView)("dgvDineIn").Rows.Count)
     End Sub
 End Class

@@ -1,0 +1,124 @@
+Imports System.IO
+Imports System.Reflection
+Imports Xunit
+Imports MiraZo
+Imports FormDriver
+
+' Payments at MiraZo's checkout (issue 8): cash with change, and cards through the PCCharge stand-in
+' (stubs/CardProcessor), driven on MiraZo's own forms as a cashier does.
+<Collection("HKCU\SOFTWARE\MELRATRA")>
+Public Class CheckoutTests
+    Private Shared databases As Integer
+    Private ReadOnly q As MELRATRA.Query
+    Private ReadOnly main As frmMain
+
+    Public Sub New()
+        Dim dir As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "pccharge")
+        If Directory.Exists(dir) Then Directory.Delete(dir, True)
+        Directory.CreateDirectory(dir)
+        Environment.SetEnvironmentVariable("PCCHARGE_DIR", dir)
+        q = New MELRATRA.Query(PosDatabase.Create("checkout_tests" & Threading.Interlocked.Increment(databases)))
+        Using splash As New frmSplash()
+            splash.GetType().GetMethod("UpdateDatabase", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(splash, Nothing)
+        End Using
+        ' Ann, with an open till on register 1 of terminal 0001 whose drawer is "Drawer 1". credit_timeout is set
+        ' because the script's default '0' is no valid timer interval (frmCredit_Charge could not open).
+        For Each s As String In {"INSERT INTO employees (active, fname, lname) VALUES ('Y', ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE', 'Ann'), ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE', 'Lee'))",
+                                 "INSERT INTO employees_privaledges (employee_id, cash_drawer) VALUES (1, 'Y')",
+                                 "UPDATE settings_pos SET accept_cash = 'Y', sale_cash = 'Y', credit = 'Y', accept_credit = 'Y', credit_timeout = '60000', refund_amount = '100'",
+                                 "INSERT INTO settings_terminals (terminal, drawer1, station_printer) VALUES ('0001', 'Drawer 1', 'Receipt')",
+                                 "INSERT INTO tills_register (terminal, register_id, employee_id, open_date, starting_funds, status) VALUES ('0001', 1, 1, '20261215080000', 100, 'O')",
+                                 "INSERT INTO tills_register_users (till_id, user_id, active) VALUES (1, 1, 'Y')"}
+            Assert.True(q.NonQuery(s), s)
+        Next
+        MiraZo.Settings.DownloadSettings(q.GetTerminalID("0001"))
+        Dim settings = CType(GetType(frmMain).Assembly.GetType("MiraZo.My.MySettings").GetProperty("Default", BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic).GetValue(Nothing), Configuration.ApplicationSettingsBase)
+        settings("pccharge_port") = "31419"
+        settings("pccharge_user") = "User1"
+        settings("credit_processor") = "PCCharge"
+        FormDriver.Messages.Clear()
+        main = New frmMain With {.formLogin = Login()}
+        main._UserID = 1
+        main._Method = "T"
+    End Sub
+
+    ''' <summary>A new order on terminal 0001 holding one line at the given price, checked out.</summary>
+    Private Function Checkout(ByVal price As Decimal, ParamArray steps() As Action) As Integer
+        Dim conn As String = MELRATRA.Security.returnConnStr("")
+        Dim orderID As Integer = New MELRATRA.Orders(conn).CreateOrderID("0001")
+        Dim cart As New MELRATRA.Cart(conn)
+        cart.AddCustomItem(orderID, price, New MELRATRA.Orders(conn).GetUniqueID("0001"), "0001", "Burger", 0, 0, 0, 0, 1, -1)
+        Drive(New frmCheckout With {.formMain = main, ._OrderID = orderID, ._Chars = 42, ._Terminal = "0001", ._TicketID = 1}, steps)
+        Return orderID
+    End Function
+
+    <Fact>
+    Public Sub CashCheckoutGivesChangeAndOpensTheDrawer()
+        Dim change As String = Nothing
+        Dim orderID As Integer = Checkout(8.5D, Key(Of frmCheckout)("txtInput", "20"), Press(Of frmCheckout)("btnCash"),
+                                          Sub() change = Find(Of frmChange)("lblChange").Text, Press(Of frmChange)("btnOK"))
+
+        Assert.Empty(FormDriver.Messages)
+        Assert.Equal(Format(11.5D, "c"), change)
+        Assert.Equal("8.50|8.50", q.SelectString("SELECT CONVERT(varchar(20), cash_paid) + '|' + CONVERT(varchar(20), grand_total) FROM orders WHERE order_id = " & orderID, 0))
+        Assert.Equal(8.5D, q.SelectDecimal("SELECT SUM(cash_paid) FROM tills_register_trans WHERE order_id = " & orderID, 0))
+        Assert.Equal(1, q.SelectInteger("SELECT COUNT(*) FROM printer_receipts WHERE type = 'D' AND printer_name = 'Drawer 1'", 0))
+    End Sub
+
+    ''' <summary>Charges the amount on a card keyed in by hand at frmCredit_Charge (its last key press names the issuer).</summary>
+    Private Shared Function Card(ByVal amount As String, ByVal number As String, ByVal expiry As String) As Action()
+        Return {Key(Of frmCheckout)("txtInput", amount), Press(Of frmCheckout)("btnCredit"), Press(Of frmCredit_Charge)("Button1"),
+                Key(Of frmCredit_Charge)("txtCard", number), Sub() GetType(Control).GetMethod("OnKeyPress", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Find(Of frmCredit_Charge)("txtCard"), {New KeyPressEventArgs(number.Last())}), Key(Of frmCredit_Charge)("txtExpDate", expiry), Key(Of frmCredit_Charge)("txtName", "ANN LEE"),
+                Press(Of frmCredit_Charge)("Button27")}
+    End Function
+
+    <Fact>
+    Public Sub CreditSaleApprovedRecordsTheProcessorsTransaction()
+        Dim orderID As Integer = Checkout(12D, Card("12.00", "4111111111111111", "1230").Concat({Press(Of frmChange)("btnOK")}).ToArray())
+
+        Assert.Empty(FormDriver.Messages)
+        ' The processor's own record of the sale: TroutD, kind, result, last 4, amount, auth code.
+        Dim sale() As String = File.ReadAllLines(Path.Combine(Environment.GetEnvironmentVariable("PCCHARGE_DIR"), "ledger.txt")).Single().Split(ControlChars.Tab)
+        Assert.Equal({"SALE", "CAPTURED", "1111", "12.00"}, sale.Skip(1).Take(4).ToArray())
+        Assert.Equal("12.00|A|Visa|" & sale(0) & "|" & sale(5), q.SelectString("SELECT CONVERT(varchar(20), amount) + '|' + approved + '|' + issuer + '|' + trans_id + '|' + auth_code FROM orders_credit WHERE order_id = " & orderID, 0))
+        Assert.Equal(12D, q.SelectDecimal("SELECT credit_paid FROM orders WHERE order_id = " & orderID, 0))
+    End Sub
+
+    <Fact>
+    Public Sub CreditSaleDeclinedForAnExpiredCardRecordsNoCharge()
+        Dim orderID As Integer = Checkout(12D, Card("12.00", "4111111111111111", "0120").Concat({CloseForm(Of frmCheckout)()}).ToArray())
+
+        IO.File.WriteAllText("/tmp/ck_msgs.txt", String.Join(vbLf, FormDriver.Messages.Distinct()))
+        Assert.Equal(0, q.NumRows("SELECT null FROM orders_credit WHERE order_id = " & orderID))
+        Assert.Equal(0, q.NumRows("SELECT null FROM orders WHERE order_id = " & orderID))
+    End Sub
+
+    <Fact>
+    Public Sub CreditRefundFromTheMainScreenIsRecordedNegative()
+        main.managerID = 1
+        Drive(main, Tap(Of frmMain)("btnIssueRefund"), Key(Of frmMain)("txtAmount", "5"), Key(Of frmMain)("txtReason", "Cold food"), Pick(Of frmMain)("cmbType", 1),
+              Tap(Of frmMain)("btnRefund"), Press(Of frmConfirm)("btnYes"), Tap(Of frmMain)("Button222"),
+              Key(Of frmMain)("txtCard", "4111111111111111"), Key(Of frmMain)("txtExpDate", "1230"), Key(Of frmMain)("txtName", "ANN LEE"), Tap(Of frmMain)("Button220"), CloseForm(Of frmMain)())
+
+        Assert.Equal({"The refund transaction has been processed."}, FormDriver.Messages.ToArray())
+        Assert.Equal("CC|5.00|Cold food", q.SelectString("SELECT type + '|' + CONVERT(varchar(20), amount) + '|' + reason FROM refunds", 0))
+        Dim credit() As String = File.ReadAllLines(Path.Combine(Environment.GetEnvironmentVariable("PCCHARGE_DIR"), "ledger.txt")).Single().Split(ControlChars.Tab)
+        Assert.Equal({"CREDIT", "CAPTURED", "1111", "5"}, credit.Skip(1).Take(4).ToArray())
+        Assert.Equal("-5.00|CAPTURED|" & credit(0) & "|" & credit(5), q.SelectString("SELECT CONVERT(varchar(20), amount) + '|' + approved + '|' + trans_id + '|' + auth_code FROM orders_credit", 0))
+    End Sub
+
+    <Fact>
+    Public Sub BatchSettlesTheApprovedSalesAndPrintsTheirTotals()
+        Checkout(12D, Card("12.00", "4111111111111111", "1230").Concat({Press(Of frmChange)("btnOK")}).ToArray())
+        Dim before As Integer = q.SelectInteger("SELECT MAX(receipt_id) FROM printer_receipts", 0)
+        ' The script's default allow_batch 'N' (meant only after a possible duplicate) would refuse every batch.
+        Assert.True(q.NonQuery("UPDATE settings_pos SET allow_batch = 'Y'"))
+        Drive(New frmBatch)
+
+        Assert.Equal({"Batch was successful! Settlement Accepted"}, FormDriver.Messages.ToArray())
+        Assert.Equal(0, q.NumRows("SELECT null FROM orders_credit WHERE batched = 'N'"))
+        Dim report As String = q.SelectString("SELECT receipt FROM printer_receipts WHERE receipt_id > " & before & " AND printer_name = 'Receipt'", 0)
+        Assert.Matches("Visa # Transactions +1\r?\n", report)
+        Assert.Matches("Total +" & Text.RegularExpressions.Regex.Escape(Format(12D, "c")), report)
+    End Sub
+End Class
