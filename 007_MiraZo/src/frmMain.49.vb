@@ -624,6 +624,13 @@ Partial Public Class frmMain
         Finally
             forms.Dispose()
         End Try
+        ' frmScan writes its lines without a ticket; they join the ticket the cart is showing.
+        Using c As New SqlConnection(myConnString), cmd As New SqlCommand("UPDATE pending_order SET ticket = @ticket WHERE id = @id AND ticket = 0 AND scanned = 'Y'", c)
+            cmd.Parameters.AddWithValue("@ticket", ticketID)
+            cmd.Parameters.AddWithValue("@id", orderID)
+            c.Open()
+            cmd.ExecuteNonQuery()
+        End Using
         ShowItems(dgvCart, orderID, False, False)
 
     End Sub

@@ -254,4 +254,60 @@ Public Class BackOfficeTests2
         ClickOn(Login(), "btnExit", Password("4321").Concat({S(Of frmPassword)("btnCancel")}).ToArray())
         Assert.Equal({"You have entered an invalid password.  Please Try Again."}, Messages.ToArray())
     End Sub
+    <Fact>
+    Public Sub TransferFundsMovesCashToAnotherBank()
+        Dim q = Db("backoffice2_transfer", "INSERT INTO tills_employees (employee_id, cash_paid) VALUES (1, 50)",
+                   "INSERT INTO employees (active) VALUES ('Y')", "INSERT INTO employees_passwords VALUES (2, ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE', '5555'))")
+        Dim m As frmMain = Main()
+        ClickOn(m, "btnTransferFunds", {S(Of frmTransferBank)("Button3"), S(Of frmTransferBank)("btnTransfer")}.Concat(Password("5555")).Concat({S(Of frmTransferBank)("Button2")}).ToArray())
+        Assert.Equal({"No till available to transfer to.  Make sure that employee has access to the till."}, Messages.ToArray())
+        q.NonQuery("UPDATE settings_pos SET transfer_bank = 'Y'")
+        ClickOn(m, "btnTransferFunds", {S(Of frmTransferBank)("Button3"), S(Of frmTransferBank)("btnTransfer")}.Concat(Password("5555")).Concat({S(Of frmTransferBankTo)("btnAccept")}).ToArray())
+        Assert.Equal(-50D, q.SelectDecimal("SELECT MIN(cash_paid) FROM tills_employees WHERE employee_id = 1", 0))
+        Assert.Equal(50D, q.SelectDecimal("SELECT SUM(cash_paid) FROM tills_employees WHERE employee_id = 2", 0))
+        Assert.Equal(1, q.SelectInteger("SELECT COUNT(*) FROM printer_receipts WHERE printer_name = 'Receipt'", 0))
+        ' With a till open to the receiver here, the cash goes into that till.
+        q.NonQuery("INSERT INTO tills_employees (employee_id, cash_paid) VALUES (1, 30)")
+        q.NonQuery("INSERT INTO tills_register (terminal) VALUES ('0001')")
+        q.NonQuery("INSERT INTO tills_register_users (till_id, user_id) VALUES (1, 2)")
+        ClickOn(m, "btnTransferFunds", {S(Of frmTransferBank)("Button3"), S(Of frmTransferBank)("btnTransfer")}.Concat(Password("5555")).Concat({S(Of frmTransferBankTo)("btnAccept")}).ToArray())
+        Assert.Equal(30D, q.SelectDecimal("SELECT SUM(cash_paid) FROM tills_register_trans WHERE till_id = 1 AND employee_id = 2", 0))
+        Assert.Equal(-30D, q.SelectDecimal("SELECT MIN(cash_paid) FROM tills_employees WHERE employee_id = 1 AND cash_paid > -50", 0))
+    End Sub
+    <Fact>
+    Public Sub ScheduledOrdersOfTheDayArePrinted()
+        Dim q = Db("backoffice2_sched", "UPDATE settings_pos SET print_scheduled_time = '0000', print_scheduled_printer = 'Kitchen1'",
+                   "INSERT INTO orders_pending (id, method, scheduled, ready_date) VALUES (7, 'T', 'Y', '" & Format(Now.AddHours(1), "yyyyMMddHHmmss") & "')",
+                   "INSERT INTO orders_pending (id, method, scheduled, ready_date) VALUES (8, 'T', 'Y', '" & Format(Now.AddDays(2), "yyyyMMddHHmmss") & "')")
+        Settings()("scheduled_order_last") = ""
+        Dim timer As Timer = CType(GetType(frmLogin).GetProperty("tmrAllSched", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Login()), Timer)
+        GetType(Timer).GetMethod("OnTick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(timer, {EventArgs.Empty})
+        Assert.Contains("SCHEDULED ORDER", q.SelectString("SELECT receipt FROM printer_receipts WHERE printer_name = 'Kitchen1'", 0))
+        Assert.Equal("7", q.SelectString("SELECT STRING_AGG(CONVERT(varchar(20), order_id), '|') FROM orders_lookup", 0))
+        Assert.Equal(Format(Now, "yyyyMMdd"), CStr(Settings()("scheduled_order_last")))
+    End Sub
+    <Fact>
+    Public Sub IdleOrderScreenTimesOutToTheLogin()
+        Db("backoffice2_timeout", "UPDATE settings_terminals SET time_out = '1'")
+        Dim m As frmMain = Main()
+        Play(Sub() m.Show())
+        Dim timer As Timer = CType(GetType(frmMain).GetProperty("tmrSignOff", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(m), Timer)
+        Dim tick As Reflection.MethodInfo = GetType(Timer).GetMethod("OnTick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        ' The mouse moved: the user is not idle.
+        Cursor.Position = New Drawing.Point(10, 10)
+        tick.Invoke(timer, {EventArgs.Empty})
+        Assert.False(m.IsDisposed)
+        Threading.Thread.Sleep(1100)
+        tick.Invoke(timer, {EventArgs.Empty})
+        Assert.True(m.IsDisposed)
+        Assert.True(Login().Visible)
+        Login().Hide()
+        ' An order screen left with no user signed in goes back to the login too.
+        m = New frmMain With {.formLogin = Login()}
+        Play(Sub() m.Show())
+        tick.Invoke(GetType(frmMain).GetProperty("tmrNoUser", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(m), {EventArgs.Empty})
+        Assert.True(m.IsDisposed)
+        Assert.True(Login().Visible)
+        Login().Hide()
+    End Sub
 End Class

@@ -121,4 +121,28 @@ Public Class CheckoutTests
         Assert.Matches("Visa # Transactions +1\r?\n", report)
         Assert.Matches("Total +" & Text.RegularExpressions.Regex.Escape(Format(12D, "c")), report)
     End Sub
+
+    <Fact>
+    Public Sub PreAuthThroughFrmCreditAuthIsCompletedAtCheckout()
+        Assert.True(q.NonQuery("UPDATE settings_pos SET card_auth_amt = '20'"))
+        Dim conn As String = MELRATRA.Security.returnConnStr("")
+        Dim orderID As Integer = New MELRATRA.Orders(conn).CreateOrderID("0001")
+        Call New MELRATRA.Cart(conn).AddCustomItem(orderID, 12D, New MELRATRA.Orders(conn).GetUniqueID("0001"), "0001", "Burger", 0, 0, 0, 0, 1, -1)
+        main.orderID = orderID
+        Drive(main, Sub() GetType(frmMain).GetMethod("AuthCard", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(main, Nothing),
+              Key(Of frmCreditAuth)("txtCard", "4111111111111111"), Key(Of frmCreditAuth)("txtExpDate", "1230"), Key(Of frmCreditAuth)("txtName", "ANN LEE"),
+              Press(Of frmCreditAuth)("btnAuthorize"), CloseForm(Of frmMain)())
+        Dim auth() As String = File.ReadAllLines(Path.Combine(Environment.GetEnvironmentVariable("PCCHARGE_DIR"), "ledger.txt")).Single().Split(ControlChars.Tab)
+        Assert.Equal({"PREAUTH", "APPROVED", "1111", "20"}, auth.Skip(1).Take(4).ToArray())
+        Assert.Equal(auth(0), q.SelectString("SELECT CONVERT(varchar(20), trans_id) FROM orders_credit_auth WHERE order_id = " & orderID, 0))
+
+        ' The 12.00 due completes the held authorisation (a charge above the amount due is refused).
+        Drive(New frmCheckout With {.formMain = main, ._OrderID = orderID, ._Chars = 42, ._Terminal = "0001", ._TicketID = 1},
+              Key(Of frmCheckout)("txtInput", "12.00"), Press(Of frmCheckout)("btnCredit"), Sub() CType(Find(Of frmCredit_Authed)("dgvCredit"), DataGridView).Rows(0).Selected = True,
+              Press(Of frmCredit_Authed)("btnChargeSelected"), Press(Of frmChange)("btnOK"))
+        Dim done() As String = File.ReadAllLines(Path.Combine(Environment.GetEnvironmentVariable("PCCHARGE_DIR"), "ledger.txt")).Last().Split(ControlChars.Tab)
+        Assert.Equal({"POSTAUTH", "CAPTURED", "1111"}, done.Skip(1).Take(3).ToArray())
+        Assert.Equal(12D, CDec(done(4)))
+        Assert.Equal(12D, q.SelectDecimal("SELECT SUM(amount) FROM orders_credit WHERE order_id = " & orderID, 0))
+    End Sub
 End Class

@@ -309,4 +309,75 @@ Public Class OrderTests
         Assert.Equal(1, Rows("SELECT null FROM orders_cancelled WHERE order_id = " & orderID))
         Assert.Equal(0, Ctl(Of DataGridView)("dgvDineIn").Rows.Count)
     End Sub
+
+    <Fact>
+    Public Sub DriveThruOrderIsPaidOutAndCancelledFromThePendingList()
+        settings("start_order") = "U"
+        Click("btnOrder")
+        Dim orderID As Integer = CInt(main.orderID)
+        Click("btnCat1")
+        Click("btnMenu1")
+        Click("btnContinue")
+        Assert.Equal("U|P|A", q.SelectString("SELECT method + '|' + status + '|' + order_num FROM orders_pending WHERE id = " & orderID))
+
+        Click("btnDriveThruOrders")
+        Assert.Equal(orderID, CInt(Ctl(Of DataGridView)("dgvDrive").SelectedRows(0).Cells(0).Value))
+        Click("btnDrivePayout")
+        Assert.True(Ctl(Of Panel)("pnlTickets").Visible)
+        Assert.Equal(1, Rows("SELECT null FROM orders_tickets WHERE paid = 'N' AND order_id = " & orderID))
+
+        Click("btnDriveThruOrders")
+        Click("btnDriveCancel", "btnYes")
+        Assert.Equal("X", q.SelectString("SELECT status FROM orders_pending WHERE id = " & orderID))
+        Assert.Equal(0, Ctl(Of DataGridView)("dgvDrive").Rows.Count)
+    End Sub
+
+    <Fact>
+    Public Sub KitchenTicketIsReprinted()
+        For Each sql As String In {
+            "INSERT INTO employees_privaledges (employee_id, reprint_kitchen) VALUES (2, 'Y')",
+            "INSERT INTO printers (display_name, kitchen_id, printer_name) VALUES ('Kitchen', 1, 'Kitchen')"}
+            Assert.True(q.NonQuery(sql), sql)
+        Next
+        DineInWithBurger()
+        Click("btnSaveOrder", "btnYes")
+        ' The manager's PIN opens the list; the newest kitchen ticket is sent again.
+        Click("btnKitchenTickets", "btn2", "btn2", "btn2", "btn2", "btnOK", "Button6", "btnYes", "Button5")
+        Assert.Equal(2, Rows("SELECT null FROM printer_receipts WHERE type = 'K' AND printer_name = 'Kitchen' AND receipt LIKE '%Burger%'"))
+    End Sub
+
+    <Fact>
+    Public Sub ItemIsScannedByItsBarcode()
+        Assert.True(q.NonQuery("UPDATE menu_items SET barcode = '012345' WHERE item_id = 1"))
+        Click("btnDineIn")
+        Dim orderID As Integer = CInt(main.orderID)
+        ' An unknown code is refused; leading zeros do not matter for a known one.
+        Click("btnScan", "txtInput=999", "btnEnter", "txtInput=0012345", "btnEnter", "Button5")
+        Assert.Equal({"Item Not Found."}, messages.ToArray())
+        Assert.Equal("Burger|Y|10.00", q.SelectString("SELECT item_name + '|' + scanned + '|' + CONVERT(varchar(20), price) FROM pending_order WHERE id = " & orderID))
+        Assert.Equal(1, Ctl(Of DataGridView)("dgvCart").Rows.Count)
+    End Sub
+
+    <Fact>
+    Public Sub TableIsOpenedAndItsOrderSentToTheKitchen()
+        For Each sql As String In {
+            "INSERT INTO tables_sections (scale, section_name) VALUES (1, 'Main')",
+            "INSERT INTO tables_info (section, server_id, status, table_number, type, x, y) VALUES ('1', 0, '0', '5', 'A', 10, 10)"}
+            Assert.True(q.NonQuery(sql), sql)
+        Next
+        settings("start_order") = ""
+        settings("station_tables") = True
+        main.section = 1
+        Click("btnTables")
+        Dim table As Button = Descendants(Ctl(Of Panel)("pnlDiagram")).OfType(Of Button)().Single()
+        Run(Sub() GetType(Button).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(table, {EventArgs.Empty}))
+        Dim orderID As Integer = CInt(main.orderID)
+        Assert.Equal("1|1", q.SelectString("SELECT i.status + '|' + CONVERT(varchar(9), i.server_id) FROM tables_info i JOIN tables_orders o ON o.table_id = i.table_id WHERE o.order_id = " & orderID))
+        Assert.Equal(1, Rows("SELECT null FROM tables_users WHERE table_id = 1 AND user_id = 1"))
+        settings("printer1_table") = "Kitchen"
+        Click("btnCat1")
+        Click("btnMenu1")
+        Click("btnSendKit")
+        Assert.Equal(1, Rows("SELECT null FROM printer_receipts WHERE type = 'K' AND printer_name = 'Kitchen' AND receipt LIKE '%Burger%'"))
+    End Sub
 End Class
