@@ -40,7 +40,7 @@ namespace ChargeStandIn
                 return Fail(TranErrType.TRAN_ERR_INVALID_ACTION, "Unsupported action " + Action);
             if (fileType != FileType.TTYPE_INP)
                 return Fail(TranErrType.TRAN_ERR_INVALID_RESPTYPE, "Unsupported file type " + fileType);
-            bool approved = Luhn(Card) && !Expired(ExpDate) && decimal.TryParse(Amount, NumberStyles.Number, CultureInfo.InvariantCulture, out decimal amount) && amount > 0;
+            bool approved = CardProcessor.CardRules.Luhn(Card) && !CardProcessor.CardRules.Expired(ExpDate) && decimal.TryParse(Amount, NumberStyles.Number, CultureInfo.InvariantCulture, out decimal amount) && amount > 0;
             auth = "";
             if (approved)
                 lock (Captured)
@@ -64,17 +64,6 @@ namespace ChargeStandIn
             Fire<__OCXCharge>(s => s.Error());
             return result;
         }
-
-        private static bool Luhn(string card)
-        {
-            if (card.Length < 12 || !card.All(char.IsDigit)) return false;
-            int sum = card.Reverse().Select((c, i) => (c - '0') * (i % 2 == 1 ? 2 : 1)).Sum(d => d > 9 ? d - 9 : d);
-            return sum % 10 == 0;
-        }
-
-        /// <summary>ExpDate is MMYY; the card is good through the end of that month.</summary>
-        private static bool Expired(string mmyy) =>
-            !DateTime.TryParseExact(mmyy, "MMyy", CultureInfo.InvariantCulture, DateTimeStyles.None, out DateTime month) || month.AddMonths(1) <= DateTime.Today;
 
         public event __OCXCharge_ResizeEventHandler Resize { add { events.Resize += value; } remove { events.Resize -= value; } }
         public event __OCXCharge_ClickEventHandler Click { add { events.Click += value; } remove { events.Click -= value; } }

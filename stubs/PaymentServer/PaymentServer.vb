@@ -74,13 +74,6 @@ Module PaymentServer
                                 Tr.Queue_Call_Cancel(apiId)
                             Else
                                 Tr.Queue_Call_Response(apiId, transId)
-                                ' The row is signalled again until the client has taken it ('C'), for at most 5 s, in
-                                ' case the client's notification was set up just after the insert.
-                                For i As Integer = 1 To 10
-                                    Exec("UPDATE [queue_api_response] SET [status] = [status] WHERE [api_id] = @id AND [status] = 'O'", "@id", apiId)
-                                    Thread.Sleep(500)
-                                    If Scalar("SELECT [status] FROM [queue_api_response] WHERE [api_id] = @id AND [status] = 'O'", "@id", apiId) = "" Then Exit For
-                                Next
                             End If
                         Finally
                             aliveId = 0
