@@ -11,6 +11,7 @@ Public Class CheckoutTests
     Private Shared databases As Integer
     Private ReadOnly q As MELRATRA.Query
     Private ReadOnly main As frmMain
+    Private ReadOnly settings As Configuration.ApplicationSettingsBase
 
     Public Sub New()
         Dim dir As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "pccharge")
@@ -24,7 +25,8 @@ Public Class CheckoutTests
         ' Ann, with an open till on register 1 of terminal 0001 whose drawer is "Drawer 1". credit_timeout is set
         ' because the script's default '0' is no valid timer interval (frmCredit_Charge could not open).
         For Each s As String In {"INSERT INTO employees (active, fname, lname) VALUES ('Y', ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE', 'Ann'), ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE', 'Lee'))",
-                                 "INSERT INTO employees_privaledges (employee_id, cash_drawer) VALUES (1, 'Y')",
+                                 "INSERT INTO employees_passwords VALUES (1, ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE', '1234'))",
+                                 "INSERT INTO employees_privaledges (employee_id, cash_drawer, offline, all_tips) VALUES (1, 'Y', 'Y', 'Y')",
                                  "UPDATE settings_pos SET accept_cash = 'Y', sale_cash = 'Y', credit = 'Y', accept_credit = 'Y', credit_timeout = '60000', refund_amount = '100'",
                                  "INSERT INTO settings_terminals (terminal, drawer1, station_printer) VALUES ('0001', 'Drawer 1', 'Receipt')",
                                  "INSERT INTO tills_register (terminal, register_id, employee_id, open_date, starting_funds, status) VALUES ('0001', 1, 1, '20261215080000', 100, 'O')",
@@ -32,7 +34,7 @@ Public Class CheckoutTests
             Assert.True(q.NonQuery(s), s)
         Next
         MiraZo.Settings.DownloadSettings(q.GetTerminalID("0001"))
-        Dim settings = CType(GetType(frmMain).Assembly.GetType("MiraZo.My.MySettings").GetProperty("Default", BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic).GetValue(Nothing), Configuration.ApplicationSettingsBase)
+        settings = CType(GetType(frmMain).Assembly.GetType("MiraZo.My.MySettings").GetProperty("Default", BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic).GetValue(Nothing), Configuration.ApplicationSettingsBase)
         settings("pccharge_port") = "31419"
         settings("pccharge_user") = "User1"
         settings("credit_processor") = "PCCharge"
@@ -144,5 +146,46 @@ Public Class CheckoutTests
         Assert.Equal({"POSTAUTH", "CAPTURED", "1111"}, done.Skip(1).Take(3).ToArray())
         Assert.Equal(12D, CDec(done(4)))
         Assert.Equal(12D, q.SelectDecimal("SELECT SUM(amount) FROM orders_credit WHERE order_id = " & orderID, 0))
+    End Sub
+
+    <Fact>
+    Public Sub OfflineCreditTurnedOnFromTheControlPanelTakesCardsOffline()
+        Drive(main, Tap(Of frmMain)("btnOffline"), Key(Of frmPassword)("txtPassword", "1234"), Press(Of frmPassword)("btnOK"),
+              Press(Of frmOffline)("btnToggle"), Press(Of frmOffline)("Button7"), CloseForm(Of frmMain)())
+        Assert.Equal({"Offline processing of transactions has been turned on."}, FormDriver.Messages.ToArray())
+        Assert.Equal("Y", q.GetSetting("offline_credit", "settings_pos", False, ""))
+
+        Dim orderID As Integer = Checkout(12D, Card("12.00", "4111111111111111", "1230").Concat({Press(Of frmChange)("btnOK")}).ToArray())
+        Dim sale() As String = File.ReadAllLines(Path.Combine(Environment.GetEnvironmentVariable("PCCHARGE_DIR"), "ledger.txt")).Single().Split(ControlChars.Tab)
+        Assert.Equal("OFFLINE", sale(5))
+        Assert.Equal("Y|OFFLINE", q.SelectString("SELECT offline + '|' + auth_code FROM orders_credit WHERE order_id = " & orderID, 0))
+    End Sub
+
+    <Fact>
+    Public Sub TipAddedFromTheControlPanelToAnApprovedSale()
+        Assert.True(q.NonQuery("UPDATE settings_pos SET tip_percentage_over = '25'"))
+        Checkout(12D, Card("12.00", "4111111111111111", "1230").Concat({Press(Of frmChange)("btnOK")}).ToArray())
+        Drive(main, Tap(Of frmMain)("btnAddTips"), Sub() CType(Find(Of frmMain)("dgvUntipped"), DataGridView).Rows(0).Selected = True,
+              Tap(Of frmMain)("btnAddTip"), Key(Of frmMain)("txtTipAmount", "2.00"), Tap(Of frmMain)("btnSumbitTip"), CloseForm(Of frmMain)())
+
+        Assert.Equal({"The tip has been added to the transaction."}, FormDriver.Messages.ToArray())
+        Dim ledger() As String = File.ReadAllLines(Path.Combine(Environment.GetEnvironmentVariable("PCCHARGE_DIR"), "ledger.txt"))
+        Dim tip() As String = ledger.Last().Split(ControlChars.Tab)
+        Assert.Equal({"GRATUITY", "GRATUITY ADDED"}, tip.Skip(1).Take(2).ToArray())
+        Assert.Equal(2D, CDec(tip(4)))
+        Assert.Equal("Y|2.00", q.SelectString("SELECT tip_added + '|' + CONVERT(varchar(20), tip) FROM orders_credit WHERE trans_id = " & ledger.First().Split(ControlChars.Tab)(0), 0))
+    End Sub
+
+    <Fact>
+    Public Sub CreditSaleThroughThePaymentQueueRecordsTheServersTransaction()
+        PaymentTests.PointRegistry("payment_tests")
+        Assert.True(q.NonQuery("INSERT INTO ocpp_servers (server_path, terminal) VALUES ('" & SqlStandIn.ServerName & "', 'P1')"))
+        settings("credit_processor") = "OCPayment"
+        PaymentTests.server.StandardInput.WriteLine(PaymentTests.Good)
+        Dim orderID As Integer = Checkout(12D, Key(Of frmCheckout)("txtInput", "12.00"), Press(Of frmCheckout)("btnCredit"), Press(Of frmChange)("btnOK"))
+
+        Assert.Empty(FormDriver.Messages)
+        Assert.Matches("^12\.00\|A\|Visa\|P1\|\d+\|\d{6}$", q.SelectString("SELECT CONVERT(varchar(20), amount) + '|' + approved + '|' + issuer + '|' + ocpp_term + '|' + trans_id + '|' + auth_code FROM orders_credit WHERE order_id = " & orderID, 0))
+        Assert.Equal(12D, q.SelectDecimal("SELECT credit_paid FROM orders WHERE order_id = " & orderID, 0))
     End Sub
 End Class

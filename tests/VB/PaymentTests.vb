@@ -4,11 +4,12 @@ Imports Xunit
 ' The card-payment queue as MiraZo uses it: GalleTia's API against the payment-server stand-in
 ' (stubs/PaymentServer), both on a payment database on the SQL Server stand-in. GalleTia finds the
 ' database through HKCU\SOFTWARE\CYBEMEX; the server is started here on that database and is fed
-' cards on its standard input, as a card reader would.
-<Collection("HKCU\SOFTWARE\CYBEMEX")>
+' cards on its standard input, as a card reader would. MiraZo's checkout on this queue (CheckoutTests) also
+' points HKCU\SOFTWARE\MELRATRA, so these tests share its collection.
+<Collection("HKCU\SOFTWARE\MELRATRA")>
 Public Class PaymentTests
-    Private Const Good As String = "4111111111111111 1230 J SMITH"
-    Private Shared ReadOnly server As Process = StartServer()
+    Friend Const Good As String = "4111111111111111 1230 J SMITH"
+    Friend Shared ReadOnly server As Process = StartServer()
 
     Private Shared Function StartServer() As Process
         Directory.CreateDirectory("logs")
@@ -26,7 +27,7 @@ Public Class PaymentTests
         PointRegistry("payment_tests")
     End Sub
 
-    Private Shared Sub PointRegistry(ByVal database As String)
+    Friend Shared Sub PointRegistry(ByVal database As String)
         Using key As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.CreateSubKey("SOFTWARE\CYBEMEX")
             key.SetValue("server", SqlStandIn.ServerName)
             key.SetValue("uid", "sa")
