@@ -205,6 +205,33 @@ Public Class BackOfficeTests2
     End Sub
 
     <Fact>
+    Public Sub ReportOpensItsAddressOnTheServerAndTheQuickReportPrintsOnce()
+        Dim q = Db("backoffice2_reports", "INSERT INTO employees_privaledges (employee_id, reports_sales) VALUES (1, 'Y')", "UPDATE settings_pos SET quick_report_allowed = '1'")
+        ' Mono 6.8 never hands an address to its URL handler: it runs the address as a program found on
+        ' PATH. The browser here sits at that path and notes the address it was started as.
+        Dim browser As String = IO.Path.Combine(IO.Path.GetTempPath(), "reports-browser")
+        Dim page As String = browser & "/http:/127.0.0.1/MELRATRA/reports/dailyTransactionReport.sales.php?access=REPORT_ACCESS_KEY"
+        IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(page))
+        IO.File.Delete(browser & "/opened")
+        IO.File.WriteAllText(page, "#!/bin/sh" & vbLf & "echo ""$0"" > " & browser & "/opened" & vbLf)
+        Process.Start("chmod", "+x """ & page & """").WaitForExit()
+        If Not Environment.GetEnvironmentVariable("PATH").StartsWith(browser) Then Environment.SetEnvironmentVariable("PATH", browser & ":" & Environment.GetEnvironmentVariable("PATH"))
+        Dim m As frmMain = Main()
+        ClickOn(m, "btnReports", {S(Of frmReports)("Button1")}.Concat(Password("1234")).ToArray())
+        Dim waited As Integer = 0
+        While Not IO.File.Exists(browser & "/opened") AndAlso waited < 50
+            Threading.Thread.Sleep(100) : waited += 1
+        End While
+        Assert.EndsWith("//127.0.0.1/MELRATRA/reports/dailyTransactionReport.sales.php?access=REPORT_ACCESS_KEY", IO.File.ReadAllText(browser & "/opened").Trim())
+
+        ClickOn(m, "btnQuickReport", S(Of frmQuickReport)("Button1"))
+        ClickOn(m, "btnQuickReport")
+        Assert.Equal({"This report has already been pulled the maximum number of times."}, Messages.ToArray())
+        Assert.Equal(1, q.NumRows("SELECT null FROM printer_receipts WHERE printer_name = 'Receipt'"))
+        Assert.Equal("1", q.GetSetting("quick_report_times", "settings_pos", False, ""))
+    End Sub
+
+    <Fact>
     Public Sub BackupWritesTheDatabaseFile()
         If CStr(Settings()("database")).Trim() = "" Then Settings()("database") = Settings().Properties("database").DefaultValue
         ' The folder browser opens on the desktop: the user picks a folder there.
