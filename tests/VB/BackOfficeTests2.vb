@@ -232,6 +232,29 @@ Public Class BackOfficeTests2
     End Sub
 
     <Fact>
+    Public Sub PrintSpoolerIsStartedAgainOnceItHasEnded()
+        Db("backoffice2_spooler", "UPDATE settings_pos SET prt_server_restart = 'Y'")
+        Dim flags As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+        Dim tick As Action = Sub() GetType(frmLogin).GetMethod("tmrPrintServer_Tick", flags).Invoke(Login(), {Nothing, EventArgs.Empty})
+        Dim spooler As Func(Of Process) = Function() CType(GetType(frmLogin).GetField("printSpooler", flags).GetValue(Login()), Process)
+        tick()
+        Dim first As Process = spooler()
+        Try
+            tick()
+            Assert.Same(first, spooler())
+            first.Kill()
+            first.WaitForExit()
+            tick()
+            Assert.NotSame(first, spooler())
+            Assert.False(spooler().HasExited)
+        Finally
+            For Each p As Process In {first, spooler()}
+                If p IsNot Nothing AndAlso Not p.HasExited Then p.Kill()
+            Next
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub BackupWritesTheDatabaseFile()
         If CStr(Settings()("database")).Trim() = "" Then Settings()("database") = Settings().Properties("database").DefaultValue
         ' The folder browser opens on the desktop: the user picks a folder there.
