@@ -232,6 +232,25 @@ Public Class BackOfficeTests2
     End Sub
 
     <Fact>
+    Public Sub EmployeeStatsListTheStaffWithTheirClockAndTheOpenOrders()
+        Db("backoffice2_stats", "INSERT INTO employees_privaledges (employee_id, employee_control) VALUES (1, 'Y')",
+           "INSERT INTO employees (active, fname, lname) VALUES ('Y', ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE', 'Bob'), ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE', 'Ray'))",
+           "INSERT INTO employees_clock (employee_id, type, datetime_punch) VALUES (2, 'I', '2026-12-15 08:00')",
+           "INSERT INTO orders_pending (status, method) VALUES ('P', 'T')")
+        Dim staff As String = Nothing, open As Integer = -1
+        Dim m As frmMain = Main()
+        Drive(m, Tap(Of frmMain)("btnEmployeeCP"), Key(Of frmPassword)("txtPassword", "1234"), Press(Of frmPassword)("btnOK"),
+              Sub()
+                  Dim grid As DataGridView = CType(Find(Of frmEmployeeStats)("dgvEmployees"), DataGridView)
+                  staff = String.Join(",", grid.Rows.Cast(Of DataGridViewRow)().Select(Function(r) r.Cells(2).Value & "|" & r.Cells(3).Value))
+                  open = CType(Find(Of frmEmployeeStats)("dgvOpen"), DataGridView).Rows.Count
+              End Sub, Press(Of frmEmployeeStats)("Button1"), CloseForm(Of frmMain)())
+        Assert.Empty(Messages)
+        Assert.Equal("Bob Ray|I", staff)
+        Assert.Equal(1, open)
+    End Sub
+
+    <Fact>
     Public Sub PrintSpoolerIsStartedAgainOnceItHasEnded()
         Db("backoffice2_spooler", "UPDATE settings_pos SET prt_server_restart = 'Y'")
         Dim flags As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
