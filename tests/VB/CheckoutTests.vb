@@ -188,4 +188,20 @@ Public Class CheckoutTests
         Assert.Matches("^12\.00\|A\|Visa\|P1\|\d+\|\d{6}$", q.SelectString("SELECT CONVERT(varchar(20), amount) + '|' + approved + '|' + issuer + '|' + ocpp_term + '|' + trans_id + '|' + auth_code FROM orders_credit WHERE order_id = " & orderID, 0))
         Assert.Equal(12D, q.SelectDecimal("SELECT credit_paid FROM orders WHERE order_id = " & orderID, 0))
     End Sub
+
+    <Fact>
+    Public Sub OfflineSaleOnThePaymentQueueIsSentLaterFromTheControlPanel()
+        PaymentTests.PointRegistry("payment_tests")
+        Assert.True(q.NonQuery("INSERT INTO ocpp_servers (server_path, terminal) VALUES ('" & SqlStandIn.ServerName & "', 'P1')"))
+        Assert.True(q.NonQuery("UPDATE settings_pos SET offline_credit = 'Y'"))
+        settings("credit_processor") = "OCPayment"
+        PaymentTests.server.StandardInput.WriteLine(PaymentTests.Good)
+        Dim orderID As Integer = Checkout(9D, Key(Of frmCheckout)("txtInput", "9.00"), Press(Of frmCheckout)("btnCredit"), Press(Of frmChange)("btnOK"))
+        Assert.Equal("Y|OFFLINE|N", q.SelectString("SELECT offline + '|' + auth_code + '|' + offline_processed FROM orders_credit WHERE order_id = " & orderID, 0))
+
+        Drive(main, Tap(Of frmMain)("btnOffline"), Key(Of frmPassword)("txtPassword", "1234"), Press(Of frmPassword)("btnOK"),
+              Press(Of frmOfflineTrans)("Button1"), Press(Of frmOfflineTrans)("btnDone"), CloseForm(Of frmMain)())
+        Assert.Empty(FormDriver.Messages)
+        Assert.Matches("^Y\|\d{6}$", q.SelectString("SELECT offline_processed + '|' + auth_code FROM orders_credit WHERE order_id = " & orderID, 0))
+    End Sub
 End Class
