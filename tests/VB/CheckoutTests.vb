@@ -67,6 +67,19 @@ Public Class CheckoutTests
         Assert.Equal(1, q.SelectInteger("SELECT COUNT(*) FROM printer_receipts WHERE type = 'D' AND printer_name = 'Drawer 1'", 0))
     End Sub
 
+    ''' <summary>The PCCharge stand-in's ledger: a line a transaction, its fields tab-separated.</summary>
+    Private Shared Function Ledger() As String()
+        Return File.ReadAllLines(Path.Combine(Environment.GetEnvironmentVariable("PCCHARGE_DIR"), "ledger.txt"))
+    End Function
+
+    ''' <summary>Chooses the card-payment queue (processor P1 on the payment-server stand-in) and puts a good card in its reader.</summary>
+    Private Sub OnThePaymentQueue()
+        PaymentTests.PointRegistry("payment_tests")
+        Assert.True(q.NonQuery("INSERT INTO ocpp_servers (server_path, terminal) VALUES ('" & SqlStandIn.ServerName & "', 'P1')"))
+        settings("credit_processor") = "OCPayment"
+        PaymentTests.server.StandardInput.WriteLine(PaymentTests.Good)
+    End Sub
+
     ''' <summary>Charges the amount on a card keyed in by hand at frmCredit_Charge (its last key press names the issuer).</summary>
     Private Shared Function Card(ByVal amount As String, ByVal number As String, ByVal expiry As String) As Action()
         Return {Key(Of frmCheckout)("txtInput", amount), Press(Of frmCheckout)("btnCredit"), Press(Of frmCredit_Charge)("Button1"),
@@ -80,7 +93,7 @@ Public Class CheckoutTests
 
         Assert.Empty(FormDriver.Messages)
         ' The processor's own record of the sale: TroutD, kind, result, last 4, amount, auth code.
-        Dim sale() As String = File.ReadAllLines(Path.Combine(Environment.GetEnvironmentVariable("PCCHARGE_DIR"), "ledger.txt")).Single().Split(ControlChars.Tab)
+        Dim sale() As String = Ledger().Single().Split(ControlChars.Tab)
         Assert.Equal({"SALE", "CAPTURED", "1111", "12.00"}, sale.Skip(1).Take(4).ToArray())
         Assert.Equal("12.00|A|Visa|" & sale(0) & "|" & sale(5), q.SelectString("SELECT CONVERT(varchar(20), amount) + '|' + approved + '|' + issuer + '|' + trans_id + '|' + auth_code FROM orders_credit WHERE order_id = " & orderID, 0))
         Assert.Equal(12D, q.SelectDecimal("SELECT credit_paid FROM orders WHERE order_id = " & orderID, 0))
@@ -90,7 +103,6 @@ Public Class CheckoutTests
     Public Sub CreditSaleDeclinedForAnExpiredCardRecordsNoCharge()
         Dim orderID As Integer = Checkout(12D, Card("12.00", "4111111111111111", "0120").Concat({CloseForm(Of frmCheckout)()}).ToArray())
 
-        IO.File.WriteAllText("/tmp/ck_msgs.txt", String.Join(vbLf, FormDriver.Messages.Distinct()))
         Assert.Equal(0, q.NumRows("SELECT null FROM orders_credit WHERE order_id = " & orderID))
         Assert.Equal(0, q.NumRows("SELECT null FROM orders WHERE order_id = " & orderID))
     End Sub
@@ -104,7 +116,7 @@ Public Class CheckoutTests
 
         Assert.Equal({"The refund transaction has been processed."}, FormDriver.Messages.ToArray())
         Assert.Equal("CC|5.00|Cold food", q.SelectString("SELECT type + '|' + CONVERT(varchar(20), amount) + '|' + reason FROM refunds", 0))
-        Dim credit() As String = File.ReadAllLines(Path.Combine(Environment.GetEnvironmentVariable("PCCHARGE_DIR"), "ledger.txt")).Single().Split(ControlChars.Tab)
+        Dim credit() As String = Ledger().Single().Split(ControlChars.Tab)
         Assert.Equal({"CREDIT", "CAPTURED", "1111", "5"}, credit.Skip(1).Take(4).ToArray())
         Assert.Equal("-5.00|CAPTURED|" & credit(0) & "|" & credit(5), q.SelectString("SELECT CONVERT(varchar(20), amount) + '|' + approved + '|' + trans_id + '|' + auth_code FROM orders_credit", 0))
     End Sub
@@ -134,7 +146,7 @@ Public Class CheckoutTests
         Drive(main, Sub() GetType(frmMain).GetMethod("AuthCard", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(main, Nothing),
               Key(Of frmCreditAuth)("txtCard", "4111111111111111"), Key(Of frmCreditAuth)("txtExpDate", "1230"), Key(Of frmCreditAuth)("txtName", "ANN LEE"),
               Press(Of frmCreditAuth)("btnAuthorize"), CloseForm(Of frmMain)())
-        Dim auth() As String = File.ReadAllLines(Path.Combine(Environment.GetEnvironmentVariable("PCCHARGE_DIR"), "ledger.txt")).Single().Split(ControlChars.Tab)
+        Dim auth() As String = Ledger().Single().Split(ControlChars.Tab)
         Assert.Equal({"PREAUTH", "APPROVED", "1111", "20"}, auth.Skip(1).Take(4).ToArray())
         Assert.Equal(auth(0), q.SelectString("SELECT CONVERT(varchar(20), trans_id) FROM orders_credit_auth WHERE order_id = " & orderID, 0))
 
@@ -142,7 +154,7 @@ Public Class CheckoutTests
         Drive(New frmCheckout With {.formMain = main, ._OrderID = orderID, ._Chars = 42, ._Terminal = "0001", ._TicketID = 1},
               Key(Of frmCheckout)("txtInput", "12.00"), Press(Of frmCheckout)("btnCredit"), Sub() CType(Find(Of frmCredit_Authed)("dgvCredit"), DataGridView).Rows(0).Selected = True,
               Press(Of frmCredit_Authed)("btnChargeSelected"), Press(Of frmChange)("btnOK"))
-        Dim done() As String = File.ReadAllLines(Path.Combine(Environment.GetEnvironmentVariable("PCCHARGE_DIR"), "ledger.txt")).Last().Split(ControlChars.Tab)
+        Dim done() As String = Ledger().Last().Split(ControlChars.Tab)
         Assert.Equal({"POSTAUTH", "CAPTURED", "1111"}, done.Skip(1).Take(3).ToArray())
         Assert.Equal(12D, CDec(done(4)))
         Assert.Equal(12D, q.SelectDecimal("SELECT SUM(amount) FROM orders_credit WHERE order_id = " & orderID, 0))
@@ -156,7 +168,7 @@ Public Class CheckoutTests
         Assert.Equal("Y", q.GetSetting("offline_credit", "settings_pos", False, ""))
 
         Dim orderID As Integer = Checkout(12D, Card("12.00", "4111111111111111", "1230").Concat({Press(Of frmChange)("btnOK")}).ToArray())
-        Dim sale() As String = File.ReadAllLines(Path.Combine(Environment.GetEnvironmentVariable("PCCHARGE_DIR"), "ledger.txt")).Single().Split(ControlChars.Tab)
+        Dim sale() As String = Ledger().Single().Split(ControlChars.Tab)
         Assert.Equal("OFFLINE", sale(5))
         Assert.Equal("Y|OFFLINE", q.SelectString("SELECT offline + '|' + auth_code FROM orders_credit WHERE order_id = " & orderID, 0))
     End Sub
@@ -169,19 +181,16 @@ Public Class CheckoutTests
               Tap(Of frmMain)("btnAddTip"), Key(Of frmMain)("txtTipAmount", "2.00"), Tap(Of frmMain)("btnSumbitTip"), CloseForm(Of frmMain)())
 
         Assert.Equal({"The tip has been added to the transaction."}, FormDriver.Messages.ToArray())
-        Dim ledger() As String = File.ReadAllLines(Path.Combine(Environment.GetEnvironmentVariable("PCCHARGE_DIR"), "ledger.txt"))
-        Dim tip() As String = ledger.Last().Split(ControlChars.Tab)
+        Dim lines() As String = Ledger()
+        Dim tip() As String = lines.Last().Split(ControlChars.Tab)
         Assert.Equal({"GRATUITY", "GRATUITY ADDED"}, tip.Skip(1).Take(2).ToArray())
         Assert.Equal(2D, CDec(tip(4)))
-        Assert.Equal("Y|2.00", q.SelectString("SELECT tip_added + '|' + CONVERT(varchar(20), tip) FROM orders_credit WHERE trans_id = " & ledger.First().Split(ControlChars.Tab)(0), 0))
+        Assert.Equal("Y|2.00", q.SelectString("SELECT tip_added + '|' + CONVERT(varchar(20), tip) FROM orders_credit WHERE trans_id = " & lines.First().Split(ControlChars.Tab)(0), 0))
     End Sub
 
     <Fact>
     Public Sub CreditSaleThroughThePaymentQueueRecordsTheServersTransaction()
-        PaymentTests.PointRegistry("payment_tests")
-        Assert.True(q.NonQuery("INSERT INTO ocpp_servers (server_path, terminal) VALUES ('" & SqlStandIn.ServerName & "', 'P1')"))
-        settings("credit_processor") = "OCPayment"
-        PaymentTests.server.StandardInput.WriteLine(PaymentTests.Good)
+        OnThePaymentQueue()
         Dim orderID As Integer = Checkout(12D, Key(Of frmCheckout)("txtInput", "12.00"), Press(Of frmCheckout)("btnCredit"), Press(Of frmChange)("btnOK"))
 
         Assert.Empty(FormDriver.Messages)
@@ -191,11 +200,8 @@ Public Class CheckoutTests
 
     <Fact>
     Public Sub OfflineSaleOnThePaymentQueueIsSentLaterFromTheControlPanel()
-        PaymentTests.PointRegistry("payment_tests")
-        Assert.True(q.NonQuery("INSERT INTO ocpp_servers (server_path, terminal) VALUES ('" & SqlStandIn.ServerName & "', 'P1')"))
         Assert.True(q.NonQuery("UPDATE settings_pos SET offline_credit = 'Y'"))
-        settings("credit_processor") = "OCPayment"
-        PaymentTests.server.StandardInput.WriteLine(PaymentTests.Good)
+        OnThePaymentQueue()
         Dim orderID As Integer = Checkout(9D, Key(Of frmCheckout)("txtInput", "9.00"), Press(Of frmCheckout)("btnCredit"), Press(Of frmChange)("btnOK"))
         Assert.Equal("Y|OFFLINE|N", q.SelectString("SELECT offline + '|' + auth_code + '|' + offline_processed FROM orders_credit WHERE order_id = " & orderID, 0))
 
