@@ -55,6 +55,10 @@ Public Class Form1
         tmrStartUp.Enabled = False
         ' The form stays hidden, and the tray icon's double-click is the only visible way in.
         Me.Hide()
+        ' Printers 1-8 are opened and claimed here and stay claimed; printer2 under release_printers is
+        ' claimed for each job instead.
+        ClaimPrinter1() : ClaimPrinter3() : ClaimPrinter4() : ClaimPrinter5() : ClaimPrinter6() : ClaimPrinter7() : ClaimPrinter8()
+        If Not My.Settings.release_printers Then ClaimPrinter2()
         ' This is true only when exactly one drawer name is set. That drawer is opened and claimed
         ' here and stays claimed for the life of the process. With both names set, or neither,
         ' dualDrawers is used, and each drawer is opened, claimed and closed for each job instead.
@@ -569,6 +573,7 @@ Public Class Form1
         End If
         If My.Settings.printer1 <> "" Then
             With printer1
+Reprint:
 
                 ' The logo needs both the job's image flag and a non-empty logo_path.
                 If image And My.Settings.logo_path <> "" Then
@@ -594,18 +599,20 @@ Public Class Form1
                     .PrintNormal(2, vbCrLf & ESC.Value & "|fP")
                 End If
 
-                ' Result code 101 triggers a full reopen and reclaim. claimf then keeps the
-                ' failure branch from releasing the device that was just claimed.
+                ' Result code 101 triggers a full reopen and reclaim, and the job is printed again
+                ' on the reclaimed device. If the reclaim fails, claimf keeps the failure branch
+                ' from releasing the device that ClaimPrinter1 has already closed.
                 If .ResultCode = 101 Then
                     ClaimPrinter1()
+                    If .ResultCode = 0 Then GoTo Reprint
                     claimf = False
                 End If
 
                 ' A failure returns at once, so the second copy is skipped and print1 keeps its
                 ' value.
                 If .ResultCode <> 0 Then
-                    If claimf Then ReleasePrinter1()
                     ErrorLog.AppEventLog("Error printing!" & vbCrLf & "Printer Name: " & printer & vbCrLf & "Result Code: " & .ResultCode)
+                    If claimf Then ReleasePrinter1()
                     success = False
                     Return success
                 Else
@@ -675,6 +682,7 @@ Public Class Form1
         End If
         If My.Settings.printer2 <> "" Then
             With printer2
+Reprint:
                 If image And My.Settings.logo_path <> "" Then
                     .PrintBitmap(2, My.Settings.logo_path, My.Settings.image_width, -2)
                 End If
@@ -691,13 +699,14 @@ Public Class Form1
 
                 If .ResultCode = 101 Then
                     ClaimPrinter2()
+                    If .ResultCode = 0 Then GoTo Reprint
                     claimf = False
                 End If
                 If .ResultCode <> 0 Then
                     ' The release at the end of the method is not reached on this path, so this
-                    ' line releases the device unless a reclaim has just run.
-                    If claimf Then ReleasePrinter2()
+                    ' line releases the device unless a reclaim has just failed.
                     ErrorLog.AppEventLog("Error printing!" & vbCrLf & "Printer Name: " & printer & vbCrLf & "Result Code: " & .ResultCode)
+                    If claimf Then ReleasePrinter2()
                     success = False
                     Return success
                 Else
@@ -761,6 +770,7 @@ Public Class Form1
         End If
         If My.Settings.printer3 <> "" Then
             With printer3
+Reprint:
                 If image And My.Settings.logo_path <> "" Then
                     .PrintBitmap(2, My.Settings.logo_path, My.Settings.image_width, -2)
                 End If
@@ -777,11 +787,12 @@ Public Class Form1
 
                 If .ResultCode = 101 Then
                     ClaimPrinter3()
+                    If .ResultCode = 0 Then GoTo Reprint
                     claimf = False
                 End If
                 If .ResultCode <> 0 Then
-                    If claimf Then ReleasePrinter3()
                     ErrorLog.AppEventLog("Error printing!" & vbCrLf & "Printer Name: " & printer & vbCrLf & "Result Code: " & .ResultCode)
+                    If claimf Then ReleasePrinter3()
                     success = False
                     Return success
                 Else
@@ -841,6 +852,7 @@ Public Class Form1
         End If
         If My.Settings.printer4 <> "" Then
             With printer4
+Reprint:
                 If image Then
                     .PrintBitmap(2, My.Settings.logo_path, My.Settings.image_width, -2)
                 End If
@@ -857,6 +869,7 @@ Public Class Form1
 
                 If .ResultCode = 101 Then
                     ClaimPrinter4()
+                    If .ResultCode = 0 Then GoTo Reprint
                 End If
                 If .ResultCode <> 0 Then
                     ErrorLog.AppEventLog("Error printing!" & vbCrLf & "Printer Name: " & printer & vbCrLf & "Result Code: " & .ResultCode)
@@ -915,6 +928,7 @@ Public Class Form1
         End If
         If My.Settings.printer5 <> "" Then
             With printer5
+Reprint:
                 If image Then
                     .PrintBitmap(2, My.Settings.logo_path, My.Settings.image_width, -2)
                 End If
@@ -931,6 +945,7 @@ Public Class Form1
 
                 If .ResultCode = 101 Then
                     ClaimPrinter5()
+                    If .ResultCode = 0 Then GoTo Reprint
                 End If
                 If .ResultCode <> 0 Then
                     ErrorLog.AppEventLog("Error printing!" & vbCrLf & "Printer Name: " & printer & vbCrLf & "Result Code: " & .ResultCode)
@@ -993,6 +1008,7 @@ Public Class Form1
         End If
         If My.Settings.printer6 <> "" Then
             With printer6
+Reprint:
                 If image Then
                     .PrintBitmap(2, My.Settings.logo_path, My.Settings.image_width, -2)
                 End If
@@ -1009,6 +1025,7 @@ Public Class Form1
 
                 If .ResultCode = 101 Then
                     ClaimPrinter6()
+                    If .ResultCode = 0 Then GoTo Reprint
                 End If
                 If .ResultCode <> 0 Then
                     ErrorLog.AppEventLog("Error printing!" & vbCrLf & "Printer Name: " & printer & vbCrLf & "Result Code: " & .ResultCode)
@@ -1067,6 +1084,7 @@ Public Class Form1
         End If
         If My.Settings.printer7 <> "" Then
             With printer7
+Reprint:
                 If image Then
                     .PrintBitmap(2, My.Settings.logo_path, My.Settings.image_width, -2)
                 End If
@@ -1083,6 +1101,7 @@ Public Class Form1
 
                 If .ResultCode = 101 Then
                     ClaimPrinter7()
+                    If .ResultCode = 0 Then GoTo Reprint
                 End If
                 If .ResultCode <> 0 Then
                     ErrorLog.AppEventLog("Error printing!" & vbCrLf & "Printer Name: " & printer & vbCrLf & "Result Code: " & .ResultCode)
@@ -1141,6 +1160,7 @@ Public Class Form1
         End If
         If My.Settings.printer8 <> "" Then
             With printer8
+Reprint:
                 If image Then
                     .PrintBitmap(2, My.Settings.logo_path, My.Settings.image_width, -2)
                 End If
@@ -1157,6 +1177,7 @@ Public Class Form1
 
                 If .ResultCode = 101 Then
                     ClaimPrinter8()
+                    If .ResultCode = 0 Then GoTo Reprint
                 End If
                 If .ResultCode <> 0 Then
                     ErrorLog.AppEventLog("Error printing!" & vbCrLf & "Printer Name: " & printer & vbCrLf & "Result Code: " & .ResultCode)

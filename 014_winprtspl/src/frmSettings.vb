@@ -29,9 +29,7 @@ Public Class frmSettings
         If My.Settings.release_printers = True Then
             chkRelease.CheckState = CheckState.Checked
         End If
-        If My.Settings.POSX = True Then
-            chkPOSX.CheckState = CheckState.Checked
-        End If
+        chkPOSX.Checked = My.Settings.POSX
         If My.Settings.print_barcode = True Then
             chkBarcode.CheckState = CheckState.Checked
         End If

@@ -16,6 +16,7 @@ Public Class WinprtsplTests
     Private Shared ReadOnly connStr As String = SqlStandIn.CreateDatabase("winprtspl_tests")
     Private ReadOnly devices As String = Path.Combine(Path.GetTempPath(), "opos-" & Guid.NewGuid().ToString("N"))
     Private ReadOnly db As New MELRATRA.Query(connStr)
+    Private Shared ReadOnly settings As ApplicationSettingsBase = Type.GetType("winprtspl.My.MySettings, winprtspl").GetProperty("Default").GetValue(Nothing)
 
     Public Sub New()
         Directory.CreateDirectory(devices)
@@ -34,10 +35,10 @@ Public Class WinprtsplTests
         End Using
     End Sub
 
-    ''' <summary>Names the spooler's printers 1-8 and drawer 1 (My.Settings), plugs in the devices named in
-    ''' plugged, makes the form and runs its start-up tick.</summary>
+    ''' <summary>Names the spooler's printers 1-8 and drawer 1 (My.Settings, POS-X off), plugs in the devices
+    ''' named in plugged, makes the form and runs its start-up tick.</summary>
     Private Function StartSpooler(ByVal printers As String(), ByVal drawer As String, ParamArray plugged As String()) As winprtspl.Form1
-        Dim settings As ApplicationSettingsBase = Type.GetType("winprtspl.My.MySettings, winprtspl").GetProperty("Default").GetValue(Nothing)
+        settings("POSX") = False
         For i As Integer = 1 To 8
             settings("printer" & i) = If(i <= printers.Length, printers(i - 1), "")
         Next
@@ -72,6 +73,8 @@ Public Class WinprtsplTests
         Return File.ReadAllText(Path.Combine(devices, device & ".txt"))
     End Function
 
+    ' The first receipt after the start prints; with the printer gone the next one fails (its result code
+    ' logged), and once the printer is back the one after that prints on the reclaimed printer.
     <Fact>
     Public Sub ReceiptIsPrintedAndMarkedDone()
         Using form As winprtspl.Form1 = StartSpooler({"Receipt1"}, "", "Receipt1")
@@ -79,7 +82,27 @@ Public Class WinprtsplTests
             Tick(form, "tmrPrinters_Tick")
             Assert.Equal("C", Status(id))
             Assert.Contains("2 Coffee   5.00", Output("Receipt1"))
+            File.Delete(Path.Combine(devices, "Receipt1.txt"))
+            id = AddRow("Receipt1", "R", "Table 5" & vbCrLf)
+            Tick(form, "tmrPrinters_Tick")
+            Assert.Equal("E", Status(id))
+            Assert.Contains("Result Code: 108", File.ReadAllText(Path.Combine("logs", "obtador.log")))
+            File.WriteAllText(Path.Combine(devices, "Receipt1.txt"), "")
+            id = AddRow("Receipt1", "R", "Table 6" & vbCrLf)
+            Tick(form, "tmrPrinters_Tick")
+            Assert.Equal("C", Status(id))
+            Assert.Contains("Table 6", Output("Receipt1"))
         End Using
+    End Sub
+
+    ' The settings window shows POS-X saved off unticked, and Save untouched keeps it off.
+    <Fact>
+    Public Sub SettingsShowPosXSavedOff()
+        settings("POSX") = False
+        Dim form As New winprtspl.frmSettings, ticked As Boolean = True
+        Drive(form, Sub() ticked = CType(form.Controls.Find("chkPOSX", True)(0), CheckBox).Checked, Press(Of winprtspl.frmSettings)("Button1"))
+        Assert.False(ticked)
+        Assert.False(settings("POSX"))
     End Sub
 
     <Fact>
