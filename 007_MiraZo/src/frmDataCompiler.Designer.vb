@@ -214,6 +214,10 @@ Partial Class frmDataCompiler
         '
         Me.bgworkerPreRemovals.WorkerReportsProgress = True
         '
+        'bgworkerAccountData
+        '
+        Me.bgworkerAccountData.WorkerReportsProgress = True
+        '
         'frmDataCompiler
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)

@@ -287,6 +287,10 @@ Public Class frmDataCompiler
         calc.compilePreSIR(False, startDate, endDate, bgworkerPreRemovals)
     End Sub
 
+    Private Sub bgworkerAccountData_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles bgworkerAccountData.DoWork
+        calc.compileAccountData(False, startDate, endDate, bgworkerAccountData)
+    End Sub
+
     ''' <summary>
     ''' Every list item is set to match the Run All box, checked or unchecked together.
     ''' </summary>
@@ -413,6 +417,12 @@ Public Class frmDataCompiler
                 If i = 9 Then       'pre rem
                     bgworkerPreRemovals.RunWorkerAsync()
                     While bgworkerPreRemovals.IsBusy
+                        Application.DoEvents()
+                    End While
+                End If
+                If i = 10 Then      'account data
+                    bgworkerAccountData.RunWorkerAsync()
+                    While bgworkerAccountData.IsBusy
                         Application.DoEvents()
                     End While
                 End If
@@ -620,6 +630,16 @@ Public Class frmDataCompiler
         End If
     End Sub
 
+    Private Sub bgworkerAccountData_ProgressChanged(sender As Object, e As System.ComponentModel.ProgressChangedEventArgs) Handles bgworkerAccountData.ProgressChanged
+        UpdateStatus()
+        If Not updateCurrenReportStr = "" Then
+            UpdateCurrentReport()
+        End If
+        If Not resultsStr = "" Then
+            updateResults()
+        End If
+    End Sub
+
     ''' <summary>
     ''' Each finished job adds one to the overall count, whether the job succeeded or failed.
     ''' </summary>
@@ -669,6 +689,11 @@ Public Class frmDataCompiler
     End Sub
 
     Private Sub bgworkerPostRemovals_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bgworkerPostRemovals.RunWorkerCompleted
+        totalRan += 1
+        updateTotal()
+    End Sub
+
+    Private Sub bgworkerAccountData_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bgworkerAccountData.RunWorkerCompleted
         totalRan += 1
         updateTotal()
     End Sub

@@ -72,9 +72,9 @@ Partial Public Class frmLogin
 
                     ' ready_date must hold at least 12 characters laid out as yyyyMMddHHmm.
                     ' Seconds are dropped. The string is rebuilt as day/month/year hour:minute and
-                    ' parsed with the en-CA culture. A shorter value throws, which ends this tick.
+                    ' parsed in that layout. A shorter value throws, which ends this tick.
                     sDateString = (orderDate.Substring(6, 2) & "/" & orderDate.Substring(4, 2) & "/" & orderDate.Substring(0, 4) & " " & orderDate.Substring(8, 2) & ":" & orderDate.Substring(10, 2))
-                    dOrderDate = Date.Parse(sDateString, Globalization.CultureInfo.CreateSpecificCulture("en-CA"))
+                    dOrderDate = Date.ParseExact(sDateString, "dd/MM/yyyy HH:mm", Globalization.CultureInfo.InvariantCulture)
                     ' Despite the name, dNow is the release time: the ready time minus the lead
                     ' minutes.
                     dNow = dOrderDate.AddMinutes(-minsBeforeSched)

@@ -311,7 +311,7 @@ Partial Public Class frmMain
         End If
 
         'delivery orders
-        SQL = "SELECT COUNT(*) AS number FROM orders_pending WHERE (status = 'P' OR status = 'W') AND method = 'V' AND ready_date < " & Format(Now.AddHours(2), "yyyyMMddHHmmss")
+        SQL = "SELECT COUNT(*) AS number FROM orders_pending WHERE (status = 'P' OR status = 'W') AND method = 'V' AND ready_date < " & Microsoft.VisualBasic.Format(Now.AddHours(2), "yyyyMMddHHmmss")
         If Query.SelectInteger(SQL, 0) > 0 Then
             If Query.SelectInteger(SQL, 0) = 1 Then
                 message = message & "There is " & Query.SelectInteger(SQL, 0) & " pending delivery order." & vbCrLf
@@ -321,7 +321,7 @@ Partial Public Class frmMain
         End If
 
         'takeout orders
-        SQL = "SELECT COUNT(*) AS number FROM orders_pending WHERE picked_up = 'N' AND (status = 'P' OR status = 'C') AND method = 'T' AND ready_date < " & Format(Now.AddHours(1), "yyyyMMddHHmmss")
+        SQL = "SELECT COUNT(*) AS number FROM orders_pending WHERE picked_up = 'N' AND (status = 'P' OR status = 'C') AND method = 'T' AND ready_date < " & Microsoft.VisualBasic.Format(Now.AddHours(1), "yyyyMMddHHmmss")
         If Query.SelectInteger(SQL, 0) > 0 Then
             If Query.SelectInteger(SQL, 0) = 1 Then
                 message = message & "There is " & Query.SelectInteger(SQL, 0) & " pending takeout order." & vbCrLf
@@ -331,7 +331,7 @@ Partial Public Class frmMain
         End If
 
         'inhouse orders
-        SQL = "SELECT COUNT(*) AS number FROM orders_pending WHERE status = 'P' AND method = 'D' AND ready_date < " & Format(Now.AddHours(1), "yyyyMMddHHmmss")
+        SQL = "SELECT COUNT(*) AS number FROM orders_pending WHERE status = 'P' AND method = 'D' AND ready_date < " & Microsoft.VisualBasic.Format(Now.AddHours(1), "yyyyMMddHHmmss")
         If Query.SelectInteger(SQL, 0) > 0 Then
             If Query.SelectInteger(SQL, 0) = 1 Then
                 message = message & "There is " & Query.SelectInteger(SQL, 0) & " pending dine in order." & vbCrLf
@@ -624,13 +624,6 @@ Partial Public Class frmMain
         Finally
             forms.Dispose()
         End Try
-        ' frmScan writes its lines without a ticket; they join the ticket the cart is showing.
-        Using c As New SqlConnection(myConnString), cmd As New SqlCommand("UPDATE pending_order SET ticket = @ticket WHERE id = @id AND ticket = 0 AND scanned = 'Y'", c)
-            cmd.Parameters.AddWithValue("@ticket", ticketID)
-            cmd.Parameters.AddWithValue("@id", orderID)
-            c.Open()
-            cmd.ExecuteNonQuery()
-        End Using
         ShowItems(dgvCart, orderID, False, False)
 
     End Sub

@@ -168,7 +168,7 @@ Public Class frmTablets
 
                 Dim maxConnections As Integer = CInt(mQuery.GetSettingNum("max_connections", "settings_tablet"))
 
-                If connectedCount = maxConnections Then
+                If connectedCount >= maxConnections Then
                     Using frmDialog1 As New frmDialog("You have reached your maximum allowed tablet connections.  Please disconnect a device to continue connecting this one.")
                         frmDialog1.ShowDialog()
                     End Using

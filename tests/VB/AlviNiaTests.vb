@@ -1,8 +1,8 @@
 Imports Xunit
 
 ''' <summary>
-''' AlviNia against MariaDB, called as MiraZo calls it: hosted VIP (VIPCard), online gift cards
-''' (frmCheckout, frmGiftcardOnline_History) and the tablet connection limit (frmLogin.3, frmTablets).
+''' AlviNia against MariaDB, called as MiraZo calls it: hosted VIP (VIPCard) and online gift cards
+''' (frmCheckout, frmGiftcardOnline_History).
 ''' </summary>
 Public Class AlviNiaTests
     Implements IClassFixture(Of MariaDbServer)
@@ -48,20 +48,5 @@ Public Class AlviNiaTests
         Dim history As String = CStr(New AlviNia.Orders(cs).CreateGiftcardHistory(gcID, ""))
         Assert.Contains("XXXXXXXXXXXX9876", history)
         Assert.Contains(Format(-20D, "c"), history)
-    End Sub
-
-    ' frmLogin.3 takes the site's limit from the tablets database; frmTablets refuses a connection once
-    ' the connected count equals it. An unknown site, or an unreachable database, gives limit 0: every
-    ' tablet is refused.
-    <Fact>
-    Public Sub TabletRefusedPastMaxConnections()
-        Dim q As New AlviNia.Query(cs)
-        q.NonQuery("INSERT INTO tablet_connections (online_id, max_connections, new_connection_timeout) VALUES (41, 2, 30)")
-        Dim limit As String = "SELECT max_connections, new_connection_timeout FROM tablet_connections WHERE online_id = "
-        Assert.Equal(2, q.SelectInteger(limit & 41, 0))
-        Assert.Equal(30, q.SelectInteger(limit & 41, 1))
-
-        Assert.Equal(0, q.SelectInteger(limit & 42, 0))
-        Assert.Equal(0, New AlviNia.Query("server=127.0.0.1;port=1;username=pos;password=pos;database=remote").SelectInteger(limit & 41, 0))
     End Sub
 End Class

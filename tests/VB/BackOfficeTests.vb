@@ -43,10 +43,25 @@ Public Class BackOfficeTests
         Assert.True(q.SelectInteger("SELECT MAX(timestamp) - MIN(timestamp) FROM employees_clock", 0) >= 1)
         Assert.StartsWith("Name: Ann Lee" & vbCrLf & "Clocked Out", FormDriver.Messages.Last())
 
-        ' A manager clocks Bo in (he may not be clocked in twice), and frmLogin's auto clock-out later
-        ' closes a shift that ran past auto_clock_out hours, stamping it five minutes long.
+        ' Terminal 0001's punch sync (tmrSGPunch) sends both punches to the schedule service, which marks them sent.
+        Dim port As Integer = MelratraTests.StartWebApi("{""locations"":[{""api_id"":""L1"",""api_key"":""k-123""}]}")
+        Assert.True(q.NonQuery("UPDATE settings_pos SET schedule = 'Y'"))
+        Assert.True(q.NonQuery("INSERT INTO settings_api (api_url, api_id, api_key, location_id) VALUES ('127.0.0.1:" & port & "/api/', 'L1', ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE', 'k-123'), '9')"))
+        CType(GetType(frmMain).Assembly.GetType("MiraZo.My.MySettings").GetProperty("Default", Reflection.BindingFlags.Static Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic).GetValue(Nothing), Configuration.ApplicationSettingsBase)("terminal") = "0001"
+        FormDriver.ResetLogin()
+        Dim tick = Sub(timer As String) GetType(frmLogin).GetMethod(timer & "_Tick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(FormDriver.Login(), {Nothing, EventArgs.Empty})
+        tick("tmrSGPunch")
+        Dim until As Date = Now.AddSeconds(20)
+        While q.SelectString("SELECT STRING_AGG(sg_sync, '') FROM employees_clock", 0) <> "CC" AndAlso Now < until
+            Application.DoEvents()
+            Threading.Thread.Sleep(50)
+        End While
+        Assert.Equal("CC", q.SelectString("SELECT STRING_AGG(sg_sync, '') FROM employees_clock", 0))
+
+        ' A manager clocks Bo in (he may not be clocked in twice). frmLogin's auto clock-out leaves his
+        ' nine-hour shift open, and closes it once past fourteen hours, stamping it five minutes long.
         For Each sql As String In {"INSERT INTO employees (active, fname, lname) VALUES ('Y', ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE', 'Bo'), ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE', 'Ray'))",
-                                   "INSERT INTO employees_employee2job (employee_id, job_id, payrate) VALUES (2, 1, 11)", "UPDATE settings_pos SET auto_clock_out = '8'"}
+                                   "INSERT INTO employees_employee2job (employee_id, job_id, payrate) VALUES (2, 1, 11)"}
             Assert.True(q.NonQuery(sql), sql)
         Next
         FormDriver.Messages.Clear()
@@ -55,9 +70,11 @@ Public Class BackOfficeTests
         Assert.Equal("Employee is already clocked in.", FormDriver.Messages.Last())
         Dim start As Long = q.SelectInteger("SELECT timestamp FROM employees_clock WHERE employee_id = 2", 0) - 9 * 3600
         Assert.True(q.NonQuery("UPDATE employees_clock SET timestamp = " & start & " WHERE employee_id = 2"))
-        CType(GetType(frmMain).Assembly.GetType("MiraZo.My.MySettings").GetProperty("Default", Reflection.BindingFlags.Static Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic).GetValue(Nothing), Configuration.ApplicationSettingsBase)("terminal") = "0001"
-        FormDriver.ResetLogin()
-        GetType(frmLogin).GetMethod("tmrAutoClockOut_Tick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(FormDriver.Login(), {Nothing, EventArgs.Empty})
+        tick("tmrAutoClockOut")
+        Assert.Equal(0, q.SelectInteger("SELECT COUNT(*) FROM employees_clock WHERE employee_id = 2 AND type = 'O'", 0))
+        start -= 5 * 3600
+        Assert.True(q.NonQuery("UPDATE employees_clock SET timestamp = " & start & " WHERE employee_id = 2"))
+        tick("tmrAutoClockOut")
         Assert.Equal("1|11.00", q.SelectString("SELECT job + '|' + CONVERT(varchar(20), payrate) FROM employees_clock WHERE employee_id = 2 AND type = 'I'", 0))
         Assert.Equal((start + 300) & "|auto", q.SelectString("SELECT CONVERT(varchar(20), timestamp) + '|' + terminal FROM employees_clock WHERE employee_id = 2 AND type = 'O'", 0))
         Assert.Equal(2, q.SelectInteger("SELECT COUNT(*) FROM employees_clock WHERE employee_id = 1", 0))

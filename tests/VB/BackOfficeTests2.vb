@@ -132,12 +132,14 @@ Public Class BackOfficeTests2
     <Fact>
     Public Sub EndOfDayClosesTheDaysOrders()
         Dim q = Db("backoffice2_eod", "UPDATE settings_pos SET eod_print = 'Y'", "INSERT INTO tables_info (table_number, status) VALUES ('5', '1')",
+                   "INSERT INTO orders_pending (id, method, status, ready_date) VALUES (2, 'T', 'P', '" & Format(Now, "yyyyMMddHHmmss") & "')",
                    "INSERT INTO orders (status, order_id, invoice_id, method, subtotal, grand_total, cash_paid, order_date, order_datetime) VALUES ('C', 1, 1, 'T', 10, 10.8, 10.8, '" & Format(Now, "yyyyMMddHHmmss") & "', CURRENT_TIMESTAMP)")
         ClickOn(Main(), "btnEOD")
-        Assert.Equal({"End of Day can not be performed:" & vbCrLf & "There is 1 table open." & vbCrLf}, Messages.ToArray())
+        Assert.Equal({"End of Day can not be performed:" & vbCrLf & "There is 1 table open." & vbCrLf & "There is 1 pending takeout order." & vbCrLf}, Messages.ToArray())
         Assert.Equal(1, q.SelectInteger("SELECT COUNT(*) FROM orders WHERE eod_status = 'O'", 0))
 
         q.NonQuery("UPDATE tables_info SET status = '0'")
+        q.NonQuery("UPDATE orders_pending SET picked_up = 'Y'")
         ClickOn(Main(), "btnEOD")
         Assert.Equal(0, q.SelectInteger("SELECT COUNT(*) FROM orders WHERE eod_status = 'O'", 0))
         Assert.Equal(1, q.SelectInteger("SELECT COUNT(*) FROM end_of_day", 0))
@@ -149,21 +151,25 @@ Public Class BackOfficeTests2
                    "INSERT INTO orders (status, order_id, invoice_id, method, subtotal, taxtotal, grand_total, cash_paid, order_datetime) VALUES ('C', 1, 1, 'T', 10, 0.8, 10.8, 10.8, CURRENT_TIMESTAMP)")
         Dim lf As frmLogin = Login()
         Dim keyDown As Reflection.MethodInfo = GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-        Play(Sub()
-                 For Each k As Keys In {Keys.ControlKey, Keys.Menu, Keys.C}
-                     keyDown.Invoke(lf, {New KeyEventArgs(k)})
-                 Next
-             End Sub, Password("1234"))
-        Dim compiler As frmDataCompiler = Application.OpenForms.OfType(Of frmDataCompiler)().Single()
-        Dim reports As CheckedListBox = CType(compiler.Controls.Find("cklstReports", True)(0), CheckedListBox)
-        CType(compiler.Controls.Find("datetimeStart", True)(0), DateTimePicker).Value = Today
-        CType(compiler.Controls.Find("datetimeEnd", True)(0), DateTimePicker).Value = Today
-        CType(compiler.Controls.Find("btnRun", True)(0), Button).PerformClick()
-        Assert.Contains("No Reports Selected.", compiler.Controls.Find("txtboxResults", True)(0).Text)
-        reports.SetItemChecked(0, True)
-        CType(compiler.Controls.Find("btnRun", True)(0), Button).PerformClick()
-        compiler.Close()
-        Assert.Equal(10.8D, q.SelectDecimal("SELECT SUM(grosstotal) FROM hourly_gross", 0))
+        ' Compile Sales Data, then (in a new session) Compile Account Data, the last item: each compiles the hour and ends its run.
+        For Each item As Integer In {0, 10}
+            q.NonQuery("DELETE FROM hourly_gross")
+            Play(Sub()
+                     For Each k As Keys In {Keys.ControlKey, Keys.Menu, Keys.C}
+                         keyDown.Invoke(lf, {New KeyEventArgs(k)})
+                     Next
+                 End Sub, Password("1234"))
+            Dim compiler As frmDataCompiler = Application.OpenForms.OfType(Of frmDataCompiler)().Single()
+            CType(compiler.Controls.Find("datetimeStart", True)(0), DateTimePicker).Value = Today
+            CType(compiler.Controls.Find("datetimeEnd", True)(0), DateTimePicker).Value = Today
+            CType(compiler.Controls.Find("btnRun", True)(0), Button).PerformClick()
+            Assert.Contains("No Reports Selected.", compiler.Controls.Find("txtboxResults", True)(0).Text)
+            CType(compiler.Controls.Find("cklstReports", True)(0), CheckedListBox).SetItemChecked(item, True)
+            CType(compiler.Controls.Find("btnRun", True)(0), Button).PerformClick()
+            Assert.Equal("All Done:", compiler.Controls.Find("lblTotalProgress", True)(0).Text)
+            compiler.Close()
+            Assert.Equal(10.8D, q.SelectDecimal("SELECT SUM(grosstotal) FROM hourly_gross", 0))
+        Next
     End Sub
 
     <Fact>
@@ -293,6 +299,18 @@ Public Class BackOfficeTests2
     End Sub
 
     <Fact>
+    Public Sub TabletPastTheLimitIsRefused()
+        ' frmLogin reads the site's tablet limit on start, from the maker's server: unreachable here, the limit is 0.
+        Dim q = Db("backoffice2_tablets", "UPDATE settings_tablet SET tablets = 'Y', online_id = '41'",
+                   "INSERT INTO tablet_connections (allow, last_connected, mac_address) VALUES ('Y', '20261215080000', 'AA'), ('N', '20261215090000', 'BB')")
+        Login().Show()
+        Login().Hide()
+        FormDriver.Drive(New frmTablets, Sub() GetType(DataGridView).GetMethod("OnCellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Find(Of frmTablets)("dgvTablets"), {New DataGridViewCellEventArgs(0, 0)}), CloseForm(Of frmTablets)())
+        Assert.Equal({"You have reached your maximum allowed tablet connections.  Please disconnect a device to continue connecting this one."}, Messages.ToArray())
+        Assert.Equal("Y|N", q.SelectString("SELECT STRING_AGG(allow, '|') FROM tablet_connections", 0))
+    End Sub
+
+    <Fact>
     Public Sub PrinterErrorIsShownAndIgnored()
         Dim q = Db("backoffice2_printer", "UPDATE settings_pos SET override_printer_error = 'Y'", "INSERT INTO employees_privaledges (employee_id, printer_error) VALUES (1, 'Y')",
                    "INSERT INTO printer_receipts (time, printer_name, type, terminal, status, receipt) VALUES ('20261215093000', 'Kitchen1', 'K', '0001', 'E', 'Soup')")
@@ -345,15 +363,21 @@ Public Class BackOfficeTests2
     End Sub
     <Fact>
     Public Sub ScheduledOrdersOfTheDayArePrinted()
-        Dim q = Db("backoffice2_sched", "UPDATE settings_pos SET print_scheduled_time = '0000', print_scheduled_printer = 'Kitchen1'",
-                   "INSERT INTO orders_pending (id, method, scheduled, ready_date) VALUES (7, 'T', 'Y', '" & Format(Now.AddHours(1), "yyyyMMddHHmmss") & "')",
-                   "INSERT INTO orders_pending (id, method, scheduled, ready_date) VALUES (8, 'T', 'Y', '" & Format(Now.AddDays(2), "yyyyMMddHHmmss") & "')")
+        Dim q = Db("backoffice2_sched", "UPDATE settings_pos SET print_scheduled_time = '0000', print_scheduled_printer = 'Kitchen1', station1 = 'Kitchen', station1_active = 'Y', sched_10 = '90'",
+                   "UPDATE settings_terminals SET num_printers = '1', printer1_takeout = 'Kitchen'",
+                   "INSERT INTO orders_pending (id, method, scheduled, sched_print, ready_date) VALUES (7, 'T', 'Y', 'N', '" & Format(Now.AddHours(1), "yyyyMMddHHmmss") & "')",
+                   "INSERT INTO orders_pending (id, method, scheduled, sched_print, ready_date) VALUES (8, 'T', 'Y', 'N', '" & Format(Now.AddDays(2), "yyyyMMddHHmmss") & "')",
+                   "INSERT INTO pending_order (id, item_name, price, quantity, printer1) VALUES (7, 'Burger', 9.5, 1, 1)")
         Settings()("scheduled_order_last") = ""
         Dim timer As Timer = CType(GetType(frmLogin).GetProperty("tmrAllSched", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Login()), Timer)
         GetType(Timer).GetMethod("OnTick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(timer, {EventArgs.Empty})
         Assert.Contains("SCHEDULED ORDER", q.SelectString("SELECT receipt FROM printer_receipts WHERE printer_name = 'Kitchen1'", 0))
         Assert.Equal("7", q.SelectString("SELECT STRING_AGG(CONVERT(varchar(20), order_id), '|') FROM orders_lookup", 0))
         Assert.Equal(Format(Now, "yyyyMMdd"), CStr(Settings()("scheduled_order_last")))
+        ' Order 7 (under 10.00, ready in an hour) is within its 90-minute lead (sched_10), so tmrSchedOrders sends it to the kitchen.
+        GetType(frmLogin).GetMethod("tmrSchedOrders_Tick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Login(), {Nothing, EventArgs.Empty})
+        Assert.Contains("Burger", q.SelectString("SELECT receipt FROM printer_receipts WHERE printer_name = 'Kitchen'", 0))
+        Assert.Equal("Y|N", q.SelectString("SELECT STRING_AGG(sched_print, '|') FROM orders_pending", 0))
     End Sub
     <Fact>
     Public Sub IdleOrderScreenTimesOutToTheLogin()

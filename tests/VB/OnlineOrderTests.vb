@@ -45,6 +45,10 @@ Public Class OnlineOrderTests
         ' Printed by the same pass (PrintOnline), which moves it from ready to printed.
         Assert.Equal("P", q.SelectString("SELECT status FROM orders_pending WHERE id = " & orderID, 0))
         Assert.Equal("Burger|2", q.SelectString("SELECT item_name + '|' + CONVERT(varchar(10), CONVERT(int, quantity)) FROM pending_order WHERE id = " & orderID, 0))
+        ' Its receipt totals the two burgers.
+        Dim receipt As String = q.SelectString("SELECT receipt FROM printer_receipts WHERE receipt LIKE '%Sub-total%'", 0)
+        Assert.Matches("Sub-total: +" & Text.RegularExpressions.Regex.Escape(Format(19D, "c")), receipt)
+        Assert.Matches("  Total: +" & Text.RegularExpressions.Regex.Escape(Format(19D, "c")), receipt)
         Assert.Equal("Ann", q.SelectString("SELECT CONVERT(varchar(20), DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE', fname)) FROM customers WHERE online_id = 77", 0))
         Assert.Equal("C|C", r.SelectString("SELECT CONCAT(p.status, '|', o.status) FROM orders_pending p, online_order o WHERE o.id = p.id", 0))
     End Sub
