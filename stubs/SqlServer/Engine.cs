@@ -247,7 +247,9 @@ class Engine
                     var t = (plan.ColumnTypes != null && i < plan.ColumnTypes.Count ? plan.ColumnTypes[i] : null)
                             ?? SqlType.FromDecl(declared[i]) ?? FromValues(rows, i);
                     var name = r.GetName(i);
-                    cols.Add((name.Contains('(') || name.StartsWith("'") || Regex.IsMatch(name, @"^[\d.]+$|\s[-+*/]\s") ? "" : name, t));
+                    // an expression's own text is no name in SQL Server, but a name given by AS stays as written
+                    bool named = stmt.Where((x, k) => k > 0 && stmt[k - 1].Is("AS") && x.Name == name).Any();
+                    cols.Add((!named && (name.Contains('(') || name.StartsWith("'") || Regex.IsMatch(name, @"^[\d.]+$|\s[-+*/]\s")) ? "" : name, t));
                 }
                 w.ColMetadata(cols);
                 foreach (var row in rows)
@@ -477,7 +479,8 @@ static class Functions
             var iv = b.Skip(4).Take(16).ToArray();
             var dec = aes.DecryptCbc(b.Skip(20).ToArray(), iv);
             var plain = dec.Skip(8).ToArray();
-            return SHA256.HashData(plain.Concat(iv).ToArray()).Take(8).SequenceEqual(dec.Take(8)) ? plain : null;
+            // an empty value is 0x, not NULL; SQLite makes an empty blob result NULL, so it is given as ''
+            return SHA256.HashData(plain.Concat(iv).ToArray()).Take(8).SequenceEqual(dec.Take(8)) ? (plain.Length == 0 ? "" : plain) : null;
         }
         catch (CryptographicException) { return null; }
     }
