@@ -155,6 +155,7 @@ Partial Public Class frmMain
         ' The same query is read twice: column 0 gives the customer_id and column 1 gives the
         ' method.
         SQL = "SELECT customer_id, method FROM orders_pending WHERE id = " & dgvDineIn.SelectedRows(0).Cells(0).Value
+        Dim orderMethod As String = Query.SelectString(SQL, 1)
         cOrder.CreateOrder(dgvDineIn.SelectedRows(0).Cells(0).Value, cInvoice, userID, Query.SelectInteger(SQL, 0), 0, 0, 0, 0, 0, 0, Query.SelectString(SQL, 1), My.Settings.terminal, 0, ticketID, addressID, 0, 0, 0, "", 0, 0, 0, 0, "")
         SQL = "UPDATE orders SET status = 'X' WHERE invoice_id = " & cInvoice
         Query.NonQuery(SQL)
@@ -210,9 +211,9 @@ Partial Public Class frmMain
             arrayReceipt(coun) = cOrder.CreateCancelReceipt(chars, dgvDineIn.SelectedRows(0).Cells(0).Value, dgvDineIn.SelectedRows(0).Cells(1).Value, printerX, station, My.Settings.terminal)
         Next
         Dim printer1, printer2, printer3, printer4, printer5, printer6, printer7, printer8, printer9, printer10 As String
-        ' Printer names follow the form's current method field, not the method read from
-        ' orders_pending above. If no case matches, the printer names stay Nothing.
-        Select Case method
+        ' Printer names follow the method of the order being cancelled, read from orders_pending
+        ' above. If no case matches, the printer names stay Nothing.
+        Select Case orderMethod
             Case "D"
                 printer1 = My.Settings.printer1_dinein
                 printer2 = My.Settings.printer2_dinein

@@ -14,10 +14,10 @@ Partial Public Class frmMain
             End If
         End Using
 
-        ' The approval prompt appears only when this setting is exactly "Y". Otherwise the cancel
-        ' goes ahead after the confirmation alone.
-        If Query.GetSetting("override_drive_cancel", "settings_pos", False, "") = "Y" Then
-            Using frm As New frmPassword("Cancel Order", 0, "Main", "drive_cancel", True, "")
+        ' The approval prompt appears only when this setting (the takeout one for the takeout
+        ' list) is exactly "Y". Otherwise the cancel goes ahead after the confirmation alone.
+        If Query.GetSetting(If(sender Is btnCancel, "override_takeout_cancel", "override_drive_cancel"), "settings_pos", False, "") = "Y" Then
+            Using frm As New frmPassword("Cancel Order", 0, "Main", If(sender Is btnCancel, "takeout_cancel", "drive_cancel"), True, "")
                 frm.formLogin = formLogin
                 frm.formMain = Me
                 If frm.ShowDialog() <> Windows.Forms.DialogResult.OK Then
@@ -36,6 +36,7 @@ Partial Public Class frmMain
         Dim newOrder As New Orders(myConnString)
         invoiceID = newOrder.CreateInvoiceID(My.Settings.terminal)
         SQL = "SELECT customer_id, method FROM orders_pending WHERE id = " & grid.SelectedRows(0).Cells(0).Value
+        Dim orderMethod As String = Query.SelectString(SQL, 1)
         ' The same SELECT is run twice, once for customer_id in column 0 and once for method in
         ' column 1.
         newOrder.CreateOrder(grid.SelectedRows(0).Cells(0).Value, invoiceID, userID, Query.SelectInteger(SQL, 0), 0, 0, 0, 0, 0, 0, Query.SelectString(SQL, 1), My.Settings.terminal, 0, ticketID, addressID, 0, 0, 0, "", 0, 0, 0, 0, "")
@@ -82,7 +83,7 @@ Partial Public Class frmMain
         Next printerID
 
         'PRINT TO THE KITCHEN
-        Select Case method
+        Select Case orderMethod
             Case "D" 'dinein
                 e1 = My.Settings.printer1_dinein
                 e2 = My.Settings.printer2_dinein
