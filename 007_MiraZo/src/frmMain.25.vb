@@ -137,6 +137,7 @@ Partial Public Class frmMain
 
         btnDriverOut.Visible = False
         btnCancelDelivery.Visible = False
+        btnDeliveryOrderDetails.Visible = False
 
         With dgvDelivery.RowTemplate
             .Height = 40

@@ -154,7 +154,7 @@ Partial Public Class frmMain
         SQL = "UPDATE orders_pending SET status = 'F' WHERE id = '" & dgvOut.SelectedRows(0).Cells(0).Value & "'"
         Query.NonQuery(SQL)
 
-        SQL = "UPDATE orders SET status = 'F' WHERE invoice_id = '" & dgvOut.SelectedRows(0).Cells(1).Value & "'"
+        SQL = "UPDATE orders SET status = 'F' WHERE invoice_id = '" & invoiceID & "'"
         Query.NonQuery(SQL)
 
         SQL = "UPDATE pending_order SET status = 'F' WHERE id = '" & dgvOut.SelectedRows(0).Cells(0).Value & "'"

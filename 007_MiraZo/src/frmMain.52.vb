@@ -281,6 +281,7 @@ Partial Public Class frmMain
             End If
             btnMapIt.Visible = True
             btnReprintDelivery.Visible = True
+            btnDeliveryOrderDetails.Visible = True
             btnCancelDelivery.Tag = currentRow
             btnDriverOut.Tag = currentRow
             btnEditDelivery.Tag = currentRow
