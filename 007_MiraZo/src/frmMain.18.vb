@@ -312,10 +312,11 @@ Partial Public Class frmMain
         Else
             panelTop = 570
         End If
-        ' newOrderButtons ends between 0 and 6. pendingButtons starts at 1, so it ends between 1
-        ' and 5. For Here and To Go add new-order buttons only, with no pending button.
+        ' newOrderButtons ends between 0 and 6. pendingButtons starts at 2 (Accounts and the
+        ' drive-thru list), so it ends between 2 and 6. For Here and To Go add new-order buttons
+        ' only, with no pending button.
         Dim newOrderButtons As Integer = 0
-        Dim pendingButtons As Integer = 1
+        Dim pendingButtons As Integer = 2
         'check if station has dine in and turn on and off
         If My.Settings.station_dinein = True Then
             newOrderButtons += 1

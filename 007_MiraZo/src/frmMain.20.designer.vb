@@ -32,6 +32,7 @@ Partial Class frmMain
     Friend WithEvents btnPendDineIn As System.Windows.Forms.Button
     Friend WithEvents btnPendTakeout As System.Windows.Forms.Button
     Friend WithEvents btnPendDelivery As System.Windows.Forms.Button
+    Friend WithEvents btnPendDriveThru As System.Windows.Forms.Button
     Friend WithEvents btnPendBarTab As System.Windows.Forms.Button
     Friend WithEvents Button159 As System.Windows.Forms.Button
     Friend WithEvents Button160 As System.Windows.Forms.Button

@@ -613,6 +613,7 @@ Partial Public Class frmMain
         '
         Me.pnlPendingButtons.Controls.Add(Me.btnPendDineIn)
         Me.pnlPendingButtons.Controls.Add(Me.btnPendTakeout)
+        Me.pnlPendingButtons.Controls.Add(Me.btnPendDriveThru)
         Me.pnlPendingButtons.Controls.Add(Me.btnPendDelivery)
         Me.pnlPendingButtons.Controls.Add(Me.btnPendBarTab)
         Me.pnlPendingButtons.Controls.Add(Me.btnAccounts)

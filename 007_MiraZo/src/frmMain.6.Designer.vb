@@ -112,6 +112,18 @@ Partial Class frmMain
         Me.btnPendDelivery.UseVisualStyleBackColor = False
         Me.btnPendDelivery.Visible = False
         '
+        'btnPendDriveThru
+        '
+        Me.btnPendDriveThru.BackColor = System.Drawing.Color.DarkGreen
+        Me.btnPendDriveThru.BackgroundImage = My.Resources.drive_thru
+        Me.btnPendDriveThru.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.btnPendDriveThru.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.btnPendDriveThru.Margin = New System.Windows.Forms.Padding(1)
+        Me.btnPendDriveThru.Name = "btnPendDriveThru"
+        Me.btnPendDriveThru.Size = New System.Drawing.Size(115, 90)
+        Me.btnPendDriveThru.Tag = "btnColorGreen"
+        Me.btnPendDriveThru.UseVisualStyleBackColor = False
+        '
         'btnPendBarTab
         '
         Me.btnPendBarTab.BackColor = System.Drawing.Color.DarkGreen

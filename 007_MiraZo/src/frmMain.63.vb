@@ -118,7 +118,7 @@ Partial Public Class frmMain
         End Try
     End Sub
 
-    Private Sub btnPendDriveThru_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub btnPendDriveThru_Click(sender As System.Object, e As System.EventArgs) Handles btnPendDriveThru.Click
 
         ' A personal bank is allowed only when bank_dinein is "Y". This applies whether or not
         ' this terminal has a till and the user is not assigned to it.

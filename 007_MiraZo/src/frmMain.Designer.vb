@@ -353,6 +353,7 @@ Partial Class frmMain
         Me.btnPendDineIn = New System.Windows.Forms.Button()
         Me.btnPendTakeout = New System.Windows.Forms.Button()
         Me.btnPendDelivery = New System.Windows.Forms.Button()
+        Me.btnPendDriveThru = New System.Windows.Forms.Button()
         Me.btnPendBarTab = New System.Windows.Forms.Button()
         Me.btnAccounts = New System.Windows.Forms.Button()
         Me.Button159 = New System.Windows.Forms.Button()
