@@ -166,25 +166,41 @@ Public Class OrderTests
         Assert.True(Ctl(Of Panel)("pnlTickets").Visible)
         Assert.Equal(1, Rows("SELECT null FROM orders_tickets WHERE paid = 'N' AND order_id = " & orderID))
 
+        ' The takeout cancel asks for a manager under the takeout setting; the kitchen gets a slip
+        ' also in a new session, where no order type has been chosen yet.
+        Assert.True(q.NonQuery("UPDATE settings_pos SET override_takeout_cancel = 'Y'"))
+        Assert.True(q.NonQuery("INSERT INTO employees_privaledges (employee_id, takeout_cancel) VALUES (2, 'Y')"))
+        main._Method = ""
         Click("btnPendTakeout")
-        Click("btnCancel", "btnYes")
+        Assert.Equal("Ready Date / Time", Ctl(Of DataGridView)("dgvTakeout").Columns(6).Name)
+        Click("btnCancel", "btnYes", "btn2", "btn2", "btn2", "btn2", "btnOK")
         Assert.Equal("X", q.SelectString("SELECT status FROM orders_pending WHERE id = " & orderID))
-        Assert.Equal(1, Rows("SELECT null FROM orders_cancelled WHERE order_id = " & orderID))
+        Assert.Equal(1, Rows("SELECT null FROM orders_cancelled WHERE manager_id = 2 AND order_id = " & orderID))
+        Assert.Equal(1, Rows("SELECT null FROM printer_receipts WHERE printer_name = 'Kitchen' AND receipt LIKE '%CANCELLED ORDER%'"))
         Assert.Equal(0, Ctl(Of DataGridView)("dgvTakeout").Rows.Count)
     End Sub
 
     <Fact>
     Public Sub DeliveryOrderGoesOutWithADriverAndIsCompleted()
-        ' A delivery order waiting for a driver, as a saved delivery order leaves it.
+        ' A delivery order waiting for a driver, as a saved delivery order leaves it; another already
+        ' out with the driver; and a paid sale whose invoice number is the customer's id.
         For Each sql As String In {
-            "INSERT INTO orders_pending (id, terminal, method, paid, status, customer_id, address_id, ready_date) VALUES (900, '0001', 'V', 'N', 'P', 2, 0, '20260101120000')",
-            "INSERT INTO pending_order (unique_id, id, terminal, itemID, price, quantity, item_name, ticket, printer1, taxcode) VALUES (9001, 900, '0001', 1, 10.00, 1, 'Burger', 1, 1, 1)"}
+            "INSERT INTO orders_pending (id, terminal, method, paid, status, customer_id, address_id, ready_date) VALUES (900, '0001', 'V', 'N', 'P', 2, 1, '20260101120000')",
+            "INSERT INTO pending_order (unique_id, id, terminal, itemID, price, quantity, item_name, ticket, printer1, taxcode) VALUES (9001, 900, '0001', 1, 10.00, 1, 'Burger', 1, 1, 1)",
+            "INSERT INTO customers_addresses (customer_id, address1, address2) VALUES (2, ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE','1 Main St'), ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE',''))",
+            "INSERT INTO orders_pending (id, terminal, method, paid, status, customer_id, address_id, ready_date) VALUES (901, '0001', 'V', 'N', 'D', 2, 1, '20260101130000')",
+            "INSERT INTO orders_delivery (invoice_id, driver_id, timestamp) VALUES (901, 2, 1767268800)",
+            "INSERT INTO orders (invoice_id, order_id, status, method) VALUES ('2', 800, 'C', 'T')"}
             Assert.True(q.NonQuery(sql), sql)
         Next
         Click("btnPendDelivery")
         Dim list As DataGridView = Ctl(Of DataGridView)("dgvDelivery")
         Assert.Equal(900, CInt(list.Rows(0).Cells(1).Value))
+        Assert.Equal("1 Main St ", list.Rows(0).Cells("Address").FormattedValue)
+        ' Order Details waits for a row to be chosen.
+        Assert.False(Ctl(Of Button)("btnDeliveryOrderDetails").Visible)
         main.GetType().GetMethod("dgvDelivery_CellClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(main, {list, New DataGridViewCellEventArgs(1, 0)})
+        Click("btnDeliveryOrderDetails", "Button1")
         ' A wrong driver PIN is refused; the driver's own PIN sends the order out.
         Click("btnDriverOut", "btn9", "btnOK", "btn2", "btn2", "btn2", "btn2", "btnOK", "btnDriverOut")
         Assert.Equal({"You have entered an invalid password.  Please Try Again."}, messages.ToArray())
@@ -193,6 +209,10 @@ Public Class OrderTests
 
         Click("btnOutDeliveryOrders")
         Dim out As DataGridView = Ctl(Of DataGridView)("dgvOut")
+        ' Failed marks only the order chosen.
+        out.Rows(1).Selected = True
+        Click("btnFailed", "btnYes")
+        Assert.Equal("F|D|C", q.SelectString("SELECT p.status + '|' + d.status + '|' + o.status FROM orders_pending p, orders_pending d, orders o WHERE p.id = 901 AND d.id = 900 AND o.invoice_id = '2'"))
         out.Rows(0).Selected = True
         Click("btnComplete")
         Assert.True(Ctl(Of Panel)("pnlTickets").Visible)
@@ -303,10 +323,12 @@ Public Class OrderTests
         Assert.True(Ctl(Of Panel)("pnlTickets").Visible)
         Assert.Equal(1, Rows("SELECT null FROM orders_tickets WHERE paid = 'N' AND order_id = " & orderID))
 
+        main._Method = "" ' a new session: the kitchen slip goes by the order's own type
         Click("btnPendDineIn")
         Click("btnCancelDine", "btnYes")
         Assert.Equal("X|X", q.SelectString("SELECT p.status + '|' + o.status FROM orders_pending p JOIN pending_order o ON o.id = p.id WHERE p.id = " & orderID))
         Assert.Equal(1, Rows("SELECT null FROM orders_cancelled WHERE order_id = " & orderID))
+        Assert.Equal(1, Rows("SELECT null FROM printer_receipts WHERE printer_name = 'Kitchen' AND receipt LIKE '%CANCELLED ORDER%'"))
         Assert.Equal(0, Ctl(Of DataGridView)("dgvDineIn").Rows.Count)
     End Sub
 
@@ -320,15 +342,23 @@ Public Class OrderTests
         Click("btnContinue")
         Assert.Equal("U|P|A", q.SelectString("SELECT method + '|' + status + '|' + order_num FROM orders_pending WHERE id = " & orderID))
 
+        ' Single mode: the pending drive-thru panel opens from the pending-orders buttons.
+        Click("btnPendDriveThru")
+        Assert.True(Ctl(Of Panel)("pnlDriveThruPending").Visible)
+        Assert.Equal(orderID, CInt(Ctl(Of DataGridView)("dgvDriveThruPending").SelectedRows(0).Cells(0).Value))
+
         Click("btnDriveThruOrders")
         Assert.Equal(orderID, CInt(Ctl(Of DataGridView)("dgvDrive").SelectedRows(0).Cells(0).Value))
         Click("btnDrivePayout")
         Assert.True(Ctl(Of Panel)("pnlTickets").Visible)
         Assert.Equal(1, Rows("SELECT null FROM orders_tickets WHERE paid = 'N' AND order_id = " & orderID))
 
+        settings("printer1_drivethru") = "Kitchen"
+        main._Method = ""
         Click("btnDriveThruOrders")
         Click("btnDriveCancel", "btnYes")
         Assert.Equal("X", q.SelectString("SELECT status FROM orders_pending WHERE id = " & orderID))
+        Assert.Equal(1, Rows("SELECT null FROM printer_receipts WHERE printer_name = 'Kitchen' AND receipt LIKE '%CANCELLED ORDER%'"))
         Assert.Equal(0, Ctl(Of DataGridView)("dgvDrive").Rows.Count)
     End Sub
 
