@@ -182,14 +182,16 @@ Public Class OrderTests
 
     <Fact>
     Public Sub DeliveryOrderGoesOutWithADriverAndIsCompleted()
-        ' A delivery order waiting for a driver, as a saved delivery order leaves it; another already
-        ' out with the driver; and a paid sale whose invoice number is the customer's id.
+        ' Two delivery orders waiting for a driver, as a saved delivery order leaves them; another
+        ' already out with the driver; and a paid sale whose invoice number is the customer's id.
         For Each sql As String In {
             "INSERT INTO orders_pending (id, terminal, method, paid, status, customer_id, address_id, ready_date) VALUES (900, '0001', 'V', 'N', 'P', 2, 1, '20260101120000')",
+            "INSERT INTO orders_pending (id, terminal, method, paid, status, customer_id, address_id, ready_date) VALUES (902, '0001', 'V', 'N', 'P', 2, 1, '20260101140000')",
             "INSERT INTO pending_order (unique_id, id, terminal, itemID, price, quantity, item_name, ticket, printer1, taxcode) VALUES (9001, 900, '0001', 1, 10.00, 1, 'Burger', 1, 1, 1)",
             "INSERT INTO customers_addresses (customer_id, address1, address2) VALUES (2, ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE','1 Main St'), ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE',''))",
             "INSERT INTO orders_pending (id, terminal, method, paid, status, customer_id, address_id, ready_date) VALUES (901, '0001', 'V', 'N', 'D', 2, 1, '20260101130000')",
             "INSERT INTO orders_delivery (invoice_id, driver_id, timestamp) VALUES (901, 2, 1767268800)",
+            "INSERT INTO orders_invoice (terminal) VALUES ('0001'), ('0001')",
             "INSERT INTO orders (invoice_id, order_id, status, method) VALUES ('2', 800, 'C', 'T')"}
             Assert.True(q.NonQuery(sql), sql)
         Next
@@ -206,6 +208,11 @@ Public Class OrderTests
         Assert.Equal({"You have entered an invalid password.  Please Try Again."}, messages.ToArray())
         Assert.Equal(1, Rows("SELECT null FROM orders_delivery WHERE invoice_id = 900 AND driver_id = 2"))
         Assert.Equal("D", q.SelectString("SELECT status FROM orders_pending WHERE id = 900"))
+        ' The other one is cancelled in this new session, with a slip for the kitchen.
+        list.Rows(0).Selected = True
+        Click("btnCancelDelivery", "btnYes")
+        Assert.Equal("X", q.SelectString("SELECT status FROM orders_pending WHERE id = 902"))
+        Assert.Equal(1, Rows("SELECT null FROM printer_receipts WHERE printer_name = 'Kitchen' AND receipt LIKE '%CANCELLED ORDER%'"))
 
         Click("btnOutDeliveryOrders")
         Dim out As DataGridView = Ctl(Of DataGridView)("dgvOut")
