@@ -202,6 +202,7 @@ Public Class OrderTests
         ' Order Details waits for a row to be chosen.
         Assert.False(Ctl(Of Button)("btnDeliveryOrderDetails").Visible)
         main.GetType().GetMethod("dgvDelivery_CellClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(main, {list, New DataGridViewCellEventArgs(1, 0)})
+        Assert.True(Ctl(Of Button)("btnDeliveryOrderDetails").Visible)
         Click("btnDeliveryOrderDetails", "Button1")
         ' A wrong driver PIN is refused; the driver's own PIN sends the order out.
         Click("btnDriverOut", "btn9", "btnOK", "btn2", "btn2", "btn2", "btn2", "btnOK", "btnDriverOut")
