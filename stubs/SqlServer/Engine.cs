@@ -87,6 +87,7 @@ class Engine
         c.Open();
         using (var cmd = c.CreateCommand()) { cmd.CommandText = "PRAGMA journal_mode=WAL; PRAGMA busy_timeout=30000;"; cmd.ExecuteNonQuery(); }
         Functions.Register(c);
+        c.CreateFunction("tsql_databases", () => System.Text.Json.JsonSerializer.Serialize(Directory.GetFiles(dir, "*.db").Select(Path.GetFileNameWithoutExtension)));
         return new Conn { C = c, Db = db };
     }
 

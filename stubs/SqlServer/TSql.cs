@@ -354,6 +354,7 @@ static class TSql
                 {
                     ps.Add(new Piece(t[i + 2].Is("COLUMNS") ? InfoColumns : InfoTables, 'a')); i += 2; continue;
                 }
+                if (x.Is("sys") && i + 2 < b && t[i + 1].Op(".") && t[i + 2].Is("databases")) { ps.Add(new Piece(SysDatabases, 'a')); i += 2; continue; }
                 if (x.Is("CURRENT_TIMESTAMP")) { ps.Add(new Piece("tsql_now()", 'a')); continue; }
                 if ((x.Is("OUTER") || x.Is("CROSS")) && i + 2 < b && t[i + 1].Is("APPLY") && t[i + 2].Op("("))
                 {   // OUTER APPLY (SELECT TOP n .. FROM tbl WHERE .. ORDER BY ..) AS a  ->  LEFT JOIN tbl AS a ON a.rowid IN (that subquery's rowids)
@@ -483,6 +484,7 @@ static class TSql
     const string InfoColumns = "(SELECT 'dbo' AS TABLE_SCHEMA, m.name AS TABLE_NAME, p.name AS COLUMN_NAME, p.cid + 1 AS ORDINAL_POSITION, " +
         "lower(trim(CASE WHEN instr(p.type, '(') > 0 THEN substr(p.type, 1, instr(p.type, '(') - 1) ELSE p.type END)) AS DATA_TYPE, " +
         "CASE p.\"notnull\" WHEN 1 THEN 'NO' ELSE 'YES' END AS IS_NULLABLE, p.dflt_value AS COLUMN_DEFAULT FROM sqlite_master m JOIN pragma_table_info(m.name) p WHERE m.type = 'table')";
+    const string SysDatabases = "(SELECT value AS name FROM json_each(tsql_databases()))";
     const string InfoTables = "(SELECT 'dbo' AS TABLE_SCHEMA, name AS TABLE_NAME, 'BASE TABLE' AS TABLE_TYPE FROM sqlite_master WHERE type = 'table')";
 
     // ---------------------------------------------------------------- CREATE / ALTER TABLE

@@ -3,9 +3,9 @@ Imports System.IO
 Imports Xunit
 Imports MiraZo
 
-' MiraZo's start behind activation: a database made from the schema script, frmSplash's upgrade on
-' it, the login screen it opens and the logins that lead from there to frmMain; and the licence
-' check in front of it, which refuses.
+' MiraZo's start: frmConnection making the database from its schema script and storing the
+' connection; behind activation, frmSplash's upgrade on such a database, the login screen it opens and
+' the logins that lead from there to frmMain; and the licence check in front of it, which refuses.
 <Collection("HKCU\SOFTWARE\MELRATRA")>
 Public Class StartTests
     Implements IDisposable
@@ -73,21 +73,57 @@ Public Class StartTests
     End Sub
 
     <Fact>
-    Public Sub ConnectionFormsOpenWithTheirResources()
-        Using f As New frmConnection With {.byPass = True}
+    Public Sub ConnectionCreatesTheDatabaseFromItsScriptAndStoresIt()
+        ' Create Database logs in with Integrated Security. Under Mono a Windows login is NTLM through
+        ' gss-ntlmssp, whose user file gives one; the stand-in takes it as SQL Server takes a login.
+        Dim users As String = Path.GetTempFileName()
+        File.WriteAllText(users, "WORKGROUP:pos:pos" & vbLf)
+        Environment.SetEnvironmentVariable("NTLM_USER_FILE", users)
+        Dim settings = CType(GetType(frmLogin).Assembly.GetType("MiraZo.My.MySettings").GetProperty("Default", Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing), Configuration.ApplicationSettingsBase)
+        settings("onscreen_keyboard") = True
+        ' The on-screen number pad keys the terminal number; each message box is closed, its title kept.
+        Dim boxes As New List(Of String)
+        Dim answer As New Timer With {.Interval = 100}
+        AddHandler answer.Tick, Sub()
+                                    Dim top As Form = Application.OpenForms.Cast(Of Form)().Last()
+                                    If TypeOf top Is frmNumPad Then Click(top, "btn2", "btnOK")
+                                    If top.GetType().Name = "MessageBoxForm" Then
+                                        boxes.Add(top.Text)
+                                        top.Close()
+                                    End If
+                                End Sub
+        answer.Start()
+        Dim f As New frmConnection With {.byPass = True}
+        Try
             f.Show()
-            Assert.StartsWith("-- MiraZo database schema", f.Controls.Find("txtScript", True)(0).Text)
-            Assert.NotNull(f.Controls.Find("Button4", True)(0).BackgroundImage)
-            ' No server list under Mono: the list keeps its placeholder and Advanced takes the server.
             Dim servers As ComboBox = CType(f.Controls.Find("cmbServer", True)(0), ComboBox)
+            Dim databases As ComboBox = CType(f.Controls.Find("cmbDatabase", True)(0), ComboBox)
+            ' Mono lists no servers (only SQL Browser names them): the list keeps its placeholder, and
+            ' the stand-in is added as the list would name a server.
             Assert.True(WaitFor(Function() servers.Items.Count = 1 AndAlso servers.Text = "Select a Server", 10))
-        End Using
-        Using f As New frmConnectionIssue
-            f.Show()
-            Assert.NotNull(f.BackgroundImage)
-            Assert.NotNull(f.Controls.Find("btnRetry", True)(0).BackgroundImage)
-            Assert.Equal("Testing...", f.Controls.Find("lblNetwork", True)(0).Text)
-        End Using
+            servers.SelectedIndex = servers.Items.Add(SqlStandIn.ServerName)
+            Assert.True(WaitFor(Function() databases.Items.Contains("Create a New Database"), 10))
+            databases.SelectedItem = "Create a New Database"
+            f.Controls.Find("txtDatabaseName", True)(0).Text = "melratra_setup"
+            Click(f, "btnCreateDatabase")
+            Assert.True(WaitFor(Function() databases.Items.Contains("melratra_setup"), 10))
+            databases.SelectedItem = "melratra_setup"
+            GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.Controls.Find("txtTerminal", True)(0), {EventArgs.Empty})
+            Click(f, "Button4")
+        Finally
+            answer.Dispose()
+            settings("onscreen_keyboard") = False
+        End Try
+        Assert.Equal({"Success!"}, boxes.ToArray())
+        Assert.Equal(DialogResult.OK, f.DialogResult)
+        Dim reg As New MELRATRA.RegistryReader()
+        Assert.Equal({SqlStandIn.ServerName, "melratra_setup", "", "2"}, {"server", "database", "uid", "terminal"}.Select(Function(k) CStr(reg.ReadValue(k))).ToArray())
+        Assert.Contains("$settings['mssql_database']='melratra_setup';", File.ReadAllText(Path.Combine("htdocs", "melratra", "includes", "config.pos.inc.php")))
+        ' The stored login reaches the database the script made; frmSplash's upgrade adds the rest.
+        Dim q As New MELRATRA.Query(MELRATRA.Security.returnConnStr(""))
+        Assert.Equal(1, q.SelectInteger("SELECT COUNT(*) FROM settings_pos", 0))
+        Assert.Equal("N", q.SelectString("SELECT override_void FROM settings_pos", 0))
+        Assert.Equal(0, q.SelectInteger("SELECT COUNT(*) FROM INFORMATION_SCHEMA.COLUMNS WHERE TABLE_NAME = 'settings_pos' AND COLUMN_NAME = 'db_version'", 0))
     End Sub
 
     <Fact>
