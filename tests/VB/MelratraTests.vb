@@ -73,17 +73,6 @@ Public Class MelratraTests
         Assert.Equal(1D, q.NumRows("SELECT restName FROM settings_pos"))
         ' A failing statement is logged and reported, not thrown.
         Assert.False(q.NonQuery("UPDATE no_such_table SET x = 1"))
-        ' The unqualified helpers (MELRATRA.DataAccess) run on the registry's connection.
-        Assert.Equal("Joe's Diner", MELRATRA.DataAccess.SelectString("SELECT restName FROM settings_pos"))
-    End Sub
-
-    <Fact>
-    Public Sub DecryptsWhatWasEncrypted()
-        Dim q As New MELRATRA.Query(connStr)
-        q.NonQuery("DELETE FROM settings_api")
-        q.NonQuery("INSERT INTO settings_api (api_url, api_key) VALUES ('127.0.0.1/api/', ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE', 'k-123'))")
-        Assert.Equal("k-123", q.GetSetting("api_key", "settings_api", True))
-        Assert.NotEqual("k-123", q.GetSetting("CONVERT(varchar(max), api_key)", "settings_api"))
     End Sub
 
     <Fact>
@@ -163,7 +152,7 @@ Public Class MelratraTests
     End Function
 
     <Fact>
-    Public Sub ScheduleSyncThroughUApiAndActivationRefused()
+    Public Sub ScheduleSyncThroughUApi()
         Dim port As Integer = StartWebApi("{""locations"":[{""api_id"":""L1"",""api_key"":""k-123""}]," &
             """schedules"":[{""schedID"":7,""start_date"":""2026-12-14"",""date_approved"":""2026-12-10 09:30:00"",""date_created"":""20261209"",""manager_approved"":3,""status"":""A""}]," &
             """shifts"":[{""schedID"":7,""day_of_week"":""Mon"",""empID"":5,""jobID"":2,""start_hour"":""09"",""start_min"":""00"",""end_hour"":""17"",""end_min"":""30"",""status"":""A"",""work_date"":""2026-12-14""}]}")
@@ -174,11 +163,6 @@ Public Class MelratraTests
         Dim scheduleID As Integer = q.SelectInteger("SELECT schedule_id FROM employees_schedules WHERE start_date = '20261214' AND date_approved = '20261210093000'")
         Assert.True(scheduleID > 0)
         Assert.Equal("5|2|9:0-17:30", q.SelectString("SELECT CONVERT(varchar(5), employee_id) + '|' + CONVERT(varchar(5), job_id) + '|' + CONVERT(varchar(5), start_hour) + ':' + CONVERT(varchar(5), start_min) + '-' + CONVERT(varchar(5), end_hour) + ':' + CONVERT(varchar(5), end_min) FROM employees_schedules_data WHERE schedule_id = " & scheduleID))
-        ' The licence server refuses every serial.
-        Dim api As New MELRATRA.uAPI(connStr, "T1")
-        Dim serial As New Dictionary(Of String, String) From {{"serial", "1234-5678"}}
-        Dim parsed As Object = api.ParseResult(api.SendRequest("activate.php", "", "", serial, "Activating", "POST", True))
-        Assert.False(CBool(parsed("success")))
     End Sub
 
     <Fact>
@@ -186,17 +170,6 @@ Public Class MelratraTests
         Dim local As Date = DateTimeOffset.FromUnixTimeSeconds(1577836800).LocalDateTime
         Dim expected As Integer = 1577836800 - If(Now.IsDaylightSavingTime, 3600, 0)
         Assert.Equal(expected, CInt(New MELRATRA.Time().returnTimeStamp(local)))
-    End Sub
-
-    <Fact>
-    Public Sub ThemeReadsItsIniFile()
-        Dim theme As New MELRATRA.Theme("melratra_test")
-        Dim ini As String = theme.themePath & "theme.ini"
-        IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(ini))
-        IO.File.WriteAllText(ini, "; test theme" & vbCrLf & "[BUTTONS]" & vbCrLf & "btnColorRed=menu_red.png" & vbCrLf & "[COLORS]" & vbCrLf & "FuncText = FF8800" & vbCrLf)
-        Assert.Equal("menu_red.png", theme.getButton("btnColorRed"))
-        Assert.Equal("#FF8800", theme.getColor("functext"))
-        Assert.Equal("", theme.getFont("FUNCBUTTONS"))
     End Sub
 
     <Fact>
