@@ -49,7 +49,6 @@ Public Class frmDriverID
 
     Private Sub btnKey_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn0.Click, btn1.Click, btn2.Click, btn3.Click, _
         btn4.Click, btn5.Click, btn6.Click, btn7.Click, btn8.Click, btn9.Click
-        If False Then Exit Sub
         txtDisplay.Text &= CType(sender, Button).Tag
     End Sub
 
