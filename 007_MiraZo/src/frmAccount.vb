@@ -100,8 +100,8 @@ Public Class frmAccount
         mSQL = "SELECT account_name, account_balance, customer_id FROM accounts WHERE account_id = " & mAccountID
         txtAccountName.Text = mQuery.SelectString(mSQL, 0)
         txtAccountBalance.Text = Format(mQuery.SelectDecimal(mSQL, 1), "c")
-        PopulateCustomer(mQuery.SelectInteger(mSQL, 2))
         mCustomerID = mQuery.SelectInteger(mSQL, 2)
+        PopulateCustomer(mCustomerID)
 
         ' An existing account's name is locked because saving an existing account never writes the
         ' name.

@@ -123,8 +123,8 @@ Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.Event
 
 		txtAccountName.Text = mQuery.SelectString(mSQL, 0)
 		txtAccountBalance.Text = Format(mQuery.SelectDecimal(mSQL, 1), "c")
-		PopulateCustomer(mQuery.SelectInteger(mSQL, 2))
 		mCustomerID = mQuery.SelectInteger(mSQL, 2)
+		PopulateCustomer(mCustomerID)
 		txtAccountName.ReadOnly = True
 
 		PopulateInvoices(mAccountID)
