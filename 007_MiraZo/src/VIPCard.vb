@@ -10,10 +10,10 @@ Public Class VIPCard
     ''' Field initializers run in declaration order, so this string is built from the settings_vip
     ''' rows before mQuery below is created with it.
     ''' </summary>
-    Private mConnString As String = "server=" & mQueryPOS.GetSetting("hosted_server", "settings_vip") & ";" & _
-                                    "username=" & mQueryPOS.GetSetting("hosted_user", "settings_vip") & ";" & _
-                                    "password=" & mQueryPOS.GetSetting("hosted_pass", "settings_vip") & ";" & _
-                                    "database=" & mQueryPOS.GetSetting("hosted_db", "settings_vip")
+    Private mConnString As String = "server=" & mQueryPOS.GetSetting("hosted_server", "settings_vip", True) & ";" & _
+                                    "username=" & mQueryPOS.GetSetting("hosted_user", "settings_vip", True) & ";" & _
+                                    "password=" & mQueryPOS.GetSetting("hosted_pass", "settings_vip", True) & ";" & _
+                                    "database=" & mQueryPOS.GetSetting("hosted_db", "settings_vip", True)
     ''' <summary>
     ''' All hosted (MySQL) reads and writes go through this; mQueryPOS is the local POS database.
     ''' </summary>

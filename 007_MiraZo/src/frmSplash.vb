@@ -1211,6 +1211,34 @@ Public Class frmSplash
             conn.Dispose()
         End Try
 
+        'employees_privaledges.vip_percent
+        sqlText = "SELECT COL_LENGTH('employees_privaledges','vip_percent')"
+        Try
+            conn = New SqlConnection(Security.returnConnStr(""))
+            conn.Open()
+
+            cmd = New SqlCommand(sqlText, conn)
+            Value = cmd.ExecuteScalar
+            If IsDBNull(Value) Then
+                bgwUpdateDatabase.ReportProgress(1)
+
+                SQL = "ALTER TABLE [employees_privaledges] ADD [vip_percent] varchar(1) NOT NULL DEFAULT('N')"
+                Query = New Query(Security.returnConnStr(""))
+                Query.NonQuery(SQL)
+
+                SQL = "UPDATE settings_pos SET db_version = '" & Replace(version, "'", "''") & "'"
+                Query.NonQuery(SQL)
+            End If
+
+            conn.Close()
+
+        Catch ex As Exception
+            Call ErrorLog.AppEventLog(ex, sqlText)
+
+        Finally
+            conn.Dispose()
+        End Try
+
 
     End Sub
 

@@ -417,6 +417,7 @@ CREATE TABLE [employees_privaledges] (
     [transfer_inventory] varchar(1) NOT NULL DEFAULT 'N',
     [transfer_own] varchar(1) NOT NULL DEFAULT 'N',
     [view_trans] varchar(1) NOT NULL DEFAULT 'N',
+    [vip_percent] varchar(1) NOT NULL DEFAULT 'N',
     [vip_points] varchar(1) NOT NULL DEFAULT 'N',
     [voids] varchar(1) NOT NULL DEFAULT 'N'
 );
