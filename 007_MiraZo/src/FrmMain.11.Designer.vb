@@ -813,6 +813,18 @@ Partial Class frmMain
         Me.btnTablets.Tag = "btnColorGray"
         Me.btnTablets.UseVisualStyleBackColor = False
         '
+        'Button99
+        '
+        Me.Button99.FlatAppearance.BorderSize = 0
+        Me.Button99.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.Button99.Location = New System.Drawing.Point(236, 372)
+        Me.Button99.Name = "Button99"
+        Me.Button99.Size = New System.Drawing.Size(115, 90)
+        Me.Button99.TabIndex = 37
+        Me.Button99.Tag = "btnColorGray"
+        Me.Button99.Text = "Memberships"
+        Me.Button99.UseVisualStyleBackColor = True
+        '
         'btnTransferInventory
         '
         Me.btnTransferInventory.BackColor = System.Drawing.Color.White

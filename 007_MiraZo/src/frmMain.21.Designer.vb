@@ -8,6 +8,7 @@ Partial Class frmMain
     Friend WithEvents btnNoSale As System.Windows.Forms.Button
     Friend WithEvents btnIssueRefund As System.Windows.Forms.Button
     Friend WithEvents btnTillManager As System.Windows.Forms.Button
+    Friend WithEvents Button99 As System.Windows.Forms.Button
     Friend WithEvents btnViewTrans As System.Windows.Forms.Button
     Friend WithEvents btnPayInOut As System.Windows.Forms.Button
     Friend WithEvents btnAddTips As System.Windows.Forms.Button

@@ -122,6 +122,7 @@ Partial Class frmMain
         Me.Panel3.Controls.Add(Me.btnIssueRefund)
         Me.Panel3.Controls.Add(Me.btnMenu)
         Me.Panel3.Controls.Add(Me.btnTillManager)
+        Me.Panel3.Controls.Add(Me.Button99)
         Me.Panel3.Controls.Add(Me.btnTransferFunds)
         Me.Panel3.Controls.Add(Me.btnViewTrans)
         Me.Panel3.Controls.Add(Me.btnFinger)

@@ -395,7 +395,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub Button99_Click(sender As Object, e As EventArgs)
+    Private Sub Button99_Click(sender As Object, e As EventArgs) Handles Button99.Click
         Using frm As New frmMemberships_Prompt
             frm.ShowDialog()
         End Using

@@ -721,6 +721,7 @@ Partial Class frmMain
         Me.btnIssueRefund = New System.Windows.Forms.Button()
         Me.btnMenu = New System.Windows.Forms.Button()
         Me.btnTillManager = New System.Windows.Forms.Button()
+        Me.Button99 = New System.Windows.Forms.Button()
         Me.btnViewTrans = New System.Windows.Forms.Button()
         Me.btnFinger = New System.Windows.Forms.Button()
         Me.btnPayInOut = New System.Windows.Forms.Button()
