@@ -296,8 +296,8 @@ Partial Public Class frmMain
         End If
 
         'DEDUCT AR IF INV
-        SQL = "SELECT method FROM orders WHERE invoice_id = '" & transInvoiceID & "'"
-        ' Method "A" is an order charged to an account. The balance drops by the grand total:
+        SQL = "SELECT status FROM orders WHERE invoice_id = '" & transInvoiceID & "'"
+        ' Status "A" is an order charged to an account. The balance drops by the grand total:
         ' balance 150.00 with grand_total 40.00 leaves 110.00.
         If Query.SelectString(SQL, 0) = "A" Then
             Dim account_id As Integer
