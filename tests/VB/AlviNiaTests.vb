@@ -1,9 +1,11 @@
 Imports Xunit
+Imports MiraZo
 
 ''' <summary>
 ''' AlviNia against MariaDB, called as MiraZo calls it: hosted VIP (VIPCard), online gift cards
 ''' (frmCheckout, frmGiftcardOnline_History) and the tablet connection limit (frmLogin.3, frmTablets).
 ''' </summary>
+<Collection("HKCU\SOFTWARE\MELRATRA")>
 Public Class AlviNiaTests
     Implements IClassFixture(Of MariaDbServer)
 
@@ -13,20 +15,29 @@ Public Class AlviNiaTests
         cs = db.ConnString
     End Sub
 
-    ' VIPCard.CreateCustomer, AddCard and CheckCard: the card finds its active customer, and no longer once inactive.
+    ' From frmMain's VIP button with hosted VIP on: frmVIPHosted_Swipe -> frmVIPHosted_Add makes customer 4's card
+    ' through VIPCard on the remote database; the button again opens frmVIPHosted, whose points are added there.
     <Fact>
-    Public Sub HostedVipCustomerAddedAndFound()
-        Dim q As New AlviNia.Query(cs)
-        q.NonQuery("INSERT INTO customers (fname, lname, city) VALUES (AES_ENCRYPT('" & q.EscapeString("Ann") & "','ENCRYPTION_KEY'), AES_ENCRYPT('" & q.EscapeString("O'Neil") & "','ENCRYPTION_KEY'), 'Reno')")
-        Dim custID As Integer = q.SelectInteger("SELECT MAX(customer_id) FROM customers", 0)
-        q.NonQuery("INSERT INTO customers_vip (customer_id, card_num, percent_off) VALUES (" & custID & ", '" & q.EscapeString("7001") & "',0)")
+    Public Sub HostedVipCardCreatedAndPointsAdded()
+        Dim q As New MELRATRA.Query(PosDatabase.Create("hosted_vip"))
+        Dim secret = Function(v As String) "ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE', '" & v & "')"
+        For Each s As String In {"INSERT INTO employees (active) VALUES ('Y')", "INSERT INTO employees_passwords VALUES (1, " & secret("1234") & ")",
+                                 "INSERT INTO employees_privaledges (employee_id, vip_points) VALUES (1, 'Y')", "INSERT INTO customers (fname) VALUES (NULL), (NULL), (" & secret("Ann") & ")",
+                                 "UPDATE settings_vip SET hosted_vip = 'Y', hosted_server = " & secret("127.0.0.1;port=" & New MySql.Data.MySqlClient.MySqlConnectionStringBuilder(cs).Port) &
+                                 ", hosted_user = " & secret("pos") & ", hosted_pass = " & secret("pos") & ", hosted_db = " & secret("remote") & ", hosted_location = '7'"}
+            Assert.True(q.NonQuery(s), s)
+        Next
+        FormDriver.Messages.Clear()
+        FormDriver.Drive(New frmMain With {.formLogin = Login(), .customerID = 4}, Tap(Of frmMain)("btnVipCard"), Press(Of frmVIPHosted_Swipe)("Button3"), Press(Of frmConfirm)("btnYes"),
+                         Key(Of frmVIPHosted_Add)("txtNumber", "7001"), Press(Of frmVIPHosted_Add)("btnAccept"), Tap(Of frmMain)("btnVipCard"), Press(Of frmVIPHosted)("Button2"),
+                         Key(Of frmNumPad)("txtDisplay", "50"), Press(Of frmNumPad)("btnOK"), Key(Of frmPassword)("txtPassword", "1234"), Press(Of frmPassword)("btnOK"),
+                         Press(Of frmVIPHosted)("Button1"), CloseForm(Of frmMain)())
 
-        Dim checkCard As String = "SELECT customer_id FROM customers_vip WHERE card_num = '" & q.EscapeString(" 7001 ".Trim) & "' AND customer_id IN (SELECT customer_id FROM customers WHERE active = 'Y')"
-        Assert.Equal(custID, q.SelectInteger(checkCard, 0))
-        Assert.Equal("O'Neil", q.SelectString("SELECT AES_DECRYPT(fname,'ENCRYPTION_KEY'), AES_DECRYPT(lname,'ENCRYPTION_KEY') FROM customers WHERE customer_id = " & custID, 1))
-
-        q.NonQuery("UPDATE customers SET active = 'N' WHERE customer_id = " & custID)
-        Assert.Equal(0, q.SelectInteger(checkCard, 0))
+        Assert.Equal({"The VIP Card has been added to the customer."}, FormDriver.Messages.ToArray())
+        Dim r As New AlviNia.Query(cs)
+        Dim vipID As Integer = q.SelectInteger("SELECT vip_customer_id FROM customers WHERE customer_id = 4", 0)
+        Assert.Equal("Ann|7001", r.SelectString("SELECT CONCAT(AES_DECRYPT(c.fname,'ENCRYPTION_KEY'), '|', v.card_num) FROM customers c, customers_vip v WHERE v.customer_id = c.customer_id AND c.customer_id = " & vipID, 0))
+        Assert.Equal("50|7", r.SelectString("SELECT CONCAT(SUM(points), '|', MAX(location_id)) FROM customers_vip_points WHERE customer_id = " & vipID, 0))
     End Sub
 
     ' Sold, charged on an order (open until checkout closes it), balance and printed history.

@@ -128,22 +128,29 @@ Public Class BackOfficeTests
     End Sub
     <Fact>
     Public Sub AccountPaymentLowersTheBalance()
-        Dim q = Db("backoffice_account", CashSetup.Concat({"INSERT INTO accounts (account_name, account_balance) VALUES ('Smith Co', 100)"}).ToArray())
+        ' The account's holder (customer 2) has an address, and one invoice charged to the account.
+        Dim q = Db("backoffice_account", CashSetup.Concat({"INSERT INTO customers (fname, lname) VALUES (ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE', 'Ann'), ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE', 'Lee'))",
+            "INSERT INTO customers_addresses (customer_id, city, state) VALUES (2, 'Reno', 'NV')", "INSERT INTO accounts (account_name, account_balance, customer_id) VALUES ('Smith Co', 100, 2)",
+            "INSERT INTO orders (invoice_id, grand_total, order_date, status) VALUES (900, 100, '20261214193000', 'A')", "INSERT INTO accounts_order2account (account_id, invoice_id) VALUES (1, 900)"}).ToArray())
         Dim main As New frmMain With {.formLogin = Login()}
         main._UserID = 1
+        Dim shown As String = Nothing
         FormDriver.Drive(New frmAccountPayment With {.formMain = main},
                          {Press(Of frmAccountPayment)("Button3"), Pick(Of frmAccountPayment)("lbxAccounts", 0), Key(Of frmAccountPayment)("txtPayment", "25.00"),
+                          Sub() shown = Find(Of frmAccountPayment)("txtInfoFName").Text & "|" & Find(Of frmAccountPayment)("txtInfoCity").Text & "|" & CType(CType(Find(Of frmAccountPayment)("dgvAccounts"), DataGridView).DataSource, DataTable).Rows(0)(0),
                           Press(Of frmAccountPayment)("Button3"), Press(Of frmConfirm)("btnYes")}.Concat(PayCash).ToArray())
 
         Assert.Equal({"You must select an account."}, FormDriver.Messages.ToArray())
+        Assert.Equal("Ann|Reno|900", shown)
         Assert.Equal(75D, q.SelectDecimal("SELECT account_balance FROM accounts", 0))
-        Assert.Equal(1, q.SelectInteger("SELECT COUNT(*) FROM accounts_payment2account WHERE account_id = 1 AND invoice_id IN (SELECT invoice_id FROM orders WHERE grand_total = 25)", 0))
+        ' The payment's order is the holder's.
+        Assert.Equal(2, q.SelectInteger("SELECT customer_id FROM orders WHERE invoice_id IN (SELECT invoice_id FROM accounts_payment2account WHERE account_id = 1)", 0))
     End Sub
     <Fact>
     Public Sub MemberAddedWithANumberAndFoundByIt()
         Dim q = Db("backoffice_members", "INSERT INTO customers (fname, lname, phone) VALUES (ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE', 'Ann'), ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE', 'Lee'), ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE', '5551234'))")
         Dim found As String = Nothing
-        FormDriver.Drive(New frmMemberships_Prompt, Press(Of frmMemberships_Prompt)("btnManage"),
+        FormDriver.Drive(New frmMain With {.formLogin = Login()}, Tap(Of frmMain)("Button99"), Press(Of frmMemberships_Prompt)("btnManage"),
                          Press(Of frmMemberships)("Button1"), Press(Of frmMemberships_Edit)("btnSave"), Key(Of frmMemberships_Edit)("txtName", "Gold"), Press(Of frmMemberships_Edit)("btnSave"),
                          Pick(Of frmMemberships)("lbxMemberships", 0), Press(Of frmMemberships)("Button3"),
                          Key(Of frmMemberships_Customer)("txtPhoneLookup", "1234"), Press(Of frmMemberships_Customer)("Button1"), Pick(Of frmMemberships_Customer)("lbxCustomer", 0), Press(Of frmMemberships_Customer)("Button3"),
@@ -152,11 +159,26 @@ Public Class BackOfficeTests
                          CloseForm(Of frmMemberships)(), Press(Of frmMemberships_Prompt)("btnCheck"),
                          Key(Of frmMemberships_Check)("txtNum", "77"), Press(Of frmMemberships_Check)("Button2"), Key(Of frmMemberships_Check)("txtNum", "88"), Press(Of frmMemberships_Check)("Button2"),
                          Sub() found = String.Join(";", CType(Find(Of frmMemberships_Check)("lbxMemberships"), ListBox).Items.Cast(Of Object)()),
-                         Press(Of frmMemberships_Check)("Button1"), Press(Of frmMemberships_Prompt)("btnCancel"))
+                         Press(Of frmMemberships_Check)("Button1"), Press(Of frmMemberships_Prompt)("btnCancel"), CloseForm(Of frmMain)())
 
         Assert.Equal({"You must enter a membership name.", "No memberships found."}, FormDriver.Messages.ToArray())
         Assert.Equal("Gold", found)
         Assert.Equal("2|88", q.SelectString("SELECT CONVERT(varchar(9), customer_id) + '|' + CONVERT(varchar(9), member_num) FROM memberships_customer2membership", 0))
+    End Sub
+
+    ' From frmMain's VIP button: frmVIP_Swipe -> frmVIP_Add gives customer 4 a card; the button again opens frmVip,
+    ' whose percent off is changed behind the vip_percent privilege.
+    <Fact>
+    Public Sub VipCardAddedAndItsPercentChanged()
+        Dim q = Db("backoffice_vip", "INSERT INTO employees_privaledges (employee_id, vip_percent) VALUES (1, 'Y')",
+                   "INSERT INTO customers (fname, lname) VALUES (NULL, NULL), (NULL, NULL), (ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE', 'Ann'), ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE', 'Lee'))")
+        FormDriver.Drive(New frmMain With {.formLogin = Login(), .customerID = 4}, Tap(Of frmMain)("btnVipCard"), Press(Of frmVIP_Swipe)("Button3"), Press(Of frmConfirm)("btnYes"),
+                         Key(Of frmVIP_Add)("txtNumber", "5001"), Press(Of frmVIP_Add)("btnAccept"), Tap(Of frmMain)("btnVipCard"), Press(Of frmVip)("btnManual"),
+                         Key(Of frmPassword)("txtPassword", "1234"), Press(Of frmPassword)("btnOK"), Key(Of frmNumPad)("txtDisplay", "10"), Press(Of frmNumPad)("btnOK"),
+                         Press(Of frmVip)("Button1"), CloseForm(Of frmMain)())
+
+        Assert.Equal({"The VIP Card has been added to the customer."}, FormDriver.Messages.ToArray())
+        Assert.Equal("5001|10.00", q.SelectString("SELECT card_num + '|' + CONVERT(varchar(20), percent_off) FROM customers_vip WHERE vip_card_id = (SELECT vip_card_id FROM customers WHERE customer_id = 4)", 0))
     End Sub
 
     <Fact>
@@ -179,7 +201,9 @@ Public Class BackOfficeTests
     End Sub
     <Fact>
     Public Sub VoidNeedsAReasonBacksOutThePaymentAndReRings()
-        Dim q = Db("backoffice_void", "INSERT INTO orders (invoice_id, order_id, ticket, employee_id, terminal, method, grand_total, order_date, status, eod_status) VALUES (1001, 5, 1, 1, '0001', 'T', 10, '" & Format(Now, "yyyyMMddHHmmss") & "', 'C', 'O')",
+        ' Charged to an account (status A): its link and the 10 it added to the balance go with the void.
+        Dim q = Db("backoffice_void", "INSERT INTO orders (invoice_id, order_id, ticket, employee_id, terminal, method, grand_total, order_date, status, eod_status) VALUES (1001, 5, 1, 1, '0001', 'T', 10, '" & Format(Now, "yyyyMMddHHmmss") & "', 'A', 'O')",
+                   "INSERT INTO accounts (account_name, account_balance) VALUES ('Smith Co', 10)", "INSERT INTO accounts_order2account (account_id, invoice_id) VALUES (1, 1001)",
                    "INSERT INTO tills_employees (invoice_id, order_id, ticket, employee_id, terminal, cash_paid) VALUES ('1001', 5, 1, 1, '0001', 10)",
                    "INSERT INTO pending_order (unique_id, id, ticket, terminal, item_name, price, quantity, status) VALUES (1, 5, 1, '0001', 'Burger', 10, 1, 'C')",
                    "INSERT INTO orders_receipts (invoice_id, receiptR) VALUES ('1001', 'Sale')",
@@ -194,6 +218,7 @@ Public Class BackOfficeTests
         Assert.Equal({"Please select a reason."}, FormDriver.Messages.ToArray())
         Assert.Equal("V|Customer Request", q.SelectString("SELECT status + '|' + notes FROM orders WHERE invoice_id = 1001", 0))
         Assert.Equal(0D, q.SelectDecimal("SELECT SUM(cash_paid) FROM tills_employees WHERE invoice_id = '1001'", 0))
+        Assert.Equal("0.00|0", q.SelectString("SELECT CONVERT(varchar(20), account_balance) + '|' + CONVERT(varchar(9), (SELECT COUNT(*) FROM accounts_order2account)) FROM accounts", 0))
         ' The void receipt, then its reprint; the re-rung order holds the voided order's line.
         Assert.Equal("2|1|Y", q.SelectString("SELECT CONVERT(varchar(9), COUNT(*)) + '|' + CONVERT(varchar(9), COUNT(DISTINCT receipt)) + '|' + MAX(CASE WHEN receipt = (SELECT receiptR FROM orders_receipts WHERE invoice_id = '1001') THEN 'Y' ELSE 'N' END) FROM printer_receipts WHERE printer_name = 'Receipt'", 0))
         Assert.Equal("Burger|10.00", q.SelectString("SELECT item_name + '|' + CONVERT(varchar(20), price) FROM pending_order WHERE id <> 5", 0))
