@@ -1225,9 +1225,6 @@ Public Class frmSplash
                 SQL = "ALTER TABLE [employees_privaledges] ADD [vip_percent] varchar(1) NOT NULL DEFAULT('N')"
                 Query = New Query(Security.returnConnStr(""))
                 Query.NonQuery(SQL)
-
-                SQL = "UPDATE settings_pos SET db_version = '" & Replace(version, "'", "''") & "'"
-                Query.NonQuery(SQL)
             End If
 
             conn.Close()
