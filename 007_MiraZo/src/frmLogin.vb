@@ -108,16 +108,21 @@ Partial Public Class frmLogin
 
     ''' <summary>
     ''' A button's tag (a string or a ButtonTag) names its look in the theme: its image and its
-    ''' text colour.
+    ''' text colour. A look named by a plain string (btn...) becomes a ButtonTag whose value is the
+    ''' button's text; a ButtonTag's background value goes on the background image's Tag, where
+    ''' the option and set handlers keep their state.
     ''' </summary>
     Public Sub applyButtonTheme(ByVal btn As Button)
         If btn.Tag Is Nothing Then Exit Sub
         Dim name As String = btn.Tag.ToString
+        If TypeOf btn.Tag Is String AndAlso name.StartsWith("btn") Then btn.Tag = New ButtonTag(name, btn.Text)
         Dim image As Image = ThemeImage(Theme.getButton(name))
         If image IsNot Nothing Then
             btn.BackgroundImage = image
             btn.BackgroundImageLayout = ImageLayout.Stretch
         End If
+        Dim tag As ButtonTag = TryCast(btn.Tag, ButtonTag)
+        If tag IsNot Nothing AndAlso tag.bgTagValue <> "" AndAlso btn.BackgroundImage IsNot Nothing Then btn.BackgroundImage.Tag = tag.bgTagValue
         Dim color As String = Theme.getButtonText(name)
         If color <> "" Then btn.ForeColor = ColorTranslator.FromHtml("#" & color)
     End Sub

@@ -190,12 +190,12 @@ Partial Public Class frmMain
         Finally
             xformNumPad.Dispose()
         End Try
-        txtQty.Text = CDec(txtQty.Text)
+        If IsNumeric(txtQty.Text) Then txtQty.Text = CDec(txtQty.Text)
 
         Dim showpassword As Boolean = False
         For Each uniqueID As Integer In UniqueIDList
             SQL = "SELECT quantity FROM pending_order WHERE unique_id = " & uniqueID
-            If CDbl(txtQty.Text) < Query.SelectInteger(SQL, 0) Then
+            If IsNumeric(txtQty.Text) AndAlso CDbl(txtQty.Text) < Query.SelectInteger(SQL, 0) Then
                 showpassword = True
             End If
         Next

@@ -226,7 +226,9 @@ Partial Public Class frmMain
 
 
                     ' Open items are counted after the kitchen send. With none left, the tab is
-                    ' closed with a zero total, matched by order_id.
+                    ' closed with a zero total, matched by order_id. Tickets are updated first,
+                    ' as in the other paths, so each open ticket prints below.
+                    Cart.UpdateTickets(orderID)
                     SendKitchen(orderID, "")
                     SQL = "SELECT itemID FROM pending_order WHERE id = '" & orderID & "' AND status = 'O'"
                     If Query.NumRows(SQL) = 0 Then

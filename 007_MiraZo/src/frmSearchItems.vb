@@ -44,10 +44,10 @@ Public Class frmSearchItems
 
 
         Dim tbl As New DataTable
-        Using conn As New MySqlConnection(MELRATRA.Security.returnConnStr(""))
-            Using cmd As New MySqlCommand(SQL, conn)
+        Using conn As New SqlConnection(MELRATRA.Security.returnConnStr(""))
+            Using cmd As New SqlCommand(SQL, conn)
                 cmd.Parameters.AddWithValue("@search", searchText)
-                Using adapter As New MySqlDataAdapter(cmd)
+                Using adapter As New SqlDataAdapter(cmd)
                     adapter.Fill(tbl)
                 End Using
             End Using

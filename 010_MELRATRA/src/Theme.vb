@@ -88,14 +88,14 @@ Public Class ButtonTag
 
     ' Callers use a button's Tag as its value (CInt(btn.Tag), "..." & btn.Tag): Visual Basic's
     ' late-bound conversions and comparisons reach tagValue through IConvertible
-    ' and these operators.
+    ' and these operators; a tag also equals the name of its look (btn.Tag = "btnColorRed").
     Private ReadOnly Property Value As IConvertible
         Get
             Return If(tagValue, "")
         End Get
     End Property
     Public Shared Operator =(ByVal a As ButtonTag, ByVal b As Object) As Boolean
-        Return CObj(a.tagValue) = b
+        Return CObj(a.tagValue) = b OrElse (TypeOf b Is String AndAlso a.themeValue = CStr(b))
     End Operator
     Public Shared Operator <>(ByVal a As ButtonTag, ByVal b As Object) As Boolean
         Return Not a = b

@@ -852,7 +852,7 @@ CREATE TABLE [menu_items] (
     [price9] decimal(18,2) NOT NULL DEFAULT 0,
     [printer] int NOT NULL DEFAULT 0,
     [printer2] int NOT NULL DEFAULT 0,
-    [qty] int NOT NULL DEFAULT 0,
+    [qty] varchar(255) NOT NULL DEFAULT 'N',
     [report_category] varchar(255) NOT NULL DEFAULT '',
     [slot] int NOT NULL DEFAULT 0,
     [tap_date] varchar(50) NOT NULL DEFAULT '',
