@@ -72,7 +72,15 @@ Public Class OrderTests
                                Dim top As Form = open.LastOrDefault(Function(f) f IsNot main AndAlso f.Modal)
                                If top IsNot Nothing AndAlso answers.Count > 0 Then
                                    Dim name As String = answers.Dequeue()
-                                   top.BeginInvoke(New Action(Sub() Press(top, name)))
+                                   top.BeginInvoke(New Action(Sub()
+                                                                  Try
+                                                                      Press(top, name)
+                                                                  Catch ex As Exception ' recorded, and the dialogs closed, so the test fails rather than hangs
+                                                                      messages.Add(ex.GetBaseException().Message)
+                                                                      answers.Clear()
+                                                                      open.Where(Function(f) f IsNot main AndAlso f.Modal).Reverse().ToList().ForEach(Sub(f) f.Close())
+                                                                  End Try
+                                                              End Sub))
                                End If
                            End Sub
         t.Start()
@@ -99,6 +107,7 @@ Public Class OrderTests
             Return
         End If
         Dim found As Control() = f.Controls.Find(name, True)
+        If found.Length > 0 AndAlso TypeOf found(0) Is DataGridView Then CType(found(0), DataGridView).Rows(0).Selected = True : Return ' a grid's name picks its first row
         ' A button made at run time has no name: it is found by its first line of text.
         Dim b As Button = If(found.Length > 0, CType(found(0), Button), Descendants(f).First(Function(c) TypeOf c Is Button AndAlso c.Text.Split(ControlChars.Cr)(0) = name))
         GetType(Button).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(b, {EventArgs.Empty})
@@ -126,6 +135,14 @@ Public Class OrderTests
 
     <Fact>
     Public Sub DineInOrderTakesAnItemWithOptionAndModifierAndIsSaved()
+        ' Cheese is ticked; a second set's option, on the same button, is taken by quantity.
+        For Each sql As String In {
+            "UPDATE menu_options SET option_type = 'O' WHERE option_id = 1",
+            "INSERT INTO menu_optionsets (optionset_name, type, quantity, sort_order, has_dinein) VALUES ('Sauce', 'W', 2, 1, 'Y')",
+            "INSERT INTO menu_item2optionset (item_id, optionset_id) VALUES (1, 2)",
+            "INSERT INTO menu_options (optionset_id, option_name, option_price, option_type) VALUES (2, 'Ranch', 0.25, 'W')"}
+            Assert.True(q.NonQuery(sql), sql)
+        Next
         Click("btnDineIn")
         Dim orderID As Integer = CInt(main.orderID)
         Assert.True(orderID > 0)
@@ -139,6 +156,9 @@ Public Class OrderTests
         Assert.Equal(Format(10.5D, "c"), Ctl(Of Label)("lblSubtotal").Text)
         Assert.Equal(Format(0.84D, "c"), Ctl(Of Label)("lblTaxTotal").Text)
         Assert.Equal(Format(11.34D, "c"), Ctl(Of Label)("lblTotal").Text)
+        Click("btnSizeType2")
+        Click("btnOptions1", "txtInput2=2", "btnSubmit")
+        Assert.Equal("Ranch|2", q.SelectString("SELECT option_name + '|' + CONVERT(varchar(9), qty_mod) FROM pending_options WHERE optionID = 2 AND id = " & orderID))
         Click("btnSaveOrder", "btnYes")
         Assert.Equal({"Order Submitted."}, messages.ToArray())
         Assert.Equal(1, Rows("SELECT null FROM orders_pending WHERE id = " & orderID & " AND method = 'D'"))
@@ -229,15 +249,42 @@ Public Class OrderTests
         Assert.Equal(1, Rows("SELECT null FROM printer_receipts WHERE type = 'K' AND printer_name = 'Kitchen'"))
     End Sub
 
+    <Fact>
+    Public Sub ForHereOrderTakesANewNumberAndANewTabPrintsItsReceipt()
+        ' The number typed in frmOrderNumSeq is stored and sent with its letter.
+        Assert.True(q.NonQuery("UPDATE settings_pos SET for_here_number = 'Y'"))
+        settings("start_order") = "F"
+        Click("btnOrder")
+        Dim orderID As Integer = CInt(main.orderID)
+        Click("btnCat1")
+        Click("btnMenu1")
+        Click("btnSendForHere", "txtInput2=42", "Button38")
+        Assert.Equal("42|A", q.SelectString("SELECT CONVERT(varchar(9), number) + '|' + letter FROM orders_numbers"))
+        Assert.Equal("42A", q.SelectString("SELECT order_num FROM orders_pending WHERE id = " & orderID))
+
+        ' A new bar tab saved with Save & Print prints its receipt.
+        settings("station_printer") = "Receipt"
+        Click("btnBarTab")
+        Click("btnCat1")
+        Click("btnMenu1")
+        Click("btnSavePrint", "btnS", "btnU", "btnE", "btnOK")
+        Assert.Equal({"The tab has been saved!"}, messages.ToArray())
+        Assert.Equal(1, Rows("SELECT null FROM printer_receipts WHERE printer_name = 'Receipt' AND receipt LIKE '%Burger%'"))
+    End Sub
+
     ' Adds one Burger to a new dine-in order and selects its cart line.
     Private Function DineInWithBurger() As Integer
         Click("btnDineIn")
         Click("btnCat1")
         Click("btnMenu1")
-        Dim cart As DataGridView = Ctl(Of DataGridView)("dgvCart")
-        Run(Sub() main.GetType().GetMethod("dgvCart_CellContentClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(main, {cart, New DataGridViewCellEventArgs(3, 0)}))
+        SelectCartLine()
         Return CInt(main.orderID)
     End Function
+
+    Private Sub SelectCartLine()
+        Dim cart As DataGridView = Ctl(Of DataGridView)("dgvCart")
+        Run(Sub() main.GetType().GetMethod("dgvCart_CellContentClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(main, {cart, New DataGridViewCellEventArgs(3, 0)}))
+    End Sub
 
     <Fact>
     Public Sub ItemIsRemovedOnlyWithAReason()
@@ -250,11 +297,18 @@ Public Class OrderTests
     End Sub
 
     <Fact>
-    Public Sub ItemIsCompedByHalf()
+    Public Sub ItemIsCompedByHalfAndGivenAQuantity()
         Dim orderID As Integer = DineInWithBurger()
         Click("btnCompItems", "txtReason=Quality", "cmbComp=50%", "btnSubmitComp")
         Assert.Equal("5.00|Y", q.SelectString("SELECT CONVERT(varchar(20), price) + '|' + isComped FROM pending_order WHERE id = " & orderID))
         Assert.Equal(1, Rows("SELECT null FROM orders_comps WHERE reason = 'Quality' AND employee_id = 1 AND comp = -5"))
+        ' An empty quantity is refused with the code's own message; a typed one is stored.
+        SelectCartLine()
+        Click("btnQuantity", "btnOK")
+        Assert.Equal({"Quantity must be a valid number."}, messages.ToArray())
+        SelectCartLine()
+        Click("btnQuantity", "btn2", "btnOK")
+        Assert.Equal(1, Rows("SELECT null FROM pending_order WHERE quantity = 2 AND id = " & orderID))
     End Sub
 
     <Fact>
@@ -349,13 +403,20 @@ Public Class OrderTests
     <Fact>
     Public Sub ItemIsScannedByItsBarcode()
         Assert.True(q.NonQuery("UPDATE menu_items SET barcode = '012345' WHERE item_id = 1"))
+        Assert.True(q.NonQuery("INSERT INTO menu_items (menu_id, active, item_name, item_price, taxable) VALUES (0, 'Y', 'Cola', 2.00, '1')"))
         Click("btnDineIn")
         Dim orderID As Integer = CInt(main.orderID)
-        ' An unknown code is refused; leading zeros do not matter for a known one.
-        Click("btnScan", "txtInput=999", "btnEnter", "txtInput=0012345", "btnEnter", "Button5")
+        ' An unknown code is refused; leading zeros do not matter for a known one; a search lists Cola to add.
+        Click("btnScan", "txtInput=999", "btnEnter", "txtInput=0012345", "btnEnter", "Button2", "txtSearch=Cola", "Button18", "dgvResults", "Button3", "Button5")
         Assert.Equal({"Item Not Found."}, messages.ToArray())
-        Assert.Equal("Burger|Y|10.00", q.SelectString("SELECT item_name + '|' + scanned + '|' + CONVERT(varchar(20), price) FROM pending_order WHERE id = " & orderID))
-        Assert.Equal(1, Ctl(Of DataGridView)("dgvCart").Rows.Count)
+        Assert.Equal("Burger|Y|10.00", q.SelectString("SELECT item_name + '|' + scanned + '|' + CONVERT(varchar(20), price) FROM pending_order WHERE itemID = 1 AND id = " & orderID))
+        Assert.Equal(1, Rows("SELECT null FROM pending_order WHERE item_name = 'Cola' AND id = " & orderID))
+        Assert.Equal(2, Ctl(Of DataGridView)("dgvCart").Rows.Count)
+        ' A scale item is weighed in frmScale; the weight is its quantity.
+        Assert.True(q.NonQuery("UPDATE menu_items SET qty = 'Y', unit = 'pound' WHERE item_id = 1"))
+        Click("btnCat1")
+        Click("btnMenu1", "txtDisplay=1.5", "btnOK")
+        Assert.Equal(1, Rows("SELECT null FROM pending_order WHERE itemID = 1 AND quantity = 1.5 AND id = " & orderID))
     End Sub
 
     <Fact>
