@@ -36,7 +36,8 @@ Public Class BackOfficeTests
         FormDriver.Drive(clock(False), Key(Of frmClock)("txtInput", "1234"), Press(Of frmClock)("btnSubmit"))
         Assert.Equal({"You are not clocked in."}, FormDriver.Messages.ToArray())
         ' Clocked in from frmLogin's Time Clock: frmInOrOut -> frmClock -> frmClock_Job.
-        FormDriver.Drive(login, Tap(Of frmLogin)("btnTimeClock"), Press(Of frmInOrOut)("btnIn"), Key(Of frmClock)("txtInput", "1234"), Press(Of frmClock)("btnSubmit"), Press(Of frmClock_Job)("btnJob1"), CloseForm(Of frmLogin)())
+        FormDriver.ResetLogin()
+        FormDriver.Drive(FormDriver.Login(), Tap(Of frmLogin)("btnTimeClock"), Press(Of frmInOrOut)("btnIn"), Key(Of frmClock)("txtInput", "1234"), Press(Of frmClock)("btnSubmit"), Press(Of frmClock_Job)("btnJob1"), CloseForm(Of frmLogin)())
         FormDriver.ResetLogin()
         login = FormDriver.Login()
         login.Capturer = New DPFP.Capture.Capture()
