@@ -4,20 +4,21 @@ Imports System.Data.SqlClient
 
 Public Class frmConnectionBackup
 
-    Dim sourceConnStr As String = "server=127.0.0.1,2301;uid=sa;pwd=YOUR_PASSWORD;database=melratra"
-    Dim targetConnStr As String = "server=127.0.0.1,2301;uid=sa;pwd=YOUR_PASSWORD;database=melratra_copy"
+    Dim sourceConnStr As String = MELRATRA.Security.returnConnStr("")
+    Dim targetConnStr As String = MELRATRA.Security.returnConnStr("database=melratra_copy")
 
     Private Sub CopyDB()
         Try
+            Dim source As New SqlConnectionStringBuilder(sourceConnStr)
             Dim sc As New ServerConnection()
             sc.LoginSecure = False
-            sc.ServerInstance = "127.0.0.1,2301"
-            sc.Login = "sa"
-            sc.Password = "YOUR_PASSWORD"
+            sc.ServerInstance = source.DataSource
+            sc.Login = source.UserID
+            sc.Password = source.Password
             sc.Connect()
 
             Dim srv As New Server(sc)
-            Dim srcdb As Database = srv.Databases("melratra")
+            Dim srcdb As Database = srv.Databases(source.InitialCatalog)
             Dim destdb As New Database(srv, "melratra_copy")
             ' This throws if melratra_copy already exists. The catch below then logs the error,
             ' and no schema is transferred.
@@ -35,10 +36,10 @@ Public Class frmConnectionBackup
             transfer.Options.ContinueScriptingOnError = True
 
             transfer.DestinationDatabase = "melratra_copy"
-            transfer.DestinationServer = "127.0.0.1,2301"
+            transfer.DestinationServer = source.DataSource
             transfer.DestinationLoginSecure = False
-            transfer.DestinationLogin = "sa"
-            transfer.DestinationPassword = "YOUR_PASSWORD"
+            transfer.DestinationLogin = source.UserID
+            transfer.DestinationPassword = source.Password
 
             transfer.CopySchema = True
             ' Only the schema is copied here. Rows are filled in later by the bulk copies.
@@ -131,12 +132,12 @@ Public Class frmConnectionBackup
         CopyTable("tills_register_trans", TargetConnection, SourceConnection, "SELECT * FROM", "WHERE till_id IN (SELECT till_id FROM tills_register WHERE status = 'O')")
         CopyTable("tills_employees", TargetConnection, SourceConnection, "SELECT * FROM", "WHERE status = 'O'")
 
-        MessageBox.Show("DATA DONE!")
+        pnlComplete.Visible = True
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         CopyDB()
-        MessageBox.Show("SCHEMA DONE!")
+        Button2_Click(sender, e)
 
     End Sub
 

@@ -35,6 +35,7 @@ Partial Class frmConnectionIssue
         Me.lblNetwork = New System.Windows.Forms.Label
         Me.Label5 = New System.Windows.Forms.Label
         Me.btnRetry = New System.Windows.Forms.Button
+        Me.btnBackup = New System.Windows.Forms.Button
         Me.GroupBox1 = New System.Windows.Forms.GroupBox
         Me.txtActions = New System.Windows.Forms.TextBox
         Me.tmrNetwork = New System.Windows.Forms.Timer(Me.components)
@@ -181,6 +182,21 @@ Partial Class frmConnectionIssue
         Me.btnRetry.Text = "Retest Connection"
         Me.btnRetry.UseVisualStyleBackColor = False
         '
+        'btnBackup
+        '
+        Me.btnBackup.BackColor = System.Drawing.Color.Transparent
+        Me.btnBackup.BackgroundImage = My.Resources.Resources.menu_blue
+        Me.btnBackup.FlatAppearance.BorderSize = 0
+        Me.btnBackup.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.btnBackup.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnBackup.Location = New System.Drawing.Point(12, 613)
+        Me.btnBackup.Name = "btnBackup"
+        Me.btnBackup.Size = New System.Drawing.Size(100, 75)
+        Me.btnBackup.TabIndex = 78
+        Me.btnBackup.Tag = "1"
+        Me.btnBackup.Text = "Backup Server"
+        Me.btnBackup.UseVisualStyleBackColor = False
+        '
         'GroupBox1
         '
         Me.GroupBox1.BackColor = System.Drawing.Color.Transparent
@@ -226,6 +242,7 @@ Partial Class frmConnectionIssue
         Me.ClientSize = New System.Drawing.Size(600, 700)
         Me.Controls.Add(Me.GroupBox1)
         Me.Controls.Add(Me.btnRetry)
+        Me.Controls.Add(Me.btnBackup)
         Me.Controls.Add(Me.lblNetwork)
         Me.Controls.Add(Me.Label5)
         Me.Controls.Add(Me.lblServer)
@@ -260,6 +277,7 @@ Partial Class frmConnectionIssue
     Friend WithEvents lblNetwork As System.Windows.Forms.Label
     Friend WithEvents Label5 As System.Windows.Forms.Label
     Friend WithEvents btnRetry As System.Windows.Forms.Button
+    Friend WithEvents btnBackup As System.Windows.Forms.Button
     Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
     Friend WithEvents txtActions As System.Windows.Forms.TextBox
     Friend WithEvents tmrNetwork As System.Windows.Forms.Timer

@@ -46,12 +46,13 @@ Public Class frmConnectionIssue
         Dim reachable As Boolean = False
         Try
             ' Ping is skipped when no network is available. Each ping waits up to 5000 ms.
-            ' PingException and NetworkInformationException count as unreachable, and any other
-            ' exception propagates.
+            ' PingException, NetworkInformationException and SocketException (Mono's for a host
+            ' name it can't resolve) count as unreachable, and any other exception propagates.
             reachable = My.Computer.Network.IsAvailable AndAlso _
                 My.Computer.Network.Ping(hostnameOrAddress, 5000)
         Catch pingEx As PingException
         Catch ex As NetworkInformationException
+        Catch sockEx As Net.Sockets.SocketException
         End Try
 
         Return reachable
@@ -97,7 +98,10 @@ Public Class frmConnectionIssue
         Me.Close()
     End Sub
 
-    Private Sub btnBackup_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub btnBackup_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnBackup.Click
+        Using backup As New frmConnectionBackup()
+            backup.ShowDialog()
+        End Using
         Me.DialogResult = Windows.Forms.DialogResult.Cancel
         Me.Close()
     End Sub

@@ -12,6 +12,7 @@ Public Class frmSettings
     Dim myConn As New SqlConnection(mConnString)
     Dim myCommand As SqlCommand
     Dim myReader As SqlDataReader
+    Dim regRdr As New MELRATRA.RegistryReader
 
     Private Sub frmSettings_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         If My.Settings.tabs_only_terminal = True Then
@@ -464,12 +465,18 @@ Public Class frmSettings
                 My.Settings.start_order = "B"
             End If
         End If
-        ' Entering training mode writes the trainer database name to training.cfg, saves the
+        ' Entering training mode keeps the live database name in database.cfg, copies it to the
+        ' trainer database, points the registry connection and training.cfg at the trainer, saves the
         ' settings and restarts the program. Nothing happens if the terminal is already in
         ' training.
         If cmbTraining.SelectedIndex = 0 Then
             If My.Settings.database <> "melratra_trainer" Then
+                File.WriteAllText(".\database.cfg", regRdr.ReadValue("database"))
+                Using training As New frmTraining_Refresh()
+                    training.ShowDialog()
+                End Using
                 My.Settings.database = "melratra_trainer"
+                regRdr.SetValue("database", My.Settings.database)
                 Using cache As New StreamWriter(".\training.cfg")
                     cache.WriteLine(My.Settings.database)
                 End Using
@@ -490,6 +497,7 @@ Public Class frmSettings
                 Using cache As New StreamReader(".\database.cfg")
                     My.Settings.database = cache.ReadLine()
                 End Using
+                regRdr.SetValue("database", My.Settings.database)
                 Using cache As New StreamWriter(".\training.cfg")
                     cache.WriteLine(My.Settings.database)
                 End Using

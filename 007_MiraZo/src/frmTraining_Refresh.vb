@@ -1,16 +1,15 @@
-Imports MySql.Data.MySqlClient
+Imports Microsoft.SqlServer.Management.Smo
+Imports Microsoft.SqlServer.Management.Common
 Public Class frmTraining_Refresh
 
     Private mSQL As String
-    Private mConn As MySqlConnection
-    Private mConnString As String = "server=" & My.Settings.server & ";username=" &
-         My.Settings.username & ";password=" & My.Settings.password & ";database="
-    Private mCommand As MySqlCommand
-    Private mReader As MySqlDataReader
+    Private mConn As New SqlClient.SqlConnectionStringBuilder(MELRATRA.Security.returnConnStr(""))
+    Private mConnString As String = MELRATRA.Security.returnConnStr("")
+    Private mCommand As Transfer
+    Private mReader As Server
 
     Private mQuery As New MELRATRA.Query(Me.mConnString)
-    Private mQueryTrainer As New MELRATRA.Query("server=" & My.Settings.server & ";username=" &
-         My.Settings.username & ";password=" & My.Settings.password & ";database=melratra_trainer")
+    Private mQueryTrainer As New MELRATRA.Query(MELRATRA.Security.returnConnStr("database=melratra_trainer"))
 
 
     Public Sub New()
@@ -18,53 +17,43 @@ Public Class frmTraining_Refresh
     End Sub
 
     Private Function QuoteIdentifier(ByVal name As String) As String
-        ' Doubling backticks keeps a name one identifier, e.g. a`b becomes `a``b`.
-        Return "`" & name.Replace("`", "``") & "`"
+        ' Doubling closing brackets keeps a name one identifier, e.g. a]b becomes [a]]b].
+        Return "[" & name.Replace("]", "]]") & "]"
     End Function
 
     Private Sub frmTraining_Refresh_Load(sender As Object, e As EventArgs) Handles Me.Load
         mSQL = "CREATE DATABASE melratra_trainer"
         Me.mQuery.NonQuery(mSQL)
 
-        Dim sqlCreate As String
-
-        mSQL = "SHOW TABLES FROM " & QuoteIdentifier(My.Settings.database)
         Try
-            Me.mConn = New MySqlConnection(Me.mConnString)
-            Me.mConn.Open()
-            Me.mCommand = New MySqlCommand(Me.mSQL, Me.mConn)
-            Me.mReader = Me.mCommand.ExecuteReader
+            Dim sc As New ServerConnection()
+            sc.LoginSecure = False
+            sc.ServerInstance = Me.mConn.DataSource
+            sc.Login = Me.mConn.UserID
+            sc.Password = Me.mConn.Password
+            Me.mReader = New Server(sc)
 
+            ' Dropping first lets a refresh replace existing tables instead of failing on
+            ' them.
+            For Each table As Table In Me.mReader.Databases("melratra_trainer").Tables
+                mSQL = "DROP TABLE " & QuoteIdentifier(table.Name)
+                Me.mQueryTrainer.NonQuery(mSQL)
+            Next
 
-            ' Per-table statements go through the Query objects, since mConn cannot run other
-            ' commands while its reader is open.
-            Do While Me.mReader.Read
-
-                ' Dropping first lets a refresh replace existing tables instead of failing on
-                ' them.
-                mSQL = "DROP TABLE IF EXISTS melratra_trainer." & QuoteIdentifier(Me.mReader.GetString(0))
-                Me.mQuery.NonQuery(mSQL)
-
-                mSQL = "SHOW CREATE TABLE " & QuoteIdentifier(My.Settings.database) & "." & QuoteIdentifier(Me.mReader.GetString(0))
-                ' Column 1 of SHOW CREATE TABLE holds the CREATE statement.
-                sqlCreate = Me.mQuery.SelectString(mSQL, 1)
-                ' The statement names the table unqualified, so running it on the trainer
-                ' connection creates it in melratra_trainer.
-                Me.mQueryTrainer.NonQuery(sqlCreate)
-
-                ' SELECT * lines up because both tables share one definition.
-                Me.mSQL = "INSERT INTO melratra_trainer." & QuoteIdentifier(Me.mReader.GetString(0)) &
-                    " SELECT * FROM " & QuoteIdentifier(My.Settings.database) & "." & QuoteIdentifier(Me.mReader.GetString(0))
-                Me.mQuery.NonQuery(mSQL)
-            Loop
-            Me.mReader.Close()
-            Me.mCommand.Dispose()
-            Me.mConn.Close()
-            Me.mConn.Dispose()
+            ' The transfer creates each table of the live database in melratra_trainer and
+            ' copies its rows.
+            Me.mCommand = New Transfer(Me.mReader.Databases(Me.mConn.InitialCatalog))
+            Me.mCommand.Options.DriDefaults = True
+            Me.mCommand.DestinationDatabase = "melratra_trainer"
+            Me.mCommand.DestinationServer = Me.mConn.DataSource
+            Me.mCommand.DestinationLoginSecure = False
+            Me.mCommand.DestinationLogin = Me.mConn.UserID
+            Me.mCommand.DestinationPassword = Me.mConn.Password
+            Me.mCommand.CopyData = True
+            Me.mCommand.TransferData()
 
         Catch ex As Exception
             ErrorLog.AppEventLog(ex, mSQL)
-            Me.mConn.Dispose()
         End Try
         ' OK is returned even when an error was only logged.
         Me.DialogResult = Windows.Forms.DialogResult.OK

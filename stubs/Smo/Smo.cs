@@ -2,10 +2,12 @@
 // server's databases; frmConnectionBackup creates a database and transfers a schema). The served
 // package needs a native client that does not load under Mono, so this small replacement does the
 // same work through System.Data.SqlClient against the server named (the SQL Server stand-in here):
-// the catalog is read from sys.databases and INFORMATION_SCHEMA, and a schema is copied as CREATE TABLE.
+// the catalog is read from sys.databases and INFORMATION_SCHEMA, a database is found by opening it, and a
+// schema is copied as CREATE TABLE (types from the columns' result metadata).
 using System;
 using System.Collections;
 using System.Collections.Generic;
+using System.Data;
 using System.Data.SqlClient;
 using System.Linq;
 using System.Text;
@@ -75,7 +77,15 @@ namespace Microsoft.SqlServer.Management.Smo
         readonly Server server;
         internal DatabaseCollection(Server server) { this.server = server; }
         List<Database> Load() => server.Column("master", "SELECT name FROM sys.databases ORDER BY name").Select(n => new Database(server, n)).ToList();
-        public Database this[string name] => Load().FirstOrDefault(d => string.Equals(d.Name, name, StringComparison.OrdinalIgnoreCase));
+        /// <summary>The database of that name, or null when the server has none (it can't be opened).</summary>
+        public Database this[string name]
+        {
+            get
+            {
+                try { server.Column(name, "SELECT 1"); return new Database(server, name); }
+                catch (SqlException) { return null; }
+            }
+        }
         public IEnumerator<Database> GetEnumerator() => Load().GetEnumerator();
         IEnumerator IEnumerable.GetEnumerator() => GetEnumerator();
     }
@@ -87,27 +97,39 @@ namespace Microsoft.SqlServer.Management.Smo
         public Database(Server server, string name) { Parent = server; Name = name; }
         public void Create() => Parent.Execute("master", "CREATE DATABASE [" + Name.Replace("]", "]]") + "]");
         public IEnumerable<Table> Tables =>
-            Parent.Column(Name, "SELECT TABLE_NAME FROM INFORMATION_SCHEMA.TABLES ORDER BY TABLE_NAME").Select(t => new Table(this, t)).ToList();
+            // sqlite_sequence: the SQL Server stand-in's own table, which its catalog lists among the user tables
+            Parent.Column(Name, "SELECT TABLE_NAME FROM INFORMATION_SCHEMA.TABLES WHERE TABLE_NAME <> 'sqlite_sequence' ORDER BY TABLE_NAME").Select(t => new Table(this, t)).ToList();
 
-        internal string CreateScript(string table)
+        /// <summary>CREATE TABLE of one table: each column's type with its length or precision and IDENTITY as the
+        /// columns' result metadata gives them, NULL / NOT NULL and (with defaults) DEFAULT from INFORMATION_SCHEMA.</summary>
+        internal string CreateScript(string table, bool defaults)
         {
             var cols = new List<string>();
             using (var c = new SqlConnection(Parent.ConnectionContext.ConnectionString(Name)))
             {
                 c.Open();
-                using (var cmd = new SqlCommand("SELECT COLUMN_NAME, DATA_TYPE, CHARACTER_MAXIMUM_LENGTH, IS_NULLABLE FROM INFORMATION_SCHEMA.COLUMNS WHERE TABLE_NAME = @t ORDER BY ORDINAL_POSITION", c))
+                DataTable meta;
+                using (var r = new SqlCommand("SELECT * FROM [" + table.Replace("]", "]]") + "] WHERE 1 = 0", c).ExecuteReader()) meta = r.GetSchemaTable();
+                using (var cmd = new SqlCommand("SELECT COLUMN_NAME, DATA_TYPE, IS_NULLABLE, COLUMN_DEFAULT FROM INFORMATION_SCHEMA.COLUMNS WHERE TABLE_NAME = @t ORDER BY ORDINAL_POSITION", c))
                 {
                     cmd.Parameters.AddWithValue("@t", table);
                     using (var r = cmd.ExecuteReader())
                         while (r.Read())
                         {
-                            string type = Convert.ToString(r.GetValue(1));
-                            if (!r.IsDBNull(2)) { int len = Convert.ToInt32(r.GetValue(2)); type += "(" + (len < 0 ? "max" : len.ToString()) + ")"; }
-                            cols.Add("[" + r.GetValue(0) + "] " + type + (Convert.ToString(r.GetValue(3)) == "NO" ? " NOT NULL" : " NULL"));
+                            string name = Convert.ToString(r.GetValue(0)), type = Convert.ToString(r.GetValue(1)).ToLowerInvariant();
+                            DataRow m = meta.Rows.Cast<DataRow>().First(x => string.Equals((string)x["ColumnName"], name, StringComparison.OrdinalIgnoreCase));
+                            // the SQL Server stand-in shows an identity column as SQLite's integer key
+                            bool identity = m["IsIdentity"] is bool b && b || type == "integer";
+                            if (type == "integer") type = "int";
+                            if (type == "decimal" || type == "numeric") type += "(" + m["NumericPrecision"] + ", " + m["NumericScale"] + ")";
+                            else if (type.EndsWith("char") || type.EndsWith("binary")) { int len = Convert.ToInt32(m["ColumnSize"]); type += "(" + (len > 8000 ? "max" : len.ToString()) + ")"; }
+                            string col = "[" + name.Replace("]", "]]") + "] " + type + (identity ? " IDENTITY(1,1)" : "") + (identity || Convert.ToString(r.GetValue(2)) == "NO" ? " NOT NULL" : " NULL");
+                            if (defaults && !r.IsDBNull(3)) col += " DEFAULT " + r.GetValue(3);
+                            cols.Add(col);
                         }
                 }
             }
-            return "CREATE TABLE [" + table + "] (" + string.Join(", ", cols) + ")";
+            return "CREATE TABLE [" + table.Replace("]", "]]") + "] (" + string.Join(", ", cols) + ")";
         }
     }
 
@@ -151,7 +173,7 @@ namespace Microsoft.SqlServer.Management.Smo
             {
                 try
                 {
-                    if (CopySchema) target.Execute(DestinationDatabase, source.CreateScript(t.Name));
+                    if (CopySchema) target.Execute(DestinationDatabase, source.CreateScript(t.Name, Options.DriDefaults));
                     if (CopyData)
                         using (var src = new SqlConnection(source.Parent.ConnectionContext.ConnectionString(source.Name)))
                         {

@@ -187,6 +187,20 @@ Public Class BackOfficeTests2
              End Sub, S(Of frmCreditSettings)("txtMerchant", "880000"), S(Of frmCreditSettings)("btnTill"))
         Settings().Reload()
         Assert.Equal("880000", CStr(Settings()("pccharge_merchant")))
+        ' Training mode on moves the terminal to melratra_trainer, a copy of its database, and off moves it back. Each
+        ' switch restarts MiraZo: a form here declines the Application.Exit, and a new login reads the registry anew.
+        Using restart As New Form With {.Opacity = 0, .ShowInTaskbar = False}
+            AddHandler restart.FormClosing, Sub(sender, e) e.Cancel = e.CloseReason = CloseReason.ApplicationExitCall
+            restart.Show()
+            For Each mode As String In {"ON", "OFF"}
+                ResetLogin()
+                Login().Capturer = New DPFP.Capture.Capture()
+                ClickOn(Login(), "Button29", Password("1234").Concat({S(Of frmSettings)("cmbTraining", mode), S(Of frmSettings)("btnTill")}).ToArray())
+                Messages.Add(New MELRATRA.RegistryReader().ReadValue("database"))
+            Next
+        End Using
+        Assert.Equal({"MELRATRA will now restart to enter training mode.", "melratra_trainer", "MELRATRA will now restart to exit training mode.", "backoffice2_settings"}, Messages.Skip(1).ToArray())
+        Assert.Equal("900", New MELRATRA.Query(SqlStandIn.ConnectionString("melratra_trainer")).SelectString("SELECT time_out FROM settings_terminals WHERE terminal = '0001'", 0))
     End Sub
     <Fact>
     Public Sub MenuItemAddedInFrmMenuShowsOnFrmMain()
@@ -282,6 +296,7 @@ Public Class BackOfficeTests2
         Dim file As String = IO.Path.Combine(dir, CStr(Settings()("database")) & ".bak")
         IO.File.Delete(file)
         Dim q = Db(CStr(Settings()("database")), "INSERT INTO employees_privaledges (employee_id, backup_system) VALUES (1, 'Y')",
+                   "INSERT INTO tills_register (status, starting_funds) VALUES ('O', 100.25)", "INSERT INTO tills_register (status, starting_funds) VALUES ('C', 50)",
                    "INSERT INTO employees (active) VALUES ('Y')", "INSERT INTO employees_passwords VALUES (2, ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE', '5555'))")
         ClickOn(Main(), "btnBackup", Password("5555").Concat({S(Of frmPassword)("btnCancel")}).ToArray())
         Assert.False(IO.File.Exists(file))
@@ -290,6 +305,13 @@ Public Class BackOfficeTests2
         Assert.True(IO.File.Exists(file))
         Assert.Equal(Format(Now, "yyyyMMdd"), q.SelectString("SELECT last_backup FROM settings_pos", 0))
         IO.Directory.Delete(dir, True)
+        ' The backup server, from frmConnectionIssue (as frmLogin opens it): a copy of the database with the open tills only.
+        Using issue As New frmConnectionIssue()
+            Play(Sub() issue.ShowDialog(), S(Of frmConnectionIssue)("btnBackup"), S(Of frmConnectionBackup)("btnClose"))
+        End Using
+        Dim copy As New MELRATRA.Query(SqlStandIn.ConnectionString("melratra_copy"))
+        Assert.Equal(2, copy.SelectInteger("SELECT COUNT(*) FROM employees", 0))
+        Assert.Equal(100.25D, copy.SelectDecimal("SELECT SUM(starting_funds) FROM tills_register", 0))
     End Sub
 
     <Fact>
