@@ -3,10 +3,10 @@ Imports Microsoft.SqlServer.Management.Common
 Public Class frmTraining_Refresh
 
     Private mSQL As String
-    Private mConn As New SqlClient.SqlConnectionStringBuilder(MELRATRA.Security.returnConnStr(""))
+    Private mSource As New SqlClient.SqlConnectionStringBuilder(MELRATRA.Security.returnConnStr(""))
     Private mConnString As String = MELRATRA.Security.returnConnStr("")
-    Private mCommand As Transfer
-    Private mReader As Server
+    Private mTransfer As Transfer
+    Private mServer As Server
 
     Private mQuery As New MELRATRA.Query(Me.mConnString)
     Private mQueryTrainer As New MELRATRA.Query(MELRATRA.Security.returnConnStr("database=melratra_trainer"))
@@ -28,29 +28,29 @@ Public Class frmTraining_Refresh
         Try
             Dim sc As New ServerConnection()
             sc.LoginSecure = False
-            sc.ServerInstance = Me.mConn.DataSource
-            sc.Login = Me.mConn.UserID
-            sc.Password = Me.mConn.Password
-            Me.mReader = New Server(sc)
+            sc.ServerInstance = Me.mSource.DataSource
+            sc.Login = Me.mSource.UserID
+            sc.Password = Me.mSource.Password
+            Me.mServer = New Server(sc)
 
             ' Dropping first lets a refresh replace existing tables instead of failing on
             ' them.
-            For Each table As Table In Me.mReader.Databases("melratra_trainer").Tables
+            For Each table As Table In Me.mServer.Databases("melratra_trainer").Tables
                 mSQL = "DROP TABLE " & QuoteIdentifier(table.Name)
                 Me.mQueryTrainer.NonQuery(mSQL)
             Next
 
             ' The transfer creates each table of the live database in melratra_trainer and
             ' copies its rows.
-            Me.mCommand = New Transfer(Me.mReader.Databases(Me.mConn.InitialCatalog))
-            Me.mCommand.Options.DriDefaults = True
-            Me.mCommand.DestinationDatabase = "melratra_trainer"
-            Me.mCommand.DestinationServer = Me.mConn.DataSource
-            Me.mCommand.DestinationLoginSecure = False
-            Me.mCommand.DestinationLogin = Me.mConn.UserID
-            Me.mCommand.DestinationPassword = Me.mConn.Password
-            Me.mCommand.CopyData = True
-            Me.mCommand.TransferData()
+            Me.mTransfer = New Transfer(Me.mServer.Databases(Me.mSource.InitialCatalog))
+            Me.mTransfer.Options.DriDefaults = True
+            Me.mTransfer.DestinationDatabase = "melratra_trainer"
+            Me.mTransfer.DestinationServer = Me.mSource.DataSource
+            Me.mTransfer.DestinationLoginSecure = False
+            Me.mTransfer.DestinationLogin = Me.mSource.UserID
+            Me.mTransfer.DestinationPassword = Me.mSource.Password
+            Me.mTransfer.CopyData = True
+            Me.mTransfer.TransferData()
 
         Catch ex As Exception
             ErrorLog.AppEventLog(ex, mSQL)
