@@ -159,6 +159,7 @@ Partial Public Class frmCheckout
 
         ' getTotals must run before the Cart totals below are read.
         Cart.getTotals(orderID, formMain.cartItems, formMain.cartOptions, ticketID)
+        lblEBTTotal.Text = String.Format("{0:c}", Cart.GetEBTTotal(orderID, ticketID))
 
 
         If formMain._Method = "TP" Or _
