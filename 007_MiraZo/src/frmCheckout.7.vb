@@ -273,11 +273,10 @@ Partial Public Class frmCheckout
                                             mOffline = "Y"
                                         End If
 
-                                        ' In this completion path trans_id stores authID, while
-                                        ' the new-sale path stores the processor transaction ID.
-                                        ' receipt1 holds the last slip printed above, and receipt2
-                                        ' is always empty here.
-                                        mSQL = "INSERT INTO orders_credit (order_id, invoice_id, date, amount, cardholder, issuer, approved, trans_id, auth_code, user_id, receipt1, receipt2, ocpp_term, offline) VALUES ('" & orderID & "','" & My.Settings.terminal & "','" & mDate & "','" & mQuery.EscapeString(mResponse._tranAmount.Trim) & "','" & mQuery.EscapeString(mResponse._cardHolder) & "','" & mQuery.EscapeString(mResponse._issuer) & "','A','" & authID & "','" & mQuery.EscapeString(mResponse._authCode) & "','" & mServer & "','" & mQuery.EscapeString(mPrint) & "','" & mQuery.EscapeString(mPrint2) & "','" & mQuery.EscapeString(mResponse._creditTerm) & "','" & mOffline & "')"
+                                        ' trans_id stores the completion's processor transaction
+                                        ' ID, as the new-sale path does. receipt1 holds the last
+                                        ' slip printed above, and receipt2 is always empty here.
+                                        mSQL = "INSERT INTO orders_credit (order_id, invoice_id, date, amount, cardholder, issuer, approved, trans_id, auth_code, user_id, receipt1, receipt2, ocpp_term, offline) VALUES ('" & orderID & "','" & My.Settings.terminal & "','" & mDate & "','" & mQuery.EscapeString(mResponse._tranAmount.Trim) & "','" & mQuery.EscapeString(mResponse._cardHolder) & "','" & mQuery.EscapeString(mResponse._issuer) & "','A','" & mQuery.EscapeString(CStr(mResponse._ocTranID)) & "','" & mQuery.EscapeString(mResponse._authCode) & "','" & mServer & "','" & mQuery.EscapeString(mPrint) & "','" & mQuery.EscapeString(mPrint2) & "','" & mQuery.EscapeString(mResponse._creditTerm) & "','" & mOffline & "')"
                                         mQuery.NonQuery(mSQL)
 
                                         pnlApproved.Visible = True
