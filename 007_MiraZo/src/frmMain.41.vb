@@ -94,7 +94,7 @@ Partial Public Class frmMain
                                         End If
                                     End If
 
-                                    If intTillID <> 0 And (My.Settings.always_till = True Or (Query.GetSetting("group_till", "settings_pos", False, "") = "N" And Till.GetTillUser(userID, My.Settings.terminal) = True)) Then
+                                    If intTillID <> 0 And (My.Settings.always_till = True Or (Query.GetSetting("group_till", "settings_pos", False, "") = "N" And Till.GetTillUser(userID, My.Settings.terminal) <> 0)) Then
                                         SQL = "SELECT tip_added, tip, user_id FROM orders_credit WHERE trans_id = '" & transID & "'"
                                         If Query.SelectString(SQL, 0) = "Y" Then
                                             Till.AddTipsTill(intTillID, Query.SelectInteger(SQL, 2), My.Settings.terminal, 0, CDbl(txtTipAmount.Text) - Query.SelectDecimal(SQL, 1), 0, 0, False, feeGroup)
@@ -217,7 +217,7 @@ Partial Public Class frmMain
                                             End If
                                         End If
 
-                                        If intTillID <> 0 And (My.Settings.always_till = True Or (Query.GetSetting("group_till", "settings_pos", False, "") = "N" And Till.GetTillUser(userID, My.Settings.terminal) = True)) Then
+                                        If intTillID <> 0 And (My.Settings.always_till = True Or (Query.GetSetting("group_till", "settings_pos", False, "") = "N" And Till.GetTillUser(userID, My.Settings.terminal) <> 0)) Then
                                             'add to this till
                                             SQL = "SELECT tip_added, tip, user_id FROM orders_credit WHERE trans_id = '" & transID & "'"
                                             If Query.SelectString(SQL, 0) = "Y" Then
@@ -298,7 +298,7 @@ Partial Public Class frmMain
                                     End If
                                 End If
 
-                                If intTillID <> 0 And (My.Settings.always_till = True Or (Query.GetSetting("group_till", "settings_pos", False, "") = "N" And Till.GetTillUser(userID, My.Settings.terminal) = True)) Then
+                                If intTillID <> 0 And (My.Settings.always_till = True Or (Query.GetSetting("group_till", "settings_pos", False, "") = "N" And Till.GetTillUser(userID, My.Settings.terminal) <> 0)) Then
                                     SQL = "SELECT tip_added, tip, user_id FROM orders_credit WHERE trans_id = '" & transID & "'"
                                     If Query.SelectString(SQL, 0) = "Y" Then
                                         Till.AddTipsTill(intTillID, Query.SelectInteger(SQL, 2), My.Settings.terminal, 0, CDbl(txtTipAmount.Text) - Query.SelectDecimal(SQL, 1), 0, 0, False, feeGroup)
@@ -388,7 +388,7 @@ Partial Public Class frmMain
                                                 End If
                                             End If
 
-                                            If intTillID <> 0 And (My.Settings.always_till = True Or (Query.GetSetting("group_till", "settings_pos", False, "") = "N" And Till.GetTillUser(userID, My.Settings.terminal) = True)) Then
+                                            If intTillID <> 0 And (My.Settings.always_till = True Or (Query.GetSetting("group_till", "settings_pos", False, "") = "N" And Till.GetTillUser(userID, My.Settings.terminal) <> 0)) Then
                                                 SQL = "SELECT tip_added, tip, user_id FROM orders_credit WHERE trans_id = '" & transID & "'"
                                                 If Query.SelectString(SQL, 0) = "Y" Then
                                                     Till.AddTipsTill(intTillID, Query.SelectInteger(SQL, 2), My.Settings.terminal, 0, CDbl(txtTipAmount.Text) - Query.SelectDecimal(SQL, 1), 0, 0, False, feeGroup)
@@ -490,7 +490,7 @@ Partial Public Class frmMain
                         End If
                     End If
 
-                    If intTillID <> 0 And (My.Settings.always_till = True Or (Query.GetSetting("group_till", "settings_pos", False, "") = "N" And Till.GetTillUser(intEmployeeID, My.Settings.terminal) = True)) Then
+                    If intTillID <> 0 And (My.Settings.always_till = True Or (Query.GetSetting("group_till", "settings_pos", False, "") = "N" And Till.GetTillUser(intEmployeeID, My.Settings.terminal) <> 0)) Then
                         SQL = "SELECT tip_added, tip, employee_id FROM giftcards_trans WHERE trans_id = '" & transID & "'"
                         If Query.SelectString(SQL, 0) = "Y" Then
                             Till.AddTipsTill(intTillID, Query.SelectInteger(SQL, 2), My.Settings.terminal, 0, 0, 0, CDbl(txtTipAmount.Text) - Query.SelectDecimal(SQL, 1), False, feeGroup)
