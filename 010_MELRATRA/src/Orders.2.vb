@@ -98,10 +98,10 @@ Partial Public Class Orders
         'Make sure something was paid before computing the change to return.
         If cashPaid + creditPaid + giftcardPaid + checkPaid + giftcertPaid + ebtPaid > 0 Then
             ' Change is the total of every tender plus the redeemed deposit, minus the grand
-            ' total. It is stored by taking it off cash_paid in the insert below. For example,
+            ' total and the gratuity. It is stored by taking it off cash_paid in the insert below. For example,
             ' cash 20.00, credit 0, deposit 5.00 and total 22.00 give change 3.00, so cash_paid is
             ' saved as 17.00.
-            returnChange = cashPaid + creditPaid + giftcardPaid + checkPaid + depositRedeemed + giftcertPaid + ebtPaid - cartTotal
+            returnChange = cashPaid + creditPaid + giftcardPaid + checkPaid + depositRedeemed + giftcertPaid + ebtPaid - cartTotal - gratuityAmt
         End If
 
         'Create order lookup value for database
