@@ -153,9 +153,9 @@ Partial Public Class frmMain
                             ' The shared path stores the total including tax.
                             ExecuteParameterized(SQL, Time.returnTimeStamp(Now), CStr(managerID), txtReason.Text, type, txtAmount.Text, CStr(My.Settings.terminal))
                             SQL = "INSERT INTO orders_credit (date, amount, approved, trans_id, auth_code,tip_added,receipt1, receipt2, applied) VALUES (@p0, @p1, @p2, @p3, @p4, 'Y', @p5, @p6, 'Y')"
-                            ' Only the credit amount is stored negative. tip_added and applied are
-                            ' always 'Y'.
-                            ExecuteParameterized(SQL, stamp, CStr(-(response._tranAmount)), CStr(response._status), CStr(response._ocTranID), CStr(response._authCode), slipOne, slipTwo)
+                            ' The row is marked 'R' with the amount refunded, as the batch report
+                            ' reads refunds. tip_added and applied are always 'Y'.
+                            ExecuteParameterized(SQL, stamp, CStr(response._tranAmount), "R", CStr(response._ocTranID), CStr(response._authCode), slipOne, slipTwo)
 
                             'make sure they are clocked in
                             If My.Settings.has_till = True Then
@@ -247,9 +247,9 @@ Partial Public Class frmMain
         tillID = Till.GetTillUser(userID, My.Settings.terminal)
         ' With no open till for this user, the refund goes to the employee till instead.
         If tillID <> 0 Then
-            Till.AddTill(tillID, My.Settings.terminal, userID, -cash, -creditAmt, -giftcard, -check, 0, 0, 0, 0, 0)
+            Till.AddTill(tillID, My.Settings.terminal, userID, -cash, -creditAmt, -check, -giftcard, 0, 0, 0, 0, 0)
         Else 'tillID = null
-            Till.AddEmployeeTill(My.Settings.terminal, userID, -cash, -creditAmt, -giftcard, -check, 0, 0, 0, 0, 0)
+            Till.AddEmployeeTill(My.Settings.terminal, userID, -cash, -creditAmt, -check, -giftcard, 0, 0, 0, 0, 0)
         End If
 
         Dim Orders As New MELRATRA.Orders(myConnString)
@@ -259,7 +259,7 @@ Partial Public Class frmMain
         ' The notes update below finds the order through this invoice ID. Both must use the same
         ' value.
         Dim orderNumber As Integer = Orders.CreateInvoiceID(My.Settings.terminal)
-        Orders.CreateRefund(orderNumber, userID, -(refundTotal), -(cash), -(creditAmt), -(giftcard), -(check), My.Settings.terminal, -(taxAmt), -(refundAmt))
+        Orders.CreateRefund(orderNumber, userID, -(refundTotal), -(cash), -(creditAmt), -(check), -(giftcard), My.Settings.terminal, -(taxAmt), -(refundAmt))
         SQL = "UPDATE orders SET notes = @p0 WHERE invoice_id = @p1"
         ExecuteParameterized(SQL, txtReason.Text, orderNumber)
         txtAmount.Text = ""

@@ -91,7 +91,7 @@ Partial Public Class frmMain
             SQL = "INSERT INTO refunds (timestamp, admin_id, reason, type, amount, terminal) VALUES (" & Time.returnTimeStamp(Now) & ",'" & managerID & "','" & Query.EscapeString(txtReason.Text) & "','" & type & "','" & Query.EscapeString(txtAmount.Text) & "','" & My.Settings.terminal & "')"
             Query.NonQuery(SQL)
 
-            SQL = "INSERT INTO orders_credit (date, amount, approved, trans_id, auth_code,tip_added,receipt1, receipt2, applied) VALUES ('" & timestamp & "','" & -txtCreditAmount.Text & "','" & PCCharge.GetResult & "','" & PCCharge.GetTroutD & "','" & PCCharge.GetAuth & "','Y','" & Query.EscapeString(receipt) & "','" & Query.EscapeString(receipt2) & "','Y')"
+            SQL = "INSERT INTO orders_credit (date, amount, approved, trans_id, auth_code,tip_added,receipt1, receipt2, applied) VALUES ('" & timestamp & "','" & txtCreditAmount.Text & "','R','" & PCCharge.GetTroutD & "','" & PCCharge.GetAuth & "','Y','" & Query.EscapeString(receipt) & "','" & Query.EscapeString(receipt2) & "','Y')"
             Query.NonQuery(SQL)
 
             ''Ths code adds a voidpayment transaction to the till
