@@ -371,7 +371,7 @@ message:
                           "Date/Time: " & Format(Now(), "g") & vbNewLine & _
                           "Server: " & mServer & vbNewLine & vbNewLine
 
-        slip &= escape.Value & "|NValue Added: " & Format(txtAmount.Text, "c") & vbNewLine & _
+        slip &= escape.Value & "|NValue Added: " & Format(CDec(txtAmount.Text), "c") & vbNewLine & _
                            "New Balance: " & Format(balance, "c") & vbNewLine
 
         slip &= escape.Value & "|cA" & copy & " COPY"
