@@ -4,8 +4,8 @@ Imports Xunit
 Imports MiraZo
 Imports FormDriver
 
-' Payments at MiraZo's checkout (issue 8): cash with change, and cards through the PCCharge stand-in
-' (stubs/CardProcessor), driven on MiraZo's own forms as a cashier does.
+' Payments at MiraZo's checkout, tips, refunds and the batch: cash, EBT and cards through the PCCharge
+' stand-in (stubs/CardProcessor) or the card-payment queue, driven on MiraZo's own forms as a cashier does.
 <Collection("HKCU\SOFTWARE\MELRATRA")>
 Public Class CheckoutTests
     Private Shared databases As Integer
@@ -18,6 +18,8 @@ Public Class CheckoutTests
         If Directory.Exists(dir) Then Directory.Delete(dir, True)
         Directory.CreateDirectory(dir)
         Environment.SetEnvironmentVariable("PCCHARGE_DIR", dir)
+        ' MiraZo logs through GalleTia's ErrorLog, to logs\obtador.log under the current folder.
+        Directory.CreateDirectory("logs")
         q = New MELRATRA.Query(PosDatabase.Create("checkout_tests" & Threading.Interlocked.Increment(databases)))
         Using splash As New frmSplash()
             splash.GetType().GetMethod("UpdateDatabase", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(splash, Nothing)
@@ -26,8 +28,8 @@ Public Class CheckoutTests
         ' because the script's default '0' is no valid timer interval (frmCredit_Charge could not open).
         For Each s As String In {"INSERT INTO employees (active, fname, lname) VALUES ('Y', ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE', 'Ann'), ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE', 'Lee'))",
                                  "INSERT INTO employees_passwords VALUES (1, ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE', '1234'))",
-                                 "INSERT INTO employees_privaledges (employee_id, cash_drawer, offline, all_tips) VALUES (1, 'Y', 'Y', 'Y')",
-                                 "UPDATE settings_pos SET accept_cash = 'Y', sale_cash = 'Y', credit = 'Y', accept_credit = 'Y', credit_timeout = '60000', refund_amount = '100'",
+                                 "INSERT INTO employees_privaledges (employee_id, cash_drawer, offline, all_tips, credit_unapplied) VALUES (1, 'Y', 'Y', 'Y', 'Y')",
+                                 "UPDATE settings_pos SET accept_cash = 'Y', accept_ebt = 'Y', sale_cash = 'Y', credit = 'Y', accept_credit = 'Y', credit_timeout = '60000', refund_amount = '100'",
                                  "INSERT INTO settings_terminals (terminal, drawer1, station_printer) VALUES ('0001', 'Drawer 1', 'Receipt')",
                                  "INSERT INTO tills_register (terminal, register_id, employee_id, open_date, starting_funds, status) VALUES ('0001', 1, 1, '20261215080000', 100, 'O')",
                                  "INSERT INTO tills_register_users (till_id, user_id, active) VALUES (1, 1, 'Y')"}
@@ -35,6 +37,7 @@ Public Class CheckoutTests
         Next
         MiraZo.Settings.DownloadSettings(q.GetTerminalID("0001"))
         settings = CType(GetType(frmMain).Assembly.GetType("MiraZo.My.MySettings").GetProperty("Default", BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic).GetValue(Nothing), Configuration.ApplicationSettingsBase)
+        settings("terminal") = "0001"
         settings("pccharge_port") = "31419"
         settings("pccharge_user") = "User1"
         settings("credit_processor") = "PCCharge"
@@ -44,26 +47,37 @@ Public Class CheckoutTests
         main._Method = "T"
     End Sub
 
-    ''' <summary>A new order on terminal 0001 holding one line at the given price, checked out.</summary>
-    Private Function Checkout(ByVal price As Decimal, ParamArray steps() As Action) As Integer
+    ''' <summary>A new order on terminal 0001 holding one line at the given price and tax code.</summary>
+    Private Shared Function NewOrder(ByVal price As Decimal, Optional ByVal taxcode As Integer = 0) As Integer
         Dim conn As String = MELRATRA.Security.returnConnStr("")
         Dim orderID As Integer = New MELRATRA.Orders(conn).CreateOrderID("0001")
-        Dim cart As New MELRATRA.Cart(conn)
-        cart.AddCustomItem(orderID, price, New MELRATRA.Orders(conn).GetUniqueID("0001"), "0001", "Burger", 0, 0, 0, 0, 1, -1)
+        Call New MELRATRA.Cart(conn).AddCustomItem(orderID, price, New MELRATRA.Orders(conn).GetUniqueID("0001"), "0001", "Burger", 0, 0, 0, taxcode, 1, -1)
+        Return orderID
+    End Function
+
+    ''' <summary>The order checked out at frmCheckout with the given steps.</summary>
+    Private Function Pay(ByVal orderID As Integer, ParamArray steps() As Action) As Integer
         Drive(New frmCheckout With {.formMain = main, ._OrderID = orderID, ._Chars = 42, ._Terminal = "0001", ._TicketID = 1}, steps)
         Return orderID
     End Function
 
+    ''' <summary>A new order holding one untaxed line at the given price, checked out.</summary>
+    Private Function Checkout(ByVal price As Decimal, ParamArray steps() As Action) As Integer
+        Return Pay(NewOrder(price), steps)
+    End Function
+
     <Fact>
-    Public Sub CashCheckoutGivesChangeAndOpensTheDrawer()
+    Public Sub EbtAndCashCheckoutGivesChangeAndOpensTheDrawer()
+        ' The line is taxed 8% and EBT tax-free: 2.00 of EBT on 10.00 takes 2.00 / 10.00 of the 0.80 tax off.
+        Assert.True(q.NonQuery("INSERT INTO menu_taxcodes (ebt_taxfree, reverse, taxrate) VALUES ('Y', 'N', 8)"))
         Dim change As String = Nothing
-        Dim orderID As Integer = Checkout(8.5D, Key(Of frmCheckout)("txtInput", "20"), Press(Of frmCheckout)("btnCash"),
-                                          Sub() change = Find(Of frmChange)("lblChange").Text, Press(Of frmChange)("btnOK"))
+        Dim orderID As Integer = Pay(NewOrder(10D, 1), Key(Of frmCheckout)("txtInput", "2"), Press(Of frmCheckout)("btnEBT"), Key(Of frmCheckout)("txtInput", "20"), Press(Of frmCheckout)("btnCash"),
+                                     Sub() change = Find(Of frmChange)("lblChange").Text, Press(Of frmChange)("btnOK"))
 
         Assert.Empty(FormDriver.Messages)
-        Assert.Equal(Format(11.5D, "c"), change)
-        Assert.Equal("8.50|8.50", q.SelectString("SELECT CONVERT(varchar(20), cash_paid) + '|' + CONVERT(varchar(20), grand_total) FROM orders WHERE order_id = " & orderID, 0))
-        Assert.Equal(8.5D, q.SelectDecimal("SELECT SUM(cash_paid) FROM tills_register_trans WHERE order_id = " & orderID, 0))
+        Assert.Equal(Format(11.36D, "c"), change)
+        Assert.Equal("8.64|2.00|10.64", q.SelectString("SELECT CONVERT(varchar(20), cash_paid) + '|' + CONVERT(varchar(20), ebt_paid) + '|' + CONVERT(varchar(20), grand_total) FROM orders WHERE order_id = " & orderID, 0))
+        Assert.Equal("8.64|2.00", q.SelectString("SELECT CONVERT(varchar(20), SUM(cash_paid)) + '|' + CONVERT(varchar(20), SUM(ebt_paid)) FROM tills_register_trans WHERE order_id = " & orderID, 0))
         Assert.Equal(1, q.SelectInteger("SELECT COUNT(*) FROM printer_receipts WHERE type = 'D' AND printer_name = 'Drawer 1'", 0))
     End Sub
 
@@ -89,13 +103,16 @@ Public Class CheckoutTests
 
     <Fact>
     Public Sub CreditSaleApprovedRecordsTheProcessorsTransaction()
-        Dim orderID As Integer = Checkout(12D, Card("12.00", "4111111111111111", "1230").Concat({Press(Of frmChange)("btnOK")}).ToArray())
+        ' The sale is left unapplied by an order given up at checkout, and another order takes it from frmCredit_Unapplied.
+        Checkout(20D, Card("12.00", "4111111111111111", "1230").Concat({CloseForm(Of frmCheckout)()}).ToArray())
+        Dim orderID As Integer = Checkout(12D, Tap(Of frmCheckout)("Button26"), Key(Of frmPassword)("txtPassword", "1234"), Press(Of frmPassword)("btnOK"),
+                                          Sub() CType(Find(Of frmCredit_Unapplied)("dgvCredit"), DataGridView).Rows(0).Selected = True, Press(Of frmCredit_Unapplied)("Button3"), Press(Of frmChange)("btnOK"))
 
         Assert.Empty(FormDriver.Messages)
         ' The processor's own record of the sale: TroutD, kind, result, last 4, amount, auth code.
         Dim sale() As String = Ledger().Single().Split(ControlChars.Tab)
         Assert.Equal({"SALE", "CAPTURED", "1111", "12.00"}, sale.Skip(1).Take(4).ToArray())
-        Assert.Equal("12.00|A|Visa|" & sale(0) & "|" & sale(5), q.SelectString("SELECT CONVERT(varchar(20), amount) + '|' + approved + '|' + issuer + '|' + trans_id + '|' + auth_code FROM orders_credit WHERE order_id = " & orderID, 0))
+        Assert.Equal("12.00|A|Visa|" & sale(0) & "|" & sale(5), q.SelectString("SELECT CONVERT(varchar(20), amount) + '|' + approved + '|' + issuer + '|' + trans_id + '|' + auth_code FROM orders_credit", 0))
         Assert.Equal(12D, q.SelectDecimal("SELECT credit_paid FROM orders WHERE order_id = " & orderID, 0))
     End Sub
 
@@ -107,41 +124,56 @@ Public Class CheckoutTests
         Assert.Equal(0, q.NumRows("SELECT null FROM orders WHERE order_id = " & orderID))
     End Sub
 
+    ''' <summary>A refund of the amount issued from the main screen, of the type at index in cmbType (Cash, Credit, Check, Giftcard); a card is keyed in by hand.</summary>
+    Private Shared Function Refund(ByVal amount As String, ByVal type As Integer) As Action()
+        Dim steps() As Action = {Tap(Of frmMain)("btnIssueRefund"), Key(Of frmMain)("txtAmount", amount), Key(Of frmMain)("txtReason", "Cold food"), Pick(Of frmMain)("cmbType", type),
+                                 Tap(Of frmMain)("btnRefund"), Press(Of frmConfirm)("btnYes")}
+        If type <> 1 Then Return steps
+        Return steps.Concat({Tap(Of frmMain)("Button222"), Key(Of frmMain)("txtCard", "4111111111111111"), Key(Of frmMain)("txtExpDate", "1230"), Key(Of frmMain)("txtName", "ANN LEE"), Tap(Of frmMain)("Button220")}).ToArray()
+    End Function
+
     <Fact>
-    Public Sub CreditRefundFromTheMainScreenIsRecordedNegative()
+    Public Sub RefundsFromTheMainScreenAreBookedUnderTheirTender()
         main.managerID = 1
-        Drive(main, Tap(Of frmMain)("btnIssueRefund"), Key(Of frmMain)("txtAmount", "5"), Key(Of frmMain)("txtReason", "Cold food"), Pick(Of frmMain)("cmbType", 1),
-              Tap(Of frmMain)("btnRefund"), Press(Of frmConfirm)("btnYes"), Tap(Of frmMain)("Button222"),
-              Key(Of frmMain)("txtCard", "4111111111111111"), Key(Of frmMain)("txtExpDate", "1230"), Key(Of frmMain)("txtName", "ANN LEE"), Tap(Of frmMain)("Button220"), CloseForm(Of frmMain)())
+        Drive(main, Refund("5", 1).Concat(Refund("4", 2)).Concat({CloseForm(Of frmMain)()}).ToArray())
 
         Assert.Equal({"The refund transaction has been processed."}, FormDriver.Messages.ToArray())
-        Assert.Equal("CC|5.00|Cold food", q.SelectString("SELECT type + '|' + CONVERT(varchar(20), amount) + '|' + reason FROM refunds", 0))
+        Assert.Equal("CC|5.00|Cold food", q.SelectString("SELECT type + '|' + CONVERT(varchar(20), amount) + '|' + reason FROM refunds WHERE type = 'CC'", 0))
         Dim credit() As String = Ledger().Single().Split(ControlChars.Tab)
         Assert.Equal({"CREDIT", "CAPTURED", "1111", "5"}, credit.Skip(1).Take(4).ToArray())
-        Assert.Equal("-5.00|CAPTURED|" & credit(0) & "|" & credit(5), q.SelectString("SELECT CONVERT(varchar(20), amount) + '|' + approved + '|' + trans_id + '|' + auth_code FROM orders_credit", 0))
+        ' The card refund's row is marked 'R' with the amount refunded, as the batch report reads refunds.
+        Assert.Equal("5.00|R|" & credit(0) & "|" & credit(5), q.SelectString("SELECT CONVERT(varchar(20), amount) + '|' + approved + '|' + trans_id + '|' + auth_code FROM orders_credit", 0))
+        ' The check refund is booked as check in the till and in its refund order.
+        For Each table As String In {"tills_register_trans", "orders"}
+            Assert.Equal("-4.00|0.00", q.SelectString("SELECT CONVERT(varchar(20), check_paid) + '|' + CONVERT(varchar(20), giftcard_paid) FROM " & table & " WHERE check_paid <> 0 OR giftcard_paid <> 0", 0))
+        Next
     End Sub
 
     <Fact>
     Public Sub BatchSettlesTheApprovedSalesAndPrintsTheirTotals()
         Checkout(12D, Card("12.00", "4111111111111111", "1230").Concat({Press(Of frmChange)("btnOK")}).ToArray())
+        ' A 2.00 tip on the sale, paid with the paycheck, and a 5.00 card refund.
+        Assert.True(q.NonQuery("UPDATE orders_credit SET tip_added = 'Y', tip = 2"))
+        main.managerID = 1
+        Drive(main, Refund("5", 1).Concat({CloseForm(Of frmMain)()}).ToArray())
         Dim before As Integer = q.SelectInteger("SELECT MAX(receipt_id) FROM printer_receipts", 0)
         ' The script's default allow_batch 'N' (meant only after a possible duplicate) would refuse every batch.
-        Assert.True(q.NonQuery("UPDATE settings_pos SET allow_batch = 'Y'"))
+        Assert.True(q.NonQuery("UPDATE settings_pos SET allow_batch = 'Y', tips_paycheck = 'Y'"))
         Drive(New frmBatch)
 
-        Assert.Equal({"Batch was successful! Settlement Accepted"}, FormDriver.Messages.ToArray())
+        Assert.Equal({"The refund transaction has been processed.", "Batch was successful! Settlement Accepted"}, FormDriver.Messages.ToArray())
         Assert.Equal(0, q.NumRows("SELECT null FROM orders_credit WHERE batched = 'N'"))
         Dim report As String = q.SelectString("SELECT receipt FROM printer_receipts WHERE receipt_id > " & before & " AND printer_name = 'Receipt'", 0)
         Assert.Matches("Visa # Transactions +1\r?\n", report)
-        Assert.Matches("Total +" & Text.RegularExpressions.Regex.Escape(Format(12D, "c")), report)
+        Assert.Matches("Refund # Transactions +1\r?\n", report)
+        Assert.Matches("(?m)^Total +" & Text.RegularExpressions.Regex.Escape(Format(9D, "c")), report)
+        Assert.Equal(2D, q.SelectDecimal("SELECT SUM(tip_amount) FROM employees_tips_paycheck WHERE employee_id = 1", 0))
     End Sub
 
     <Fact>
     Public Sub PreAuthThroughFrmCreditAuthIsCompletedAtCheckout()
         Assert.True(q.NonQuery("UPDATE settings_pos SET card_auth_amt = '20'"))
-        Dim conn As String = MELRATRA.Security.returnConnStr("")
-        Dim orderID As Integer = New MELRATRA.Orders(conn).CreateOrderID("0001")
-        Call New MELRATRA.Cart(conn).AddCustomItem(orderID, 12D, New MELRATRA.Orders(conn).GetUniqueID("0001"), "0001", "Burger", 0, 0, 0, 0, 1, -1)
+        Dim orderID As Integer = NewOrder(12D)
         main.orderID = orderID
         Drive(main, Sub() GetType(frmMain).GetMethod("AuthCard", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(main, Nothing),
               Key(Of frmCreditAuth)("txtCard", "4111111111111111"), Key(Of frmCreditAuth)("txtExpDate", "1230"), Key(Of frmCreditAuth)("txtName", "ANN LEE"),
@@ -151,9 +183,8 @@ Public Class CheckoutTests
         Assert.Equal(auth(0), q.SelectString("SELECT CONVERT(varchar(20), trans_id) FROM orders_credit_auth WHERE order_id = " & orderID, 0))
 
         ' The 12.00 due completes the held authorisation (a charge above the amount due is refused).
-        Drive(New frmCheckout With {.formMain = main, ._OrderID = orderID, ._Chars = 42, ._Terminal = "0001", ._TicketID = 1},
-              Key(Of frmCheckout)("txtInput", "12.00"), Press(Of frmCheckout)("btnCredit"), Sub() CType(Find(Of frmCredit_Authed)("dgvCredit"), DataGridView).Rows(0).Selected = True,
-              Press(Of frmCredit_Authed)("btnChargeSelected"), Press(Of frmChange)("btnOK"))
+        Pay(orderID, Key(Of frmCheckout)("txtInput", "12.00"), Press(Of frmCheckout)("btnCredit"), Sub() CType(Find(Of frmCredit_Authed)("dgvCredit"), DataGridView).Rows(0).Selected = True,
+            Press(Of frmCredit_Authed)("btnChargeSelected"), Press(Of frmChange)("btnOK"))
         Dim done() As String = Ledger().Last().Split(ControlChars.Tab)
         Assert.Equal({"POSTAUTH", "CAPTURED", "1111"}, done.Skip(1).Take(3).ToArray())
         Assert.Equal(12D, CDec(done(4)))
@@ -175,8 +206,12 @@ Public Class CheckoutTests
 
     <Fact>
     Public Sub TipAddedFromTheControlPanelToAnApprovedSale()
-        Assert.True(q.NonQuery("UPDATE settings_pos SET tip_percentage_over = '25'"))
-        Checkout(12D, Card("12.00", "4111111111111111", "1230").Concat({Press(Of frmChange)("btnOK")}).ToArray())
+        ' The ticket carries a 15% gratuity: 12.00 + 1.80 is charged to the card.
+        Assert.True(q.NonQuery("UPDATE settings_pos SET tip_percentage_over = '25', gratuity_amt = '0.15'"))
+        Dim orderID As Integer = NewOrder(12D)
+        Assert.True(q.NonQuery("INSERT INTO orders_tickets (order_id, ticket, gratuity) VALUES (" & orderID & ", 1, 'Y')"))
+        Pay(orderID, Card("13.80", "4111111111111111", "1230").Concat({Press(Of frmChange)("btnOK")}).ToArray())
+        Assert.Equal("0.00|13.80|1.80", q.SelectString("SELECT CONVERT(varchar(20), cash_paid) + '|' + CONVERT(varchar(20), credit_paid) + '|' + CONVERT(varchar(20), tips) FROM orders WHERE order_id = " & orderID, 0))
         Drive(main, Tap(Of frmMain)("btnAddTips"), Sub() CType(Find(Of frmMain)("dgvUntipped"), DataGridView).Rows(0).Selected = True,
               Tap(Of frmMain)("btnAddTip"), Key(Of frmMain)("txtTipAmount", "2.00"), Tap(Of frmMain)("btnSumbitTip"), CloseForm(Of frmMain)())
 
@@ -186,15 +221,25 @@ Public Class CheckoutTests
         Assert.Equal({"GRATUITY", "GRATUITY ADDED"}, tip.Skip(1).Take(2).ToArray())
         Assert.Equal(2D, CDec(tip(4)))
         Assert.Equal("Y|2.00", q.SelectString("SELECT tip_added + '|' + CONVERT(varchar(20), tip) FROM orders_credit WHERE trans_id = " & lines.First().Split(ControlChars.Tab)(0), 0))
+        ' The tip goes to Ann's open till, not to a personal bank.
+        Assert.Equal(2D, q.SelectDecimal("SELECT SUM(credit_tips) FROM tills_register_trans WHERE till_id = 1", 0))
+        Assert.Equal(0, q.NumRows("SELECT null FROM tills_employees"))
     End Sub
 
     <Fact>
-    Public Sub CreditSaleThroughThePaymentQueueRecordsTheServersTransaction()
+    Public Sub PreAuthOnThePaymentQueueIsRecordedUnderItsCompletion()
+        ' A card held on the queue (frmMain's card authorisation) and completed at checkout is recorded under the
+        ' completion's transaction, the one a tip or a void must reach.
         OnThePaymentQueue()
-        Dim orderID As Integer = Checkout(12D, Key(Of frmCheckout)("txtInput", "12.00"), Press(Of frmCheckout)("btnCredit"), Press(Of frmChange)("btnOK"))
+        Assert.True(q.NonQuery("UPDATE settings_pos SET card_auth_amt = '20'"))
+        main.orderID = NewOrder(12D)
+        Assert.True(CBool(GetType(frmMain).GetMethod("AuthCard", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(main, Nothing)))
+        Dim orderID As Integer = Pay(main.orderID, Key(Of frmCheckout)("txtInput", "12.00"), Press(Of frmCheckout)("btnCredit"), Sub() CType(Find(Of frmCredit_Authed)("dgvCredit"), DataGridView).Rows(0).Selected = True,
+                                     Press(Of frmCredit_Authed)("btnChargeSelected"), Press(Of frmChange)("btnOK"))
 
         Assert.Empty(FormDriver.Messages)
         Assert.Matches("^12\.00\|A\|Visa\|P1\|\d+\|\d{6}$", q.SelectString("SELECT CONVERT(varchar(20), amount) + '|' + approved + '|' + issuer + '|' + ocpp_term + '|' + trans_id + '|' + auth_code FROM orders_credit WHERE order_id = " & orderID, 0))
+        Assert.Equal(0, q.NumRows("SELECT null FROM orders_credit WHERE trans_id IN (SELECT trans_id FROM orders_credit_auth)"))
         Assert.Equal(12D, q.SelectDecimal("SELECT credit_paid FROM orders WHERE order_id = " & orderID, 0))
     End Sub
 

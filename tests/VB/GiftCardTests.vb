@@ -5,7 +5,7 @@ Imports Xunit
 Imports MiraZo
 Imports FormDriver
 
-' Gift cards on the processor (job 31) through PCGift (003's AxOCXGiftCard over the gift card stand-in,
+' Gift cards on the card processor through PCGift (003's AxOCXGiftCard over the gift card stand-in,
 ' stubs/GiftCardOcx), sold, charged and read with MiraZo's own forms, keyed in by hand as a cashier does when a
 ' card won't swipe.
 <Collection("HKCU\SOFTWARE\MELRATRA")>
@@ -61,6 +61,8 @@ Public Class GiftCardTests
         Const card As String = "6010567085883938"
         Assert.Equal(DialogResult.OK, KeyIn(New frmGiftcard_Valutec_Activate(5D, 9, 1, 1) With {.formMain = main, .formCheckout = checkout}, card))
         Assert.Equal(DialogResult.OK, KeyIn(New frmGiftcard_Valutec_Activate(20D, 9, 1, 1) With {.formMain = main, .formCheckout = checkout}, card))
-        Assert.Contains("New Balance: " & Format(25D, "c"), q.SelectString("SELECT receipt1 FROM orders_credit WHERE order_id = 9 AND amount = 20", 0))
+        Dim slip As String = q.SelectString("SELECT receipt1 FROM orders_credit WHERE order_id = 9 AND amount = 20", 0)
+        Assert.Contains("Value Added: " & Format(20D, "c"), slip)
+        Assert.Contains("New Balance: " & Format(25D, "c"), slip)
     End Sub
 End Class

@@ -61,14 +61,6 @@ Public Class PaymentTests
     End Sub
 
     <Fact>
-    Public Sub SaleDeclinedForExpiredOrBadCard()
-        Dim expired = Run("4111111111111111 0120", Function(a) a.ChargeCard(5D, "100002", GalleTia.API.OfflineMode.Disabled))
-        Assert.Equal("DECLINED EXPIRED CARD", expired._status & " " & expired._textResponse)
-        Dim bad = Run("4111111111111112 1230", Function(a) a.ChargeCard(5D, "100002", GalleTia.API.OfflineMode.Disabled))
-        Assert.Equal("DECLINED INVALID CARD NUMBER", bad._status & " " & bad._textResponse)
-    End Sub
-
-    <Fact>
     Public Sub TimeoutWhenNoServerAnswers()
         PointRegistry("payment_idle")
         Dim r = Run(Nothing, Function(a) a.PreAuthCard(20D, "100003", GalleTia.API.OfflineMode.Disabled))
@@ -85,35 +77,5 @@ Public Class PaymentTests
         Assert.Equal("ERROR", Run(Nothing, Function(a) a.PreAuthCharge(18.4D, "100004", GalleTia.API.OfflineMode.Disabled, CStr(auth._ocTranID)))._status)
         Dim tip = Run(Nothing, Function(a) a.AddGratuity(3D, CStr(done._ocTranID), "P1"))
         Assert.Equal("APPROVED GRATUITY ADDED", tip._status & " " & tip._textResponse)
-    End Sub
-
-    <Fact>
-    Public Sub OfflineSaleIsSentLater()
-        Dim sale = Run(Good, Function(a) a.ChargeCard(9D, "100005", GalleTia.API.OfflineMode.Enabled))
-        Assert.Equal("APPROVED OFFLINE", sale._status & " " & sale._authCode)
-        Dim sent = Run(Nothing, Function(a) a.ProcessOffline(CStr(sale._ocTranID)))
-        Assert.Equal("APPROVED " & sale._ocTranID, sent._status & " " & sent._ocTranID)
-        Assert.Matches("^\d{6}$", sent._authCode)
-    End Sub
-
-    <Fact>
-    Public Sub RefundApproved()
-        Dim r = Run("%B5500000000000004^DOE/JANE^3011101?", Function(a) a.RefundCard(4.25D, "100006", GalleTia.API.OfflineMode.Disabled))
-        Assert.Equal("APPROVED RETURN MC DOE/JANE 0", r._status & " " & r._tranCode & " " & r._issuer & " " & r._cardHolder & " " & r._isManual)
-    End Sub
-
-    <Fact>
-    Public Sub BatchSettlesSalesWithTipsLessRefundsAndVoids()
-        Assert.Equal("APPROVED", Run(Nothing, Function(a) a.BatchTransactions())._status)
-        Dim sale = Run(Good, Function(a) a.ChargeCard(10D, "100007", GalleTia.API.OfflineMode.Disabled))
-        Run(Nothing, Function(a) a.AddGratuity(2D, CStr(sale._ocTranID), "P1"))
-        Run(Good, Function(a) a.RefundCard(3D, "100007", GalleTia.API.OfflineMode.Disabled))
-        Dim voided = Run(Good, Function(a) a.ChargeCard(5D, "100007", GalleTia.API.OfflineMode.Disabled))
-        Run(Nothing, Function(a) a.VoidTransaction(CStr(voided._ocTranID), "P1"))
-        Dim batch = Run(Nothing, Function(a) a.BatchTransactions())
-        Assert.Equal("APPROVED 2 ITEMS SETTLED, NET 9.00", batch._status & " " & batch._textResponse)
-        ' What is settled takes no more tips.
-        Dim late = Run(Nothing, Function(a) a.AddGratuity(1D, CStr(sale._ocTranID), "P1"))
-        Assert.Equal("ERROR TRANSACTION SETTLED", late._status & " " & late._textResponse)
     End Sub
 End Class
