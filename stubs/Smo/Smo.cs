@@ -2,8 +2,8 @@
 // server's databases; frmConnectionBackup creates a database and transfers a schema). The served
 // package needs a native client that does not load under Mono, so this small replacement does the
 // same work through System.Data.SqlClient against the server named (the SQL Server stand-in here):
-// the catalog is read from sys.databases and INFORMATION_SCHEMA, a database is found by opening it, and a
-// schema is copied as CREATE TABLE (types from the columns' result metadata).
+// the catalog is read from sys.databases and INFORMATION_SCHEMA, and a schema is copied as CREATE TABLE
+// (types from the columns' result metadata).
 using System;
 using System.Collections;
 using System.Collections.Generic;
@@ -77,15 +77,7 @@ namespace Microsoft.SqlServer.Management.Smo
         readonly Server server;
         internal DatabaseCollection(Server server) { this.server = server; }
         List<Database> Load() => server.Column("master", "SELECT name FROM sys.databases ORDER BY name").Select(n => new Database(server, n)).ToList();
-        /// <summary>The database of that name, or null when the server has none (it can't be opened).</summary>
-        public Database this[string name]
-        {
-            get
-            {
-                try { server.Column(name, "SELECT 1"); return new Database(server, name); }
-                catch (SqlException) { return null; }
-            }
-        }
+        public Database this[string name] => Load().FirstOrDefault(d => string.Equals(d.Name, name, StringComparison.OrdinalIgnoreCase));
         public IEnumerator<Database> GetEnumerator() => Load().GetEnumerator();
         IEnumerator IEnumerable.GetEnumerator() => GetEnumerator();
     }
@@ -97,8 +89,7 @@ namespace Microsoft.SqlServer.Management.Smo
         public Database(Server server, string name) { Parent = server; Name = name; }
         public void Create() => Parent.Execute("master", "CREATE DATABASE [" + Name.Replace("]", "]]") + "]");
         public IEnumerable<Table> Tables =>
-            // sqlite_sequence: the SQL Server stand-in's own table, which its catalog lists among the user tables
-            Parent.Column(Name, "SELECT TABLE_NAME FROM INFORMATION_SCHEMA.TABLES WHERE TABLE_NAME <> 'sqlite_sequence' ORDER BY TABLE_NAME").Select(t => new Table(this, t)).ToList();
+            Parent.Column(Name, "SELECT TABLE_NAME FROM INFORMATION_SCHEMA.TABLES ORDER BY TABLE_NAME").Select(t => new Table(this, t)).ToList();
 
         /// <summary>CREATE TABLE of one table: each column's type with its length or precision and IDENTITY as the
         /// columns' result metadata gives them, NULL / NOT NULL and (with defaults) DEFAULT from INFORMATION_SCHEMA.</summary>
