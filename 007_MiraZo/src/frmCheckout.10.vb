@@ -230,7 +230,7 @@ Partial Public Class frmCheckout
         SQL = "SELECT multiple FROM coupons_advanced WHERE coupon_id = '" & couponID & "'"
         'Check if its a multiple use coupon
         If Query.SelectString(SQL, 0) = "Y" Then
-            Using frmConfirm As New frmConfirm("What would you like to do?", False, "Remove Coupon", "Add Additional")
+            Using frmConfirm As New frmConfirm("What would you like to do?", False, "Add Additional", "Remove Coupon")
                 If frmConfirm.ShowDialog() <> Windows.Forms.DialogResult.Yes Then
                     couponID = CType(sender, Button).Tag
                     ' This deletes every coupon row for the order and ticket, not only couponID,

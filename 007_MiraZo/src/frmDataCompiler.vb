@@ -356,6 +356,7 @@ Public Class frmDataCompiler
         ' job runs.
         For i = 0 To cklstReports.Items.Count - 1
             If checkReports(i) Then
+                calc = New hourlyDataCalculator(myConnString, 0)
                 'run the report based upon which box is checked.
                 If i = 0 Then       'data 
                     bgworkerSalesData.RunWorkerAsync()

@@ -162,7 +162,7 @@ Partial Public Class frmMain
 
         SQL = "UPDATE pending_options SET status = 'F' WHERE id = '" & dgvOut.SelectedRows(0).Cells(0).Value & "'"
         Query.NonQuery(SQL)
-        PopulateDelivery()
+        PopulateDeliveryOut()
     End Sub
 
 #End Region

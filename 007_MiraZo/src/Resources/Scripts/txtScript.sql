@@ -98,7 +98,21 @@ CREATE TABLE [batch_report] (
 );
 
 CREATE TABLE [coupon_hours] (
-    [coupon_id] int NOT NULL DEFAULT 0
+    [coupon_id] int NOT NULL DEFAULT 0,
+    [sun_start] varchar(4) NOT NULL DEFAULT '0000',
+    [sun_end] varchar(4) NOT NULL DEFAULT '2400',
+    [mon_start] varchar(4) NOT NULL DEFAULT '0000',
+    [mon_end] varchar(4) NOT NULL DEFAULT '2400',
+    [tues_start] varchar(4) NOT NULL DEFAULT '0000',
+    [tues_end] varchar(4) NOT NULL DEFAULT '2400',
+    [wed_start] varchar(4) NOT NULL DEFAULT '0000',
+    [wed_end] varchar(4) NOT NULL DEFAULT '2400',
+    [thur_start] varchar(4) NOT NULL DEFAULT '0000',
+    [thur_end] varchar(4) NOT NULL DEFAULT '2400',
+    [fri_start] varchar(4) NOT NULL DEFAULT '0000',
+    [fri_end] varchar(4) NOT NULL DEFAULT '2400',
+    [sat_start] varchar(4) NOT NULL DEFAULT '0000',
+    [sat_end] varchar(4) NOT NULL DEFAULT '2400'
 );
 
 CREATE TABLE [coupons_advanced] (
@@ -112,7 +126,7 @@ CREATE TABLE [coupons_advanced] (
     [expiration_date] varchar(50) NOT NULL DEFAULT '',
     [manager] varchar(255) NOT NULL DEFAULT '',
     [maxvalue] decimal(18,2) NOT NULL DEFAULT 0,
-    [multiple] int NOT NULL DEFAULT 0,
+    [multiple] varchar(1) NOT NULL DEFAULT 'N',
     [num_used] int NOT NULL DEFAULT 0,
     [num_uses] int NOT NULL DEFAULT 0,
     [other_specials] varchar(255) NOT NULL DEFAULT '',
@@ -122,7 +136,7 @@ CREATE TABLE [coupons_advanced] (
     [type] varchar(255) NOT NULL DEFAULT '',
     [type_per] varchar(255) NOT NULL DEFAULT '',
     [type_variable] varchar(255) NOT NULL DEFAULT '',
-    [vip] varchar(255) NOT NULL DEFAULT ''
+    [vip] varchar(255) NOT NULL DEFAULT 'N'
 );
 
 CREATE TABLE [coupons_category] (
@@ -338,7 +352,75 @@ CREATE TABLE [employees_jobs_category] (
 );
 
 CREATE TABLE [employees_jobs_privaledges] (
-    [job_id] int NOT NULL DEFAULT 0
+    [job_id] int NOT NULL DEFAULT 0,
+    [activate_giftcard] varchar(1) NOT NULL DEFAULT 'N',
+    [add_fingerprint] varchar(1) NOT NULL DEFAULT 'N',
+    [add_tips] varchar(1) NOT NULL DEFAULT 'N',
+    [all_tables] varchar(1) NOT NULL DEFAULT 'N',
+    [all_tabs] varchar(1) NOT NULL DEFAULT 'N',
+    [all_tips] varchar(1) NOT NULL DEFAULT 'N',
+    [backup_system] varchar(1) NOT NULL DEFAULT 'N',
+    [bank_close_own] varchar(1) NOT NULL DEFAULT 'N',
+    [bank_close_table_open] varchar(1) NOT NULL DEFAULT 'N',
+    [bank_open_own] varchar(1) NOT NULL DEFAULT 'N',
+    [batch] varchar(1) NOT NULL DEFAULT 'N',
+    [cash_drawer] varchar(1) NOT NULL DEFAULT 'N',
+    [clock] varchar(1) NOT NULL DEFAULT 'N',
+    [comps] varchar(1) NOT NULL DEFAULT 'N',
+    [coupon] varchar(1) NOT NULL DEFAULT 'N',
+    [credit_reprint] varchar(1) NOT NULL DEFAULT 'N',
+    [credit_unapplied] varchar(1) NOT NULL DEFAULT 'N',
+    [credit_void] varchar(1) NOT NULL DEFAULT 'N',
+    [custom_item] varchar(1) NOT NULL DEFAULT 'N',
+    [custom_option] varchar(1) NOT NULL DEFAULT 'N',
+    [customers] varchar(1) NOT NULL DEFAULT 'N',
+    [delivery_address] varchar(1) NOT NULL DEFAULT 'N',
+    [delivery_cancel] varchar(1) NOT NULL DEFAULT 'N',
+    [delivery_fail] varchar(1) NOT NULL DEFAULT 'N',
+    [delivery_out] varchar(1) NOT NULL DEFAULT 'N',
+    [depleted] varchar(1) NOT NULL DEFAULT 'N',
+    [drinkperguest] varchar(1) NOT NULL DEFAULT 'N',
+    [drive_cancel] varchar(1) NOT NULL DEFAULT 'N',
+    [employee_control] varchar(1) NOT NULL DEFAULT 'N',
+    [end_of_day] varchar(1) NOT NULL DEFAULT 'N',
+    [exit] varchar(1) NOT NULL DEFAULT 'N',
+    [gratuity] varchar(1) NOT NULL DEFAULT 'N',
+    [menu] varchar(1) NOT NULL DEFAULT 'N',
+    [no_sale] varchar(1) NOT NULL DEFAULT 'N',
+    [no_sale_assigned] varchar(1) NOT NULL DEFAULT 'N',
+    [offline] varchar(1) NOT NULL DEFAULT 'N',
+    [override_auth] varchar(1) NOT NULL DEFAULT 'N',
+    [override_custom_item_price] varchar(1) NOT NULL DEFAULT 'N',
+    [override_custom_option_price] varchar(1) NOT NULL DEFAULT 'N',
+    [pay_check] varchar(1) NOT NULL DEFAULT 'N',
+    [petty] varchar(1) NOT NULL DEFAULT 'N',
+    [price] varchar(1) NOT NULL DEFAULT 'N',
+    [printer_error] varchar(1) NOT NULL DEFAULT 'N',
+    [refunds] varchar(1) NOT NULL DEFAULT 'N',
+    [remove_item] varchar(1) NOT NULL DEFAULT 'N',
+    [reports_labor] varchar(1) NOT NULL DEFAULT 'N',
+    [reports_sales] varchar(1) NOT NULL DEFAULT 'N',
+    [reprint_kitchen] varchar(1) NOT NULL DEFAULT 'N',
+    [settings] varchar(1) NOT NULL DEFAULT 'N',
+    [showall_items] varchar(1) NOT NULL DEFAULT 'N',
+    [table_info] varchar(1) NOT NULL DEFAULT 'N',
+    [tablet_connections] varchar(1) NOT NULL DEFAULT 'N',
+    [takeout_cancel] varchar(1) NOT NULL DEFAULT 'N',
+    [tax_exempt] varchar(1) NOT NULL DEFAULT 'N',
+    [till_bank_close_all] varchar(1) NOT NULL DEFAULT 'N',
+    [till_bank_open_all] varchar(1) NOT NULL DEFAULT 'N',
+    [till_bank_view_all] varchar(1) NOT NULL DEFAULT 'N',
+    [till_bank_view_own] varchar(1) NOT NULL DEFAULT 'N',
+    [till_close_own] varchar(1) NOT NULL DEFAULT 'N',
+    [till_open_own] varchar(1) NOT NULL DEFAULT 'N',
+    [times] varchar(1) NOT NULL DEFAULT 'N',
+    [transfer] varchar(1) NOT NULL DEFAULT 'N',
+    [transfer_inventory] varchar(1) NOT NULL DEFAULT 'N',
+    [transfer_own] varchar(1) NOT NULL DEFAULT 'N',
+    [view_trans] varchar(1) NOT NULL DEFAULT 'N',
+    [vip_percent] varchar(1) NOT NULL DEFAULT 'N',
+    [vip_points] varchar(1) NOT NULL DEFAULT 'N',
+    [voids] varchar(1) NOT NULL DEFAULT 'N'
 );
 
 CREATE TABLE [employees_overtime] (
@@ -391,6 +473,7 @@ CREATE TABLE [employees_privaledges] (
     [offline] varchar(1) NOT NULL DEFAULT 'N',
     [override_auth] varchar(1) NOT NULL DEFAULT 'N',
     [override_custom_item_price] varchar(1) NOT NULL DEFAULT 'N',
+    [override_custom_option_price] varchar(1) NOT NULL DEFAULT 'N',
     [pay_check] varchar(1) NOT NULL DEFAULT 'N',
     [petty] varchar(1) NOT NULL DEFAULT 'N',
     [price] varchar(1) NOT NULL DEFAULT 'N',
@@ -1051,35 +1134,35 @@ CREATE TABLE [menu_taxcodes] (
 );
 
 CREATE TABLE [menu_times] (
-    [fri_end_hour] varchar(255) NOT NULL DEFAULT '',
-    [fri_end_min] varchar(255) NOT NULL DEFAULT '',
-    [fri_start_hour] varchar(255) NOT NULL DEFAULT '',
-    [fri_start_min] varchar(255) NOT NULL DEFAULT '',
-    [mon_end_hour] varchar(255) NOT NULL DEFAULT '',
-    [mon_end_min] varchar(255) NOT NULL DEFAULT '',
-    [mon_start_hour] varchar(255) NOT NULL DEFAULT '',
-    [mon_start_min] varchar(255) NOT NULL DEFAULT '',
-    [sat_end_hour] varchar(255) NOT NULL DEFAULT '',
-    [sat_end_min] varchar(255) NOT NULL DEFAULT '',
-    [sat_start_hour] varchar(255) NOT NULL DEFAULT '',
-    [sat_start_min] varchar(255) NOT NULL DEFAULT '',
-    [sun_end_hour] varchar(255) NOT NULL DEFAULT '',
-    [sun_end_min] varchar(255) NOT NULL DEFAULT '',
+    [timeset_id] int NOT NULL DEFAULT 0,
     [sun_start_hour] varchar(255) NOT NULL DEFAULT '',
     [sun_start_min] varchar(255) NOT NULL DEFAULT '',
-    [thur_end_hour] varchar(255) NOT NULL DEFAULT '',
-    [thur_end_min] varchar(255) NOT NULL DEFAULT '',
-    [thur_start_hour] varchar(255) NOT NULL DEFAULT '',
-    [thur_start_min] varchar(255) NOT NULL DEFAULT '',
-    [timeset_id] int NOT NULL DEFAULT 0,
-    [tues_end_hour] varchar(255) NOT NULL DEFAULT '',
-    [tues_end_min] varchar(255) NOT NULL DEFAULT '',
+    [sun_end_hour] varchar(255) NOT NULL DEFAULT '',
+    [sun_end_min] varchar(255) NOT NULL DEFAULT '',
+    [mon_start_hour] varchar(255) NOT NULL DEFAULT '',
+    [mon_start_min] varchar(255) NOT NULL DEFAULT '',
+    [mon_end_hour] varchar(255) NOT NULL DEFAULT '',
+    [mon_end_min] varchar(255) NOT NULL DEFAULT '',
     [tues_start_hour] varchar(255) NOT NULL DEFAULT '',
     [tues_start_min] varchar(255) NOT NULL DEFAULT '',
+    [tues_end_hour] varchar(255) NOT NULL DEFAULT '',
+    [tues_end_min] varchar(255) NOT NULL DEFAULT '',
+    [wed_start_hour] varchar(255) NOT NULL DEFAULT '',
+    [wed_start_min] varchar(255) NOT NULL DEFAULT '',
     [wed_end_hour] varchar(255) NOT NULL DEFAULT '',
     [wed_end_min] varchar(255) NOT NULL DEFAULT '',
-    [wed_start_hour] varchar(255) NOT NULL DEFAULT '',
-    [wed_start_min] varchar(255) NOT NULL DEFAULT ''
+    [thur_start_hour] varchar(255) NOT NULL DEFAULT '',
+    [thur_start_min] varchar(255) NOT NULL DEFAULT '',
+    [thur_end_hour] varchar(255) NOT NULL DEFAULT '',
+    [thur_end_min] varchar(255) NOT NULL DEFAULT '',
+    [fri_start_hour] varchar(255) NOT NULL DEFAULT '',
+    [fri_start_min] varchar(255) NOT NULL DEFAULT '',
+    [fri_end_hour] varchar(255) NOT NULL DEFAULT '',
+    [fri_end_min] varchar(255) NOT NULL DEFAULT '',
+    [sat_start_hour] varchar(255) NOT NULL DEFAULT '',
+    [sat_start_min] varchar(255) NOT NULL DEFAULT '',
+    [sat_end_hour] varchar(255) NOT NULL DEFAULT '',
+    [sat_end_min] varchar(255) NOT NULL DEFAULT ''
 );
 
 CREATE TABLE [menu_timesets] (
@@ -1904,6 +1987,11 @@ CREATE TABLE [settings_pos] (
     [till_start] varchar(255) NOT NULL DEFAULT '0',
     [till_total_line] varchar(255) NOT NULL DEFAULT 'N',
     [tip_after_credit] varchar(255) NOT NULL DEFAULT 'N',
+    [tip_line_amex] varchar(255) NOT NULL DEFAULT '0',
+    [tip_line_disc] varchar(255) NOT NULL DEFAULT '0',
+    [tip_line_mc] varchar(255) NOT NULL DEFAULT '0',
+    [tip_line_other] varchar(255) NOT NULL DEFAULT '0',
+    [tip_line_visa] varchar(255) NOT NULL DEFAULT '0',
     [tip_percentage_over] varchar(255) NOT NULL DEFAULT '0',
     [tips_paycheck] varchar(255) NOT NULL DEFAULT 'N',
     [tips_paycheck_subzero] varchar(255) NOT NULL DEFAULT 'N',
@@ -2142,7 +2230,15 @@ CREATE TABLE [tablet_connections] (
 );
 
 CREATE TABLE [tablet_printers] (
-    [station] varchar(255) NOT NULL DEFAULT ''
+    [station] varchar(255) NOT NULL DEFAULT '',
+    [dine_in] varchar(255) NOT NULL DEFAULT '',
+    [takeout] varchar(255) NOT NULL DEFAULT '',
+    [delivery] varchar(255) NOT NULL DEFAULT '',
+    [table_order] varchar(255) NOT NULL DEFAULT '',
+    [bar] varchar(255) NOT NULL DEFAULT '',
+    [for_here] varchar(255) NOT NULL DEFAULT '',
+    [to_go] varchar(255) NOT NULL DEFAULT '',
+    [drive_thru] varchar(255) NOT NULL DEFAULT ''
 );
 
 CREATE TABLE [tablet_receipts] (
