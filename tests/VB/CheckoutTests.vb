@@ -47,11 +47,11 @@ Public Class CheckoutTests
         main._Method = "T"
     End Sub
 
-    ''' <summary>A new order on terminal 0001 holding one line at the given price and tax code.</summary>
-    Private Shared Function NewOrder(ByVal price As Decimal, Optional ByVal taxcode As Integer = 0) As Integer
+    ''' <summary>A new order on terminal 0001 holding one line at the given price and tax code, of the given menu item (-1: a custom line).</summary>
+    Private Shared Function NewOrder(ByVal price As Decimal, Optional ByVal taxcode As Integer = 0, Optional ByVal itemID As Integer = -1) As Integer
         Dim conn As String = MELRATRA.Security.returnConnStr("")
         Dim orderID As Integer = New MELRATRA.Orders(conn).CreateOrderID("0001")
-        Call New MELRATRA.Cart(conn).AddCustomItem(orderID, price, New MELRATRA.Orders(conn).GetUniqueID("0001"), "0001", "Burger", 0, 0, 0, taxcode, 1, -1)
+        Call New MELRATRA.Cart(conn).AddCustomItem(orderID, price, New MELRATRA.Orders(conn).GetUniqueID("0001"), "0001", "Burger", 0, 0, 0, taxcode, 1, itemID)
         Return orderID
     End Function
 
@@ -81,6 +81,35 @@ Public Class CheckoutTests
         Assert.Equal(1, q.SelectInteger("SELECT COUNT(*) FROM printer_receipts WHERE type = 'D' AND printer_name = 'Drawer 1'", 0))
     End Sub
 
+    ''' <summary>Opens the coupon panel from Checkout Functions, presses the coupon of the given title and takes the steps after.</summary>
+    Private Shared Function Coupon(ByVal title As String, ParamArray after() As Action) As Action()
+        Return {Press(Of frmCheckout)("Button4"), Press(Of frmCheckout)("Button33"),
+                Sub() CType(Find(Of frmCheckout)("flwCoups").Controls.Cast(Of Control)().Single(Function(b) b.Text = title), Button).PerformClick()}.Concat(after).ToArray()
+    End Function
+
+    <Fact>
+    Public Sub CouponsAtCheckoutTakeTheirDiscountOffTheBalance()
+        ' A discountable 20.00 item; coupons 10% off, 5.00 off from 50.00 spent, and 1.00 off that may be used more than once.
+        For Each s As String In {"INSERT INTO menu_items (discountable) VALUES ('Y')",
+                                 "INSERT INTO coupons_advanced (title, type, type_variable, condition_coup, condition_variable, multiple, start_date, expiration_date) VALUES " &
+                                 "('10% Off', 'P', '10', '', '', 'N', '20000101', '29991231'), ('Spend 50', 'A', '5', 'A', '50', 'N', '20000101', '29991231'), ('1.00 Off', 'A', '1', '', '', 'Y', '20000101', '29991231')",
+                                 "INSERT INTO coupon_hours (coupon_id) SELECT coupon_id FROM coupons_advanced"}
+            Assert.True(q.NonQuery(s), s)
+        Next
+        ' The balance shown, and the order's rows of the 10% and of the 1.00 coupon.
+        Dim seen As New List(Of String), choices As String = Nothing
+        Dim look As Action = Sub() seen.Add(Find(Of frmCheckout)("lblBalance").Text & "|" & q.NumRows("SELECT null FROM orders_coupons WHERE coupon_id = 1") & "|" & q.NumRows("SELECT null FROM orders_coupons WHERE coupon_id = 3"))
+        Pay(NewOrder(20D, 0, 1), {Coupon("10% Off", Press(Of frmCheckout)("Button18"), look), Coupon("Spend 50", Press(Of frmCheckout)("Button18")), Coupon("1.00 Off", Press(Of frmCheckout)("Button18"), look),
+                                  Coupon("1.00 Off", Sub() choices = String.Join("|", {"lblMessage", "btnYes", "btnNo"}.Select(Function(n) Find(Of frmConfirm)(n).Text)), Press(Of frmConfirm)("btnYes"), look),
+                                  Coupon("1.00 Off", Press(Of frmConfirm)("btnNo"), look, CloseForm(Of frmCheckout)())}.SelectMany(Function(a) a).ToArray())
+
+        Assert.Equal({"Minimum purchase has not been reached."}, FormDriver.Messages.ToArray())
+        ' A used multiple-use coupon asks again; its Yes button adds another, its No button removes them.
+        Assert.Equal("What would you like to do?|Add Additional|Remove Coupon", choices)
+        ' 10% of 20.00; 1.00 and 10% of the 19.00 left; 1.00 more and 10% of 18.00; removing takes every coupon off.
+        Assert.Equal({Format(18D, "c") & "|1|0", Format(17.1D, "c") & "|1|1", Format(16.2D, "c") & "|1|2", Format(20D, "c") & "|0|0"}, seen.ToArray())
+    End Sub
+
     ''' <summary>The PCCharge stand-in's ledger: a line a transaction, its fields tab-separated.</summary>
     Private Shared Function Ledger() As String()
         Return File.ReadAllLines(Path.Combine(Environment.GetEnvironmentVariable("PCCHARGE_DIR"), "ledger.txt"))
@@ -103,6 +132,8 @@ Public Class CheckoutTests
 
     <Fact>
     Public Sub CreditSaleApprovedRecordsTheProcessorsTransaction()
+        ' With the terminal's tip_line_always off and Visa's tip line from 20.00, the 12.00 sale prints its guest copy alone, with no tip line.
+        Assert.True(q.NonQuery("UPDATE settings_pos SET receipt_credit_merchant = '1', receipt_credit_guest = '1', tip_line_visa = '20'"))
         ' The sale is left unapplied by an order given up at checkout, and another order takes it from frmCredit_Unapplied.
         Checkout(20D, Card("12.00", "4111111111111111", "1230").Concat({CloseForm(Of frmCheckout)()}).ToArray())
         Dim orderID As Integer = Checkout(12D, Tap(Of frmCheckout)("Button26"), Key(Of frmPassword)("txtPassword", "1234"), Press(Of frmPassword)("btnOK"),
@@ -114,6 +145,8 @@ Public Class CheckoutTests
         Assert.Equal({"SALE", "CAPTURED", "1111", "12.00"}, sale.Skip(1).Take(4).ToArray())
         Assert.Equal("12.00|A|Visa|" & sale(0) & "|" & sale(5), q.SelectString("SELECT CONVERT(varchar(20), amount) + '|' + approved + '|' + issuer + '|' + trans_id + '|' + auth_code FROM orders_credit", 0))
         Assert.Equal(12D, q.SelectDecimal("SELECT credit_paid FROM orders WHERE order_id = " & orderID, 0))
+        Assert.Equal(1, q.NumRows("SELECT null FROM printer_receipts WHERE receipt LIKE '%COPY%'"))
+        Assert.Equal(1, q.NumRows("SELECT null FROM printer_receipts WHERE receipt LIKE '%GUEST COPY%' AND receipt NOT LIKE '%TIP:%'"))
     End Sub
 
     <Fact>
