@@ -151,8 +151,9 @@ Public Class BackOfficeTests2
                    "INSERT INTO orders (status, order_id, invoice_id, method, subtotal, taxtotal, grand_total, cash_paid, order_datetime) VALUES ('C', 1, 1, 'T', 10, 0.8, 10.8, 10.8, CURRENT_TIMESTAMP)")
         Dim lf As frmLogin = Login()
         Dim keyDown As Reflection.MethodInfo = GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-        ' Compile Sales Data, then (in a new session) Compile Account Data, the last item: each compiles the hour and ends its run.
-        For Each item As Integer In {0, 10}
+        ' Compile Sales Data, then (in a new session) Compile Account Data, the last item, then Run All, which compiles the
+        ' hour in both: each compile starts afresh, so the hour holds the day's sales once, and so it does after Run again.
+        For Each item As Integer In {0, 10, -1}
             q.NonQuery("DELETE FROM hourly_gross")
             Play(Sub()
                      For Each k As Keys In {Keys.ControlKey, Keys.Menu, Keys.C}
@@ -164,11 +165,17 @@ Public Class BackOfficeTests2
             CType(compiler.Controls.Find("datetimeEnd", True)(0), DateTimePicker).Value = Today
             CType(compiler.Controls.Find("btnRun", True)(0), Button).PerformClick()
             Assert.Contains("No Reports Selected.", compiler.Controls.Find("txtboxResults", True)(0).Text)
-            CType(compiler.Controls.Find("cklstReports", True)(0), CheckedListBox).SetItemChecked(item, True)
-            CType(compiler.Controls.Find("btnRun", True)(0), Button).PerformClick()
-            Assert.Equal("All Done:", compiler.Controls.Find("lblTotalProgress", True)(0).Text)
+            If item < 0 Then
+                CType(compiler.Controls.Find("checkAll", True)(0), CheckBox).Checked = True
+            Else
+                CType(compiler.Controls.Find("cklstReports", True)(0), CheckedListBox).SetItemChecked(item, True)
+            End If
+            For run As Integer = 1 To 2
+                CType(compiler.Controls.Find("btnRun", True)(0), Button).PerformClick()
+                Assert.Equal("All Done:", compiler.Controls.Find("lblTotalProgress", True)(0).Text)
+                Assert.Equal(10.8D, q.SelectDecimal("SELECT SUM(grosstotal) FROM hourly_gross", 0))
+            Next
             compiler.Close()
-            Assert.Equal(10.8D, q.SelectDecimal("SELECT SUM(grosstotal) FROM hourly_gross", 0))
         Next
     End Sub
 
@@ -222,6 +229,22 @@ Public Class BackOfficeTests2
         ClickOn(m, "btnCat1")
         Assert.Equal("Calzone", m.Controls.Find("btnMenu1", True)(0).Text)
         m.Close()
+    End Sub
+
+    <Fact>
+    Public Sub TimesetSavedInFrmMenuReopensWithItsTimes()
+        Dim q = Db("backoffice2_timesets")
+        Dim times() As Tuple(Of Type, String, String) = {S(Of frmMenu_Timesets_Edit)("SunStartHour", "11 AM"), S(Of frmMenu_Timesets_Edit)("SunStartMin", "30"),
+                S(Of frmMenu_Timesets_Edit)("SunEndHour", "2 PM"), S(Of frmMenu_Timesets_Edit)("SunEndMin", "59"), S(Of frmMenu_Timesets_Edit)("FriStartHour", "5 PM"),
+                S(Of frmMenu_Timesets_Edit)("FriStartMin", "15"), S(Of frmMenu_Timesets_Edit)("FriEndHour", "11 PM"), S(Of frmMenu_Timesets_Edit)("FriEndMin", "45")}
+        ' New (Button3) with the times set and saved, then the same timeset picked and edited (Button4): its lists read, then saved as they are.
+        ClickOn(Main(), "btnMenu", {S(Of frmMenu)("Button18"), S(Of frmMenu_Timesets)("Button3"), S(Of frmMenu_Timesets_Edit)("txtName", "Lunch")}.Concat(times).Concat({
+                S(Of frmMenu_Timesets_Edit)("Button1"), S(Of frmMenu_Timesets)("lbxTimesets", "Lunch"), S(Of frmMenu_Timesets)("Button4")}).Concat(
+                times.Select(Function(t) S(Of frmMenu_Timesets_Edit)(t.Item2, "?"))).Concat({S(Of frmMenu_Timesets_Edit)("Button1"), S(Of frmMenu_Timesets)("Button1"), S(Of frmMenu)("Button13")}).ToArray())
+        Assert.Equal(times.Select(Function(t) t.Item3).ToArray(), Messages.ToArray())
+        Assert.Equal("11:30-14:59 17:15-23:45 00:00-00:00", q.SelectString("SELECT sun_start_hour + ':' + sun_start_min + '-' + sun_end_hour + ':' + sun_end_min + ' ' + " &
+                "fri_start_hour + ':' + fri_start_min + '-' + fri_end_hour + ':' + fri_end_min + ' ' + mon_start_hour + ':' + mon_start_min + '-' + mon_end_hour + ':' + mon_end_min FROM menu_times", 0))
+        Assert.Equal(1, q.SelectInteger("SELECT COUNT(*) FROM menu_times", 0))
     End Sub
 
     <Fact>
