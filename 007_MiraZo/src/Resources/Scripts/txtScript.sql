@@ -1240,7 +1240,7 @@ CREATE TABLE [orders] (
     [ordernum] varchar(255) NOT NULL DEFAULT '',
     [ready_date] varchar(50) NOT NULL DEFAULT '',
     [server_id] int NOT NULL DEFAULT 0,
-    [status] varchar(255) NOT NULL DEFAULT '',
+    [status] varchar(255) NOT NULL DEFAULT 'C',
     [subtotal] decimal(18,2) NOT NULL DEFAULT 0,
     [table_id] int NOT NULL DEFAULT 0,
     [taxtotal] decimal(18,2) NOT NULL DEFAULT 0,
