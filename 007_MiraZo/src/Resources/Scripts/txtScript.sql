@@ -2246,7 +2246,7 @@ CREATE TABLE [tablet_receipts] (
     [end] varchar(255) NOT NULL DEFAULT '',
     [order_id] int NOT NULL DEFAULT 0,
     [printed] varchar(255) NOT NULL DEFAULT '',
-    [table_order] int NOT NULL DEFAULT 0,
+    [table_order] varchar(255) NOT NULL DEFAULT '',
     [terminal] varchar(255) NOT NULL DEFAULT '',
     [void] varchar(255) NOT NULL DEFAULT ''
 );
