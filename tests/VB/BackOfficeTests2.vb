@@ -402,6 +402,23 @@ Public Class BackOfficeTests2
         Assert.Equal("Y|N", q.SelectString("SELECT STRING_AGG(sched_print, '|') FROM orders_pending", 0))
     End Sub
     <Fact>
+    Public Sub TabletOrderPrintsItsKitchenTicketOnTheStationsTabletPrinter()
+        ' A takeout order from a tablet; station 1's tablet printer for takeout is TabletKitchen.
+        Dim q = Db("backoffice2_tablet_receipts", "UPDATE settings_pos SET station1 = 'Kitchen', station1_active = 'Y'", "UPDATE settings_terminals SET num_printers = '1'",
+                   "INSERT INTO tablet_printers (station, takeout) VALUES ('1', 'TabletKitchen')", "INSERT INTO orders_pending (id, method) VALUES (7, 'T')",
+                   "INSERT INTO pending_order (id, item_name, price, quantity, printer1) VALUES (7, 'Burger', 9.5, 1, 1)")
+        ' Terminal 0001 prints the tablets' receipts: frmLogin watches tablet_receipts from its start.
+        Settings()("terminal") = "0001"
+        Login().Show()
+        Login().Hide()
+        q.NonQuery("INSERT INTO tablet_receipts (order_id, [continue], [end], void, terminal, table_order, printed) VALUES (7, 'N', 'N', 'N', '0002', 'N', 'N')")
+        Dim until As Date = Now.AddSeconds(10)
+        Do While Now < until AndAlso q.SelectString("SELECT printed FROM tablet_receipts", 0) <> "Y"
+            Application.DoEvents()
+        Loop
+        Assert.Contains("Burger", q.SelectString("SELECT receipt FROM printer_receipts WHERE printer_name = 'TabletKitchen'", 0))
+    End Sub
+    <Fact>
     Public Sub IdleOrderScreenTimesOutToTheLogin()
         Db("backoffice2_timeout", "UPDATE settings_terminals SET time_out = '1'")
         Dim m As frmMain = Main()
