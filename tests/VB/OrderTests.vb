@@ -211,6 +211,8 @@ Public Class OrderTests
             "INSERT INTO customers_addresses (customer_id, address1, address2) VALUES (2, ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE','1 Main St'), ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE',''))",
             "INSERT INTO orders_pending (id, terminal, method, paid, status, customer_id, address_id, ready_date) VALUES (901, '0001', 'V', 'N', 'D', 2, 1, '20260101130000')",
             "INSERT INTO orders_delivery (invoice_id, driver_id, timestamp) VALUES (901, 2, 1767268800)",
+            "INSERT INTO pending_order (unique_id, id, terminal, itemID, price, quantity, item_name, ticket, printer1, taxcode) VALUES (9011, 901, '0001', 1, 10.00, 1, 'Burger', 1, 1, 1)",
+            "INSERT INTO pending_options (unique_id, id, terminal, option_name, price, status) VALUES (9011, 901, '0001', 'Cheese', 1.00, 'O')",
             "INSERT INTO orders_invoice (terminal) VALUES ('0001'), ('0001')",
             "INSERT INTO orders (invoice_id, order_id, status, method) VALUES ('2', 800, 'C', 'T')"}
             Assert.True(q.NonQuery(sql), sql)
@@ -237,10 +239,12 @@ Public Class OrderTests
 
         Click("btnOutDeliveryOrders")
         Dim out As DataGridView = Ctl(Of DataGridView)("dgvOut")
-        ' Failed marks only the order chosen.
+        ' Failed marks only the order chosen, its items and its new sale, and takes it off the out list.
         out.Rows(1).Selected = True
         Click("btnFailed", "btnYes")
         Assert.Equal("F|D|C", q.SelectString("SELECT p.status + '|' + d.status + '|' + o.status FROM orders_pending p, orders_pending d, orders o WHERE p.id = 901 AND d.id = 900 AND o.invoice_id = '2'"))
+        Assert.Equal("F|F|F|F", q.SelectString("SELECT o.status + '|' + i.status + '|' + x.status + '|' + c.status FROM orders o, pending_order i, pending_options x, orders_cancelled c WHERE o.order_id = 901 AND i.id = 901 AND x.id = 901 AND c.order_id = 901"))
+        Assert.Equal({900}, out.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CInt(r.Cells(0).Value)).ToArray())
         out.Rows(0).Selected = True
         Click("btnComplete")
         Assert.True(Ctl(Of Panel)("pnlTickets").Visible)
@@ -337,6 +341,28 @@ Public Class OrderTests
         SelectCartLine()
         Click("btnQuantity", "btn2", "btnOK")
         Assert.Equal(1, Rows("SELECT null FROM pending_order WHERE quantity = 2 AND id = " & orderID))
+    End Sub
+
+    <Fact>
+    Public Sub PricedCustomOptionTakesAManagerWhoseJobAllowsIt()
+        ' The manager's privilege reads 'J': it comes from the job last clocked in under, else the default job.
+        For Each sql As String In {
+            "UPDATE settings_pos SET override_custom_option_price = 'Y'",
+            "INSERT INTO employees_privaledges (employee_id, override_custom_option_price) VALUES (2, 'J')",
+            "INSERT INTO employees_jobs_privaledges (job_id, override_custom_option_price) VALUES (1, 'Y'), (2, 'N')",
+            "INSERT INTO employees_employee2job (employee_id, job_id, [default]) VALUES (2, 1, 'Y'), (2, 2, 'N')",
+            "INSERT INTO employees_clock (employee_id, type, job, timestamp) VALUES (2, 'I', '1', 1767268800), (2, 'I', '2', 1767272400)"}
+            Assert.True(q.NonQuery(sql), sql)
+        Next
+        Dim orderID As Integer = DineInWithBurger()
+        ' Clocked in last under a job without it, the manager is refused and no option is added.
+        Click("btnCustomOption", "txtName=Bib", "txtPrice=2", "btnSubmitOption", "btn2", "btn2", "btn2", "btn2", "btnOK", "btnCancel", "Button1")
+        Assert.Equal({"You do not have permission to do this."}, messages.ToArray())
+        Assert.Equal(0, Rows("SELECT null FROM pending_options WHERE option_name = 'Bib'"))
+        ' Not clocked in, the default job lets the priced option on (a refusal is cancelled, so it fails, not hangs).
+        Assert.True(q.NonQuery("DELETE FROM employees_clock"))
+        Click("btnCustomOption", "txtName=Napkins", "txtPrice=1.50", "btnSubmitOption", "btn2", "btn2", "btn2", "btn2", "btnOK", "btnCancel", "Button1")
+        Assert.Equal("1.50|O", q.SelectString("SELECT CONVERT(varchar(20), price) + '|' + status FROM pending_options WHERE option_name = 'Napkins' AND id = " & orderID))
     End Sub
 
     <Fact>
