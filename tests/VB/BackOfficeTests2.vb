@@ -21,7 +21,8 @@ Public Class BackOfficeTests2
                 "INSERT INTO settings_terminals (terminal, has_till, time_out, station_printer, drawer1) VALUES ('0001', 'Y', '300', 'Receipt', 'Drawer')"}.Concat(sql)
             Assert.True(q.NonQuery(s), s)
         Next
-        ' The terminal's settings as frmSplash takes them on start.
+        ' The terminal (from the registry) and its settings as frmSplash takes them on start.
+        Settings()("terminal") = New MELRATRA.RegistryReader().ReadValue("terminal")
         MiraZo.Settings.DownloadSettings(1)
         Login().Capturer = New DPFP.Capture.Capture()
         FormDriver.Messages.Clear()
@@ -431,7 +432,6 @@ Public Class BackOfficeTests2
                    "INSERT INTO tablet_printers (station, takeout) VALUES ('1', 'TabletKitchen')", "INSERT INTO orders_pending (id, method) VALUES (7, 'T')",
                    "INSERT INTO pending_order (id, item_name, price, quantity, printer1) VALUES (7, 'Burger', 9.5, 1, 1)")
         ' Terminal 0001 prints the tablets' receipts: frmLogin watches tablet_receipts from its start.
-        Settings()("terminal") = "0001"
         Login().Show()
         Login().Hide()
         q.NonQuery("INSERT INTO tablet_receipts (order_id, [continue], [end], void, terminal, table_order, printed) VALUES (7, 'N', 'N', 'N', '0002', 'N', 'N')")
