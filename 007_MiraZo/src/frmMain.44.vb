@@ -152,11 +152,11 @@ Partial Public Class frmMain
         Dim cOrder As New Orders(myConnString)
         Dim cInvoice As Integer = cOrder.CreateInvoiceID(My.Settings.terminal)
 
-        ' The same query is read twice: column 0 gives the customer_id and column 1 gives the
-        ' method.
+        ' Column 0 gives the customer_id and column 1 the method, which the printers below also
+        ' follow.
         SQL = "SELECT customer_id, method FROM orders_pending WHERE id = " & dgvDineIn.SelectedRows(0).Cells(0).Value
         Dim orderMethod As String = Query.SelectString(SQL, 1)
-        cOrder.CreateOrder(dgvDineIn.SelectedRows(0).Cells(0).Value, cInvoice, userID, Query.SelectInteger(SQL, 0), 0, 0, 0, 0, 0, 0, Query.SelectString(SQL, 1), My.Settings.terminal, 0, ticketID, addressID, 0, 0, 0, "", 0, 0, 0, 0, "")
+        cOrder.CreateOrder(dgvDineIn.SelectedRows(0).Cells(0).Value, cInvoice, userID, Query.SelectInteger(SQL, 0), 0, 0, 0, 0, 0, 0, orderMethod, My.Settings.terminal, 0, ticketID, addressID, 0, 0, 0, "", 0, 0, 0, 0, "")
         SQL = "UPDATE orders SET status = 'X' WHERE invoice_id = " & cInvoice
         Query.NonQuery(SQL)
 

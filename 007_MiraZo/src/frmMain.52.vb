@@ -34,7 +34,7 @@ Partial Public Class frmMain
         '//Create Order
         SQL = "SELECT customer_id, method FROM orders_pending WHERE id = " & dgvDelivery.SelectedRows(0).Cells(1).Value
         Dim orderMethod As String = Query.SelectString(SQL, 1)
-        cOrder.CreateOrder(dgvDelivery.SelectedRows(0).Cells(1).Value, invoiceID, userID, Query.SelectInteger(SQL, 0), 0, 0, 0, 0, 0, 0, Query.SelectString(SQL, 1), My.Settings.terminal, 0, ticketID, addressID, 0, 0, 0, "", 0, 0, 0, 0, "")
+        cOrder.CreateOrder(dgvDelivery.SelectedRows(0).Cells(1).Value, invoiceID, userID, Query.SelectInteger(SQL, 0), 0, 0, 0, 0, 0, 0, orderMethod, My.Settings.terminal, 0, ticketID, addressID, 0, 0, 0, "", 0, 0, 0, 0, "")
 
         SQL = "UPDATE orders SET status = 'X' WHERE invoice_id = " & invoiceID
         Query.NonQuery(SQL)

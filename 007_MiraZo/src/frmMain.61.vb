@@ -37,9 +37,8 @@ Partial Public Class frmMain
         invoiceID = newOrder.CreateInvoiceID(My.Settings.terminal)
         SQL = "SELECT customer_id, method FROM orders_pending WHERE id = " & grid.SelectedRows(0).Cells(0).Value
         Dim orderMethod As String = Query.SelectString(SQL, 1)
-        ' The same SELECT is run twice, once for customer_id in column 0 and once for method in
-        ' column 1.
-        newOrder.CreateOrder(grid.SelectedRows(0).Cells(0).Value, invoiceID, userID, Query.SelectInteger(SQL, 0), 0, 0, 0, 0, 0, 0, Query.SelectString(SQL, 1), My.Settings.terminal, 0, ticketID, addressID, 0, 0, 0, "", 0, 0, 0, 0, "")
+        ' Column 0 gives the customer_id; the method read from column 1 above is used again.
+        newOrder.CreateOrder(grid.SelectedRows(0).Cells(0).Value, invoiceID, userID, Query.SelectInteger(SQL, 0), 0, 0, 0, 0, 0, 0, orderMethod, My.Settings.terminal, 0, ticketID, addressID, 0, 0, 0, "", 0, 0, 0, 0, "")
 
         ' The invoice id just created is the only link used to find the new order rows and mark
         ' them cancelled.

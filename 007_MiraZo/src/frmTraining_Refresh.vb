@@ -3,8 +3,8 @@ Imports Microsoft.SqlServer.Management.Common
 Public Class frmTraining_Refresh
 
     Private mSQL As String
-    Private mSource As New SqlClient.SqlConnectionStringBuilder(MELRATRA.Security.returnConnStr(""))
     Private mConnString As String = MELRATRA.Security.returnConnStr("")
+    Private mSource As New SqlClient.SqlConnectionStringBuilder(Me.mConnString)
     Private mTransfer As Transfer
     Private mServer As Server
 
