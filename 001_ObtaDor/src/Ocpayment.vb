@@ -13,6 +13,8 @@ Public Class DBConn
             End If
             If regOCPP2.ValueCount = 0 Or regOCPP2.GetValue("server") = "" Then
                 'CONN NOT SET
+                regSoftware.Close()
+                regOCPP2.Close()
                 Return "CONN NOT SET!"
             Else
                 server = regOCPP2.GetValue("server")
@@ -24,6 +26,7 @@ Public Class DBConn
             End If
         Catch ex As Exception
             ErrorLog.AppEventLog(ex)
+            Return "CONN NOT SET!"
         End Try
         Return "server=" & server & ";uid=" & uid & ";pwd=" & Sec.AES_Decrypt(pwd, Security.AES_KEY) & ";database=" & database & ";Connect Timeout=5"
     End Function
@@ -39,6 +42,7 @@ Public Class DBConn
             regOCPP2.Close()
         Catch ex As Exception
             ErrorLog.AppEventLog(ex)
+            regSoftware.Close()
         End Try
         Return regOCPPServer
     End Function
@@ -54,6 +58,7 @@ Public Class DBConn
             regOCPP2.Close()
         Catch ex As Exception
             ErrorLog.AppEventLog(ex)
+            regSoftware.Close()
         End Try
         Return regOCPPTerminal
     End Function
