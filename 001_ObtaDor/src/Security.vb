@@ -42,6 +42,7 @@ Public Class Security
             decrypted = ASCIIEncoding.ASCII.GetString(DESDecrypter.TransformFinalBlock(Buffer, 0, Buffer.Length))
             Return decrypted
         Catch ex As Exception
+            System.Diagnostics.Trace.TraceError("AES_Decrypt failed: " & ex.Message)
             Return Nothing
         End Try
     End Function
