@@ -73,10 +73,10 @@ Public Class Credit
 
                 ' The date column must hold at least 12 digits as yyyyMMddHHmm, and seconds are
                 ' dropped. DateTime.Parse reads the rebuilt MM/dd/yyyy HH:mm text under the
-                ' current culture, so a day-first culture misreads or rejects it. A shorter value
+                ' invariant culture, so the register's regional settings do not change it. A shorter value
                 ' throws, and the outer Catch ends the whole run.
                 newStr = date_stdtime.ToString.Substring(4, 2) & "/" & date_stdtime.ToString.Substring(6, 2) & "/" & date_stdtime.ToString.Substring(0, 4) & " " & date_stdtime.ToString.Substring(8, 2) & ":" & date_stdtime.ToString.Substring(10, 2)
-                datenet = DateTime.Parse(newStr)
+                datenet = DateTime.Parse(newStr, System.Globalization.CultureInfo.InvariantCulture)
 
                 ' Seconds since the Unix epoch, with datenet read as local time, because the epoch
                 ' is moved to local time first. In UTC-5 the local epoch is 19:00 the evening
