@@ -34,6 +34,7 @@ Partial Public Class Orders
         showOptions = mQuery.SelectString(mSQL, 3)
         miscRecLine = mQuery.SelectString(mSQL, 4)
 
+        miscLine = ""
         If mQuery.GetSetting("print_address") = "Y" Then
             miscLine = UnitSeps.Value & "|cA" + UnitSeps.Value & "|bC" + restName + vbNewLine + addr1 + vbNewLine + addr2 + vbNewLine & _
                                     mQuery.GetSetting("restPhone") & vbNewLine & vbNewLine
@@ -68,9 +69,8 @@ Partial Public Class Orders
             cNum = cNum + UnitSeps.Value & "|cA*** PAID ***" & vbNewLine & vbNewLine
         End If
 
-        miscLine = ""
         If terminal = "Online" Then
-            miscLine = UnitSeps.Value & "|cA" + UnitSeps.Value & "|4C**** ONLINE ORDER ****" & vbNewLine & vbNewLine
+            miscLine = miscLine & UnitSeps.Value & "|cA" + UnitSeps.Value & "|4C**** ONLINE ORDER ****" & vbNewLine & vbNewLine
         End If
         ' The trailing ESC|N sets formatting back to normal before the order type text.
         miscLine = miscLine & cNum & UnitSeps.Value & "|N"
@@ -221,6 +221,8 @@ Partial Public Class Orders
         Return receiptItems
     End Function
 
+    Private Shared ReadOnly SharedGenerator As New System.Random()
+
     ''' <summary>
     ''' Returns a value from MinNumber up to but not including MaxNumber, so RandomNumber(10) gives
     ''' 0 to 9. Reversed bounds are swapped first, and equal bounds return that value.
@@ -228,9 +230,9 @@ Partial Public Class Orders
     Function RandomNumber(ByVal MaxNumber As Integer, Optional ByVal MinNumber As Integer = 0) As Integer
         Dim ints As Integer
         Dim tmp As Integer
-        ' The seed is the current millisecond, so there are only 1000 possible sequences. Calls
-        ' made in the same millisecond return the same number.
-        Dim Generator As System.Random = New System.Random(System.DateTime.Now.Millisecond)
+        ' One generator is shared by all calls, so calls made close together continue the same
+        ' sequence.
+        Dim Generator As System.Random = SharedGenerator
 
         If MinNumber > MaxNumber Then
             tmp = MinNumber
