@@ -120,6 +120,7 @@ Partial Public Class Orders
             Catch ex As MySql.Data.MySqlClient.MySqlException
                 mConn.Dispose()
                 ErrorLog.AppEventLog(ex, "")
+                Throw
             End Try
 
             strEOD = String.Format("{0:c}", objCart.GetGrandTotal(orderID, taxRate, ticketID, "menu_", False))
