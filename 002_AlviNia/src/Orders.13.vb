@@ -84,6 +84,7 @@ Partial Public Class Orders
         If setGrandTotal <> 0 And setSubTotal <> 0 And setTaxTotal <> 0 Then
             subTotal = String.Format("{0:c}", setSubTotal)
             taxTotal = String.Format("{0:c}", setTaxTotal)
+            taxLines = MakePrintString(chars, "          Tax:", taxTotal) & vbCrLf
             grandTotal = String.Format("{0:c}", setGrandTotal)
         Else
             cart = New Cart(mConnString)
