@@ -240,7 +240,7 @@ Partial Public Class Orders
     ' Inputs: item name
     '           table number or invoice number based on where the order comes from
     ' 
-    ' Returns:  N/A
+    ' Returns:  the slip text
     '
     ' Called By: PostSale.vb
     '
@@ -265,9 +265,8 @@ Partial Public Class Orders
             myText = myText & vbCrLf & fIn1.Value & "|cA*** TRAINING MODE ***" & vbCrLf & vbCrLf & fIn1.Value & "|N"
         End If
 
-        myText = fIn1.Value & "|cA" & fIn1.Value & "|4C" & "!!! DELETED ITEM !!!" & vbCrLf & vbCrLf
+        myText = myText & fIn1.Value & "|cA" & fIn1.Value & "|4C" & "!!! DELETED ITEM !!!" & vbCrLf & vbCrLf
 
-        If tableID Then
             If tableID Then
                 mSQL = "SELECT table_number FROM tables_info WHERE table_id = '" & tableID & "'"
                 tableNum = "Table #: " & mQuery.SelectString(mSQL, 0) & vbCrLf & vbCrLf & "Server: " & employeeName & vbCrLf & vbCrLf
@@ -282,9 +281,9 @@ Partial Public Class Orders
             Else
                 tableNum = "Employee: " & employeeName & vbCrLf & vbCrLf
             End If
-        End If
 
         myText = myText & tableNum
+        Return myText
 
     End Function
 
