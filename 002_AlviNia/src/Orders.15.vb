@@ -191,8 +191,8 @@ Partial Public Class Orders
         MakePrintString(42, "Credit Gratuity", Format(credit_comm, "c")) & vbCrLf & _
         MakePrintString(42, "Check Tips", Format(check_tips1 - check_comm, "c")) & vbCrLf & _
         MakePrintString(42, "Check Gratuity", Format(check_comm, "c")) & vbCrLf & _
-        MakePrintString(42, "Giftcard Tips", Format(giftcard_tips1 - giftcard_comm, "c")) & vbCrLf & vbCrLf & _
-        MakePrintString(42, "Giftcard Gratuity", Format(giftcard_comm, "c")) & vbCrLf & _
+        MakePrintString(42, "Giftcard Tips", Format(giftcard_tips1 - giftcard_comm, "c")) & vbCrLf & _
+        MakePrintString(42, "Giftcard Gratuity", Format(giftcard_comm, "c")) & vbCrLf & vbCrLf & _
          MakePrintString(42, "Expected Cash", Format(expectedCash, "c")) & vbCrLf & _
          MakePrintString(42, "Expected Credit", Format(expectedCredit, "c")) & vbCrLf & _
          MakePrintString(42, "Expected Check", Format(expectedCheck, "c")) & vbCrLf & _
@@ -306,8 +306,8 @@ Partial Public Class Orders
                     Dim catIDa As Integer = mReader.GetValue(0)
                     Dim catNamea As String = mReader.GetString(1)
                     Dim revenueTotal As Decimal = 0
-                    ' Unlike the split below, this lookup matches group_cat only, not group_id.
-                    mSQL = "SELECT percentage FROM fee_groups_split WHERE split_type = 'revenue' AND group_cat = " & catIDa
+                    ' Like the split below, this lookup matches both group_id and group_cat.
+                    mSQL = "SELECT percentage FROM fee_groups_split WHERE split_type = 'revenue' AND group_id = " & fee_group & " AND group_cat = " & catIDa
                     revenueTotal += ((mQuery.SelectDecimal(mSQL, 0) / 100) * foodCost)
 
                     'subtract revenue from credittips1
@@ -437,10 +437,10 @@ Partial Public Class Orders
                     ' tip and sales sums below still filter on the raw 0.
                     If fee_group = 0 Then fee_group_val = mQuery.SelectInteger(mSQL, 0)
 
-                    mSQL = "SELECT SUM(price) FROM pending_order WHERE item_name = 'Takeout Fee' AND status = 'C' AND id IN (SELECT order_id FROM orders WHERE invoice_id IN (SELECT invoice_id FROM tills_employees WHERE employee_id = " & serverID & " AND log_id = " & log_id & "))"
+                    mSQL = "SELECT SUM(price) FROM pending_order WHERE item_name = 'Takeout Fee' AND status = 'C' AND id IN (SELECT order_id FROM orders WHERE invoice_id IN (SELECT invoice_id FROM tills_employees WHERE employee_id = " & serverID & " AND log_id = " & log_id & " AND fee_group = " & fee_group & "))"
                     Dim takeoutFee3 As Decimal = mQuery.SelectDecimal(mSQL, 0)
 
-                    mSQL = "SELECT SUM(price) FROM pending_order WHERE item_name = 'Delivery Fee' AND status = 'C' AND id IN (SELECT order_id FROM orders WHERE invoice_id IN (SELECT invoice_id FROM tills_employees WHERE employee_id = " & serverID & " AND log_id = " & log_id & "))"
+                    mSQL = "SELECT SUM(price) FROM pending_order WHERE item_name = 'Delivery Fee' AND status = 'C' AND id IN (SELECT order_id FROM orders WHERE invoice_id IN (SELECT invoice_id FROM tills_employees WHERE employee_id = " & serverID & " AND log_id = " & log_id & " AND fee_group = " & fee_group & "))"
                     Dim deliveryFee3 As Decimal = mQuery.SelectDecimal(mSQL, 0)
 
                     mSQL = "SELECT SUM(cash_tips), SUM(credit_tips), SUM(check_tips), SUM(giftcard_tips) FROM tills_employees WHERE employee_id = " & serverID & " AND log_id = " & log_id & " AND invoice_id <> 1 AND fee_group = " & fee_group
@@ -471,8 +471,8 @@ Partial Public Class Orders
                             Dim catIDa As Integer = mReader.GetValue(0)
                             Dim catNamea As String = mReader.GetString(1)
                             Dim revenueTotal As Decimal = 0
-                            mSQL = "SELECT percentage FROM fee_groups_split WHERE split_type = 'revenue' AND group_cat = " & catIDa
-                            ' As above, this lookup ignores group_id.
+                            mSQL = "SELECT percentage FROM fee_groups_split WHERE split_type = 'revenue' AND group_id = " & fee_group_val & " AND group_cat = " & catIDa
+                            ' As above, this lookup matches both group_id and group_cat.
                             revenueTotal += ((mQuery.SelectDecimal(mSQL, 0) / 100) * foodCost)
 
                             'subtract revenue from credittips1
