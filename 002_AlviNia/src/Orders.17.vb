@@ -16,6 +16,7 @@ Partial Public Class Orders
         Dim coupsPos, coupsNeg As String
         Dim discounts As Decimal
         Dim coups_cnt As Integer
+        Dim coups_cnt_total As Integer
         Dim coups_total As Decimal
         Dim tips_credit As Decimal
         ' Holds the single ESC character that starts each printer control sequence.
@@ -175,7 +176,7 @@ Partial Public Class Orders
         giftcardsSoldCnt = mQuery.SelectInteger(mSQL, 1)
 
         'Sum giftcard redemption
-        mSQL = "SELECT SUM(giftcard_redeemed), COUNT(*) FROM orders WHERE eod_status = 'O' AND status = 'C'"
+        mSQL = "SELECT SUM(giftcard_redeemed), COUNT(*) FROM orders WHERE eod_status = 'O' AND status = 'C' AND giftcard_redeemed > 0"
         giftcardsRedeemedTotal = mQuery.SelectDecimal(mSQL, 0)
         giftcardsRedeemedCnt = mQuery.SelectInteger(mSQL, 1)
 
@@ -285,6 +286,7 @@ Partial Public Class Orders
         ' as negatives under gross sales, and coupsPos shows them as positives in the summary.
         mSQL = "SELECT SUM(amount), COUNT(*) FROM orders_coupons WHERE eod_status = 'O' AND coupon_id IN (SELECT coupon_id FROM coupons_advanced WHERE cat_id = 0)"
         coups_cnt = mQuery.SelectInteger(mSQL, 1)
+        coups_cnt_total = coups_cnt
         coups_total = mQuery.SelectDecimal(mSQL, 0)
         coupsNeg &= MakePrintString(My.Settings.register_chars, "Discounts (" & coups_cnt & "):", _
             Format(-coups_total, "c")) & vbCrLf
@@ -303,6 +305,7 @@ Partial Public Class Orders
                 mSQL = "SELECT SUM(amount), COUNT(*) FROM orders_coupons WHERE eod_status = 'O' AND coupon_id IN " & _
                     "(SELECT coupon_id FROM coupons_advanced WHERE cat_id = " & mReader.GetValue(0) & ")"
                 coups_cnt = mQuery.SelectInteger(mSQL, 1)
+                coups_cnt_total += coups_cnt
                 coups_total = mQuery.SelectDecimal(mSQL, 0)
 
                 coupsNeg &= MakePrintString(My.Settings.register_chars, mReader.GetString(1) & " (" & _
@@ -345,7 +348,7 @@ Partial Public Class Orders
         pre_send_removals_total & "','" & _
        pre_send_removals_cnt & "','" & post_send_removals_total & "','" & _
        post_send_removals_cnt & "','" & discounts & "','" & _
-       coups_cnt & "','" & compTotal & "','" & _
+       coups_cnt_total & "','" & compTotal & "','" & _
        comp_cnt & "','" & bar_total & "','" & table_total & "','" & dine_in_total & _
        "','" & take_out_total & "','" & delivery_total & "','" & _
        bar_cnt & "','" & table_cnt & "','" & dine_in_cnt & "','" & _
