@@ -1,5 +1,6 @@
 Imports Microsoft.VisualBasic.Compatibility
 Imports MySql.Data.MySqlClient
+Imports System.Globalization
 
 Partial Public Class Orders
 
@@ -56,6 +57,7 @@ Partial Public Class Orders
         Catch ex As Exception
             ErrorLog.AppEventLog(ex, mSQL)
             mConn.Dispose()
+            Throw
         End Try
 
         receiptString &= vbCrLf
@@ -81,8 +83,9 @@ Partial Public Class Orders
                 "ORDER BY order_date LIMIT 1"
         Dim start_date As String = mQuery.SelectString(mSQL, 0)
         ' Keeps only yyyyMMddHH and zeroes the minutes and seconds, so the report starts on the
-        ' hour. For example, yyyyMMdd143012 becomes yyyyMMdd140000. At least one order with
-        ' eod_status 'O' must exist, because an empty result is too short for Substring.
+        ' hour. For example, yyyyMMdd143012 becomes yyyyMMdd140000. With no order of
+        ' eod_status 'O' there is no hour to report, and the empty report is returned.
+        If String.IsNullOrEmpty(start_date) Then Return receiptString & vbCrLf & vbCrLf & vbCrLf & vbCrLf & vbCrLf & sep.Value & "|N"
         start_date = start_date.Substring(0, 10) & "0000"
         startDate = start_date
 
@@ -109,14 +112,14 @@ Partial Public Class Orders
 
             ' The hour is advanced through DateTime rather than by adding 10000 to the number, so
             ' 23:00 rolls over to 00:00 of the next day instead of becoming hour 24. The string is
-            ' built month/day/year, so DateTime.Parse depends on the current culture reading that
-            ' order.
+            ' built month/day/year and parsed with that exact format, independent of the current
+            ' culture.
             Dim dtString As String = startDate.ToString.Substring(4, 2) &
                                         "/" & startDate.ToString.Substring(6, 2) &
                                         "/" & startDate.ToString.Substring(0, 4) &
                                         " " & startDate.ToString.Substring(8, 2) &
                                         ":" & startDate.ToString.Substring(10, 2)
-            Dim tempDate As DateTime = DateTime.Parse(dtString)
+            Dim tempDate As DateTime = DateTime.ParseExact(dtString, "MM/dd/yyyy HH:mm", CultureInfo.InvariantCulture)
             startDate = Format(tempDate.AddHours(1), "yyyyMMddHHmmss")
         End While
 
@@ -178,6 +181,7 @@ Partial Public Class Orders
                 Catch ex As MySqlException
                     connection2.Dispose()
                     ErrorLog.AppEventLog(ex, "")
+                    Throw
                 End Try
                 mSQL = "SELECT CONCAT(AES_DECRYPT(fname,'" & My.Settings.aesKey & "'),' ',AES_DECRYPT(lname,'" & My.Settings.aesKey & "')) AS name FROM employees WHERE employee_id = '" & mReader.GetValue(3) & "'"
                 Dim checkoutString As String = "Checkout: " & mQuery.SelectString(mSQL, 0)
@@ -205,6 +209,7 @@ Partial Public Class Orders
         Catch ex As MySqlException
             mConn.Dispose()
             ErrorLog.AppEventLog(ex, "")
+            Throw
         End Try
         '----- Receipt footer ------------------------------------------------------------------
         printString = String.Concat(printString, sep.Value, "|bC", MakePrintString(My.Settings.register_chars, "Transaction Total", Format(grandTotal, "c")), vbCrLf, sep.Value, "|fP")
