@@ -60,7 +60,7 @@ Partial Public Class Orders
                         Dim clockin As Integer = reader2.GetValue(0)
                         Dim employee_payrate As Decimal = reader2.GetDecimal(2)
                         '// GET CLOCK OUT
-                        mSQL = "SELECT timestamp FROM employees_clock WHERE employee_id = '" & reader2.GetValue(1) & "' AND timestamp > '" & clockin & "' AND type = 'O' LIMIT 1"
+                        mSQL = "SELECT timestamp FROM employees_clock WHERE employee_id = '" & reader2.GetValue(1) & "' AND timestamp > '" & clockin & "' AND type = 'O' ORDER BY timestamp ASC LIMIT 1"
 
                         Dim cnt As Decimal = mQuery.NumRows(mSQL)
                         Dim clockout As Integer
