@@ -61,10 +61,10 @@ Partial Public Class Orders
                 mConn.Dispose()
             End If
         Catch myerror As MySqlException
-            ' A database error is only logged. Execution then falls through, so the feed or cut is
-            ' still appended to whatever text was already built.
+            ' A database error is logged and an empty string is returned, so nothing is printed.
             mConn.Dispose()
             ErrorLog.AppEventLog(myerror, "")
+            Return ""
         End Try
 
         ' With cutting on, seven line feeds come before the ESC|fP cut. With it off, ten blank
@@ -129,6 +129,7 @@ Partial Public Class Orders
         Catch myerror As MySqlException
             mConn.Dispose()
             ErrorLog.AppEventLog(myerror, "")
+            Return ""
         End Try
 
         If My.Settings.kitchen_cut = True Then
@@ -190,6 +191,7 @@ Partial Public Class Orders
         Catch myerror As MySqlException
             mConn.Dispose()
             ErrorLog.AppEventLog(myerror, "")
+            Return ""
         End Try
 
         If My.Settings.kitchen_cut = True Then
