@@ -55,6 +55,7 @@ Partial Public Class Orders
         Catch myerror As MySqlException
             mConn.Dispose()
             ErrorLog.AppEventLog(myerror, "")
+            sFull = sFull & vbNewLine & ESC.Value & "|N" & ESC.Value & "|bC" & "*** INCOMPLETE - DATABASE ERROR ***" & vbNewLine
         End Try
         sFull = sFull & vbNewLine & ESC.Value & "|N" & ESC.Value & "|bC" & MakePrintString(My.Settings.register_chars, "Total", Format(n, "c") _
             ) & vbNewLine & vbNewLine & vbNewLine & vbNewLine & vbNewLine & ESC.Value & "|N"
@@ -101,6 +102,7 @@ Partial Public Class Orders
         Catch myerror As MySqlException
             mConn.Dispose()
             ErrorLog.AppEventLog(myerror, "")
+            sFull = sFull & vbNewLine & ESC.Value & "|N" & ESC.Value & "|bC" & "*** INCOMPLETE - DATABASE ERROR ***" & vbNewLine
         End Try
         sFull = sFull & vbNewLine & ESC.Value & "|N" & ESC.Value & "|bC" & MakePrintString(My.Settings.register_chars, "Total", Format(n, "c") _
             ) & vbNewLine & vbNewLine & vbNewLine & vbNewLine & vbNewLine & ESC.Value & "|N"
@@ -143,6 +145,7 @@ Partial Public Class Orders
         Catch myerror As MySqlException
             mConn.Dispose()
             ErrorLog.AppEventLog(myerror, "")
+            sFull = sFull & vbNewLine & ESC.Value & "|N" & ESC.Value & "|bC" & "*** INCOMPLETE - DATABASE ERROR ***" & vbNewLine
         End Try
         sFull = sFull & vbNewLine & ESC.Value & "|N" & ESC.Value & "|bC" & MakePrintString(My.Settings.register_chars, "Total", Format(n, "c") _
             ) & vbNewLine & vbNewLine & vbNewLine & vbNewLine & vbNewLine & ESC.Value & "|N"
@@ -185,6 +188,7 @@ Partial Public Class Orders
         Catch myerror As MySqlException
             mConn.Dispose()
             ErrorLog.AppEventLog(myerror, "")
+            sFull = sFull & vbNewLine & ESC.Value & "|N" & ESC.Value & "|bC" & "*** INCOMPLETE - DATABASE ERROR ***" & vbNewLine
         End Try
         sFull = sFull & vbNewLine & ESC.Value & "|N" & ESC.Value & "|bC" & MakePrintString(My.Settings.register_chars, "Total", Format(n, "c") _
             ) & vbNewLine & vbNewLine & vbNewLine & vbNewLine & vbNewLine & ESC.Value & "|N"
