@@ -147,9 +147,9 @@ Partial Public Class Orders
 
                 If mReader.GetValue(5) = "Y" Then
                     mSQL = "SELECT item_price FROM menu_items WHERE item_id = '" & mReader.GetValue(4) & "'"
-                    ' Comped amount is the menu price minus the stored price. For example, a menu
+                    ' Comped amount is the menu price minus the stored price, times the quantity. For example, a menu
                     ' price of 10.00 and a stored price of 0.00 print as -$10.00.
-                    originalPrice = mQuery.SelectDecimal(mSQL, 0) - mReader.GetDecimal(3)
+                    originalPrice = CDec(qty) * (mQuery.SelectDecimal(mSQL, 0) - mReader.GetDecimal(3))
                     receiptStr &= MakePrintString(chars, "***** COMPED ITEM *****", String.Format("{0:c}", -originalPrice)) & vbNewLine
                 End If
 
