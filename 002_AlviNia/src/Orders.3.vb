@@ -97,7 +97,7 @@ Partial Public Class Orders
                     & vbCrLf & vbCrLf & "Order should be ready at: " & readyDate
 
                 ' Determine whether customer should expect to wait for the order
-                If readyDate > Format(Now.AddHours(1), "yyyyMMddHHmmss") Then
+                If (Mid(readyDate, 7, 4) & Mid(readyDate, 1, 2) & Mid(readyDate, 4, 2) & Mid(readyDate, 12, 2) & Mid(readyDate, 15, 2)) > Format(Now.AddHours(1), "yyyyMMddHHmm") Then
                     scheduled = True
                 End If
             Case "V"
@@ -130,7 +130,7 @@ Partial Public Class Orders
                     & vbCrLf & "Order should be ready at: " & readyDate
 
                 ' Determine whether customer should expect to wait for the order
-                If readyDate > Format(Now.AddHours(1), "yyyyMMddHHmmss") Then
+                If (Mid(readyDate, 7, 4) & Mid(readyDate, 1, 2) & Mid(readyDate, 4, 2) & Mid(readyDate, 12, 2) & Mid(readyDate, 15, 2)) > Format(Now.AddHours(1), "yyyyMMddHHmm") Then
                     scheduled = True
                 End If
             Case "L"
@@ -385,7 +385,7 @@ Partial Public Class Orders
                     End If
 
                     ' Limit name length to 31 characters to insure the full item name is visible on the kitchen ticket
-                    If itemName.Length > 32 Then
+                    If itemName.Length > 31 Then
                         itemName = itemName.Substring(0, 31)
                     End If
 
@@ -402,7 +402,7 @@ Partial Public Class Orders
                             tempOnline = tempOnline & vbCrLf
                         End If
 
-                        mSQL = "SELECT special_id FROM orders_special_id WHERE special_uid = '" & mReader.GetValue(8) & "'"
+                        mSQL = "SELECT special_id FROM orders_special_id WHERE special_uid = '" & mReader.GetValue(9) & "'"
 
                         menuID = mQuery.SelectInteger(mSQL, 0)
 
@@ -417,7 +417,7 @@ Partial Public Class Orders
 
                     End If
 
-                    specialID = mReader.GetValue(8)
+                    specialID = mReader.GetValue(9)
 
                     ' Check if item is an 'Edited Item'
                     If mReader.GetString(5) = "E" Or mReader.GetString(5) = "X" Then
