@@ -133,7 +133,7 @@ Partial Public Class Orders
                 custPhone = mQuery.SelectString(mSQL, 1)
                 mSQL = "SELECT CONCAT(AES_DECRYPT(address1,'" & pincode & "'),' ',AES_DECRYPT(address2,'" & pincode & "')), CONCAT(city,', ',state,' ',zipcode) FROM customers_addresses WHERE address_id = " & custAddressID
                 custAddress = mQuery.SelectString(mSQL, 0) & "\par" & Microsoft.VisualBasic.vbCrLf & mQuery.SelectString(mSQL, 1)
-                dineHead = "Delivery Order" & Microsoft.VisualBasic.vbCrLf & custFirst & "\par" & Microsoft.VisualBasic.vbCrLf & custPhone & "\par" & Microsoft.VisualBasic.vbCrLf & custAddress & "\par" & Microsoft.VisualBasic.vbCrLf & "Order should be ready at: " & readyDate
+                dineHead = "Delivery Order" & "\par" & Microsoft.VisualBasic.vbCrLf & custFirst & "\par" & Microsoft.VisualBasic.vbCrLf & custPhone & "\par" & Microsoft.VisualBasic.vbCrLf & custAddress & "\par" & Microsoft.VisualBasic.vbCrLf & "Order should be ready at: " & readyDate
             Case "L"            'table service
                 dineHead = "Table Service Order"
             Case "B"            'bar order
@@ -403,14 +403,14 @@ Partial Public Class Orders
                         Dim ostr As String = mReaderOption.GetString(0)
                         '***KITCHEN READABLE ITEM - TEXT***
                         itemSQL = "SELECT text FROM lang_options WHERE option_id = " & mReaderOption.GetValue(2)
+                        optEncoded = ""
                         If mQuery.NumRows(itemSQL) <> 0 Then
                             string2 = mQuery.SelectString(itemSQL, 0)
-                            optEncoded = ""
                             optEncoded = AsciiEncode(CStr(string2))
-                            string1 = string1 & "\par" & Microsoft.VisualBasic.vbCrLf & "\f1\fs40  " & spacer & optEncoded & " \f0\fs20"
+                            optEncoded = "\f1\fs40  " & spacer & optEncoded & " \f0\fs20\par" & Microsoft.VisualBasic.vbCrLf
                         End If
                         '*********
-                        returnString = returnString & "\fs24 " & tag & optModifier & " " & mReaderOption.GetString(0) & " " & spec & "\fs20\par" & Microsoft.VisualBasic.vbCrLf
+                        returnString = returnString & "\fs24 " & tag & optModifier & " " & mReaderOption.GetString(0) & " " & spec & "\fs20\par" & Microsoft.VisualBasic.vbCrLf & optEncoded
                     Loop
                     mReaderOption.Close()
                     mConnOption.Close()
@@ -418,6 +418,7 @@ Partial Public Class Orders
                 Catch oEx As MySqlException
                     mConnOption.Dispose()
                     AppEventLog(oEx, "")
+                    Throw
                 End Try
 
             Loop
@@ -427,10 +428,10 @@ Partial Public Class Orders
         Catch oEx As MySqlException
             mConn.Dispose()
             AppEventLog(oEx, "")
+            Throw
         End Try
 
-        ' The footer is added even when the item query failed and was logged, so a ticket can show
-        ' a station count of 0.
+        ' The footer is added after all item rows have been read.
         returnString = returnString & "\par" & Microsoft.VisualBasic.vbCrLf _
                 & "\par" & Microsoft.VisualBasic.vbCrLf _
                 & "Station Items: " & count & "\par" & Microsoft.VisualBasic.vbCrLf _
