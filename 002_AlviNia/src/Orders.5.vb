@@ -166,7 +166,12 @@ Partial Public Class Orders
                 seatReader = seatCmd.ExecuteReader()
                 ' With no matching seat, an empty string is returned instead of a header with no
                 ' items.
-                If seatReader.HasRows = 0 Then Return ""
+                If seatReader.HasRows = 0 Then
+                    seatReader.Close()
+                    seatConn.Close()
+                    seatConn.Dispose()
+                    Return ""
+                End If
                 Do While seatReader.Read()
                     mSQL = "SELECT null, SUM(quantity), item_name, price, itemID, printed, print_priority, printer1, printer2, special_id, seat FROM pending_order WHERE id = '" & orderID & _
                     "' AND " & kString & _
@@ -315,7 +320,7 @@ Partial Public Class Orders
                                                 Dim asciiText As String = SelectString(sql, 0)
                                                 Dim rtfText As String = ""
                                                 rtfText = AsciiEncode(asciiText)
-                                                itemRtf = itemRtf & "\par" & vbCrLf & "\f1\fs40  " & q & rtfText & " \f0\fs20"
+                                                optPrice = optPrice & "\par" & vbCrLf & "\f1\fs40  " & q & rtfText & " \f0\fs20"
                                             End If
 
                                             'size 24: changed to not bold for readability
@@ -495,7 +500,7 @@ Partial Public Class Orders
                                 Dim asciiText As String = SelectString(sql, 0)
                                 Dim rtfText As String = ""
                                 rtfText = AsciiEncode(asciiText)
-                                itemRtf = itemRtf & "\par" & vbCrLf & "\f1\fs40  " & q & rtfText & " \f0\fs20"
+                                optPrice = optPrice & "\par" & vbCrLf & "\f1\fs40  " & q & rtfText & " \f0\fs20"
                             End If
 
                             'size 24, changed to not bold for readability
@@ -506,6 +511,7 @@ Partial Public Class Orders
                         optConn.Dispose()
                     Catch myerror As MySql.Data.MySqlClient.MySqlException
                         optConn.Dispose()
+                        NonQuery("UPDATE pending_order SET printed = '" & mReader.GetString(5) & "' WHERE unique_id = '" & mReader.GetValue(0) & "'")
                         AppEventLog(myerror, "")
                     End Try
                     'END PRINT OPTIONS
@@ -527,9 +533,9 @@ Partial Public Class Orders
         "Term: " & terminal & "\par" & _
         vbCrLf & timeStamp
 
-        ' Notes go after the timestamp and are appended raw into the RTF.
+        ' Notes go after the timestamp, with RTF control characters escaped.
         mSQL = "SELECT notes FROM orders WHERE order_id = " & orderID
-        If SelectString(mSQL, 0) <> "" Then kitchen_rtf = kitchen_rtf & "\par" & vbCrLf & "\par" & vbCrLf & "Order Notes: \par" & vbCrLf & SelectString(mSQL, 0)
+        If SelectString(mSQL, 0) <> "" Then kitchen_rtf = kitchen_rtf & "\par" & vbCrLf & "\par" & vbCrLf & "Order Notes: \par" & vbCrLf & Replace(Replace(Replace(SelectString(mSQL, 0), "\", "\\"), "{", "\{"), "}", "\}")
 
         'Return the completed kitchen page
         Return kitchen_rtf
