@@ -210,17 +210,17 @@ Partial Public Class Orders
         'Print Order
         '
         highPriority = 0
-        mSQL = "SELECT SUM(quantity), item_name, itemID, printed, print_priority, printer1, printer2, price " & _
+        mSQL = "SELECT SUM(quantity), item_name, itemID, printed, print_priority, printer1, printer2, price, unique_id " & _
                "FROM pending_order " & _
-               "WHERE id = '" & orderID & "' AND " & status & " AND (printer1 = '" & stationID & "' OR printer2 = '" & stationID & "') AND item_id = 0"
+               "WHERE id = '" & orderID & "' AND " & status & " AND (printer1 = '" & stationID & "' OR printer2 = '" & stationID & "') AND item_id = 0 GROUP BY unique_id"
         Try
             mConn = New MySqlConnection(mConnString)
             mConn.Open()
             mCommand = New MySqlCommand(mSQL, mConn)
             mReader = mCommand.ExecuteReader
-            ' When no rows match, an empty string is returned at once and the header built so far
-            ' is discarded.
-            If mReader.HasRows = False Then
+            ' When neither open nor regular items match, an empty string is returned at once and
+            ' the header built so far is discarded.
+            If mReader.HasRows = False And mQuery.NumRows("SELECT null FROM pending_order WHERE id = '" & orderID & "' AND " & status & " AND (printer1 = '" & stationID & "' OR printer2 = '" & stationID & "') AND itemID <> 0") = 0 Then
                 'No items in order
                 order_section = ""
                 mReader.Close()
@@ -254,7 +254,7 @@ Partial Public Class Orders
                     tempPrice = Format(mReader.GetDecimal(7), "c")
                 End If
 
-                temp = "SELECT item_abb FROM menu_items WHERE item_id = '" & MySqlHelper.EscapeString(mReader.GetValue(1).ToString()) & "'"
+                temp = "SELECT item_abb FROM menu_items WHERE item_id = '" & MySqlHelper.EscapeString(mReader.GetValue(2).ToString()) & "'"
                 ' When an abbreviation is found it replaces the full item name on the ticket.
                 If mQuery.SelectString(temp, 0) <> "" Then
                     tempString = tempString & mReader.GetValue(0) & temp_num_space & mQuery.SelectString(temp, 0) & " " & tempPrice
@@ -283,17 +283,17 @@ Partial Public Class Orders
                 'Mark as being printed
                 If mReader.GetValue(5) = 0 Or mReader.GetValue(6) = 0 Then
                     'Mark as printed on first station of two because this item belongs to both
-                    mSQL = "UPDATE pending_order SET printed = 'Y' WHERE unique_id = '" & mReader.GetValue(0) & "'"
+                    mSQL = "UPDATE pending_order SET printed = 'Y' WHERE unique_id = '" & mReader.GetValue(8) & "'"
                     mQuery.NonQuery(mSQL)
                 ElseIf mReader.GetValue(5) <= stationID And mReader.GetValue(6) <= stationID Then
                     'Mark as printed on second of the two stations 
-                    mSQL = "UPDATE pending_order SET printed = 'Y' WHERE unique_id = '" & mReader.GetValue(0) & "'"
+                    mSQL = "UPDATE pending_order SET printed = 'Y' WHERE unique_id = '" & mReader.GetValue(8) & "'"
                     mQuery.NonQuery(mSQL)
                 End If
 
-                ' This fetches every pending row of the grouped item for this station, so each
-                ' row's modifiers print under the one summed line.
-                mSQL = "SELECT unique_id, quantity FROM pending_order WHERE id = '" & orderID & "' AND " & status & " AND (printer1 = '" & stationID & "' OR printer2 = '" & stationID & "') AND itemID = '" & mReader.GetValue(2) & "'"
+                ' This fetches the pending row of this open item for this station, so its
+                ' modifiers print under its line.
+                mSQL = "SELECT unique_id, quantity FROM pending_order WHERE id = '" & orderID & "' AND " & status & " AND (printer1 = '" & stationID & "' OR printer2 = '" & stationID & "') AND unique_id = '" & mReader.GetValue(8) & "'"
                 ' A MySqlDataReader keeps its connection busy until closed, so this nested query
                 ' needs its own connection while mReader is still open.
                 Dim tConn As New MySqlConnection(mConnString)
@@ -396,7 +396,7 @@ Partial Public Class Orders
         'Print all items that need to be cut
         '
         highPriority = 0
-        mSQL = "SELECT SUM(quantity), item_name, itemID, printed, print_priority, printer1, printer2, price " & _
+        mSQL = "SELECT SUM(quantity), item_name, itemID, printed, print_priority, printer1, printer2, price, unique_id " & _
                "FROM pending_order " & _
                "WHERE id = '" & orderID & "' AND " & status & " AND (printer1 = '" & stationID & "' OR printer2 = '" & stationID & "') AND itemID <> 0 " & _
                "GROUP BY itemID ORDER BY print_priority"
@@ -405,7 +405,7 @@ Partial Public Class Orders
             mConn.Open()
             mCommand = New MySqlCommand(mSQL, mConn)
             mReader = mCommand.ExecuteReader
-            If mReader.HasRows = False Then
+            If mReader.HasRows = False And itemCount = 0 Then
                 'No items in order
                 order_section = ""
                 mReader.Close()
@@ -436,7 +436,7 @@ Partial Public Class Orders
                     tempPrice = Format(mReader.GetDecimal(7), "c")
                 End If
 
-                temp = "SELECT item_abb FROM menu_items WHERE item_id = '" & MySqlHelper.EscapeString(mReader.GetValue(1).ToString()) & "'"
+                temp = "SELECT item_abb FROM menu_items WHERE item_id = '" & MySqlHelper.EscapeString(mReader.GetValue(2).ToString()) & "'"
                 If mQuery.SelectString(temp, 0) <> "" Then
                     tempString = tempString & mReader.GetValue(0) & temp_num_space & mQuery.SelectString(temp, 0) & " " & tempPrice
                 Else
@@ -459,11 +459,11 @@ Partial Public Class Orders
                 'Mark as being printed
                 If mReader.GetValue(5) = 0 Or mReader.GetValue(6) = 0 Then
                     'Mark as printed on first station of two because this item belongs to both
-                    mSQL = "UPDATE pending_order SET printed = 'Y' WHERE unique_id = '" & mReader.GetValue(0) & "'"
+                    mSQL = "UPDATE pending_order SET printed = 'Y' WHERE unique_id = '" & mReader.GetValue(8) & "'"
                     mQuery.NonQuery(mSQL)
                 ElseIf mReader.GetValue(5) <= stationID And mReader.GetValue(6) <= stationID Then
                     'Mark as printed on second of the two stations 
-                    mSQL = "UPDATE pending_order SET printed = 'Y' WHERE unique_id = '" & mReader.GetValue(0) & "'"
+                    mSQL = "UPDATE pending_order SET printed = 'Y' WHERE unique_id = '" & mReader.GetValue(8) & "'"
                     mQuery.NonQuery(mSQL)
                 End If
 
