@@ -214,6 +214,10 @@ Partial Public Class Orders
                 ' No seat rows means nothing for this station, so the empty string tells the
                 ' caller there is no ticket.
                 If Not seatReader.HasRows Then
+                    seatReader.Close()
+                    seatCom.Dispose()
+                    seatConn.Close()
+                    seatConn.Dispose()
                     CreateKitchenReceiptBySeat = ""
                     Exit Function
                 End If
@@ -228,15 +232,22 @@ Partial Public Class Orders
                         mReader = mCommand.ExecuteReader
 
                         ' Every seat comes from the same filter, but if a seat query still returns
-                        ' no rows, the whole ticket built so far is dropped and an empty string is
-                        ' returned.
+                        ' no rows, that seat is skipped. The ticket is dropped and an empty string
+                        ' returned only when no item has been added to it yet.
                         If Not mReader.HasRows Then
-                            finalString = ""
                             mReader.Close()
                             mConn.Close()
                             mConn.Dispose()
-                            CreateKitchenReceiptBySeat = finalString
-                            Exit Function
+                            If itemCount = 0 Then
+                                finalString = ""
+                                seatReader.Close()
+                                seatCom.Dispose()
+                                seatConn.Close()
+                                seatConn.Dispose()
+                                CreateKitchenReceiptBySeat = finalString
+                                Exit Function
+                            End If
+                            Continue Do
                         End If
 
                         Do While mReader.Read
