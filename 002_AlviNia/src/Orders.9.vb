@@ -287,7 +287,7 @@ Partial Public Class Orders
                     mReader2.Close()
                     conn2.Close()
                     conn2.Dispose()
-                Catch ex As MySqlException
+                Catch ex As Exception
                     conn2.Dispose()
                     ErrorLog.AppEventLog(ex, "")
                 End Try
@@ -296,9 +296,11 @@ Partial Public Class Orders
             mConn.Close()
             mConn.Dispose()
 
-        Catch ex As MySqlException
+        Catch ex As Exception
+            If mReader IsNot Nothing AndAlso Not mReader.IsClosed Then mReader.Close()
             mConn.Dispose()
             ErrorLog.AppEventLog(ex, "")
+            Return ""
         End Try
 
         'Print out item totals
