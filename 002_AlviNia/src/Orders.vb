@@ -20,15 +20,15 @@ Partial Public Class Orders
     Public Function CreateOrderID(ByVal terminal As String)
         mSQL = "INSERT INTO orders_id (terminal) VALUES ('" & mQuery.EscapeString(terminal) & "')"
         mQuery.NonQuery(mSQL)
-        ' This is the largest order_id across all terminals, read back after the insert.
-        mSQL = "SELECT MAX(order_id) AS maximum FROM orders_id"
+        ' This is the largest order_id for this terminal, read back after the insert.
+        mSQL = "SELECT MAX(order_id) AS maximum FROM orders_id WHERE terminal = '" & mQuery.EscapeString(terminal) & "'"
         Dim returnID As Integer = mQuery.SelectInteger(mSQL, 0)
         Return returnID
     End Function
     Public Function GetUniqueID(ByVal terminal As String)
         mSQL = "INSERT INTO orders_unique (terminal) VALUES ('" & mQuery.EscapeString(terminal) & "')"
         mQuery.NonQuery(mSQL)
-        mSQL = "SELECT MAX(unique_id) AS maximum FROM orders_unique"
+        mSQL = "SELECT MAX(unique_id) AS maximum FROM orders_unique WHERE terminal = '" & mQuery.EscapeString(terminal) & "'"
         Dim returnID As Integer = mQuery.SelectInteger(mSQL, 0)
         Return returnID
     End Function
@@ -36,7 +36,7 @@ Partial Public Class Orders
     Public Function GetOrderSpecialID(ByVal terminal As String, ByVal orderID As Integer, ByVal specialID As Integer)
         mSQL = "INSERT INTO orders_special_id (special_id, order_id, terminal) VALUES ('" & specialID & "','" & orderID & "','" & mQuery.EscapeString(terminal) & "')"
         mQuery.NonQuery(mSQL)
-        mSQL = "SELECT MAX(special_uid) AS maximum FROM orders_special_id"
+        mSQL = "SELECT MAX(special_uid) AS maximum FROM orders_special_id WHERE terminal = '" & mQuery.EscapeString(terminal) & "'"
         Dim returnID As Integer = mQuery.SelectInteger(mSQL, 0)
         Return returnID
     End Function
@@ -83,9 +83,10 @@ Partial Public Class Orders
         Catch ex As MySql.Data.MySqlClient.MySqlException
             mConn.Dispose()
             ErrorLog.AppEventLog(ex, "")
+            Return
         End Try
 
-        ' These updates sit after the Try, so they run even when copying lines to sales_items
+        ' These updates sit after the Try and are skipped when copying lines to sales_items
         ' threw a MySqlException. They also close every line of the ticket, including those with
         ' itemID <= 0.
         mSQL = "UPDATE pending_order SET status = 'C' WHERE id = '" & orderID & "' AND ticket = '" & ticketID & "'"
@@ -215,11 +216,11 @@ Partial Public Class Orders
 
 
                             If points >= mReader.GetDecimal(2) Then
-                                ' Assigning the Decimal quotient to an Integer rounds to nearest
-                                ' with ties to even. For example, 250 spent at 100 per award gives
-                                ' 2.5, so 2 awards; 270 gives 2.7, so 3 awards. The amount written
-                                ' is points_received times that count.
-                                ptUsed = points / mReader.GetDecimal(2)
+                                ' The Decimal quotient is truncated to whole awards. For example,
+                                ' 250 spent at 100 per award gives 2.5, so 2 awards; 270 gives
+                                ' 2.7, so 2 awards. The amount written is points_received times
+                                ' that count.
+                                ptUsed = Int(points / mReader.GetDecimal(2))
                                 mSQL = "INSERT INTO customers_vip_points (vip_card_id, points, date, points_id) VALUES (" & vipCard & ",'" & mReader.GetValue(1) * ptUsed & "','" & Format(Now, "yyyyMMddHHmmss") & "','" & mReader.GetValue(4) & "')"
                                 mQuery.NonQuery(mSQL)
                             End If
