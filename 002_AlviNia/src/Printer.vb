@@ -104,7 +104,7 @@ Public Class Printer
             printNum = i - 1
 
             ' Nothing is queued for an empty receipt slot or an unnamed printer.
-            If mReceipt(printNum) <> "" And printerName <> "" Then
+            If printerName <> "" AndAlso mReceipt(printNum) <> "" Then
                 timeStr = Format(Now, "yyyyMMddHHmmss")
                 ' Type is "K", or "W" when that printer's win_drivers_n setting is "Y".
                 ShortForm = "K"
