@@ -106,18 +106,9 @@ Public Class User
         Dim currentHrStr As String = Format(Now, "HHmm")
 
         '-- Calculate mins
-        Dim minsLate As Integer = (shiftStr - currentHrStr)
-        ' The times are HHmm numbers, so each hour counts as 100 instead of 60. For example, 1030
-        ' - 0815 gives 215, which becomes 135. Positive means early and negative means late.
-        For i As Integer = 23 To 1 Step -1
-            If minsLate > (100 * i) Then
-                minsLate = (minsLate - (40 * i))
-                Exit For
-            ElseIf minsLate < (-100 * i) Then
-                minsLate = (minsLate + (40 * i))
-                Exit For
-            End If
-        Next
+        Dim minsLate As Integer = (CInt(shiftHrStr) * 60 + CInt(shiftMinStr)) - (CInt(Left(currentHrStr, 2)) * 60 + CInt(Right(currentHrStr, 2)))
+        ' Both times are converted to minutes since midnight before subtracting. For example, 1030
+        ' - 0815 gives 135. Positive means early and negative means late.
 
         '-- Too Early
         mSQL = "SELECT early_limit FROM employees_schedule_settings"
