@@ -161,7 +161,7 @@ Public Class Tills
             mConn.Dispose()
 
             mSQL = "UPDATE tills_register SET status = 'T' WHERE terminal = '" & SqlText(fromTerminal) & _
-                "' AND register_id = '" & fromRegisterID & "' AND status = 'U'"
+                "' AND register_id = '" & fromRegisterID & "' AND status = 'O'"
             mQuery.NonQuery(mSQL)
 
         Catch e As MySql.Data.MySqlClient.MySqlException
@@ -174,6 +174,8 @@ Public Class Tills
 
     Public Sub ChangeEmployeeToRegister(ByVal fromEmployeeID As Integer, _
             ByVal toTerminal As String, ByVal toRegisterID As Integer)
+
+        Dim toTillID As Integer = CheckTillOpen(toRegisterID, toTerminal)
 
         mSQL = "SELECT cash_paid, credit_paid, check_paid, giftcard_paid, tips, trans_date, invoice_id " & _
                 "FROM tills_employees WHERE employee_id = '" & _
@@ -188,10 +190,10 @@ Public Class Tills
             ' The copied rows keep fromEmployeeID as employee_id, so the drawer still records who
             ' took the money in.
             While mReader.Read() 'there will only be one row
-                mSQL = "INSERT INTO tills_register_trans (terminal, register_id, employee_id, " &
+                mSQL = "INSERT INTO tills_register_trans (till_id, terminal, register_id, employee_id, " &
                     "cash_paid, credit_paid, check_paid, giftcard_paid, " &
                     "tips, trans_date, invoice_id) " &
-                    "VALUES ('" & SqlText(toTerminal) & "','" & toRegisterID & "','" & fromEmployeeID & "','" & _
+                    "VALUES ('" & toTillID & "','" & SqlText(toTerminal) & "','" & toRegisterID & "','" & fromEmployeeID & "','" & _
                     mReader.GetDecimal(0) & "','" & mReader.GetDecimal(1) & "','" & mReader.GetDecimal(2) & "','" & _
                     mReader.GetDecimal(3) & "','" & mReader.GetDecimal(4) & "','" & mReader.GetDecimal(5) & "','" & _
                     mReader.GetDecimal(6) & "')"
@@ -285,7 +287,8 @@ Public Class Tills
             startingFunds & "')"
         mQuery.NonQuery(mSQL)
 
-        mSQL = "SELECT MAX(till_id) AS tillID FROM tills_register"
+        mSQL = "SELECT MAX(till_id) AS tillID FROM tills_register WHERE terminal = '" & SqlText(terminal) & _
+            "' AND register_id = '" & registerID & "'"
         Return mQuery.SelectInteger(mSQL, 0)
     End Function
 
@@ -580,8 +583,8 @@ Public Class Tills
                     Dim catName As String = mReader.GetString(1)
 
                     Dim catSalesDue As Decimal = 0
-                    mSQL = "SELECT percentage FROM fee_groups_split WHERE split_type = 'revenue' AND group_cat = " & _
-                        catId
+                    mSQL = "SELECT percentage FROM fee_groups_split WHERE split_type = 'revenue' AND group_id = " & fee_group & _
+                        " AND group_cat = " & catId
                     ' Each category's revenue share of totalSales is taken out of credit tips.
                     ' Example: totalSales 1000 with categories at 30% and 20% takes creditTips
                     ' from 80 to 80 − 300 − 200 = −420.
