@@ -124,7 +124,7 @@ Public Class VIPCard
     End Sub
 
     Public Function LoadVIP(ByVal vipCustID As Integer) As Integer
-        vipCustID = vipCustID
+        Me.vipCustID = vipCustID
 
         mSQL = "SELECT AES_DECRYPT(fname,'ENCRYPTION_KEY'), AES_DECRYPT(lname,'ENCRYPTION_KEY'), AES_DECRYPT(email,'ENCRYPTION_KEY'), AES_DECRYPT(phone,'ENCRYPTION_KEY'), AES_DECRYPT(address1,'ENCRYPTION_KEY'), AES_DECRYPT(address2,'ENCRYPTION_KEY'), city, state, zipcode FROM customers WHERE customer_id = " & vipCustID
         fName = mQuery.SelectString(mSQL, 0)
@@ -235,7 +235,7 @@ Public Class VIPCard
         mSQL = "INSERT INTO customers_vip_points_used (customer_id, points, date, coupon_id, order_id, location_id) VALUES (" & vipCustID & ", " & points & ", '" & mDate & "', " & coupon_id & ", " & orderID & ", " & locationID & ")"
         mQuery.NonQuery(mSQL)
 
-        pointsTotal = pointsTotal - points
+        pointsUsed = pointsUsed + points
         pointsAvailable = pointsAvailable - points
     End Sub
 
@@ -283,7 +283,7 @@ Public Class VIPCard
             conn2.Dispose()
         Catch ex As Exception
             AppEventLog(ex, mSQL)
-            conn2.Dispose()
+            If conn2 IsNot Nothing Then conn2.Dispose()
         End Try
 
         Dim points_type As String
@@ -309,9 +309,9 @@ Public Class VIPCard
                         mSQL = "SELECT COUNT(*) FROM customers_vip_orders WHERE customer_id = " & vipCustID & " AND date > " & reader1.GetString(3)
                         points_qtyPer = mQuery.SelectInteger(mSQL, 0)
                         'minus points already cashed in
-                        mSQL = "SELECT SUM(points) FROM customers_vip_points WHERE customer_id = " & vipCustID & " AND points_id = " & reader1.GetValue(4)
-                        ' Points already recorded under this qualifier, times its condition, are
-                        ' taken off the count. Condition 5, 12 orders, 1 point recorded: 12 - 5 =
+                        mSQL = "SELECT COUNT(*) FROM customers_vip_points WHERE customer_id = " & vipCustID & " AND points_id = " & reader1.GetValue(4)
+                        ' Awards already recorded under this qualifier, times its condition, are
+                        ' taken off the count. Condition 5, 12 orders, 1 award recorded: 12 - 5 =
                         ' 7, which is still at least 5, so it awards again.
                         points_qtyPer = points_qtyPer - (mQuery.SelectInteger(mSQL, 0) * reader1.GetValue(2))
 
@@ -325,15 +325,15 @@ Public Class VIPCard
                         points_amount = mQuery.SelectDecimal(mSQL, 0)
                         'minus points already cashed in
                         mSQL = "SELECT SUM(points) FROM customers_vip_points WHERE customer_id = " & vipCustID & " AND points_id = " & reader1.GetValue(4)
-                        ' Points already recorded under this qualifier, times the condition, are
-                        ' treated as spend already used up.
-                        points_pointsReceived = mQuery.SelectInteger(mSQL, 0) * reader1.GetValue(2)
+                        ' Points already recorded under this qualifier, divided by the points per
+                        ' threshold and times the condition, are treated as spend already used up.
+                        points_pointsReceived = mQuery.SelectInteger(mSQL, 0) / reader1.GetValue(1) * reader1.GetValue(2)
                         points_amount = points_amount - points_pointsReceived
 
                         If points_amount >= reader1.GetValue(2) Then
-                            ' Decimal to Integer rounds rather than truncates: condition 50, spend
-                            ' 180, 1 point recorded gives 130 / 50 = 2.6, so mPoints is 3.
-                            Dim mPoints As Integer = points_amount / reader1.GetValue(2)
+                            ' Only whole thresholds count: condition 50, spend
+                            ' 180, 1 point recorded gives 130 / 50 = 2.6, so mPoints is 2.
+                            Dim mPoints As Integer = Fix(points_amount / reader1.GetValue(2))
                             AddPoints(reader1.GetValue(1) * mPoints, reader1.GetValue(4), orderID)
                         End If
                 End Select
@@ -344,7 +344,7 @@ Public Class VIPCard
             conn1.Dispose()
         Catch ex As Exception
             AppEventLog(ex, mSQL)
-            conn1.Dispose()
+            If conn1 IsNot Nothing Then conn1.Dispose()
         End Try
     End Sub
 End Class
