@@ -347,11 +347,16 @@ Public Class frmAccount
         ' An mAccountID of 0 marks a new account, as set by the New Account button.
         If mAccountID = 0 Then
             ' The date is written in the same yyyyMMddHHmmss form that order_date uses.
-            mSQL = "INSERT INTO accounts (account_name, customer_id, date) VALUES (@p0," & mCustomerID & "," & Format(Now(), "yyyyMMddHHmmss") & ")"
-            ExecuteWithParameters(mSQL, txtAccountName.Text)
+            mSQL = "INSERT INTO accounts (account_name, customer_id, date) VALUES (@p0," & mCustomerID & "," & Format(Now(), "yyyyMMddHHmmss") & "); SELECT CAST(SCOPE_IDENTITY() AS int)"
+            Dim accountResult As Object = ExecuteWithParameters(mSQL, txtAccountName.Text)
+            If accountResult Is Nothing OrElse IsDBNull(accountResult) Then
+                Using frmDialog As New frmDialog("The account could not be created.")
+                    frmDialog.ShowDialog()
+                End Using
+                Exit Sub
+            End If
 
-            mSQL = "SELECT MAX(account_id) FROM accounts"
-            mAccountID = mQuery.SelectInteger(mSQL, 0)
+            mAccountID = CInt(accountResult)
         Else
             ' For an existing account only the attached customer is saved. The name field is
             ' read-only in that case.
