@@ -59,6 +59,7 @@ Public Class frmApplyTrans
             mReader = mCommand.ExecuteReader
 
             'Read the data
+            cmbUsers.Items.Clear()
             Do While mReader.Read
                 'Create category object
                 empList = New Category(CInt(mReader.GetValue(0)), mReader.GetString(1))
