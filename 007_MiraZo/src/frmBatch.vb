@@ -106,6 +106,8 @@ Public Class frmBatch
                 End Select
             Else
                 MessageBox.Show("Can't connect to the OCPP Server that contains this transaction.")
+                DialogResult = Windows.Forms.DialogResult.Cancel
+                Close()
             End If
         ElseIf My.Settings.credit_processor = "PCCharge" Then
             With PCBatch
@@ -124,6 +126,8 @@ Public Class frmBatch
                 ' batched.
                 If .GetErrorCode() <> 0 Then 'if error occured print negative response
                     MessageBox.Show("The batch was unsuccessful." + vbCrLf + "Error Code: " & .GetErrorCode() & vbCrLf + "Error Description: " + .GetErrorDesc(), "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    DialogResult = Windows.Forms.DialogResult.Cancel
+                    Close()
                     Exit Sub
                 End If
 
@@ -327,9 +331,9 @@ Public Class frmBatch
                         ' Whatever the splits did not pay goes to the employee who rang the sale.
                         ' Example: a 10.00 tip with 30% paid out leaves 7.00. Decimal division can
                         ' leave a tiny positive amount: 10/3 paid three times sums to
-                        ' 9.9999999999999999999999999999, so a 0.0000000000000000000000000001 row
-                        ' is written.
-                        If tip_amount - tip_amount_paid > 0 Then
+                        ' 9.9999999999999999999999999999, so the remainder is rounded to the
+                        ' scale of the tip before it is compared.
+                        If Math.Round(tip_amount - tip_amount_paid, (Decimal.GetBits(tip_amount)(3) >> 16) And &HFF) > 0 Then
                             SQL = "INSERT INTO employees_tips_paycheck (credit_trans, date, employee_id, tip_amount, fee_group) VALUES ('" & trans_id & "','" & timestamp & "','" & user_id & "','" & (tip_amount - tip_amount_paid) & "','" & fee_group & "')"
 
                             Query.NonQuery(SQL)
