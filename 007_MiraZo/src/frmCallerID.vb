@@ -206,7 +206,7 @@ Public Class frmCallerID
                 ' When several customers share the phone number, the last row read wins.
                 While readData.Read
                     SearchCustID = readData.GetValue(0)
-                    SearchContact = readData.GetString(1) + " " + readData.GetString(2)
+                    SearchContact = readData.GetValue(1).ToString + " " + readData.GetValue(2).ToString
                 End While
             Else
                 SearchContactFound = False
@@ -218,11 +218,12 @@ Public Class frmCallerID
 
         Catch ex As Exception
             AppEventLog(ex, readSql)
+            SearchContactFound = False
         Finally
             conn.Dispose()
         End Try
 
-        ' After an exception the flag keeps its earlier value; HeardIt calls this after SetVars
+        ' After an exception the flag is False; HeardIt calls this after SetVars
         ' has cleared it to False.
         Return SearchContactFound
     End Function
