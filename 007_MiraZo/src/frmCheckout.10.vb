@@ -20,7 +20,7 @@ Partial Public Class frmCheckout
         End If
         ' This general confirmation runs even after the quick-pay confirmation, so with both
         ' enabled the user confirms twice.
-        If Query.GetSetting("payment_confirm", "settings_pos") = "Y" Then
+        If Query.GetSetting("payment_confirm", "settings_pos") = "Y" And IsNumeric(txtInput.Text) Then
             Using formConfirm As New frmPayConfirm(txtInput.Text, "Giftcard") 'confirm payment
                 If formConfirm.ShowDialog() <> Windows.Forms.DialogResult.Yes Then
                     Exit Sub
@@ -39,7 +39,7 @@ Partial Public Class frmCheckout
         pnlApproved.Visible = False
         pnlDeclined.Visible = False
         tender = "giftcard"
-        If txtInput.Text <> "" And Len(txtInput.Text) > 0 Then
+        If txtInput.Text <> "" And Len(txtInput.Text) > 0 And IsNumeric(txtInput.Text) Then
             ' The text is converted to a number for this comparison, so the entry must be numeric.
             ' Overpaying is blocked only when giftcard_over is N.
             If txtInput.Text > balance And mQuery.GetSetting("giftcard_over", "settings_pos") = "N" Then 'paid is over balance
@@ -111,7 +111,7 @@ Partial Public Class frmCheckout
                     ' and giftcardRedeemed still take the full amount. For example, with a first
                     ' giftcard payment of 25.00 against 20.00 due, giftcard_paid becomes 20.00 and
                     ' balance becomes -5.00.
-                    If giftcard_paid > balance Then giftcard_paid = balance 'if giftcard paid more than the balance, set giftcard paid to balance
+                    If CDec(txtInput.Text) > balance Then giftcard_paid -= CDec(txtInput.Text) - balance 'if giftcard amount is more than the balance, count only the balance toward giftcard paid
                     balance -= txtInput.Text 'reduce balance by giftcard amount
                     lblBalance.Text = String.Format("{0:c}", balance) 'show balance
                     ShowItems(orderID, prefix)
@@ -214,6 +214,10 @@ Partial Public Class frmCheckout
         Catch ex As SqlException
             MessageBox.Show("I regret to inform you that there has been an error. " & vbNewLine & "If you see this message again, please contact technical support. " & vbNewLine & "Error Description: " & ex.Message)
             conn.Dispose()
+        Finally
+            If myReader IsNot Nothing Then myReader.Close()
+            If myCommand IsNot Nothing Then myCommand.Dispose()
+            If conn IsNot Nothing Then conn.Dispose()
         End Try
     End Sub
     Private Sub CouponClick(ByVal sender As Object, ByVal e As System.EventArgs)
@@ -264,7 +268,7 @@ Partial Public Class frmCheckout
                                 ' A round-off item is added after every coupon application,
                                 ' including each automatic repeat.
                                 Cart.AddRoundOffItem(orderID, formMain.cartItems, formMain.cartOptions, ticketID, Order.GetUniqueID(My.Settings.terminal), My.Settings.terminal)
-                                balance = Format((Cart.GetGrandTotal(orderID, formMain.cartItems, formMain.cartOptions, ticketID) - cash_paid - credit_paid - check_paid - giftcard_paid), "c")
+                                balance = Format((Cart.GetGrandTotal(orderID, formMain.cartItems, formMain.cartOptions, ticketID) - cash_paid - credit_paid - check_paid - giftcard_paid + gratuityAmt), "c")
                                 mSQL = "SELECT auto_add_multiple FROM coupons_advanced WHERE coupon_id = " & couponID
                                 If mQuery.SelectString(mSQL, 0) = "Y" Then
                                     Dim mBool As Boolean = True
@@ -276,8 +280,8 @@ Partial Public Class frmCheckout
                                         If msg_auto = "" Then
                                             Cart.ApplyCoupon(couponID, orderID, ticketID, formMain._UserID, formMain.managerID)
                                             Cart.AddRoundOffItem(orderID, formMain.cartItems, formMain.cartOptions, ticketID, Order.GetUniqueID(My.Settings.terminal), My.Settings.terminal)
-                                            ' Totals inside the auto-add loop add gratuityAmt, but
-                                            ' the single apply above does not.
+                                            ' Totals inside the auto-add loop use the same formula
+                                            ' as the single apply above.
                                             balance = Format((Cart.GetGrandTotal(orderID, formMain.cartItems, formMain.cartOptions, ticketID) - cash_paid - credit_paid - check_paid - giftcard_paid + gratuityAmt), "c")
                                         Else
                                             mBool = False
@@ -293,7 +297,7 @@ Partial Public Class frmCheckout
                         Else
                             Cart.ApplyCoupon(couponID, orderID, ticketID, formMain._UserID, formMain.managerID)
                             Cart.AddRoundOffItem(orderID, formMain.cartItems, formMain.cartOptions, ticketID, Order.GetUniqueID(My.Settings.terminal), My.Settings.terminal)
-                            balance = Format((Cart.GetGrandTotal(orderID, formMain.cartItems, formMain.cartOptions, ticketID) - cash_paid - credit_paid - check_paid - giftcard_paid), "c")
+                            balance = Format((Cart.GetGrandTotal(orderID, formMain.cartItems, formMain.cartOptions, ticketID) - cash_paid - credit_paid - check_paid - giftcard_paid + gratuityAmt), "c")
                             mSQL = "SELECT auto_add_multiple FROM coupons_advanced WHERE coupon_id = " & couponID
                             If mQuery.SelectString(mSQL, 0) = "Y" Then
                                 Dim mBool As Boolean = True
