@@ -54,7 +54,7 @@ Partial Public Class frmCheckout
                     ' This loop only applies the coupon. The round-off item and balance are worked
                     ' out once, after it ends.
                     While Cart.CanUseCoupon(couponID, orderID, ticketID) = ""
-                        Cart.ApplyCoupon(couponID, orderID, ticketID, formMain._UserID, formMain.managerID)
+                        Cart.ApplyCoupon(couponID, orderID, ticketID, formMain._UserID, 0)
                     End While
                     Cart.AddRoundOffItem(orderID, formMain.cartItems, formMain.cartOptions, ticketID, Order.GetUniqueID(My.Settings.terminal), My.Settings.terminal)
                     balance = Format(Cart.GetGrandTotal(orderID, formMain.cartItems, formMain.cartOptions, ticketID) - cash_paid - credit_paid - check_paid - giftcard_paid + gratuityAmt, "c")
