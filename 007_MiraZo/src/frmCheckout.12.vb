@@ -85,6 +85,10 @@ Partial Public Class frmCheckout
                             If fAct.ShowDialog() = Windows.Forms.DialogResult.OK Then
 
                             Else
+                                myReader.Close()
+                                myCommand.Dispose()
+                                conn.Close()
+                                conn.Dispose()
                                 Exit Sub
                             End If
                         Finally
@@ -139,6 +143,7 @@ Partial Public Class frmCheckout
         Query.NonQuery(SQL)
 
         SQL = "UPDATE orders_taxes SET status = 'A' WHERE invoice_id = " & myinvoiceID
+        Query.NonQuery(SQL)
 
         ' This link row ties the invoice to the chosen account.
         SQL = "INSERT INTO accounts_order2account (account_id, invoice_id) VALUES (" & mAccountID & "," & myinvoiceID & ")"
@@ -331,11 +336,12 @@ Partial Public Class frmCheckout
             'remove the EBT tax allocated for the amount of EBT paid
             Dim ebt_percentage As Decimal = txtInput.Text / CDec(lblEBTTotal.Text)
             Dim ebtTaxDue As Decimal = CDec(Cart.GetEBTTaxTotal(orderID, formMain.cartItems, formMain.cartOptions, ticketID))
-            ebtTaxRemoved = ebtTaxDue * ebt_percentage
+            Dim ebtTaxPart As Decimal = ebtTaxDue * ebt_percentage
+            ebtTaxRemoved = ebtTaxRemoved + ebtTaxPart
 
             ' The tax label shows the order tax less the EBT tax removed.
             lblTaxTotal.Text = Format(Cart.GetTaxTotal(orderID, formMain.cartItems, formMain.cartOptions, ticketID) - ebtTaxRemoved, "c")
-            balance = balance - (txtInput.Text + ebtTaxRemoved)
+            balance = balance - (txtInput.Text + ebtTaxPart)
 
             lblBalance.Text = String.Format("{0:c}", balance)
 
