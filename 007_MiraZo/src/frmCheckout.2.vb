@@ -153,7 +153,7 @@ Partial Public Class frmCheckout
         End If
 
         If giftcert_paid <> 0 Then
-            Dim addRow As String() = {Nothing, Nothing, Nothing, Nothing, "Giftcard:", String.Format("{0:c}", giftcert_paid), Nothing}
+            Dim addRow As String() = {Nothing, Nothing, Nothing, Nothing, "Gift Certificate:", String.Format("{0:c}", giftcert_paid), Nothing}
             dgvCart.Rows.Add(addRow)
         End If
 
