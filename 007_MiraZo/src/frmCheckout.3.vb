@@ -83,6 +83,7 @@ Partial Public Class frmCheckout
                     Try
                         If frmOpenBank.ShowDialog() <> Windows.Forms.DialogResult.OK Then
                             Me.Close()
+                            Exit Sub
                         End If
                     Finally
                         frmOpenBank.Dispose()
