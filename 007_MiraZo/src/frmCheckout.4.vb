@@ -265,6 +265,10 @@ Partial Public Class frmCheckout
                                 Try
                                     If formValutecActivate.ShowDialog = Windows.Forms.DialogResult.OK Then
                                     Else
+                                        myReader.Close()
+                                        myCommand.Dispose()
+                                        conn.Close()
+                                        conn.Dispose()
                                         Exit Sub
                                     End If
                                 Finally
@@ -403,7 +407,11 @@ Partial Public Class frmCheckout
 
                     receiptR = ""
                     receiptR = receiptR & Order.CreateRegisterReceipt(chars, orderID, cash_paid, credit_paid, check_paid, giftcardRedeemed, giftcert_paid, ebt_paid, balance, formMain._Method, customerID, invoice, My.Settings.terminal, formMain._AddressID, ticketID, 0, False, depositRedeemed, gc_remaining) & vbCrLf
-                    SQL = "UPDATE orders_receipts SET receiptR = '" & Query.EscapeString(receiptR) & "' WHERE invoice_id = '" & invoice & "'"
+                    If ticketID = 1 Then
+                        SQL = "UPDATE orders_receipts SET receiptR = '" & Query.EscapeString(receiptR) & "' WHERE invoice_id = '" & invoice & "'"
+                    Else
+                        SQL = "INSERT INTO orders_receipts (invoice_id, receiptR) VALUES('" & invoice & "','" & Query.EscapeString(receiptR) & "')"
+                    End If
                     Query.NonQuery(SQL)
 
                     'TILLS
