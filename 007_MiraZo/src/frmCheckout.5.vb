@@ -370,7 +370,10 @@ Partial Public Class frmCheckout
     End Sub
 
     Private Sub Button22_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        txtInput.Text += "."
+        If InStr(txtInput.Text, ".") = 0 Then
+            If txtInput.Text = "" Then txtInput.Text = "0"
+            txtInput.Text += "."
+        End If
     End Sub
 
     Private Sub Button9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
