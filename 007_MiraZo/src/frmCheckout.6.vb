@@ -16,7 +16,7 @@ Partial Public Class frmCheckout
             End If
         End If
 
-        If txtInput.Text <> "" AndAlso Query.GetSetting("payment_confirm", "settings_pos", False, "") = "Y" Then
+        If txtInput.Text <> "" AndAlso IsNumeric(txtInput.Text) AndAlso Query.GetSetting("payment_confirm", "settings_pos", False, "") = "Y" Then
             Using pay As New frmPayConfirm(txtInput.Text, "Cash")
                 If pay.ShowDialog() <> Windows.Forms.DialogResult.Yes Then
                     Return
@@ -31,10 +31,10 @@ Partial Public Class frmCheckout
 
         tender = "cash"
 
-        If txtInput.Text <> "" And Len(txtInput.Text) > 0 Then
+        If txtInput.Text <> "" And Len(txtInput.Text) > 0 AndAlso IsNumeric(txtInput.Text) Then
 
-            ' The text converts implicitly to Decimal, so non-numeric input throws here before any
-            ' total changes.
+            ' The text converts implicitly to Decimal; non-numeric input reaches the prompt below
+            ' before any total changes.
             cash_paid += txtInput.Text
             paid += txtInput.Text
 
