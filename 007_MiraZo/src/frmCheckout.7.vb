@@ -16,7 +16,7 @@ Partial Public Class frmCheckout
         ' The payment_confirm check runs before any state is reset, so declining leaves the form
         ' unchanged apart from starting the cooldown.
         If Query.GetSetting("payment_confirm", "settings_pos", False, "") = "Y" Then
-            Using mConfirm As New frmPayConfirm(CDec(txtInput.Text), "Credit")
+            Using mConfirm As New frmPayConfirm(CDec(If(txtInput.Text = "", CStr(balance), txtInput.Text)), "Credit")
                 If mConfirm.ShowDialog = Windows.Forms.DialogResult.Yes Then
 
                 Else
