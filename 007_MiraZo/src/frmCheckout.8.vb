@@ -441,7 +441,7 @@ Partial Public Class frmCheckout
         If mQuery.GetSetting("receipt_box", "settings_pos", False, "") = "Y" Then
             ' The box opens with a full row of 42 stars, then a blank line with a star at each
             ' edge. It closes the same way in reverse.
-            strPrintHeader = strPrintHeader & value.Value & "|N" & New String("*"c, 42) & vbNewLine & MakePrintString(maxChars, "*", "*")
+            strPrintHeader = strPrintHeader & value.Value & "|N" & New String("*"c, 42) & vbNewLine & MakePrintString(maxChars, "*", "*") & vbNewLine
             mSQL = "SELECT line_text FROM receipt_lines ORDER BY line_num"
 
             Try
@@ -457,12 +457,12 @@ Partial Public Class frmCheckout
                     ' lines are left out of the box.
                     If myReader.GetString(0) <> "" Then
                         ' Centres a box line between the two border stars. The text gets maxChars
-                        ' - 2 - length padding, and CInt rounds halves to even. For a 13-character
-                        ' line, maxLength is 27, startAmt is CInt(13.5) = 14, and the odd
+                        ' - 2 - length padding, and halves round up. For a 13-character
+                        ' line, maxLength is 27, startAmt is Ceiling(13.5) = 14, and the odd
                         ' remainder trims endAmt to 13.
                         maxLength = maxChars - 2 - myReader.GetString(0).Length
-                        Dim startAmt As Integer = CInt((maxLength) / 2)
-                        Dim endAmt As Integer = CInt((maxLength) / 2)
+                        Dim startAmt As Integer = CInt(Math.Ceiling((maxLength) / 2))
+                        Dim endAmt As Integer = CInt(Math.Ceiling((maxLength) / 2))
                         Dim tempRemainder As Integer
                         Math.DivRem(maxLength, 2, tempRemainder)
 
