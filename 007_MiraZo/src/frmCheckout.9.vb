@@ -156,6 +156,8 @@ Partial Public Class frmCheckout
                         ' on with the next item.
                         myConnC.Dispose()
                         ErrorLog.AppEventLog(ex, "")
+                    Finally
+                        myConnC.Dispose()
                     End Try
 
                 End If
@@ -178,6 +180,8 @@ Partial Public Class frmCheckout
             ' logged.
             conn.Dispose()
             ErrorLog.AppEventLog(exc, "")
+        Finally
+            If conn IsNot Nothing Then conn.Dispose()
         End Try
 
 
