@@ -62,6 +62,20 @@ Public Class frmClock
         txtInput.Text &= "0"
     End Sub
     Dim clockUserID As Integer
+    Private clockBusy As Boolean
+
+    Private Sub RunClockUser(ByVal employeeID As Integer)
+        If clockBusy Then
+            Return
+        End If
+        clockBusy = True
+        Try
+            clockUserID = employeeID
+            ClockUser()
+        Finally
+            clockBusy = False
+        End Try
+    End Sub
 
 
     ''' <summary>
@@ -82,9 +96,8 @@ Public Class frmClock
     End Sub
 
     Private Sub ClockUser()
-        ' OnComplete runs ProcessFinger on a separate thread, so this re-enters on the UI thread
-        ' through Invoke. The Return stops the rest from running a second time on the calling
-        ' thread.
+        ' A call from another thread re-enters on the UI thread through Invoke. The Return stops
+        ' the rest from running a second time on the calling thread.
         If InvokeRequired Then
             Me.Invoke(New MethodInvoker(AddressOf ClockUser))
             Return
@@ -325,6 +338,7 @@ Public Class frmClock
             If Query.SelectString(SQL, 0) = "I" Then
                 formLogin.Capturer.EventHandler = formLogin
                 Me.Close()
+                Return
             End If
         End If
 
@@ -456,8 +470,7 @@ Public Class frmClock
 
         End If
 
-        clockUserID = employeeID
-        ClockUser()
+        RunClockUser(employeeID)
 
     End Sub
 
@@ -699,8 +712,7 @@ Public Class frmClock
 
         End If
 
-        clockUserID = employeeID
-        ClockUser()
+        RunClockUser(employeeID)
     End Sub
 
     Private fingerSample As DPFP.Sample
@@ -767,8 +779,7 @@ Public Class frmClock
                     Dim result As New DPFP.Verification.Verification.Result()
                     formLogin.Verificator.Verify(features, sampleTemplate, result)
                     If result.Verified Then
-                        clockUserID = reader.GetValue(1)
-                        ClockUser()
+                        Me.Invoke(New Action(Of Integer)(AddressOf RunClockUser), CInt(reader.GetValue(1)))
                         Exit Sub
                     End If
                 End While
