@@ -44,13 +44,23 @@ Public Class frmClock_Mgr
                 mEmp = New MELRATRA.Employee(MELRATRA.Security.returnConnStr(""), myReader.GetValue(0))
                 cmbEmployee.Items.Add(mEmp)
             End While
-            myReader.Close()
-            myConn.Close()
-            myConn.Dispose()
         Catch ex As SqlException
+            Dim Dialog As New frmDialog("Unable to load the employee list.")
+
+            Try
+                Dialog.ShowDialog()
+            Finally
+                Dialog.Dispose()
+            End Try
+        Finally
+            If myReader IsNot Nothing Then myReader.Close()
+            If myConn IsNot Nothing Then
+                myConn.Close()
+                myConn.Dispose()
+            End If
         End Try
 
-        cmbEmployee.SelectedIndex = 0
+        If cmbEmployee.Items.Count > 0 Then cmbEmployee.SelectedIndex = 0
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
