@@ -165,7 +165,7 @@ Public Class frmCombineTabs
 
         If first > 10 Then
             dgvDelivery.FirstDisplayedScrollingRowIndex = first - 10
-        Else
+        ElseIf first >= 0 Then
             dgvDelivery.FirstDisplayedScrollingRowIndex = 0
         End If
     End Sub
