@@ -26,14 +26,14 @@ Public Class frmConnectionIssue
         Dim bConnected As Boolean = False
 
         For Each itf As NetworkInterface In allitf
-            ' Only adapters whose names start with these prefixes are checked. One adapter that is
-            ' Up is enough.
-            If (itf.Name.StartsWith("Local Area Connection")) Then
+            ' Only adapters whose names start with these prefixes, or that are Ethernet or
+            ' wireless adapters, are checked. One adapter that is Up is enough.
+            If (itf.Name.StartsWith("Local Area Connection") Or itf.NetworkInterfaceType = NetworkInterfaceType.Ethernet) Then
                 If (itf.OperationalStatus = OperationalStatus.Up) Then
                     bConnected = True
                 End If
             End If
-            If (itf.Name.StartsWith("Wireless Network Connection")) Then
+            If (itf.Name.StartsWith("Wireless Network Connection") Or itf.NetworkInterfaceType = NetworkInterfaceType.Wireless80211) Then
                 If (itf.OperationalStatus = OperationalStatus.Up) Then
                     bConnected = True
                 End If
@@ -67,7 +67,7 @@ Public Class frmConnectionIssue
             Dim ipInfo As IPInterfaceProperties = Nothing
             Dim gatewayAddresses As GatewayIPAddressInformationCollection = Nothing
 
-            If (itf.Name.StartsWith("Local Area Connection") Or itf.Name.StartsWith("Wireless Network Connection")) Then
+            If (itf.Name.StartsWith("Local Area Connection") Or itf.Name.StartsWith("Wireless Network Connection") Or itf.NetworkInterfaceType = NetworkInterfaceType.Ethernet Or itf.NetworkInterfaceType = NetworkInterfaceType.Wireless80211) Then
                 ipInfo = itf.GetIPProperties
                 gatewayAddresses = ipInfo.GatewayAddresses
                 For Each igw As GatewayIPAddressInformation In gatewayAddresses
