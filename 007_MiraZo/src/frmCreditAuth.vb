@@ -236,6 +236,8 @@ L0:
             If .ValidCardLength(txtCard.Text) = False Then
                 MessageBox.Show("Invalid Card, Re-Enter", "Card Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Clear()
+                TrackData = ""
+                Manual = 0
                 txtCard.Focus()
                 tmrCard.Enabled = True
                 Exit Sub
@@ -324,6 +326,7 @@ L0:
                 TrackData = ""
                 Manual = 0
                 Clear()
+                tmrCard.Enabled = True
             End If
         End With
     End Sub
@@ -352,9 +355,8 @@ L0:
         receiptLine = mQuery.SelectString(mSQL, 4)
         slipString = FixedLen.Value + "|cA" + FixedLen.Value + "|bC" + restName + vbCrLf + address1 + vbCrLf + address2 + vbCrLf + vbCrLf
         Try
-            ' Drops the first 11 characters, which the slip replaces with 11 X's. A 15-digit
-            ' number keeps its last 4.
-            cardNum = cardNum.Substring(11, cardNum.Length - 11)
+            ' Keeps only the last 4 digits. The slip shows 11 X's in front of them.
+            cardNum = cardNum.Substring(cardNum.Length - 4)
         Catch
         End Try
         formMain.cardholder_name = custName
