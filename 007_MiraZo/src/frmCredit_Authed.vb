@@ -34,7 +34,7 @@ Public Class frmCredit_Authed
         If currentIndex >= 0 Then
             ' FirstDisplayedScrollingRowIndex is -1 when no row is shown, so an empty grid is
             ' skipped.
-            dgvCredit.FirstDisplayedScrollingRowIndex = currentIndex + 10
+            dgvCredit.FirstDisplayedScrollingRowIndex = Math.Min(currentIndex + 10, dgvCredit.RowCount - 1)
         End If
     End Sub
 
