@@ -110,6 +110,13 @@ Public Class frmCredit_Charge
 
         Exit Sub
 L0:
+        ErrorLog.AppEventLog(Err.GetException(), "")
+        tmrTimeout.Enabled = False
+        tmrReset.Enabled = False
+        Clear()
+        pnlCredit.Visible = True
+        tmrInput.Enabled = True
+        lblCredit.Text = "Card Read Error - Please Swipe Again"
 
     End Sub
 
@@ -164,8 +171,8 @@ L0:
             End If
             If Track2.Length > 0 Then
 
-                Track2.Replace(";", "")
-                Track2.Replace("?", "")
+                Track2 = Track2.Replace(";", "")
+                Track2 = Track2.Replace("?", "")
                 Dim EqualsPos As Integer
                 EqualsPos = Track2.IndexOf("=")
                 CardNumber = Track2.Substring(0, EqualsPos)
@@ -253,12 +260,12 @@ L0:
 
                 If .ValidCardLength(txtCard.Text) = False Then
 
-                    Clear()
                     tmrTimeout.Enabled = False
                     formCheckout.lblReason.Text = "Invalid Card."
                     formCheckout.lblDeclined.Text = "Card Read Error"
                     printString = CreateDeclinedSlip(txtName.Text.Trim, txtCard.Text.Trim, "Invalid Card", 0, mOrderID, mTicketID, "Card Read Error", "")
                     Printers.Print(My.Settings.station_printer, printString, My.Settings.terminal, "", "N", 0) 'LPT1
+                    Clear()
                     Me.DialogResult = Windows.Forms.DialogResult.Cancel
                     Me.Close()
                     Exit Sub
@@ -750,11 +757,11 @@ L0:
                 While mReader.Read
                     If Not mReader.GetString(0) = "" Then
                         Dim padding As Integer = ((lRecLineChars - 2) - mReader.GetString(0).Length)
-                        Dim front As Integer = padding / 2
-                        Dim back As Integer = padding / 2
+                        Dim front As Integer = padding \ 2
+                        Dim back As Integer = padding \ 2
                         Dim remainder As Integer
                         remainder = (padding Mod 2)
-                        If remainder = 1 Then back = back - 1
+                        If remainder = 1 Then back = back + 1
                         address3 = address3 & "*" & Space(front) & mReader.GetString(0) & Space(back) & "*" & vbNewLine
                     End If
                 End While
