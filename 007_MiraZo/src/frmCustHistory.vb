@@ -112,6 +112,8 @@ Public Class frmCustHistory
         Catch ex As Exception
             ' Log error
             ErrorLog.AppEventLog(ex, mSQL)
+            If mReader IsNot Nothing Then mReader.Close()
+            mConn.Dispose()
         End Try
 
         ' Setting SelectedIndex raises SelectedIndexChanged, so the newest order's items show as
@@ -355,6 +357,10 @@ Public Class frmCustHistory
             ' Log error
             ErrorLog.AppEventLog(ex, mSQL)
             mConn.Dispose()
+            MessageBox.Show("I regret to inform you that there has been an error. " & vbCrLf & _
+                            "If you see this message again, please contact technical support. " & vbCrLf & _
+                            "Error Description: " & ex.Message)
+            Exit Sub
         End Try
 
         msgDialog = New frmDialog("Date has been added to customer.")
