@@ -17,6 +17,7 @@ Public Class frmCustomBankClose
 
     Private mEmployeeID As Integer
     Private mFeeGroupID As Integer
+    Private mCreditTipsCO As Decimal
 
     ''' <summary>
     ''' feeGroup is the fee group ID used for the splits. 0 means no fee group.
@@ -116,6 +117,7 @@ Public Class frmCustomBankClose
         ' out of the credit tips shown. Example: 100 in credit tips with a setting of 0.03 gives 3
         ' here and 97 shown.
         Dim TotalCreditTips_CO As Decimal = TotalCreditTips_R * mQuery.GetSettingNum("credit_tip_per_rest", "settings_pos")
+        mCreditTipsCO = TotalCreditTips_CO
 
         'Take away credit tips per restaurant from credit tips
         TotalCreditTips_R -= TotalCreditTips_CO
@@ -157,8 +159,8 @@ Public Class frmCustomBankClose
     End Sub
 
     Private Sub Recalculate()
-        ' The credit-tip split here is taken from the value now in txtCreditTips.
-        Dim TotalCreditTips_CO As Decimal = txtCreditTips.Text * mQuery.GetSettingNum("credit_tip_per_rest", "settings_pos")
+        ' The credit-tip split here is the restaurant share worked out in LoadBankDetails.
+        Dim TotalCreditTips_CO As Decimal = mCreditTipsCO
         txtCashExp.Text = CDec(Format(CDec(txtCashTrans.Text) - CDec(txtCreditTips.Text) - CDec(txtCheckTips.Text) - CDec(txtGiftcardTips.Text), "c"))
         txtCreditExp.Text = CDec(Format(CDec(txtCreditTrans.Text) + CDec(txtCreditTips.Text) + TotalCreditTips_CO, "c"))
         txtCheckExp.Text = CDec(Format(CDec(txtCheckTrans.Text) + CDec(txtCheckTips.Text), "c"))
