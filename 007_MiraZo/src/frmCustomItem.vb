@@ -56,8 +56,10 @@ Public Class frmCustomItem
         cmbPrinter1.SelectedIndex = 0
         cmbPrinter2.SelectedIndex = 0
         cmbPrinter3.SelectedIndex = 0
-        ' Assumes menu_taxcodes has at least one row; the first by taxcode_id is the default.
-        cmbTaxcode.SelectedIndex = 0
+        ' The first row by taxcode_id is the default; with no rows nothing is selected.
+        If cmbTaxcode.Items.Count > 0 Then
+            cmbTaxcode.SelectedIndex = 0
+        End If
 
     End Sub
 
@@ -69,6 +71,10 @@ Public Class frmCustomItem
 
         ElseIf (Not IsNumeric(txtPrice.Text)) Then
             Using message = New frmDialog("Item price must be a valid decimal.")
+                message.ShowDialog()
+            End Using
+        ElseIf cmbTaxcode.SelectedItem Is Nothing Then
+            Using message = New frmDialog("You must select a tax code.")
                 message.ShowDialog()
             End Using
         Else
