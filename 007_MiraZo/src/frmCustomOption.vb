@@ -76,7 +76,7 @@ Public Class frmCustomOption
               My.Settings.terminal & "'," & _
               formMain.Time.returnTimeStamp(Now) & ",'" & _
               qry.EscapeString(txtName.Text) & "', " & _
-              price & ",'O','',CURRENT_TIMESTAMP)"
+              price.ToString(System.Globalization.CultureInfo.InvariantCulture) & ",'O','',CURRENT_TIMESTAMP)"
 
         qry.NonQuery(sql)
 
