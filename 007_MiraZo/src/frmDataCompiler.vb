@@ -179,14 +179,15 @@ Public Class frmDataCompiler
     Function returnConnString() As String
         'get connection string from the registry
         Dim key As RegistryKey = Registry.CurrentUser.OpenSubKey("SOFTWARE", True)
+        Dim regKey As RegistryKey = Nothing
         Try
             Dim serverStr As String
             Dim uidStr As String
             Dim pwdStr As String
             Dim dbaseStr As String
-            Dim regKey As RegistryKey = key.OpenSubKey("MELRATRA", True) 'open key
+            regKey = key.OpenSubKey("MELRATRA", True) 'open key
             If IsNothing(regKey) Then
-                key.CreateSubKey("OCPP")
+                regKey = key.CreateSubKey("MELRATRA")
             End If
 
             ' The function returns "CONN NOT SET!" when the key has no values or the server value
@@ -208,6 +209,9 @@ Public Class frmDataCompiler
             If txtboxResults IsNot Nothing Then
                 txtboxResults.Text &= "Exception: " & ex.Message & vbCrLf & "Source: " & ex.Source & vbCrLf
             End If
+        Finally
+            If regKey IsNot Nothing Then regKey.Close()
+            If key IsNot Nothing Then key.Close()
         End Try
         Return MELRATRA.Security.returnConnStr("")
     End Function
@@ -304,11 +308,11 @@ Public Class frmDataCompiler
     Private Sub datetimeStart_ValueChanged(sender As Object, e As EventArgs) Handles datetimeStart.ValueChanged
         ' The run button starts disabled in the designer, so changing a date is what first makes a
         ' run possible.
-        btnRun.Enabled = True
+        If total2run = 0 Then btnRun.Enabled = True
     End Sub
 
     Private Sub datetimeEnd_ValueChanged(sender As Object, e As EventArgs) Handles datetimeEnd.ValueChanged
-        btnRun.Enabled = True
+        If total2run = 0 Then btnRun.Enabled = True
     End Sub
 
     ''' <summary>
@@ -449,9 +453,9 @@ Public Class frmDataCompiler
     ''' </summary>
     Private Sub btnRun_Click(sender As Object, e As EventArgs) Handles btnRun.Click
         'get dates from formatted strings in date pickers
-        startDate = datetimeStart.Value & " 00:00:00"
+        startDate = datetimeStart.Value.ToString("yyyy-MM-dd", System.Globalization.CultureInfo.InvariantCulture) & " 00:00:00"
         ' The end time of 23:59:59 makes the whole end day part of the range.
-        endDate = datetimeEnd.Value & " 23:59:59"
+        endDate = datetimeEnd.Value.ToString("yyyy-MM-dd", System.Globalization.CultureInfo.InvariantCulture) & " 23:59:59"
 
         'reset text box
         txtboxResults.Text = ""
@@ -641,60 +645,78 @@ Public Class frmDataCompiler
         End If
     End Sub
 
+    Private Sub logWorkerError(e As System.ComponentModel.RunWorkerCompletedEventArgs)
+        If e.Error IsNot Nothing Then
+            calc.resultsStr &= "Exception: " & e.Error.Message & vbCrLf & "Source: " & e.Error.Source & vbCrLf
+            updateResults()
+        End If
+    End Sub
+
     ''' <summary>
     ''' Each finished job adds one to the overall count, whether the job succeeded or failed.
     ''' </summary>
     Private Sub bgworkerGiftCards_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bgworkerGiftCards.RunWorkerCompleted
+        logWorkerError(e)
         totalRan += 1
         updateTotal()
     End Sub
 
     Private Sub bgworkerSalesData_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bgworkerSalesData.RunWorkerCompleted
+        logWorkerError(e)
         totalRan += 1
         updateTotal()
     End Sub
 
     Private Sub bgworkerCatSales_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bgworkerCatSales.RunWorkerCompleted
+        logWorkerError(e)
         totalRan += 1
         updateTotal()
     End Sub
 
     Private Sub bgworkerInsOuts_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bgworkerInsOuts.RunWorkerCompleted
+        logWorkerError(e)
         totalRan += 1
         updateTotal()
     End Sub
 
     Private Sub bgworkerFeesCollected_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bgworkerFeesCollected.RunWorkerCompleted
+        logWorkerError(e)
         totalRan += 1
         updateTotal()
     End Sub
 
     Private Sub bgworkerPaymentMethod_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bgworkerPaymentMethod.RunWorkerCompleted
+        logWorkerError(e)
         totalRan += 1
         updateTotal()
     End Sub
 
     Private Sub bgworkerOrderMethod_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bgworkerOrderMethod.RunWorkerCompleted
+        logWorkerError(e)
         totalRan += 1
         updateTotal()
     End Sub
 
     Private Sub bgworkerCompData_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bgworkerCompData.RunWorkerCompleted
+        logWorkerError(e)
         totalRan += 1
         updateTotal()
     End Sub
 
     Private Sub bgworkerPreRemovals_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bgworkerPreRemovals.RunWorkerCompleted
+        logWorkerError(e)
         totalRan += 1
         updateTotal()
     End Sub
 
     Private Sub bgworkerPostRemovals_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bgworkerPostRemovals.RunWorkerCompleted
+        logWorkerError(e)
         totalRan += 1
         updateTotal()
     End Sub
 
     Private Sub bgworkerAccountData_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bgworkerAccountData.RunWorkerCompleted
+        logWorkerError(e)
         totalRan += 1
         updateTotal()
     End Sub
