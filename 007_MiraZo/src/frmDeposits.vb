@@ -46,6 +46,8 @@ Public Class frmDeposits
 
         Catch ex As Exception
             mConn.Dispose()
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
         End Try
 
         dgvReservations.DataSource = dt
