@@ -58,7 +58,7 @@ Partial Class frmDisplay
         DataGridViewCellStyle5.BackColor = System.Drawing.Color.White
         DataGridViewCellStyle5.ForeColor = System.Drawing.Color.FromArgb(CType(CType(29, Byte), Integer), CType(CType(33, Byte), Integer), CType(CType(114, Byte), Integer))
         DataGridViewCellStyle5.SelectionBackColor = System.Drawing.Color.White
-        DataGridViewCellStyle5.SelectionForeColor = System.Drawing.Color.White
+        DataGridViewCellStyle5.SelectionForeColor = System.Drawing.Color.FromArgb(CType(CType(29, Byte), Integer), CType(CType(33, Byte), Integer), CType(CType(114, Byte), Integer))
         Me.dgvItems.AlternatingRowsDefaultCellStyle = DataGridViewCellStyle5
         Me.dgvItems.AutoSizeColumnsMode = System.Windows.Forms.DataGridViewAutoSizeColumnsMode.Fill
         Me.dgvItems.BackgroundColor = System.Drawing.Color.White
