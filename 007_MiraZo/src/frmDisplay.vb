@@ -119,7 +119,7 @@ Public Class frmDisplay
 
             'Make sure there are not more than 10 items on the pending order screen
             If dgvItems.RowCount > 9 Then
-                Exit Sub
+                Exit For
             End If
             '------------- OPTIONS (MODIFIERS) -------------------
 
@@ -173,7 +173,7 @@ Public Class frmDisplay
                     If dgvItems.RowCount > 9 Then
                         Conn.Close()
                         Conn.Dispose()
-                        Exit Sub
+                        Exit For
                     End If
 
                 End While
