@@ -15,6 +15,7 @@ Public Class frmDriver
     Private Sub btnDriverOut_Click(sender As Object, e As EventArgs) Handles btnDriverOut.Click
         ' formMain must be set before the dialog is shown. driverID is written before OK, so the
         ' caller can read it once ShowDialog returns.
+        If cmbDriver.SelectedItem Is Nothing Then Return
         formMain.driverID = CType(cmbDriver.SelectedItem, Category)._CatID
         Me.DialogResult = Windows.Forms.DialogResult.OK
         Me.Close()
@@ -50,7 +51,7 @@ Public Class frmDriver
         Catch ex As Exception
             ' After an error, the combo keeps whatever rows were added before it.
             ErrorLog.AppEventLog(ex, mSQL)
-            mConn.Dispose()
+            If mConn IsNot Nothing Then mConn.Dispose()
         End Try
     End Sub
 
