@@ -125,9 +125,11 @@ Public Class frmDriver_Confirm
             Catch ex As Exception
                 ErrorLog.AppEventLog(ex, mSQL)
                 myConn.Dispose()
+                ' If an exception occurs, the total is unknown, so the cell is left blank.
+                e.Value = String.Empty
+                Exit Sub
             End Try
 
-            ' If an exception occurs, the sum reached so far is what gets shown.
             e.Value = Format(decGrandTotal, "c")
 
         ElseIf dgvDelivery.Columns(e.ColumnIndex).Name = "Customer Name" Then
