@@ -25,12 +25,14 @@ Public Class frmEmployeeSelect
                 cmbServer.Items.Add(emp)
             End While
 
-            myReader.Close()
-            myCommand.Dispose()
-            myConn.Close()
-            myConn.Dispose()
-
         Catch ex As SqlClient.SqlException
+        Finally
+            If myReader IsNot Nothing Then myReader.Close()
+            If myCommand IsNot Nothing Then myCommand.Dispose()
+            If myConn IsNot Nothing Then
+                myConn.Close()
+                myConn.Dispose()
+            End If
         End Try
 
         ' Preselecting the first entry lets Submit work without a pick.
