@@ -418,7 +418,8 @@ Public Class frmEmployeeStats
 
     Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button6.Click
         Dim rowIndex As Integer = dgvEmployees.FirstDisplayedScrollingRowIndex
-        dgvEmployees.FirstDisplayedScrollingRowIndex = dgvEmployees.FirstDisplayedScrollingRowIndex + 1
+        Dim nextIndex As Integer = dgvEmployees.Rows.GetNextRow(rowIndex, DataGridViewElementStates.Visible)
+        If nextIndex <> -1 Then dgvEmployees.FirstDisplayedScrollingRowIndex = nextIndex
     End Sub
 
     Private Sub btnBottom1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBottom1.Click
@@ -434,8 +435,8 @@ Public Class frmEmployeeStats
 
     Private Sub btnDown1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDown1.Click
         Dim rowIndex As Integer = dgvOpen.FirstDisplayedScrollingRowIndex
-        ' Any nonzero index converts to True, so the list does not scroll above the first row.
-        If rowIndex Then
+        ' Only an index above 0 scrolls, so the list does not scroll above the first row.
+        If rowIndex > 0 Then
             dgvOpen.FirstDisplayedScrollingRowIndex = dgvOpen.FirstDisplayedScrollingRowIndex - 1
         End If
     End Sub
@@ -458,8 +459,8 @@ Public Class frmEmployeeStats
 
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
         Dim rowIndex As Integer = dgvClosed.FirstDisplayedScrollingRowIndex
-        ' Any nonzero index converts to True, so the list does not scroll above the first row.
-        If rowIndex Then
+        ' Only an index above 0 scrolls, so the list does not scroll above the first row.
+        If rowIndex > 0 Then
             dgvClosed.FirstDisplayedScrollingRowIndex = dgvClosed.FirstDisplayedScrollingRowIndex - 1
         End If
     End Sub
@@ -474,12 +475,12 @@ Public Class frmEmployeeStats
             If Not e.RowIndex = -1 Then
                 Try
                     ' The ticket from the hidden column 9 goes with the order id. Any exception in
-                    ' this block is absorbed by the outer Try.
-                    Using frm As New frmEmployeeStats_Order(dgvClosed.SelectedRows(0).Cells(0).Value, dgvClosed.SelectedRows(0).Cells(9).Value)
+                    ' this block is logged by the outer Try.
+                    Using frm As New frmEmployeeStats_Order(dgvClosed.Rows(e.RowIndex).Cells(0).Value, dgvClosed.Rows(e.RowIndex).Cells(9).Value)
                         ' Retry from the order dialog means jump to the transaction. formMain must
                         ' have been assigned by the caller, or the failure is only logged.
                         If frm.ShowDialog = Windows.Forms.DialogResult.Retry Then
-                            Dim invoice_id As Integer = dgvClosed.SelectedRows(0).Cells(7).Value
+                            Dim invoice_id As Integer = dgvClosed.Rows(e.RowIndex).Cells(7).Value
                             Try
                                 formMain.ShowTransDetail(invoice_id)
                                 formMain.pnlCPanel.Visible = True
@@ -493,8 +494,8 @@ Public Class frmEmployeeStats
                             End Try
                         End If
                     End Using
-                Catch
-
+                Catch ex As Exception
+                    Call ErrorLog.AppEventLog(ex, "")
                 End Try
             End If
         End If
@@ -505,10 +506,10 @@ Public Class frmEmployeeStats
             If Not e.RowIndex = -1 Then
                 Try
                     ' Open orders have no ticket, so 0 is passed.
-                    Using frm As New frmEmployeeStats_Order(dgvOpen.SelectedRows(0).Cells(0).Value, 0)
+                    Using frm As New frmEmployeeStats_Order(dgvOpen.Rows(e.RowIndex).Cells(0).Value, 0)
                         If frm.ShowDialog = Windows.Forms.DialogResult.Retry Then
-                            formMain.orderID = dgvOpen.SelectedRows(0).Cells(0).Value
-                            Dim selectedType As Object = dgvOpen.SelectedRows(0).Cells(2).Value
+                            formMain.orderID = dgvOpen.Rows(e.RowIndex).Cells(0).Value
+                            Dim selectedType As Object = dgvOpen.Rows(e.RowIndex).Cells(2).Value
                             ' This turns the label written by FormatCellsOpen back into the method
                             ' letter. Table orders also need the table id, and bar orders need the
                             ' tab id.
@@ -545,8 +546,8 @@ Public Class frmEmployeeStats
                             Me.Close()
                         End If
                     End Using
-                Catch
-
+                Catch ex As Exception
+                    Call ErrorLog.AppEventLog(ex, "")
                 End Try
 
             End If
