@@ -40,7 +40,9 @@ Public Class frmEmployeeStats_Order
 
     Private Sub Button9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button9.Click
         Dim idx As Integer = dgvItems.FirstDisplayedScrollingRowIndex
-        dgvItems.FirstDisplayedScrollingRowIndex = idx + 1
+        If idx < dgvItems.RowCount - 1 Then
+            dgvItems.FirstDisplayedScrollingRowIndex = idx + 1
+        End If
     End Sub
 
     Private Sub Button10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button10.Click
@@ -72,14 +74,14 @@ Public Class frmEmployeeStats_Order
 
         ' Items ('I') and their options ('O') are merged into one list. Sorting by unique_id and
         ' then type_of puts each item directly above its options, because 'I' sorts before 'O'.
-        ' The empty QTY, Employee and Time Added columns are filled in by FormatItems. UNION
-        ' merges rows that are identical in every column.
+        ' The empty QTY, Employee and Time Added columns are filled in by FormatItems. UNION ALL
+        ' keeps rows that are identical in every column.
         sql = "select unique_id, '' AS 'QTY', name_of AS 'Name', " & _
               "price AS 'Price', type_of, '' AS 'Employee', '' AS 'Time Added' " & _
               "FROM (" & _
                     "SELECT unique_id, item_name AS name_of, price, 'I' AS type_of " & _
                     "FROM pending_order WHERE id = " & mOrderID & " " & mTicket & _
-                    " UNION " & _
+                    " UNION ALL " & _
                     "SELECT unique_id, option_name AS name_of, price, 'O' AS type_of " & _
                     "FROM pending_options WHERE id = " & mOrderID & " AND " & _
                     "unique_id IN (SELECT unique_id FROM pending_order WHERE id = " & mOrderID & " " & mTicket & ")" & _
@@ -280,7 +282,9 @@ Public Class frmEmployeeStats_Order
         Me.Close()
     End Sub
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
-        dgvComps.FirstDisplayedScrollingRowIndex = 0
+        If dgvComps.RowCount > 0 Then
+            dgvComps.FirstDisplayedScrollingRowIndex = 0
+        End If
     End Sub
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
         Dim idx As Integer = dgvComps.FirstDisplayedScrollingRowIndex
