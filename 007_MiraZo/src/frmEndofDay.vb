@@ -105,6 +105,10 @@ Public Class frmEndofDay
                     Using frmFeeGroup As New frmFeeGroup("Register Terminal " + myReader.GetString(1))
                         frmFeeGroup.formMain = formMain
                         If frmFeeGroup.ShowDialog <> Windows.Forms.DialogResult.OK Then
+                            myReader.Close()
+                            myCommand.Dispose()
+                            myConn.Close()
+                            myConn.Dispose()
                             Me.DialogResult = Windows.Forms.DialogResult.Cancel
                             Me.Close()
                             Return
@@ -171,6 +175,10 @@ Public Class frmEndofDay
                         ' Cancelling here also aborts the remaining steps, but the tills and till
                         ' report handled above are already done.
                         If frmFeeGroup.ShowDialog <> Windows.Forms.DialogResult.OK Then
+                            myReader.Close()
+                            myCommand.Dispose()
+                            myConn.Close()
+                            myConn.Dispose()
                             Me.DialogResult = Windows.Forms.DialogResult.Cancel
                             Me.Close()
                             Return
@@ -368,7 +376,7 @@ Public Class frmEndofDay
                     ' past the match, so if the last row is day D and checkdate is D+3, it stops
                     ' at i=4 and the For loop below inserts D+1, D+2 and D+3.
                     Dim i As Integer = 1
-                    While Not bln = 1
+                    While Not bln = 1 AndAlso Format(OriginalDate.AddDays(i), "yyyyMMdd") <= checkdate
                         If checkdate = Format(OriginalDate.AddDays(i), "yyyyMMdd") Then
                             bln = 1
                         End If
@@ -441,7 +449,7 @@ Public Class frmEndofDay
                     ' branch. If the last row is day D and checkdate is D+2, i ends at 3 and rows
                     ' D+1 and D+2 are inserted.
                     Dim i As Integer = 1
-                    While Not bln = 1
+                    While Not bln = 1 AndAlso Format(OriginalDate.AddDays(i), "yyyyMMdd") <= checkdate
                         If checkdate = Format(OriginalDate.AddDays(i), "yyyyMMdd") Then
                             bln = 1
                         End If
