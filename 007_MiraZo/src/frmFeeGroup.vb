@@ -10,7 +10,7 @@ Public Class frmFeeGroup
     Dim mCommand As SqlCommand
     Dim mReader As SqlDataReader
     ''' <summary>
-    ''' Must be set before the form is shown, because Load reads _UserID from it and OK writes
+    ''' Must be set before the form is shown, because Load reads feeGroup from it and OK writes
     ''' feeGroup to it.
     ''' </summary>
     Public formMain As frmMain
@@ -48,9 +48,9 @@ Public Class frmFeeGroup
                 mCat = New Category(mReader.GetValue(0), mReader.GetString(1))
                 cmbFeeGroup.Items.Add(mCat)
 
-                ' Preselects the group whose id equals the main form's _UserID; with no match,
+                ' Preselects the group whose id equals the main form's feeGroup; with no match,
                 ' nothing is selected.
-                If mReader.GetValue(0) = formMain._UserID Then
+                If mReader.GetValue(0) = formMain.feeGroup Then
                     cmbFeeGroup.SelectedItem = mCat
                 End If
 
@@ -68,6 +68,7 @@ Public Class frmFeeGroup
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+        If cmbFeeGroup.SelectedItem Is Nothing Then Return
         formMain.feeGroup = CType(cmbFeeGroup.SelectedItem, Category)._CatID
         Me.DialogResult = Windows.Forms.DialogResult.OK
         Me.Close()
