@@ -55,7 +55,7 @@ Public Class frmFingerPrint_Employees
         Dim rowCount As Integer
         rowCount = dgvEmployees.RowCount
         If rowCount > 22 Then
-            dgvEmployees.FirstDisplayedScrollingRowIndex += 20
+            dgvEmployees.FirstDisplayedScrollingRowIndex = Math.Min(dgvEmployees.FirstDisplayedScrollingRowIndex + 20, rowCount - 1)
         End If
     End Sub
 
