@@ -45,7 +45,9 @@ Public Class frmFinger_Capture
 
 #Region "Process and Extract Features"
     Protected Overridable Sub Process(ByVal Sample As DPFP.Sample)
-        DrawPicture(ConvertSampleToBitmap(Sample))
+        Using bmp As Bitmap = ConvertSampleToBitmap(Sample)
+            DrawPicture(bmp)
+        End Using
     End Sub
 
     Protected Function ConvertSampleToBitmap(ByVal Sample As DPFP.Sample) As Bitmap
@@ -161,7 +163,9 @@ Public Class frmFinger_Capture
     End Sub
     Private Sub _DrawPicture(ByVal bmp)
         ' Scales the sample to the picture box size.
+        Dim oldImage As Image = Me.Picture.Image
         Me.Picture.Image = New Bitmap(bmp, Picture.Size) ' fit the image into the picture box
+        If oldImage IsNot Nothing Then oldImage.Dispose()
     End Sub
 #End Region
 
