@@ -85,18 +85,23 @@ Public Class frmFinger_Enroll
         Dim sql As String = "INSERT INTO employees_finger (template, date, employee_id, manager_id) VALUES (@template, @date, @employee_id, @manager_id)"
 
         Dim conn As New SqlConnection(MELRATRA.Security.returnConnStr(""))
-        conn.Open()
-        Dim cmd As New SqlCommand(sql, conn)
+        Try
+            conn.Open()
+            Dim cmd As New SqlCommand(sql, conn)
 
-        cmd.Parameters.AddWithValue("@template", bytes)
-        cmd.Parameters.AddWithValue("@date", now)
-        cmd.Parameters.AddWithValue("@employee_id", mEmployeeID)
-        ' formMain must be set before the template is ready.
-        cmd.Parameters.AddWithValue("@manager_id", formMain.managerID)
+            cmd.Parameters.AddWithValue("@template", bytes)
+            cmd.Parameters.AddWithValue("@date", now)
+            cmd.Parameters.AddWithValue("@employee_id", mEmployeeID)
+            ' formMain must be set before the template is ready.
+            cmd.Parameters.AddWithValue("@manager_id", formMain.managerID)
 
-        cmd.ExecuteNonQuery()
-        conn.Close()
-        conn.Dispose()
+            cmd.ExecuteNonQuery()
+            conn.Close()
+        Catch ex As Exception
+            Call ErrorLog.AppEventLog(ex, sql)
+        Finally
+            conn.Dispose()
+        End Try
     End Function
 
     Protected Sub UpdateStatus()
