@@ -30,10 +30,10 @@ Public Class frmGiftcardOnline_Balance
 
             Dim strInput As String = txtNumber.Text
 
-            ' Input as long as the sample track string, or over 30 characters, is treated as raw
+            ' Input as long as the sample track string, or over 48 characters, is treated as raw
             ' track data and rebuilt as "6045" plus 8 characters from index 9 and 4 from index 45,
             ' giving 16 characters.
-            If strInput.Length = cmpStr.Length Or strInput.Length > 30 Then
+            If strInput.Length = cmpStr.Length Or strInput.Length > 48 Then
                 strInput = "6045" & strInput.Substring(9, 8) & strInput.Substring(45, 4)
 
             End If
