@@ -27,8 +27,8 @@ Public Class frmGiftcardOnline_History_Swipe
             'Clean number
             Dim cSample As String = "%B6010565945169305^THREE/CMS^00010004000060042816           ?;6010565945169305=00010004000060042816?"
             Dim [cStr] As String = txtNumber.Text
-            If [cStr].Length = cSample.Length Or [cStr].Length > 30 Then
-                ' Input as long as cSample or over 30 characters is treated as raw track data: the
+            If [cStr].Length = cSample.Length Or [cStr].Length > 48 Then
+                ' Input as long as cSample or over 48 characters is treated as raw track data: the
                 ' number becomes "6045", eight characters from index 9 and four from index 45, so
                 ' it must be at least 49 characters long.
                 [cStr] = "6045" & [cStr].Substring(9, 8) & [cStr].Substring(45, 4)
