@@ -90,6 +90,10 @@ Public Class frmGiftcard_Valutec_Activate
         End If
         Exit Sub
 message:
+        Clear()
+        tmrReset.Enabled = False
+        tmrInput.Enabled = True
+        MessageBox.Show("Error reading card.  Please try again.")
 
     End Sub
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrReset.Tick
@@ -127,10 +131,11 @@ message:
             Dim cardTrack2 As String = carddata.Substring(semiPos + 1, endPos - semiPos - 1)
 
             If cardTrack2.Length > 0 Then
-                cardTrack2.Replace(";", "")
-                cardTrack2.Replace("?", "")
+                cardTrack2 = cardTrack2.Replace(";", "")
+                cardTrack2 = cardTrack2.Replace("?", "")
 
                 equalPosition = cardTrack2.IndexOf("=")
+                If equalPosition < 0 Then equalPosition = cardTrack2.Length
 
                 cardnum = cardTrack2.Substring(0, equalPosition)
 
@@ -190,6 +195,7 @@ message:
                     Printers.Print(My.Settings.station_printer, recieptContentHold, My.Settings.terminal, "", "N", 0)
                     Me.DialogResult = Windows.Forms.DialogResult.Cancel
                     Me.Close()
+                    Exit Sub
                 End If
 
                 If Not .ValidCardLength(txtCard.Text) Then
@@ -200,6 +206,7 @@ message:
                     Printers.Print(My.Settings.station_printer, recieptContentHold, My.Settings.terminal, "", "N", 0)
                     Me.DialogResult = Windows.Forms.DialogResult.Cancel
                     Me.Close()
+                    Exit Sub
                 End If
 
                 If activate Then
@@ -239,7 +246,7 @@ message:
                 mQuery.NonQuery(mSQL)
                 .Send()
 
-                mSQL = "UPDATE orders_credit_response SET response = '" & mQuery.EscapeString(.GetResult & " " & .GetAuth) & "', trout_id = '" & mQuery.EscapeString(.GetTroutD) & "' WHERE date = " & tranDate
+                mSQL = "UPDATE orders_credit_response SET response = '" & mQuery.EscapeString(.GetResult & " " & .GetAuth) & "', trout_id = '" & mQuery.EscapeString(.GetTroutD) & "' WHERE date = " & tranDate & " AND terminal = '" & mQuery.EscapeString(My.Settings.terminal) & "'"
                 mQuery.NonQuery(mSQL)
 
                 Select Case Trim(.GetResult)
