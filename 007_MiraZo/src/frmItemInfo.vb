@@ -41,6 +41,7 @@ Public Class frmItemInfo
         ' order they are added.
         PopulateIngredients()
         PopulateTypes()
+        PopulateTypesQty()
     End Sub
 #End Region
 #Region "Buttons"
@@ -410,7 +411,7 @@ Public Class frmItemInfo
         ' Example: 50 becomes 30.
         If flwIngredients.VerticalScroll.Value > 10 Then
             flwIngredients.VerticalScroll.Value = flwIngredients.VerticalScroll.Value - 10
-            flwIngredients.VerticalScroll.Value = flwIngredients.VerticalScroll.Value - 10
+            flwIngredients.VerticalScroll.Value = Math.Max(0, flwIngredients.VerticalScroll.Value - 10)
         Else
             flwIngredients.VerticalScroll.Value = 0
         End If
