@@ -26,7 +26,9 @@ Public Class frmItemPrice
 
     Private Sub btnDown_Click(sender As System.Object, e As System.EventArgs) Handles Button4.Click
         Dim FirstInvisibleRow As Integer = dgvCart.FirstDisplayedScrollingRowIndex
-        dgvCart.FirstDisplayedScrollingRowIndex = FirstInvisibleRow + 1
+        If FirstInvisibleRow + 1 < dgvCart.Rows.Count Then
+            dgvCart.FirstDisplayedScrollingRowIndex = FirstInvisibleRow + 1
+        End If
 
     End Sub
 
