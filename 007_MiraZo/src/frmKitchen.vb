@@ -592,9 +592,9 @@ Public Class frmKitchen
         Else
             StartTime = nowTime + ((CDbl(txtTime.Text) * 60))
         End If
-        ' Held receipts in printer_receipts_timed are only rescheduled when fire_send is 'N'. With
+        ' Held receipts in printer_receipts_timed are rescheduled unless fire_send is 'Y'. With
         ' 'Y', only pending_order changes.
-        If Query.GetSetting("fire_send", "settings_pos", False, "") = "N" Then
+        If Query.GetSetting("fire_send", "settings_pos", False, "") <> "Y" Then
             mSQL = "UPDATE printer_receipts_timed SET time_to_print = " & StartTime & " WHERE kitchen_id = " & selKitchenID
             Query.NonQuery(mSQL)
         End If
@@ -624,39 +624,43 @@ Public Class frmKitchen
     Private Sub Button215_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button215.Click
         Dim fIndex As Integer = dgvSent.FirstDisplayedScrollingRowIndex
         ' Stops at the first row rather than scrolling to -1.
-        If fIndex <> 0 Then
+        If fIndex > 0 Then
             dgvSent.FirstDisplayedScrollingRowIndex = fIndex - 1
         End If
     End Sub
 
     Private Sub Button9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button9.Click
         Dim fIndex As Integer = dgvPending.FirstDisplayedScrollingRowIndex
-        If fIndex <> 0 Then
+        If fIndex > 0 Then
             dgvPending.FirstDisplayedScrollingRowIndex = fIndex - 1
         End If
     End Sub
 
     Private Sub Button204_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button204.Click
         Dim fIndex As Integer = dgvSent.FirstDisplayedScrollingRowIndex
-        dgvSent.FirstDisplayedScrollingRowIndex = fIndex + 1
+        If fIndex >= 0 AndAlso fIndex < dgvSent.RowCount - 1 Then
+            dgvSent.FirstDisplayedScrollingRowIndex = fIndex + 1
+        End If
     End Sub
 
     Private Sub Button8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button8.Click
         Dim fIndex As Integer = dgvPending.FirstDisplayedScrollingRowIndex
-        dgvPending.FirstDisplayedScrollingRowIndex = fIndex + 1
+        If fIndex >= 0 AndAlso fIndex < dgvPending.RowCount - 1 Then
+            dgvPending.FirstDisplayedScrollingRowIndex = fIndex + 1
+        End If
     End Sub
 
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
         Dim nRows As Integer = dgvSent.RowCount
         If nRows > 22 Then
-            dgvSent.FirstDisplayedScrollingRowIndex += 20
+            dgvSent.FirstDisplayedScrollingRowIndex = Math.Min(dgvSent.FirstDisplayedScrollingRowIndex + 20, nRows - 1)
         End If
     End Sub
 
     Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button6.Click
         Dim nRows As Integer = dgvPending.RowCount
         If nRows > 22 Then
-            dgvPending.FirstDisplayedScrollingRowIndex += 20
+            dgvPending.FirstDisplayedScrollingRowIndex = Math.Min(dgvPending.FirstDisplayedScrollingRowIndex + 20, nRows - 1)
         End If
     End Sub
 End Class
