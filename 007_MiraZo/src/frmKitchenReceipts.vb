@@ -63,6 +63,12 @@ Public Class frmKitchenReceipts
 
         Catch ex As SqlException
 
+            MessageBox.Show("I regret to inform you that there has been an error. " & vbCrLf & "If you see this message again, please contact technical support. " & vbCrLf & "Error Description: " & ex.Message)
+            ErrorLog.AppEventLog(ex, "")
+        Finally
+            If mReader IsNot Nothing Then mReader.Close()
+            If mCommand IsNot Nothing Then mCommand.Dispose()
+            If mConn IsNot Nothing Then mConn.Dispose()
         End Try
 
 
@@ -350,14 +356,18 @@ Public Class frmKitchenReceipts
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
 
         Dim x As Integer = dgvCart.FirstDisplayedScrollingRowIndex
-        dgvCart.FirstDisplayedScrollingRowIndex = Math.Min(dgvCart.Rows.Count - 1, x + 20)
+        If dgvCart.Rows.Count > 0 Then
+            dgvCart.FirstDisplayedScrollingRowIndex = Math.Min(dgvCart.Rows.Count - 1, x + 20)
+        End If
 
     End Sub
 
     Private Sub btnTop3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnTop3.Click
         Dim x As Integer = dgvReceipts.FirstDisplayedScrollingRowIndex
         ' Jumps 20 rows down, clamped to the last row.
-        dgvReceipts.FirstDisplayedScrollingRowIndex = Math.Min(dgvReceipts.Rows.Count - 1, x + 20)
+        If dgvReceipts.Rows.Count > 0 Then
+            dgvReceipts.FirstDisplayedScrollingRowIndex = Math.Min(dgvReceipts.Rows.Count - 1, x + 20)
+        End If
     End Sub
 
     Private Sub btnDown3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDown3.Click
@@ -377,14 +387,14 @@ Public Class frmKitchenReceipts
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         Dim x As Integer = dgvCart.FirstDisplayedScrollingRowIndex
-        If x <> 0 Then
+        If x > 0 Then
             dgvCart.FirstDisplayedScrollingRowIndex = x - 1
         End If
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Dim x As Integer = dgvCart.FirstDisplayedScrollingRowIndex
-        If x <> 0 Then
+        If x > 0 Then
             dgvCart.FirstDisplayedScrollingRowIndex = Math.Max(0, x - 20)
         End If
     End Sub
