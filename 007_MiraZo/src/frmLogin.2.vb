@@ -299,6 +299,8 @@ Partial Public Class frmLogin
 
             s = "UPDATE giftcards_trans SET batched = 'Y' WHERE batched = 'N'"
             qry.NonQuery(s)
+            control = False
+            alt = False
 
         ElseIf e.KeyCode = Keys.C And control And alt Then 'compile data
             Dim pass As New frmPassword("Compile Data?", 0, "Login", "settings", True, "")
@@ -316,6 +318,8 @@ Partial Public Class frmLogin
             Dim dCompiler As New frmDataCompiler
             ' Shown without a dialog, so the login screen stays usable while the compiler is open.
             dCompiler.Show()
+            control = False
+            alt = False
         Else
             control = False
             alt = False
