@@ -250,9 +250,9 @@ Partial Public Class frmLogin
 
                 mainForm2.formLogin = Me
 
-                mainForm.btnTables.Visible = False
-                mainForm.btnSendKit.Visible = False
-                mainForm.btnManage.Visible = False
+                mainForm2.btnTables.Visible = False
+                mainForm2.btnSendKit.Visible = False
+                mainForm2.btnManage.Visible = False
                 mainForm2.pnlTickets.Visible = False
                 mainForm2.pnlOrder.Visible = False
                 mainForm2.pnlKitchen.Visible = False
@@ -458,6 +458,7 @@ Partial Public Class frmLogin
 
         Try
             If Not answerPass.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                okToClose = False
                 Exit Sub
             End If
         Finally
@@ -466,7 +467,11 @@ Partial Public Class frmLogin
         End Try
 
         Dim settingsForm As New frmSettings()
-        settingsForm.ShowDialog()
+        Try
+            settingsForm.ShowDialog()
+        Finally
+            settingsForm.Dispose()
+        End Try
         okToClose = False
     End Sub
 
@@ -484,7 +489,11 @@ Partial Public Class frmLogin
         End Try
 
         Dim printerSettingsForm As New frmPrinterSettings()
-        printerSettingsForm.ShowDialog()
+        Try
+            printerSettingsForm.ShowDialog()
+        Finally
+            printerSettingsForm.Dispose()
+        End Try
     End Sub
 
     Private Sub Button31_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button31.Click
@@ -509,7 +518,11 @@ Partial Public Class frmLogin
 
         Dim connection As New frmConnection
         connection.byPass = True
-        connection.ShowDialog()
+        Try
+            connection.ShowDialog()
+        Finally
+            connection.Dispose()
+        End Try
 
     End Sub
 
