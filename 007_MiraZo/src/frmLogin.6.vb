@@ -37,6 +37,8 @@ Partial Public Class frmLogin
                     ' rows are not checked.
                     If result.Verified Then
                         userID = rdr.GetValue(1)
+                        rdr.Close()
+                        cmd.Dispose()
 
                         sql = "SELECT TOP 1 type FROM employees_clock WHERE employee_id = '" & userID & "' ORDER BY timestamp DESC"
                         ' The newest clock record must be "I" to pass. Otherwise entry is refused
@@ -112,7 +114,9 @@ Partial Public Class frmLogin
         ' Stopping before starting restarts capture cleanly when capture is already running.
         StopCapture()
         StartCapture()
-        Capturer.EventHandler = Me
+        If Not Capturer Is Nothing Then
+            Capturer.EventHandler = Me
+        End If
     End Sub
 #End Region
 #Region "Kitchen Monitor"
@@ -121,7 +125,7 @@ Partial Public Class frmLogin
         'Checking if the current terminal is supposed to fire kitchen orders
         If My.Settings.terminal = "0001" And qryQk.GetSetting("fire_send", "settings_pos", False, "") = "Y" Then
             ' Rows with time_to_fire 0 are never picked up by this timer.
-            sql = "SELECT kitchen_id, id FROM pending_order WHERE time_to_fire < " & Time.returnTimeStamp(Now) & " AND time_to_fire <> 0 AND fired = 'N' GROUP BY kitchen_id"
+            sql = "SELECT kitchen_id, MIN(id) AS id FROM pending_order WHERE time_to_fire < " & Time.returnTimeStamp(Now) & " AND time_to_fire <> 0 AND fired = 'N' GROUP BY kitchen_id"
             Try
                 conn = New SqlConnection(connStr)
                 conn.Open()
@@ -208,16 +212,16 @@ Partial Public Class frmLogin
             reader.Close()
             command.Dispose()
             connection.Close()
+
+            ' This runs only when queuing did not raise an error, and it marks every row of this
+            ' kitchen ticket as fired.
+            sql = "UPDATE pending_order SET fired = 'Y', time_fired = " & Time.returnTimeStamp(Now) & " WHERE kitchen_id = " & kitchenID
+            qry.NonQuery(sql)
         Catch ex As Exception
             ErrorLog.AppEventLog(ex, sql)
         Finally
             connection.Dispose()
         End Try
-
-        ' This runs after the Try, so it runs even when queuing logged an error. It marks every
-        ' pending order of the kitchen as fired, not only orderID.
-        sql = "UPDATE pending_order SET fired = 'Y', time_fired = " & Time.returnTimeStamp(Now) & " WHERE kitchen_id = " & kitchenID
-        qry.NonQuery(sql)
     End Sub
 #End Region
 
