@@ -218,9 +218,9 @@ Partial Public Class frmLogin
 
                     ' Copy Item to local DB for print
                     SQL = "SELECT id, terminal, itemID, quantity, special_id, unique_id FROM online_order WHERE status = 'O' AND id = " & SoftID
+                    Dim My_Connect3 As New MySql.Data.MySqlClient.MySqlConnection(My_connection_string)
                     Try
 
-                        Dim My_Connect3 As New MySql.Data.MySqlClient.MySqlConnection(My_connection_string)
                         My_Connect3.Open()
                         Dim My_Command3 As New MySql.Data.MySqlClient.MySqlCommand(SQL, My_Connect3)
                         Dim My_DataReader3 As MySql.Data.MySqlClient.MySqlDataReader
@@ -296,7 +296,7 @@ Partial Public Class frmLogin
                         My_Connect3.Dispose()
                     Catch ex As Exception
                         ErrorLog.AppEventLog(ex, "")
-                        My_Connect.Dispose()
+                        My_Connect3.Dispose()
                     End Try
 
                     ' If there is tip add tip item for this order
