@@ -50,9 +50,8 @@ Partial Public Class frmLogin
                     End If
                 End If
 
-                ' receiptK has six slots (0 to 5), so numPrinters must stay at 6 or below here,
-                ' even though station settings exist up to 10.
-                Dim receiptK(5) As String
+                ' receiptK has ten slots (0 to 9), one for each station setting up to 10.
+                Dim receiptK(9) As String
                 Dim station As String
                 Dim windows As String
 
@@ -110,9 +109,15 @@ Partial Public Class frmLogin
                 strSQL = "INSERT INTO orders_receipts (receiptR, invoice_id) VALUES (@receiptR, @invoice_id)"
                 Using insConn As New SqlConnection(connStr)
                     insConn.Open()
+                    ' The receipt is kept under the order's invoice (0 while the order is unpaid).
+                    Dim invoiceID As Object
+                    Using invCmd As New SqlCommand("SELECT invoice_id FROM orders WHERE order_id = @order_id", insConn)
+                        invCmd.Parameters.AddWithValue("@order_id", oID)
+                        invoiceID = invCmd.ExecuteScalar()
+                    End Using
                     Using insCmd As New SqlCommand(strSQL, insConn)
                         insCmd.Parameters.AddWithValue("@receiptR", orderR)
-                        insCmd.Parameters.AddWithValue("@invoice_id", rdr.GetValue(2))
+                        insCmd.Parameters.AddWithValue("@invoice_id", If(invoiceID, 0))
                         insCmd.ExecuteNonQuery()
                     End Using
                 End Using
@@ -242,13 +247,18 @@ Partial Public Class frmLogin
 
                         ' Return leaves the whole check, not just this row. The remaining 'O' rows
                         ' wait for a later tick.
+                        rdr.Close()
+                        cmd.Dispose()
+                        conn.Close()
+                        conn.Dispose()
                         Return
                     End Try
 
                     Try
                         ' The request URL is action_path followed by the MySQL id of the inserted
                         ' notification.
-                        Dim reader As New XmlTextReader(CStr(q.GetSetting("action_path", "settings_notifications", False, "")) & msID)
+                        action_request = ""
+                        Using reader As New XmlTextReader(CStr(q.GetSetting("action_path", "settings_notifications", False, "")) & msID)
                         reader.DtdProcessing = DtdProcessing.Ignore
                         reader.WhitespaceHandling = WhitespaceHandling.Significant
                         Dim i As Integer = 0
@@ -262,6 +272,7 @@ Partial Public Class frmLogin
 
                             i += 1
                         End While
+                        End Using
 
                     Catch ex As Exception
                         ErrorLog.AppEventLog(ex, "")
@@ -275,6 +286,10 @@ Partial Public Class frmLogin
                             q.NonQuery(strSQL)
                         End If
 
+                        rdr.Close()
+                        cmd.Dispose()
+                        conn.Close()
+                        conn.Dispose()
                         Return
                     End Try
 
