@@ -118,6 +118,9 @@ Partial Public Class frmMain
             frmDialog.Show()
             ErrorLog.AppEventLog(ex)
             myConn.Dispose()
+        Finally
+            If myReader IsNot Nothing Then myReader.Close()
+            If myConn IsNot Nothing Then myConn.Dispose()
         End Try
     End Sub
 
@@ -259,6 +262,9 @@ Partial Public Class frmMain
             frmDialog.Show()
             ErrorLog.AppEventLog(ex)
             myConn.Dispose()
+        Finally
+            If myReader IsNot Nothing Then myReader.Close()
+            If myConn IsNot Nothing Then myConn.Dispose()
         End Try
 
 
@@ -349,6 +355,9 @@ Partial Public Class frmMain
             frmDialog.Show()
             ErrorLog.AppEventLog(ex)
             myConn.Dispose()
+        Finally
+            If myReader IsNot Nothing Then myReader.Close()
+            If myConn IsNot Nothing Then myConn.Dispose()
         End Try
     End Sub
 
