@@ -95,7 +95,7 @@ Partial Public Class frmMain
                     taxID = CInt(txtInfoAdd1.Text)
                 End If
 
-                Cart.AddItem(CInt(orderID), scaleItem, scaleItemPrice, CDbl(txtAmount.Text), uniqueID, My.Settings.terminal, CInt(btnSeat.Text), CInt(btnTIcket.Text), "N", taxID, 9999)
+                Cart.AddItem(CInt(orderID), scaleItem, scaleItemPrice, CDbl(txtAmount.Text), uniqueID, My.Settings.terminal, CInt(btnSeat.Text), CInt(btnTIcket.Text), "N", userID, taxID)
 
                 ShowItems(dgvCart, orderID)
 
@@ -247,7 +247,7 @@ Partial Public Class frmMain
         End If
         Using frmCustomItem As New frmCustomItem()
             frmCustomItem.formMain = Me
-            If frmCustomItem.ShowDialog Then
+            If frmCustomItem.ShowDialog <> Windows.Forms.DialogResult.Cancel Then
                 ShowItems(dgvCart, orderID)
                 uniqueID = Order.GetUniqueID(My.Settings.terminal)
             End If
@@ -480,7 +480,9 @@ Partial Public Class frmMain
             Dim showReturn As New frmDialog("An error has occured with the database connection." + vbNewLine + "Error: " & myException.Message)
             showReturn.Show()
             ErrorLog.AppEventLog(myException)
-            conn.Dispose()
+        Finally
+            If myReader IsNot Nothing Then myReader.Close()
+            If myConn IsNot Nothing Then myConn.Dispose()
         End Try
 
         ' The recommended-items button follows the optionsets and carries the item id instead of a
