@@ -16,9 +16,9 @@ Partial Public Class frmMain
 
         Dim skip As String = ""
         If optionPage > 1 Then
-            ' Page n excludes the first 36 * (n - 1) options, so page 3 excludes 72. The subquery
+            ' Page n excludes the first 54 * (n - 1) options, so page 3 excludes 108. The subquery
             ' must keep the same ORDER BY as the main query, or pages overlap or drop options.
-            skip = "AND option_id NOT IN (SELECT TOP " & 36 * (optionPage - 1) & " option_id FROM menu_options WHERE optionset_id = '" & optionsetID & "' ORDER BY sort_order, option_name)"
+            skip = "AND option_id NOT IN (SELECT TOP " & 54 * (optionPage - 1) & " option_id FROM menu_options WHERE optionset_id = '" & optionsetID & "' ORDER BY sort_order, option_name)"
         End If
 
         SQL = "SELECT TOP 54 option_name, option_price, option_id, option_type, pos_image FROM menu_options WHERE optionset_id = '" & optionsetID & "' " & skip & " ORDER BY sort_order, option_name"
@@ -211,7 +211,7 @@ Partial Public Class frmMain
         End If
 
         ' A repeat click on the set already shown for the same cart line moves to the next page
-        ' and wraps to 1. With 80 options, 80 / 35 = 2.29 rounds up to 3 pages, so clicks cycle 1,
+        ' and wraps to 1. With 120 options, 120 / 54 = 2.22 rounds up to 3 pages, so clicks cycle 1,
         ' 2, 3, 1.
         If populatedOptionType = CType(sender, Button).Tag And populatedUniqueID = uniqueID Then
             If CType(sender, Button).Text <> "Recommended Items" And CType(sender, Button).Text <> "Stand Alone Options" Then
@@ -220,7 +220,7 @@ Partial Public Class frmMain
                 Dim numOptions As Integer = Query.SelectInteger(SQL, 0)
                 ' Decimal division keeps the fraction so Ceiling can round up; a set with no
                 ' options gives 0 pages and no paging.
-                Dim Pages As Decimal = numOptions / 35
+                Dim Pages As Decimal = numOptions / 54
                 Dim numPages As Integer = Math.Ceiling(Pages)
 
                 If numPages > 1 Then
@@ -230,6 +230,8 @@ Partial Public Class frmMain
                     End If
                 End If
             End If
+        Else
+            optionPage = 1
         End If
 
         Dim tag1 = New ButtonTag("btnColorOrange", CStr(CType(sender, Button).Tag), CStr(CType(sender, Button).BackgroundImage.Tag), "")
