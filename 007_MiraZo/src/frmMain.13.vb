@@ -131,7 +131,9 @@ Partial Public Class frmMain
         ' The icon is cleared before the branches, so each path only has to set the icon for its
         ' new state. A path that sets none leaves the button blank. This happens after the
         ' override prompt, so a cancelled prompt keeps the old icon.
+        Dim oldImage As Image = DirectCast(sender, Windows.Forms.Button).Image
         DirectCast(sender, Windows.Forms.Button).Image = Nothing
+        If oldImage IsNot Nothing Then oldImage.Dispose()
         DirectCast(sender, Windows.Forms.Button).ImageAlign = ContentAlignment.TopLeft
         Dim optionSet As Integer
         ' The option set's multiples flag chooses the mode. Y steps the option up through its
