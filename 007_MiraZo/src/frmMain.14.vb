@@ -55,7 +55,9 @@ Partial Public Class frmMain
         ' leaves the check mark in place.
         If CType(sender, System.Windows.Forms.Button).BackgroundImage.Tag = "Checked" Then
             If modifierType = "NO" Then
+                Dim oldImage As Image = CType(sender, System.Windows.Forms.Button).Image
                 CType(sender, System.Windows.Forms.Button).Image = Nothing
+                If oldImage IsNot Nothing Then oldImage.Dispose()
                 CType(sender, System.Windows.Forms.Button).BackgroundImage.Tag = "Unchecked"
             End If
         Else
