@@ -320,6 +320,7 @@ Partial Public Class frmMain
                 Else
                   gotoBar = False
                   optionShow = False
+                  pnlOptions.Visible = False
                   uniqueID = Order.GetUniqueID(My.Settings.terminal)
                 End If
               End If
@@ -348,6 +349,7 @@ Partial Public Class frmMain
               Else
                 gotoBar = False
                 optionShow = False
+                pnlOptions.Visible = False
                 uniqueID = Order.GetUniqueID(My.Settings.terminal)
               End If
           End Select
@@ -1092,6 +1094,7 @@ Partial Public Class frmMain
                 Else
                   gotoBar = False
                   optionShow = False
+                  pnlOptions.Visible = False
                   uniqueID = Order.GetUniqueID(My.Settings.terminal)
                 End If
               End If
@@ -1107,6 +1110,7 @@ Partial Public Class frmMain
                 Else
                   gotoBar = False
                   optionShow = False
+                  pnlOptions.Visible = False
                   uniqueID = Order.GetUniqueID(My.Settings.terminal)
                 End If
               End If
