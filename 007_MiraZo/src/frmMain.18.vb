@@ -324,13 +324,13 @@ Partial Public Class frmMain
             btnDineIn.Visible = True
             btnPendDineIn.Visible = True
         End If
-        If My.Settings.station_takeout = True Then
+        If My.Settings.station_takeout = True And Query.GetSetting("takeout", "settings_pos", False, "") <> "N" Then
             newOrderButtons += 1
             pendingButtons += 1
             btnTakeout.Visible = True
             btnPendTakeout.Visible = True
         End If
-        If My.Settings.station_delivery = True Then
+        If My.Settings.station_delivery = True And Query.GetSetting("delivery", "settings_pos", False, "") <> "N" Then
             newOrderButtons += 1
             pendingButtons += 1
             btnDelivery.Visible = True
@@ -547,8 +547,8 @@ Partial Public Class frmMain
         btnDefault.Text = "Use " & Query.SelectString(SQL, 0)
         SQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',fname)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',lname)) FROM customers WHERE customer_id = 3"
         btnDefault2.Text = "Use " & Query.SelectString(SQL, 0)
-        ' These store-level switches run after the panel widths were set, so the panels are not
-        ' resized when these buttons are hidden.
+        ' These store-level switches run after the panel widths were set. The takeout and delivery
+        ' switches are also checked when the panel buttons are counted.
         If Query.GetSetting("takeout", "settings_pos", False, "") = "N" Then
             btnTakeout.Visible = False
             btnPendTakeout.Visible = False
@@ -693,7 +693,7 @@ Partial Public Class frmMain
                     End If
                 End If
             End If
-        ElseIf My.Settings.start_order = "B" Then
+        ElseIf My.Settings.start_order = "B" And skip_start = False Then
             editOrder = False
             ' Cancelling the guest-count dialog leaves the sub before any tab row is written and
             ' before mainLoaded is set.
