@@ -29,6 +29,7 @@ Partial Public Class frmMain
             MessageBox.Show(ex.Message)
             ErrorLog.AppEventLog(ex, "")
             myConn.Dispose()
+            Exit Sub
         End Try
         'end there are no orders check
         If Query.GetSetting("fee_group", "settings_pos", False, "") = "T" Then
@@ -118,11 +119,11 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub SectionClick(sender As Object, e As EventArgs)
-        section = CType(sender, Button).Tag
+        section = CType(CType(sender, Button).Tag, MELRATRA.ButtonTag).tagValue
         ' Every button is reset to yellow before the clicked one is marked blue, so exactly
         ' one section shows as selected.
         For Each tableBtn As Button In pnlSections.Controls
-            Dim buttonTag As New MELRATRA.ButtonTag("btnColorYellow", tableBtn.Tag, "", "")
+            Dim buttonTag As New MELRATRA.ButtonTag("btnColorYellow", CType(tableBtn.Tag, MELRATRA.ButtonTag).tagValue, "", "")
             tableBtn.Tag = buttonTag
         Next
         ' The clicked button keeps its section value and only its colour tag changes.
