@@ -332,7 +332,7 @@ Partial Public Class frmMain
                     Dim orderUsed As Boolean = False
                     ' If any tab order linked to this table has a customer first name, that name
                     ' replaces the employee name.
-                    SQL = "SELECT customer_fname FROM orders_tabs WHERE order_id IN (SELECT order_id FROM tables_orders WHERE table_id = " & myReader.GetValue(4) & ")"
+                    SQL = "SELECT customer_fname FROM orders_tabs WHERE order_id IN (SELECT order_id FROM tables_orders WHERE table_id = " & myReader.GetValue(4) & ") AND LTRIM(RTRIM(customer_fname)) <> ''"
                     If Query.NumRows(SQL) > 0 Then
                         sort = Query.SelectString(SQL, 0)
                         orderUsed = True
