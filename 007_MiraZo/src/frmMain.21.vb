@@ -140,7 +140,7 @@ Partial Public Class frmMain
         SQL = "SELECT order_id FROM tables_orders WHERE table_id = '" & CType(CType(sender, Button).Tag, Integer) & "'"
         orderID = Query.SelectInteger(SQL, 0)
 
-        SQL = "SELECT ticket FROM orders_tickets WHERE paid = 'N' AND order_id = " + CType(orderID, String)
+        SQL = "SELECT TOP 1 ticket FROM orders_tickets WHERE paid = 'N' AND order_id = " + CType(orderID, String) + " ORDER BY ticket "
         If Query.NumRows(SQL) > 0 Then
 
             ticketID = Query.SelectInteger(SQL, 0)
