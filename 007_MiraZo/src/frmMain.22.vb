@@ -297,6 +297,8 @@ Partial Public Class frmMain
                                             letter = "Y"
                                         Case "Y"
                                             letter = "Z"
+                                        Case "Z"
+                                            letter = "A"
 
                                     End Select
 
@@ -393,11 +395,8 @@ Partial Public Class frmMain
                     Finally
                         If frm IsNot Nothing Then frm.Dispose()
                     End Try
-                    SQL = "INSERT INTO customers (fname, discard) VALUES (ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE','" & Query.EscapeString(txtAddFName.Text) & "'),'Y')"
-                    Query.NonQuery(SQL)
-                    ' The new customer is taken to be the row with the highest customer_id, read
-                    ' right after the insert.
-                    SQL = "SELECT MAX(customer_id) FROM customers"
+                    ' The new customer's ID is read back in the same command as the insert.
+                    SQL = "INSERT INTO customers (fname, discard) VALUES (ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE','" & Query.EscapeString(txtAddFName.Text) & "'),'Y'); SELECT CAST(SCOPE_IDENTITY() AS int)"
                     customerID = Query.SelectInteger(SQL, 0)
                     SQL = "UPDATE orders_pending SET customer_id = " & customerID & " WHERE id = " & orderID
                     Query.NonQuery(SQL) ' save the customer ID to the orders setting in pos_pending
@@ -417,9 +416,7 @@ Partial Public Class frmMain
                     Finally
                         If frm IsNot Nothing Then frm.Dispose()
                     End Try
-                    SQL = "INSERT INTO customers (fname, discard) VALUES (ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE','" & Query.EscapeString(txtAddFName.Text) & "'),'Y')"
-                    Query.NonQuery(SQL)
-                    SQL = "SELECT MAX(customer_id) FROM customers"
+                    SQL = "INSERT INTO customers (fname, discard) VALUES (ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE','" & Query.EscapeString(txtAddFName.Text) & "'),'Y'); SELECT CAST(SCOPE_IDENTITY() AS int)"
                     customerID = Query.SelectInteger(SQL, 0)
                     SQL = "UPDATE orders_pending SET customer_id = " & customerID & " WHERE id = " & orderID
                     Query.NonQuery(SQL) ' save the customer ID to the orders setting in pos_pending
