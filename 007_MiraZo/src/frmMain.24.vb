@@ -140,6 +140,8 @@ Partial Public Class frmMain
                                             If btn.Text = name Then        ' Begin choosing in menu items
                                                 btn.PerformClick()
                                                 pnlOptions.Visible = True     ' If this is null and not all options is selected it will show the options panel
+                                                myConnection.Close()
+                                                myConnection.Dispose()
                                                 Return "You must choose " & minRequired & " " & name & " for " & theItemName & "."
                                             End If
                                         Next
