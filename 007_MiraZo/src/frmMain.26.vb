@@ -43,6 +43,9 @@ Partial Public Class frmMain
             Catch ex As Exception
                 AppEventLog(ex, SQL)
                 myConn.Dispose()
+                e.Value = String.Empty
+                e.FormattingApplied = True
+                Return
             End Try
             e.Value = Format(total, "c")
 
@@ -93,7 +96,7 @@ Partial Public Class frmMain
             e.Value = Format(total, "c")
         ElseIf dgvOut.Columns(e.ColumnIndex).Name = "Time Out" Then
             Dim start As DateTime = DateTime.Parse("1/1/1970")
-            e.Value = Format(start.AddSeconds(e.Value).AddHours(-6), "hh:mm:ss tt")
+            e.Value = Format(DateTime.SpecifyKind(start.AddSeconds(e.Value), DateTimeKind.Utc).ToLocalTime(), "hh:mm:ss tt")
         ElseIf dgvOut.Columns(e.ColumnIndex).Name = "Driver Name" Then
             SQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',fname)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',lname)) FROM employees WHERE employee_id = '" & e.Value & "'"
             e.Value = Query.SelectString(SQL, 0)
