@@ -198,6 +198,7 @@ Partial Public Class frmMain
                         Case Else
                             'Not Handled as an error, but unknow and should not happen
                             MessageBox.Show("Error Code: " & response._status & vbNewLine & "Error Description: " & response._textResponse, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                            Exit Sub
                     End Select
                 Else
 
