@@ -374,7 +374,7 @@ Partial Public Class frmMain
             SQL = "UPDATE pending_order SET price = '" & newPrice & "' WHERE unique_id = '" & unique_id & "'"
             Query.NonQuery(SQL)
 
-            Dim compAmount = newPrice - (cartPrice + options_price)
+            Dim compAmount = newPrice - cartPrice
 
             Dim compTable = tableID
             ' Only table orders ('L') record the table ID; every other method logs table 0.
