@@ -351,6 +351,7 @@ Partial Public Class frmMain
             frm.Show()
             Call ErrorLog.AppEventLog(q, "")
             conn.Dispose()
+            Exit Sub
         End Try
 
         ' Widths are set by position. Customer Name (4) and the last column (8) keep their default
