@@ -200,6 +200,9 @@ Partial Public Class frmMain
                                 ' status and receipt steps after this point are not applied.
                                 If .PccSysExists Then
                                     MessageBox.Show("PCCharge not running", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                                    myReader.Close()
+                                    myCommand.Dispose()
+                                    myConn.Dispose()
                                     Exit Sub
                                 Else
                                     .User = My.Settings.pccharge_user
@@ -231,6 +234,9 @@ Partial Public Class frmMain
                                         .Port = My.Settings.pccharge_port
                                         If .PccSysExists Then
                                             MessageBox.Show("PCCharge not running", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                                            myReader.Close()
+                                            myCommand.Dispose()
+                                            myConn.Dispose()
                                             Exit Sub
                                         Else
                                             .User = My.Settings.pccharge_user
@@ -268,7 +274,7 @@ Partial Public Class frmMain
                     myCommand.Dispose()
                     myConn.Close()
                     myConn.Dispose()
-                Catch ex As SqlException
+                Catch ex As Exception
                     MessageBox.Show(ex.Message)
                     myConn.Dispose()
                 End Try
