@@ -44,8 +44,7 @@ Partial Public Class frmMain
 
         ' Each state code maps to a fixed position in cmbInfoState. These indexes must follow the
         ' order of the combo box items, which is not strictly alphabetical by code (AR comes
-        ' before AZ). There is no Case Else, so an empty, lowercase or unlisted code leaves the
-        ' previous selection in place.
+        ' before AZ). An empty, lowercase or unlisted code clears the selection.
         Select Case state
             Case "AL"
                 cmbInfoState.SelectedIndex = 0
@@ -149,6 +148,8 @@ Partial Public Class frmMain
                 cmbInfoState.SelectedIndex = 49
             Case "WY"
                 cmbInfoState.SelectedIndex = 50
+            Case Else
+                cmbInfoState.SelectedIndex = -1
         End Select
 
         txtInfoZipcode.Text = Query.SelectString(SQL, 4)
