@@ -126,11 +126,12 @@ Partial Public Class frmMain
                         .Columns(1).SortMode = DataGridViewColumnSortMode.NotSortable
                         ' Row order carries meaning: each item is followed by its sides and then
                         ' its options. Sorting by a column would separate them from the item
-                        ' above. Columns 0, 6 and 7 keep their default sort mode.
+                        ' above. Columns 0 and 7 keep their default sort mode.
                         .Columns(2).SortMode = DataGridViewColumnSortMode.NotSortable
                         .Columns(3).SortMode = DataGridViewColumnSortMode.NotSortable
                         .Columns(4).SortMode = DataGridViewColumnSortMode.NotSortable
                         .Columns(5).SortMode = DataGridViewColumnSortMode.NotSortable
+                        .Columns(6).SortMode = DataGridViewColumnSortMode.NotSortable
                         .RowHeadersVisible = False
                         ' Tag holds the ticket number that this grid shows.
                         .Tag = bigTicket
@@ -257,9 +258,9 @@ Partial Public Class frmMain
                         ' item below, so the total can include options that have no row of their
                         ' own in the grid.
                         tempPriceOption = Query.SelectDecimal(tempSQL, 0)
-                        ' lastTicket takes the itemID column (index 4), not a ticket number. After
-                        ' the read loop it holds the itemID of the last row read, and that value
-                        ' is written into column 7 of every side and option row added below.
+                        ' lastTicket takes the itemID column (index 4), not a ticket number. The
+                        ' grid loop below sets it again from each item's own itemID, and that value
+                        ' is written into column 7 of that item's side and option rows.
                         lastTicket = CInt(myReader.GetValue(4))
 
                         newRow = Tickets.NewRow()
@@ -300,6 +301,7 @@ Partial Public Class frmMain
                         ' The side and option queries use it to find the rows belonging to this
                         ' item.
                         ticketSeat = CInt(newRow(0))
+                        lastTicket = CInt(newRow(7))
 
                         ' Item rows fill columns 0 to 6 only. The "X" lands in the hidden image
                         ' column, and column 7 is left empty.
@@ -468,6 +470,7 @@ Partial Public Class frmMain
                         .Columns(3).SortMode = DataGridViewColumnSortMode.NotSortable
                         .Columns(4).SortMode = DataGridViewColumnSortMode.NotSortable
                         .Columns(5).SortMode = DataGridViewColumnSortMode.NotSortable
+                        .Columns(6).SortMode = DataGridViewColumnSortMode.NotSortable
                         .RowHeadersVisible = False
                         .Tag = ticket2
                     End With
@@ -603,6 +606,7 @@ Partial Public Class frmMain
                         ' ticketSeat holds the item's unique_id, which is used to look up its
                         ' sides and options.
                         ticketSeat = CInt(newRow(0))
+                        lastTicket = CInt(newRow(7))
 
                         ' Columns 0 to 6 are filled, and column 7 is left empty for item rows.
                         dgvTicket2.Rows.Add({CStr(newRow(0)), "X", CStr(newRow(2)), CStr(newRow(3)), CStr(newRow(4)), CStr(newRow(5)), CStr(newRow(6))})
@@ -743,6 +747,7 @@ Partial Public Class frmMain
                         .Columns(3).SortMode = DataGridViewColumnSortMode.NotSortable
                         .Columns(4).SortMode = DataGridViewColumnSortMode.NotSortable
                         .Columns(5).SortMode = DataGridViewColumnSortMode.NotSortable
+                        .Columns(6).SortMode = DataGridViewColumnSortMode.NotSortable
                         .RowHeadersVisible = False
                         .Tag = ticket3
                     End With
@@ -871,6 +876,7 @@ Partial Public Class frmMain
                     For Each newRow In Tickets.Rows
 
                         ticketSeat = CInt(newRow(0))
+                        lastTicket = CInt(newRow(7))
 
                         dgvTicket3.Rows.Add({CStr(newRow(0)), "X", CStr(newRow(2)), CStr(newRow(3)), CStr(newRow(4)), CStr(newRow(5)), CStr(newRow(6))})
 
@@ -1009,6 +1015,7 @@ Partial Public Class frmMain
                         .Columns(3).SortMode = DataGridViewColumnSortMode.NotSortable
                         .Columns(4).SortMode = DataGridViewColumnSortMode.NotSortable
                         .Columns(5).SortMode = DataGridViewColumnSortMode.NotSortable
+                        .Columns(6).SortMode = DataGridViewColumnSortMode.NotSortable
                         .RowHeadersVisible = False
                         .Tag = ticket4
                     End With
@@ -1137,6 +1144,7 @@ Partial Public Class frmMain
                     For Each newRow In Tickets.Rows
 
                         ticketSeat = CInt(newRow(0))
+                        lastTicket = CInt(newRow(7))
 
                         dgvTicket4.Rows.Add({CStr(newRow(0)), "X", CStr(newRow(2)), CStr(newRow(3)), CStr(newRow(4)), CStr(newRow(5)), CStr(newRow(6))})
 
