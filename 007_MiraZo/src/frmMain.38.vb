@@ -148,7 +148,9 @@ Partial Public Class frmMain
     ''' </summary>
     Private Sub ClickButtonUp(sender As Object, e As System.EventArgs)
         Dim i As Integer = dgvTicket1.FirstDisplayedScrollingRowIndex
-        dgvTicket1.FirstDisplayedScrollingRowIndex = i + 1
+        If i + 1 < dgvTicket1.RowCount Then
+            dgvTicket1.FirstDisplayedScrollingRowIndex = i + 1
+        End If
     End Sub
 
     Private Sub ClickBigUp(sender As Object, e As System.EventArgs)
@@ -162,14 +164,14 @@ Partial Public Class frmMain
 
     Private Sub ClickBigDown(sender As Object, e As System.EventArgs)
         Dim i As Integer = dgvTicket1.FirstDisplayedScrollingRowIndex
-        If i >= 0 Then
+        If i >= 0 AndAlso i + 1 < dgvTicket1.RowCount Then
             dgvTicket1.FirstDisplayedScrollingRowIndex = i + 1
         End If
     End Sub
 
     Private Sub ClickButtonDown(sender As Object, e As System.EventArgs)
         Dim i As Integer = dgvTicket1.FirstDisplayedScrollingRowIndex
-        If i <> 0 Then
+        If i > 0 Then
             dgvTicket1.FirstDisplayedScrollingRowIndex = i - 1
         End If
     End Sub
