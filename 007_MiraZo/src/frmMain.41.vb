@@ -166,6 +166,8 @@ Partial Public Class frmMain
                             If Not .ValidCardLength(strCardnum) Then
                                 Clear()
                                 MessageBox.Show("Invalid Card")
+                                btnSumbitTip.Visible = True
+                                Exit Sub
                             End If
 
                             .Action = "25"
