@@ -174,7 +174,7 @@ Partial Public Class frmMain
                 Using dialog As New frmDialog("This item is no longer available.")
                     dialog.ShowDialog()
                 End Using
-                Exit Sub
+                Exit For
             End If
 
             SQL = "SELECT itemID, price, quantity, seat, ticket, isApp FROM pending_order WHERE unique_id = '" & oldUniqueID & "'"
@@ -191,12 +191,12 @@ Partial Public Class frmMain
                                     password.formLogin = formLogin
                                     password.formMain = Me
                                     If Not password.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
-                                        Exit Sub
+                                        Exit For
                                     End If
                                 End Using
                             End If
                         Else
-                            Exit Sub
+                            Exit For
                         End If
                     End Using
 
@@ -308,6 +308,7 @@ Partial Public Class frmMain
         End If
     End Sub
     Private Sub btnEditTakeout_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnEditTakeout.Click
+        If dgvTakeout.SelectedRows.Count = 0 Then Exit Sub
         editOrder = True
         btnCheckout.Visible = True
         btnSaveOrder.Visible = True
