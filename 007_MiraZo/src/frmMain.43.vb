@@ -65,7 +65,7 @@ Partial Public Class frmMain
                 Cart.UpdateTickets(orderID)
 
                 '---- Send to the kitchen ----
-                SendKitchen(orderID, "")
+                If Not SendKitchen(orderID, "") Then Return
                 ' The pole display timer is enabled in Finally, so it starts even if the dialog
                 ' throws.
                 Dim submitDialog As New frmDialog("Order Submitted.")
@@ -263,14 +263,20 @@ Partial Public Class frmMain
                 '----Peform the lookup ----------
                 Dim lookupID As Integer
                 Dim ticketDisp As String
+                Dim newLookup As Boolean
 
-                ' The next lookup number is one past the highest among rows still open for the
-                ' day. For example, if the highest open value is 41, this order gets 42.
-                SQL = "SELECT MAX(lookup_id) FROM orders_lookup WHERE eod_status = 'O'"
+                SQL = "SELECT lookup_id FROM orders_lookup WHERE order_id = '" & orderID & "'"
                 lookupID = Query.SelectInteger(SQL, 0)
-                lookupID += 1
-                SQL = "INSERT INTO orders_lookup (lookup_id, order_id, method, ticket_id) VALUES (" & lookupID & "," & orderID & ",'" & method & "', '" & ticketID & "')"
-                Query.NonQuery(SQL)
+                newLookup = (lookupID = 0)
+                If newLookup Then
+                    ' The next lookup number is one past the highest among rows still open for the
+                    ' day. For example, if the highest open value is 41, this order gets 42.
+                    SQL = "SELECT MAX(lookup_id) FROM orders_lookup WHERE eod_status = 'O'"
+                    lookupID = Query.SelectInteger(SQL, 0)
+                    lookupID += 1
+                    SQL = "INSERT INTO orders_lookup (lookup_id, order_id, method, ticket_id) VALUES (" & lookupID & "," & orderID & ",'" & method & "', '" & ticketID & "')"
+                    Query.NonQuery(SQL)
+                End If
 
                 '----Resets The Order Page to the proper state----
                 txtOrderNum.Text = ""
@@ -322,14 +328,16 @@ Partial Public Class frmMain
                 Cart.UpdateTickets(orderID)
 
                 '----Prompt for reciept----
-                If Query.GetSetting("prompt_receipt", "settings_pos", False, "") = "Y" Then
-                    Using newConfirm As New frmConfirm("Print receipt?", False, "", "")
-                        If newConfirm.ShowDialog = DialogResult.Yes Then
-                            Printers.Print(My.Settings.station_printer, Order.CreateTempReceipt(orderID, My.Settings.terminal, method, customerID, addressID), My.Settings.terminal, lookupID, "Y", 0)
-                        End If
-                    End Using
-                Else
-                    Printers.Print(My.Settings.station_printer, Order.CreateTempReceipt(orderID, My.Settings.terminal, method, customerID, addressID), My.Settings.terminal, lookupID, "Y", 0)
+                If newLookup Then
+                    If Query.GetSetting("prompt_receipt", "settings_pos", False, "") = "Y" Then
+                        Using newConfirm As New frmConfirm("Print receipt?", False, "", "")
+                            If newConfirm.ShowDialog = DialogResult.Yes Then
+                                Printers.Print(My.Settings.station_printer, Order.CreateTempReceipt(orderID, My.Settings.terminal, method, customerID, addressID), My.Settings.terminal, lookupID, "Y", 0)
+                            End If
+                        End Using
+                    Else
+                        Printers.Print(My.Settings.station_printer, Order.CreateTempReceipt(orderID, My.Settings.terminal, method, customerID, addressID), My.Settings.terminal, lookupID, "Y", 0)
+                    End If
                 End If
 
                 '----Sends to kitchen----
