@@ -331,6 +331,11 @@ Partial Public Class frmMain
         Me.txtissuer.Text = Me.PCCharge.GetCreditCardType(txtCard.Text)
         Exit Sub
 ErrHndlr:
+        If (Tracks = 2 And QuestCount >= 2) Or (Tracks <> 2 And QuestCount >= 1) Then
+            Tracks = 0
+            QuestCount = 0
+            txtCard.Text = ""
+        End If
     End Sub
     ''' <summary>
     ''' Splits the swiped text in txtCard into number, holder name and expiry, fills the card fields
@@ -383,8 +388,8 @@ ErrHndlr:
                 End Try
             End If
             If CardPart2.Length > 0 Then
-                CardPart2.Replace(";", "")
-                CardPart2.Replace("?", "")
+                CardPart2 = CardPart2.Replace(";", "")
+                CardPart2 = CardPart2.Replace("?", "")
 
                 Pos = CardPart2.IndexOf("=")   'Position of the = sign which separates the beginning of a swiped card code
                 CardNum = CardPart2.Substring(0, Pos)  'Gets the zero through the 15-16th digit which is the card number
