@@ -45,7 +45,6 @@ Partial Public Class frmMain
         If txtCreditAmount.Text = "0.00" Or Len(txtAmount.Text) < 1 Then
             MessageBox.Show("Amount Required", "Amount Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
-            MessageBox.Show("Amount Required", "Amount Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             pnlRefund.Visible = True
             pnlCreditRefund.Visible = False
             Exit Sub
@@ -247,6 +246,7 @@ Partial Public Class frmMain
             Finally
                 frm.Dispose()
             End Try
+            Exit Sub
         Else
             pnlCartReset()
             uniqueID = Order.GetUniqueID(My.Settings.terminal)
@@ -281,6 +281,7 @@ Partial Public Class frmMain
             Finally
                 frm.Dispose()
             End Try
+            Exit Sub
         Else
             pnlCartReset()
             uniqueID = Order.GetUniqueID(My.Settings.terminal)
