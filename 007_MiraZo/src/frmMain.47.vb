@@ -397,14 +397,15 @@ Partial Public Class frmMain
     End Sub
 
     ''' <summary>
-    ''' Dropping a held item onto this grid finishes a move started by a cell click. N becomes W and
-    ''' every other state becomes X, so an item taken back later returns to N if it started as N and
-    ''' to E otherwise.
+    ''' Dropping a held item onto this grid finishes a move started by a cell click. N or W becomes W
+    ''' and every other state becomes X, so an item taken back later returns to N if it started as N
+    ''' and to E otherwise.
     ''' </summary>
     Private Sub dgvKitchenOut_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dgvKitchenOut.Click
         If kitchenMoving = True Then
             SQL = "SELECT printed FROM pending_order WHERE unique_id = '" & kitchenUniqueID & "'"
-            If Query.SelectString(SQL, 0) = "N" Then
+            Dim printedState As String = Query.SelectString(SQL, 0)
+            If printedState = "N" OrElse printedState = "W" Then
 
                 SQL = "UPDATE pending_order SET printed = 'W' WHERE unique_id = '" & kitchenUniqueID & "'"
 
@@ -427,14 +428,15 @@ Partial Public Class frmMain
     End Sub
 
     ''' <summary>
-    ''' Reverses the move made on dgvKitchenOut: W goes back to N and any other state becomes E. N
+    ''' Reverses the move made on dgvKitchenOut: W or N goes back to N and any other state becomes E. N
     ''' and W form one pair and E and X the other, so a round trip restores the item's original
     ''' state.
     ''' </summary>
     Private Sub dgvKitchen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dgvKitchen.Click
         If kitchenMoving = True Then
             SQL = "SELECT printed FROM pending_order WHERE unique_id = '" & kitchenUniqueID & "'"
-            If Query.SelectString(SQL, 0) = "W" Then
+            Dim printedState As String = Query.SelectString(SQL, 0)
+            If printedState = "W" OrElse printedState = "N" Then
 
                 SQL = "UPDATE pending_order SET printed = 'N' WHERE unique_id = '" & kitchenUniqueID & "'"
 
