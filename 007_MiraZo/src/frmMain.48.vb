@@ -285,7 +285,11 @@ Partial Public Class frmMain
         ShowKitchenOut(orderID)
 
         Dim frmDiag As New frmDialog("All items sent to kitchen.")
-        frmDiag.ShowDialog()
+        Try
+            frmDiag.ShowDialog()
+        Finally
+            frmDiag.Dispose()
+        End Try
 
         pnlKitchen.Visible = False
     End Sub
