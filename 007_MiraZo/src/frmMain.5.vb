@@ -59,9 +59,9 @@ Partial Public Class frmMain
             Not orderID = 0 Then
 
 
-            ' Cancel tickets are printed only when at least one pending_order row has a non-zero
-            ' kitchen_id.
-            SQL = "SELECT kitchen_id FROM pending_order WHERE kitchen_id <> 0"
+            ' Cancel tickets are printed only when at least one of this order's pending_order rows
+            ' has a non-zero kitchen_id.
+            SQL = "SELECT kitchen_id FROM pending_order WHERE id = '" & orderID & "' AND kitchen_id <> 0"
             If Query.NumRows(SQL) > 0 Then
 
                 ' Ten slots, indexes 0 to 9, so numPrinters must be at most 10 or the loop below
@@ -233,7 +233,7 @@ Partial Public Class frmMain
                     ")"
 
                     Query.NonQuery(SQL)
-                    Cart.RemoveItem(uniqueID)
+                    Cart.RemoveItem(myReader.GetValue(0))
 
                 End While
                 myReader.Close()
@@ -247,7 +247,8 @@ Partial Public Class frmMain
                 Finally
                     dl.Dispose()
                 End Try
-                conn.Dispose()
+                If myReader IsNot Nothing Then myReader.Close()
+                If myConn IsNot Nothing Then myConn.Dispose()
             End Try
         End If
 
