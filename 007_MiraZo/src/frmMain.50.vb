@@ -457,9 +457,9 @@ Partial Public Class frmMain
     Private Sub Button100_Click_2(sender As Object, e As EventArgs) Handles Button100.Click
         Dim strAddress As String = txtInfoAdd1.Text & ", " & txtInfoCity.Text & ", " & cmbInfoState.Text & " " & txtInfoZipcode.Text
         Dim strStore As String = Query.GetSetting("address1", "settings_pos", False, "") & ", " & Query.GetSetting("city", "settings_pos", False, "") & ", " & Query.GetSetting("state", "settings_pos", False, "") & " " & Query.GetSetting("zipcode", "settings_pos", False, "")
-        ' Only spaces are replaced with "+". Commas and other characters pass through as typed.
-        strAddress = strAddress.Replace(" ", "+")
-        strStore = strStore.Replace(" ", "+")
+        ' Both addresses are percent-encoded so every character stays inside its own query value.
+        strAddress = Uri.EscapeDataString(strAddress)
+        strStore = Uri.EscapeDataString(strStore)
 
         Dim strURL As String = "http://maps.google.com/maps?f=d&saddr=" & strStore & "&daddr=" & strAddress
 
