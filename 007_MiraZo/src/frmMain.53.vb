@@ -139,6 +139,9 @@ Partial Public Class frmMain
                                     Catch ex As Exception
                                         myConnect.Dispose()
                                         ErrorLog.AppEventLog(ex, "")
+                                        Using dlg As New frmDialog("The options for " & myReader.GetValue(4).ToString() & " could not be copied to this order.")
+                                            dlg.ShowDialog()
+                                        End Using
                                     End Try
                                 End While
 
@@ -467,13 +470,11 @@ Partial Public Class frmMain
             ' The name goes into a new customers row marked discard 'Y', encrypted with a
             ' passphrase. Anything reading fname back needs DECRYPTBYPASSPHRASE with the same
             ' passphrase.
-            SQL = "INSERT INTO customers (fname, discard) VALUES (ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE',@fname),'Y')"
-            ExecuteWithParameters(SQL, New SqlParameter("@fname", System.Data.SqlDbType.VarChar) With {.Value = txtAddFName.Text})
+            SQL = "INSERT INTO customers (fname, discard) VALUES (ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE',@fname),'Y'); SELECT CAST(SCOPE_IDENTITY() AS int)"
+            customerID = SelectIntegerWithParameters(SQL, New SqlParameter("@fname", System.Data.SqlDbType.VarChar) With {.Value = txtAddFName.Text})
 
-            ' customerID is taken as the highest customer_id and linked to the pending order.
-            ' Because it is no longer 0 or 1, later sends skip the name prompt.
-            SQL = "SELECT MAX(customer_id) FROM customers"
-            customerID = Query.SelectInteger(SQL, 0)
+            ' customerID is taken as the customer_id of the row just inserted and linked to the
+            ' pending order. Because it is no longer 0 or 1, later sends skip the name prompt.
             SQL = "UPDATE orders_pending SET customer_id = " & customerID & " WHERE id = " & orderID
             Query.NonQuery(SQL)
         ElseIf (method = "G" And (customerID = 1 Or customerID = 0)) And Query.GetSetting("togo_full", "settings_pos", False, "") = "Y" Then
