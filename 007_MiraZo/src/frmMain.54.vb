@@ -100,6 +100,8 @@ Partial Public Class frmMain
                                 newLetter = "Y"
                             Case "Y"
                                 newLetter = "Z"
+                            Case "Z"
+                                newLetter = "A"
                         End Select
                     End If
                     ' Delete then insert keeps exactly one row for this terminal, holding the
@@ -172,10 +174,8 @@ Partial Public Class frmMain
                     End Using
                     ' The typed name is stored as a customer row with discard = 'Y' and linked to
                     ' this order.
-                    SQL = "INSERT INTO customers (fname, discard) VALUES (ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE','" & Query.EscapeString(txtAddFName.Text) & "'),'Y')"
-                    Query.NonQuery(SQL)
-                    ' The row just inserted is taken to be the one with the highest customer_id.
-                    SQL = "SELECT MAX(customer_id) FROM customers"
+                    ' The insert itself returns the customer_id of the row it created.
+                    SQL = "INSERT INTO customers (fname, discard) VALUES (ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE','" & Query.EscapeString(txtAddFName.Text) & "'),'Y'); SELECT CAST(SCOPE_IDENTITY() AS int)"
                     customerID = Query.SelectInteger(SQL, 0)
                     SQL = "UPDATE orders_pending SET customer_id = " & customerID & " WHERE id = " & orderID
                     Query.NonQuery(SQL)
@@ -289,9 +289,7 @@ Partial Public Class frmMain
                         Using frmInput As New frmInput("Enter Customer Name") With {.textBox = txtAddFName}
                             If frmInput.ShowDialog() <> Windows.Forms.DialogResult.OK Then Exit Sub
                         End Using
-                        SQL = "INSERT INTO customers (fname, discard) VALUES (ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE','" & Query.EscapeString(txtAddFName.Text) & "'),'Y')"
-                        Query.NonQuery(SQL)
-                        SQL = "SELECT MAX(customer_id) FROM customers"
+                        SQL = "INSERT INTO customers (fname, discard) VALUES (ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE','" & Query.EscapeString(txtAddFName.Text) & "'),'Y'); SELECT CAST(SCOPE_IDENTITY() AS int)"
                         customerID = Query.SelectInteger(SQL, 0)
                         SQL = "UPDATE orders_pending SET customer_id = " & customerID & " WHERE id = " & orderID
                         Query.NonQuery(SQL)
