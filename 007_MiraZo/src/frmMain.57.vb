@@ -358,6 +358,14 @@ Partial Public Class frmMain
                 ' the failure happened.
                 ErrorLog.AppEventLog(ex, SQL)
                 myConn.Dispose()
+                SQL = "UPDATE orders_tickets SET tax_exempt = 'Y' WHERE ticket = " & ticket & " AND order_id = " & orderID
+                Query.NonQuery(SQL)
+                SQL = "UPDATE pending_order SET taxcode = 0 WHERE ticket = " & ticket & " AND id = " & orderID & " AND status = 'O'"
+                Query.NonQuery(SQL)
+                Using dialog As New frmDialog("Tax exemption could not be removed from this ticket.")
+                    dialog.ShowDialog()
+                End Using
+                Exit Sub
             End Try
 
             CType(sender, Button).Tag = "btnColorPink"
@@ -418,6 +426,14 @@ Partial Public Class frmMain
             Catch ex As Exception
                 ErrorLog.AppEventLog(ex, SQL)
                 myConn.Dispose()
+                SQL = "UPDATE orders_tickets SET tax_exempt = 'Y' WHERE ticket = " & ticket & " AND order_id = " & orderID
+                Query.NonQuery(SQL)
+                SQL = "UPDATE pending_order SET taxcode = 0 WHERE ticket = " & ticket & " AND id = " & orderID & " AND status = 'O'"
+                Query.NonQuery(SQL)
+                Using dialog As New frmDialog("Tax exemption could not be removed from this ticket.")
+                    dialog.ShowDialog()
+                End Using
+                Exit Sub
             End Try
 
             CType(sender, Button).Tag = "btnColorPink"
