@@ -71,9 +71,17 @@ Partial Public Class frmMain
             Catch ex As Exception
                 ErrorLog.AppEventLog(ex, SQL)
                 myConn.Dispose()
+                ' Put the ticket back to exempt so the flag and its open lines agree.
+                SQL = "UPDATE orders_tickets SET tax_exempt = 'Y' WHERE ticket = " & ticket &
+                " AND order_id = " & orderID
+                Query.NonQuery(SQL)
+                SQL = "UPDATE pending_order SET taxcode = 0 WHERE ticket = " & ticket &
+                      " AND id = " & orderID & " AND status = 'O'"
+                Query.NonQuery(SQL)
+                Exit Sub
             End Try
 
-            ' This Tag is set after the loop, whether or not every line was updated.
+            ' This Tag is set only after every open line was updated.
             DirectCast(sender, Button).Tag = "btnColorPink"
         End If
         ' Runs after the Tag is set in either branch.
