@@ -411,8 +411,9 @@ Public Class frmEmployeeStats
     Private Sub Button7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button7.Click
         Dim rowIndex As Integer = dgvEmployees.FirstDisplayedScrollingRowIndex
         ' At the first row there is nothing above, so no scroll is made.
-        If rowIndex <> 0 Then
-            dgvEmployees.FirstDisplayedScrollingRowIndex = dgvEmployees.FirstDisplayedScrollingRowIndex - 1
+        If rowIndex > 0 Then
+            Dim prevIndex As Integer = dgvEmployees.Rows.GetPreviousRow(rowIndex, DataGridViewElementStates.Visible)
+            If prevIndex <> -1 Then dgvEmployees.FirstDisplayedScrollingRowIndex = prevIndex
         End If
     End Sub
 
@@ -423,7 +424,7 @@ Public Class frmEmployeeStats
     End Sub
 
     Private Sub btnBottom1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBottom1.Click
-        dgvOpen.FirstDisplayedScrollingRowIndex = 0
+        If dgvOpen.RowCount > 0 Then dgvOpen.FirstDisplayedScrollingRowIndex = 0
     End Sub
 
     Private Sub btnTop1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnTop1.Click
@@ -443,11 +444,11 @@ Public Class frmEmployeeStats
 
     Private Sub btnUp1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnUp1.Click
         Dim rowIndex As Integer = dgvOpen.FirstDisplayedScrollingRowIndex
-        dgvOpen.FirstDisplayedScrollingRowIndex = dgvOpen.FirstDisplayedScrollingRowIndex + 1
+        If rowIndex < dgvOpen.RowCount - 1 Then dgvOpen.FirstDisplayedScrollingRowIndex = dgvOpen.FirstDisplayedScrollingRowIndex + 1
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
-        dgvClosed.FirstDisplayedScrollingRowIndex = 0
+        If dgvClosed.RowCount > 0 Then dgvClosed.FirstDisplayedScrollingRowIndex = 0
     End Sub
 
     Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
@@ -467,7 +468,7 @@ Public Class frmEmployeeStats
 
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
         Dim rowIndex As Integer = dgvClosed.FirstDisplayedScrollingRowIndex
-        dgvClosed.FirstDisplayedScrollingRowIndex = dgvClosed.FirstDisplayedScrollingRowIndex + 1
+        If rowIndex < dgvClosed.RowCount - 1 Then dgvClosed.FirstDisplayedScrollingRowIndex = dgvClosed.FirstDisplayedScrollingRowIndex + 1
     End Sub
 
     Private Sub dgvClosed_CellEnter(sender As System.Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvClosed.CellEnter
