@@ -28,12 +28,12 @@ Public Class frmEmployeeStats_Order
         Me.Close()
     End Sub
     Private Sub Button7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button7.Click
-        dgvItems.FirstDisplayedScrollingRowIndex = 0
+        If dgvItems.RowCount > 0 Then dgvItems.FirstDisplayedScrollingRowIndex = 0
     End Sub
     Private Sub Button8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button8.Click
         Dim idx As Integer = dgvItems.FirstDisplayedScrollingRowIndex
         ' Stopping at row 0 keeps the index from going to -1, which the grid rejects.
-        If idx <> 0 Then
+        If idx > 0 Then
             dgvItems.FirstDisplayedScrollingRowIndex = idx - 1
         End If
     End Sub
@@ -288,13 +288,13 @@ Public Class frmEmployeeStats_Order
     End Sub
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
         Dim idx As Integer = dgvComps.FirstDisplayedScrollingRowIndex
-        If idx <> 0 Then
+        If idx > 0 Then
             dgvComps.FirstDisplayedScrollingRowIndex = idx - 1
         End If
     End Sub
     Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
         Dim idx As Integer = dgvComps.FirstDisplayedScrollingRowIndex
-        dgvComps.FirstDisplayedScrollingRowIndex = idx + 1
+        If idx < dgvComps.RowCount - 1 Then dgvComps.FirstDisplayedScrollingRowIndex = idx + 1
     End Sub
     Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button6.Click
         Dim idx As Integer = dgvComps.RowCount
@@ -303,17 +303,17 @@ Public Class frmEmployeeStats_Order
         End If
     End Sub
     Private Sub Button15_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button15.Click
-        dgvRemovals.FirstDisplayedScrollingRowIndex = 0
+        If dgvRemovals.RowCount > 0 Then dgvRemovals.FirstDisplayedScrollingRowIndex = 0
     End Sub
     Private Sub Button16_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button16.Click
         Dim idx As Integer = dgvRemovals.FirstDisplayedScrollingRowIndex
-        If idx <> 0 Then
+        If idx > 0 Then
             dgvRemovals.FirstDisplayedScrollingRowIndex = idx - 1
         End If
     End Sub
     Private Sub Button17_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button17.Click
         Dim idx As Integer = dgvRemovals.FirstDisplayedScrollingRowIndex
-        dgvRemovals.FirstDisplayedScrollingRowIndex = idx + 1
+        If idx < dgvRemovals.RowCount - 1 Then dgvRemovals.FirstDisplayedScrollingRowIndex = idx + 1
     End Sub
     Private Sub Button18_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button18.Click
         Dim idx As Integer = dgvRemovals.RowCount
@@ -322,17 +322,17 @@ Public Class frmEmployeeStats_Order
         End If
     End Sub
     Private Sub Button11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button11.Click
-        dgvKitchen.FirstDisplayedScrollingRowIndex = 0
+        If dgvKitchen.RowCount > 0 Then dgvKitchen.FirstDisplayedScrollingRowIndex = 0
     End Sub
     Private Sub Button12_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button12.Click
         Dim idx As Integer = dgvKitchen.FirstDisplayedScrollingRowIndex
-        If idx <> 0 Then
+        If idx > 0 Then
             dgvKitchen.FirstDisplayedScrollingRowIndex = idx - 1
         End If
     End Sub
     Private Sub Button13_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button13.Click
         Dim idx As Integer = dgvKitchen.FirstDisplayedScrollingRowIndex
-        dgvKitchen.FirstDisplayedScrollingRowIndex = idx + 1
+        If idx < dgvKitchen.RowCount - 1 Then dgvKitchen.FirstDisplayedScrollingRowIndex = idx + 1
     End Sub
     Private Sub Button14_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button14.Click
         Dim idx As Integer = dgvKitchen.RowCount
