@@ -71,7 +71,7 @@ Public Class frmFingerPrint_Employees
         Dim i As Integer
         i = dgvEmployees.FirstDisplayedScrollingRowIndex
         ' Stops at the first row instead of passing a negative index.
-        If i <> 0 Then
+        If i > 0 Then
             dgvEmployees.FirstDisplayedScrollingRowIndex = i - 1
         End If
     End Sub
@@ -79,7 +79,7 @@ Public Class frmFingerPrint_Employees
     Private Sub Button204_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button204.Click
         Dim i As Integer
         i = dgvEmployees.FirstDisplayedScrollingRowIndex
-        dgvEmployees.FirstDisplayedScrollingRowIndex = i + 1
+        If i < dgvEmployees.RowCount - 1 Then dgvEmployees.FirstDisplayedScrollingRowIndex = i + 1
     End Sub
 
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
