@@ -194,6 +194,8 @@ Partial Public Class frmMain
                                             If btn.Text = name Then        ' Begin choosing in menu items
                                                 btn.PerformClick()
                                                 pnlOptions.Visible = True     ' If this is null and not all options is selected it will show the options panel
+                                                myConnection.Close()
+                                                myConnection.Dispose()
                                                 Return "You must choose a " & name & " for " & theItemName & "."
                                             End If
                                         Next
@@ -318,6 +320,8 @@ Partial Public Class frmMain
                                             btn.PerformClick()
                                             pnlOptions.Visible = True
 
+                                            myConnection.Close()
+                                            myConnection.Dispose()
                                             Return "You must choose the correct quantity of " & name & " for " & theItemName & "."
 
                                         End If
@@ -443,6 +447,8 @@ Partial Public Class frmMain
                                             If btn.Text = name Then        ' Begin choosing in menu items
                                                 btn.PerformClick()
                                                 pnlOptions.Visible = True     ' If this is null and not all options is selected it will show the options panel
+                                                myConnection.Close()
+                                                myConnection.Dispose()
                                                 Return "You must choose " & minRequired & " " & name & " for " & theItemName & "."
                                             End If
                                         Next
@@ -489,6 +495,8 @@ Partial Public Class frmMain
                                             If btn.Text = name Then        ' Begin choosing in menu items
                                                 btn.PerformClick()
                                                 pnlOptions.Visible = True     ' If this is null and not all options is selected it will show the options panel
+                                                myConnection.Close()
+                                                myConnection.Dispose()
                                                 Return "You must choose a " & name & " for " & theItemName & "."
                                             End If
                                         Next
@@ -597,6 +605,8 @@ Partial Public Class frmMain
                                             pnlOptions.Visible = True
 
 
+                                            myConnection.Close()
+                                            myConnection.Dispose()
                                             Return "You must choose the correct quantity of " & name & " for " & theItemName & "."
 
                                         End If
