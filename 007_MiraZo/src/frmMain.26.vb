@@ -92,6 +92,9 @@ Partial Public Class frmMain
             Catch ex As Exception
                 AppEventLog(ex, SQL)
                 myConn.Dispose()
+                e.Value = String.Empty
+                e.FormattingApplied = True
+                Return
             End Try
             e.Value = Format(total, "c")
         ElseIf dgvOut.Columns(e.ColumnIndex).Name = "Time Out" Then
