@@ -115,12 +115,12 @@ Public Class CheckoutTests
         Return File.ReadAllLines(Path.Combine(Environment.GetEnvironmentVariable("PCCHARGE_DIR"), "ledger.txt"))
     End Function
 
-    ''' <summary>Chooses the card-payment queue (processor P1 on the payment-server stand-in) and puts a good card in its reader.</summary>
-    Private Sub OnThePaymentQueue()
+    ''' <summary>Chooses the card-payment queue (processor P1 on the payment-server stand-in) and puts the card (a good one unless given) in its reader.</summary>
+    Private Sub OnThePaymentQueue(Optional ByVal card As String = PaymentTests.Good)
         PaymentTests.PointRegistry("payment_tests")
         Assert.True(q.NonQuery("INSERT INTO ocpp_servers (server_path, terminal) VALUES ('" & SqlStandIn.ServerName & "', 'P1')"))
         settings("credit_processor") = "OCPayment"
-        PaymentTests.server.StandardInput.WriteLine(PaymentTests.Good)
+        PaymentTests.server.StandardInput.WriteLine(card)
     End Sub
 
     ''' <summary>Charges the amount on a card keyed in by hand at frmCredit_Charge (its last key press names the issuer).</summary>
@@ -180,6 +180,22 @@ Public Class CheckoutTests
         For Each table As String In {"tills_register_trans", "orders"}
             Assert.Equal("-4.00|0.00", q.SelectString("SELECT CONVERT(varchar(20), check_paid) + '|' + CONVERT(varchar(20), giftcard_paid) FROM " & table & " WHERE check_paid <> 0 OR giftcard_paid <> 0", 0))
         Next
+    End Sub
+
+    <Fact>
+    Public Sub CardRefundDeclinedOnThePaymentQueueIsNotBooked()
+        ' The processor declines the refund to an expired card: its error is shown and nothing is booked.
+        OnThePaymentQueue("4111111111111111 0120 J SMITH")
+        main.managerID = 1
+        Dim shown As String = Nothing
+        Drive(main, Refund("5", 1).Take(6).Concat({Sub()
+                                                        Dim box As Form = Application.OpenForms.Cast(Of Form)().Last(Function(f) f.GetType().Name = "MessageBoxForm")
+                                                        shown = box.Text
+                                                        box.Close()
+                                                    End Sub, CloseForm(Of frmMain)()}).ToArray())
+        Assert.Equal("Error", shown)
+        Assert.Equal(0, q.NumRows("SELECT null FROM refunds"))
+        Assert.Equal(0, q.NumRows("SELECT null FROM tills_register_trans"))
     End Sub
 
     <Fact>

@@ -344,6 +344,20 @@ Public Class OrderTests
     End Sub
 
     <Fact>
+    Public Sub ItemWithAnOptionIsGivenANewPrice()
+        ' The price set is the item's total with its 1.00 Cheese: an unchanged 11.00 comps nothing, 8.00 comps 3.00.
+        Assert.True(q.NonQuery("UPDATE menu_options SET option_type = 'O' WHERE option_id = 1"))
+        Dim orderID As Integer = DineInWithBurger()
+        Click("btnOptions1")
+        For Each priceAndComp As Decimal() In {({11D, 0D}), ({8D, -3D})}
+            SelectCartLine()
+            Click("btnSetPrice", "txtReason=Quality", "txtPrice=" & priceAndComp(0), "btnSubmitPrice")
+            Assert.Equal(priceAndComp(1), q.SelectDecimal("SELECT SUM(comp) FROM orders_comps", 0))
+        Next
+        Assert.Equal(7D, q.SelectDecimal("SELECT price FROM pending_order WHERE id = " & orderID, 0))
+    End Sub
+
+    <Fact>
     Public Sub PricedCustomOptionTakesAManagerWhoseJobAllowsIt()
         ' The manager's privilege reads 'J': it comes from the job last clocked in under, else the default job.
         For Each sql As String In {
