@@ -1077,9 +1077,8 @@ Partial Public Class frmMain
 
             Using frm As New frmCustomItem
                 frm.formMain = Me
-                ' ShowDialog returns a DialogResult, which converts to True for every value except
-                ' None. Cancel therefore also refreshes the cart and renews the id.
-                If frm.ShowDialog Then
+                ' Only an added item refreshes the cart and renews the id; Cancel leaves both.
+                If frm.ShowDialog <> Windows.Forms.DialogResult.Cancel Then
                     ShowItems(dgvCart, orderID, False, False)
 
                     uniqueID = Order.GetUniqueID(My.Settings.terminal)
