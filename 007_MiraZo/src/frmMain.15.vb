@@ -40,7 +40,9 @@ Partial Public Class frmMain
       If Query.SelectInteger(SQL, 0) <> 0 Then
         SQL = "DELETE FROM pending_options WHERE unique_id = '" & uniqueID & "' AND optionID = '" & sender.Tag & "'"
         Query.NonQuery(SQL)
+        Dim oldImage As Image = sender.Image
         sender.Image = Nothing
+        If oldImage IsNot Nothing Then oldImage.Dispose()
       Else
         Dim qtyOption As Integer
         ' multiset = "Y" means each option's units are weighted by its multiset value when counted
@@ -460,7 +462,9 @@ Partial Public Class frmMain
         ' Cleared before the count step so that every outcome leaves the right mark. A step that
         ' adds sets its own icon, a delete leaves it blank, and from zero with no allowed count it
         ' stays blank with nothing added.
+        Dim oldImage As Image = sender.Image
         sender.Image = Nothing
+        If oldImage IsNot Nothing Then oldImage.Dispose()
 
         SQL = "SELECT SUM(qty_mod) FROM pending_options WHERE unique_id = " & uniqueID & " AND optionID = " & sender.Tag
         ' Goes to the next allowed count of this option. From the current count c, the first n
@@ -1155,7 +1159,9 @@ Partial Public Class frmMain
         ' Single choice: every option button loses its mark before the new one is shown. If a
         ' check below exits, the buttons stay cleared.
         For Each btn As Button In btnOptionList
+          Dim oldImage As Image = btn.Image
           btn.Image = Nothing
+          If oldImage IsNot Nothing Then oldImage.Dispose()
         Next
 
         Dim mValue As String = "option_price, null"
