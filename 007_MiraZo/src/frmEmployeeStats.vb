@@ -223,12 +223,11 @@ Public Class frmEmployeeStats
                     Dim section_name As String = mQuery.SelectString(sql, 0)
 
                     sql = "SELECT TOP 1 timestamp FROM tables_times WHERE status = 'O' AND table_id = " & tableID & " ORDER BY timestamp DESC"
-                    ' The stored value is in seconds from 1970-01-01 and is shown 6 hours earlier.
-                    ' For example, 3600 gives 01:00, which displays as 19:00.
+                    ' The stored value is in seconds from 1970-01-01 UTC and is shown in local time.
                     Dim timestamp As String = mQuery.SelectInteger(sql, 0)
                     Dim baseDate As Date = Date.Parse("1/1/1970")
                     Dim timestampConv As Date = baseDate.AddSeconds(timestamp)
-                    Dim formattedDate As String = Format(timestampConv.AddHours(-6), "HH:mm")
+                    Dim formattedDate As String = Format(DateTime.SpecifyKind(timestampConv, DateTimeKind.Utc).ToLocalTime(), "HH:mm")
                     Dim dtItems As DataTable
                     Dim dtModifiers As DataTable
                     Cart.LoadCart(dtItems, dtModifiers, order_id)
@@ -260,7 +259,7 @@ Public Class frmEmployeeStats
                     Dim timestamp As String = mQuery.SelectInteger(sql, 0)
                     Dim baseDate As Date = Date.Parse("1/1/1970")
                     Dim timestampConv As Date = baseDate.AddSeconds(timestamp)
-                    Dim formattedDate As String = Format(timestampConv.AddHours(-6), "HH:mm")
+                    Dim formattedDate As String = Format(DateTime.SpecifyKind(timestampConv, DateTimeKind.Utc).ToLocalTime(), "HH:mm")
                     Dim dtItems As DataTable
                     Dim dtModifiers As DataTable
                     Cart.LoadCart(dtItems, dtModifiers, order_id)

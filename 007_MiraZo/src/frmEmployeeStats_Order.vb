@@ -143,11 +143,10 @@ Public Class frmEmployeeStats_Order
                 sql = "SELECT timestamp FROM pending_order WHERE unique_id = " & unique_id
                 timeAdded = mQuery.SelectInteger(sql, 0)
 
-                ' The timestamp counts seconds from 1970-01-01. For example, 86400 gives
-                ' 1970-01-02 00:00, which shows as "18:00" after the six-hour shift.
+                ' The timestamp counts seconds from 1970-01-01 UTC and is shown in local time.
                 Dim unixTime As DateTime = DateTime.Parse("1/1/1970")
                 Dim t As DateTime = unixTime.AddSeconds(timeAdded)
-                Dim time As String = Format(t.AddHours(-6), "HH:mm")
+                Dim time As String = Format(DateTime.SpecifyKind(t, DateTimeKind.Utc).ToLocalTime(), "HH:mm")
 
                 row.Cells(1).Value = qty 'update qty val
                 row.Cells(5).Value = empName
