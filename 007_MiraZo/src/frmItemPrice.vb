@@ -19,7 +19,7 @@ Public Class frmItemPrice
     Private Sub btnUp_Click(sender As System.Object, e As System.EventArgs) Handles Button3.Click
         Dim FirstInvisibleRow As Integer = dgvCart.FirstDisplayedScrollingRowIndex
         ' At row 0 there is nothing above, and a negative index would throw.
-        If FirstInvisibleRow <> 0 Then
+        If FirstInvisibleRow > 0 Then
             dgvCart.FirstDisplayedScrollingRowIndex = FirstInvisibleRow - 1
         End If
     End Sub
