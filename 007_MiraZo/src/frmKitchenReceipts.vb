@@ -372,14 +372,14 @@ Public Class frmKitchenReceipts
 
     Private Sub btnDown3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDown3.Click
         Dim x As Integer = dgvReceipts.FirstDisplayedScrollingRowIndex
-        If x <> 0 Then
+        If x > 0 Then
             dgvReceipts.FirstDisplayedScrollingRowIndex = x - 1
         End If
     End Sub
 
     Private Sub btnBottom3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBottom3.Click
         Dim x As Integer = dgvReceipts.FirstDisplayedScrollingRowIndex
-        If x <> 0 Then
+        If x > 0 Then
             ' Jumps 20 rows up, clamped to the first row; nothing happens when already at the top.
             dgvReceipts.FirstDisplayedScrollingRowIndex = Math.Max(0, x - 20)
         End If
