@@ -81,9 +81,12 @@ Public Class frmGiftcard_Charge
             tmrReset.Enabled = False
             GetParseData()
         End If
-
+        Exit Sub
 L0:
-
+        Clear()
+        tmrReset.Enabled = False
+        tmrInput.Enabled = True
+        MessageBox.Show("Error reading card.  Please try again.")
     End Sub
 
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrReset.Tick
@@ -113,9 +116,10 @@ L0:
             ' track 3
             Dim strTrack3 As String = cardName.Substring(track3Start + 1, track3End - track3Start - 1)
             If strTrack3.Length > 0 Then
-                strTrack3.Replace(";", "")
-                strTrack3.Replace("?", "")
+                strTrack3 = strTrack3.Replace(";", "")
+                strTrack3 = strTrack3.Replace("?", "")
                 Dim start3 As Integer = strTrack3.IndexOf("=")
+                If start3 < 0 Then start3 = strTrack3.Length
 
                 Dim accName As String = strTrack3.Substring(0, start3)
                 txtCard.Text = ""
@@ -168,6 +172,7 @@ L0:
                     Printers.Print(My.Settings.station_printer, slip, My.Settings.terminal, "", "N", 0)
                     Me.DialogResult = Windows.Forms.DialogResult.Cancel
                     Me.Close()
+                    Exit Sub
                 End If
                 If .ValidCardLength(txtCard.Text) = False Then
                     Clear()
@@ -177,6 +182,7 @@ L0:
                     Printers.Print(My.Settings.station_printer, slip, My.Settings.terminal, "", "N", 0)
                     Me.DialogResult = Windows.Forms.DialogResult.Cancel
                     Me.Close()
+                    Exit Sub
                 End If
                 .Action = 25
                 If txtAmount.Text = "0.00" Or Len(txtAmount.Text) < 1 Then
@@ -214,7 +220,7 @@ L0:
 
                 .Send()
                 ' save the response
-                mSQL = "UPDATE orders_credit_response SET response = '" & mQuery.EscapeString(.GetResult) & " " & mQuery.EscapeString(.GetAuth) & "', trout_id = '" & mQuery.EscapeString(.GetTroutD()) & "' WHERE date = " & dt
+                mSQL = "UPDATE orders_credit_response SET response = '" & mQuery.EscapeString(.GetResult) & " " & mQuery.EscapeString(.GetAuth) & "', trout_id = '" & mQuery.EscapeString(.GetTroutD()) & "' WHERE date = " & dt & " AND terminal = '" & mQuery.EscapeString(My.Settings.terminal) & "'"
                 mQuery.NonQuery(mSQL)
 
                 Dim myResult As String = Trim(.GetResult())
