@@ -71,7 +71,7 @@ Public Class frmGiftcard_Valutec_Balance
     ''' awaited; without it, one '?' ends the read.
     ''' </summary>
     Private Sub txtCard_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtCard.KeyPress
-        ' Any error in parsing or in the payment call below ends this handler without a message.
+        ' Any error in parsing or in the payment call below clears the read and shows a message.
         On Error GoTo Out
 
         Select Case CChar(e.KeyChar)
@@ -101,6 +101,10 @@ Public Class frmGiftcard_Valutec_Balance
 
         Exit Sub
 Out:
+        Clear()
+        tmrReset.Enabled = False
+        tmrInput.Enabled = True
+        MessageBox.Show("Error reading card.  Please try again.")
     End Sub
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrReset.Tick
         If QuestCount <> 2 Then
@@ -139,10 +143,11 @@ Out:
             ' Everything after the first ';' is taken as the second track.
             ExpData = CardNumStr.Substring(trackNode + 1, (trackNodeEnd - trackNode - 1))
             If ExpData.Length > 0 Then
-                ExpData.Replace(";", "")
-                ExpData.Replace("?", "")
+                ExpData = ExpData.Replace(";", "")
+                ExpData = ExpData.Replace("?", "")
 
                 AcctNumField = ExpData.IndexOf("=")
+                If AcctNumField < 0 Then AcctNumField = ExpData.Length
 
                 ' The account number is the part before '='. For example, ";1234567890=2512" gives
                 ' ExpData "1234567890=2512" and CardNum "1234567890".
