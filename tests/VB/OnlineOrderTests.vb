@@ -49,6 +49,8 @@ Public Class OnlineOrderTests
         Dim receipt As String = q.SelectString("SELECT receipt FROM printer_receipts WHERE receipt LIKE '%Sub-total%'", 0)
         Assert.Matches("Sub-total: +" & Text.RegularExpressions.Regex.Escape(Format(19D, "c")), receipt)
         Assert.Matches("  Total: +" & Text.RegularExpressions.Regex.Escape(Format(19D, "c")), receipt)
+        ' Unpaid, the order has no invoice yet: its stored receipt is filed under none (0), not another invoice.
+        Assert.Equal("0", q.SelectString("SELECT STRING_AGG(CONVERT(varchar(20), invoice_id), '|') FROM orders_receipts", 0))
         Assert.Equal("Ann", q.SelectString("SELECT CONVERT(varchar(20), DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE', fname)) FROM customers WHERE online_id = 77", 0))
         Assert.Equal("C|C", r.SelectString("SELECT CONCAT(p.status, '|', o.status) FROM orders_pending p, online_order o WHERE o.id = p.id", 0))
     End Sub
