@@ -436,6 +436,19 @@ Public Class BackOfficeTests2
         Assert.Equal("Y|N", q.SelectString("SELECT STRING_AGG(sched_print, '|') FROM orders_pending", 0))
     End Sub
     <Fact>
+    Public Sub HeldKitchenTicketIsFiredWhenDue()
+        ' Order 7 sent as two kitchen tickets: 3 is due to fire, 4 is held for later.
+        Dim q = Db("backoffice2_fire", "UPDATE settings_pos SET fire_send = 'Y'",
+                   "INSERT INTO pending_order (id, kitchen_id, item_name, printed, fired, time_to_fire) VALUES (7, 3, 'Soup', 'Y', 'N', 1)",
+                   "INSERT INTO pending_order (id, kitchen_id, item_name, printed, fired, time_to_fire) VALUES (7, 4, 'Steak', 'Y', 'N', 2000000000)",
+                   "INSERT INTO printer_receipts (printer_name, receipt, kitchen_id) VALUES ('Kitchen', 'Soup', 3)")
+        Settings()("terminal") = "0001"
+        GetType(frmLogin).GetMethod("tmrFireKitchen_Tick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Login(), {Nothing, EventArgs.Empty})
+        Assert.Contains("PICK UP TICKET", q.SelectString("SELECT receipt FROM printer_receipts WHERE printer_name = 'Kitchen' AND kitchen_id = 0", 0))
+        Assert.Equal("Y", q.SelectString("SELECT fired FROM pending_order WHERE kitchen_id = 3", 0))
+        Assert.Equal("N", q.SelectString("SELECT fired FROM pending_order WHERE kitchen_id = 4", 0))
+    End Sub
+    <Fact>
     Public Sub TabletOrderPrintsItsKitchenTicketOnTheStationsTabletPrinter()
         ' A takeout order from a tablet; station 1's tablet printer for takeout is TabletKitchen.
         Dim q = Db("backoffice2_tablet_receipts", "UPDATE settings_pos SET station1 = 'Kitchen', station1_active = 'Y'", "UPDATE settings_terminals SET num_printers = '1'",
