@@ -442,7 +442,7 @@ Partial Public Class Orders
         mSQL = "SELECT notes FROM orders WHERE order_id = " & orderID
         ' Notes are added last, after the terminal and time, and only when they are not blank.
         If mQuery.SelectString(mSQL, 0) <> "" Then
-            returnString = returnString & "\par" & Microsoft.VisualBasic.vbCrLf & "\par" & Microsoft.VisualBasic.vbCrLf & "Order Notes: \par" & Microsoft.VisualBasic.vbCrLf & mQuery.SelectString(mSQL, 0)
+            returnString = returnString & "\par" & Microsoft.VisualBasic.vbCrLf & "\par" & Microsoft.VisualBasic.vbCrLf & "Order Notes: \par" & Microsoft.VisualBasic.vbCrLf & Replace(Replace(Replace(mQuery.SelectString(mSQL, 0), "\", "\\"), "{", "\{"), "}", "\}")
         End If
 
         Return returnString
