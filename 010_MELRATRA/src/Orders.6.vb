@@ -450,7 +450,7 @@ Partial Public Class Orders
         sql = "SELECT notes FROM orders WHERE order_id = " & orderID
 
         If Not mQuery.SelectString(sql, 0) = "" Then
-            Print = Print & "\par" & vbNewLine & "\par" & vbNewLine & "Order Notes: \par" & vbNewLine & mQuery.SelectString(sql, 0)
+            Print = Print & "\par" & vbNewLine & "\par" & vbNewLine & "Order Notes: \par" & vbNewLine & Replace(Replace(Replace(mQuery.SelectString(sql, 0), "\", "\\"), "{", "\{"), "}", "\}")
         End If
 
         If Not StationActive(stationID) Then
