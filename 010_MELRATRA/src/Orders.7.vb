@@ -528,7 +528,7 @@ Partial Public Class Orders
         query = "SELECT notes FROM orders WHERE order_id = " & orderID
         ' Order notes come after the terminal and time footer and appear only when non-empty.
         If mQuery.SelectString(query, 0) <> "" Then
-            mytext1 = mytext1 + "\par" & vbNewLine & "\par" & vbNewLine & "Order Notes: \par" & vbNewLine & mQuery.SelectString(query, 0)
+            mytext1 = mytext1 + "\par" & vbNewLine & "\par" & vbNewLine & "Order Notes: \par" & vbNewLine & Replace(Replace(Replace(mQuery.SelectString(query, 0), "\", "\\"), "{", "\{"), "}", "\}")
         End If
 
         ' This check runs after both item loops, so rows are already marked printed by the time an
