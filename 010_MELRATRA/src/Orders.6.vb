@@ -413,7 +413,7 @@ Partial Public Class Orders
                             encodedChinese = AsciiEncode(printChinese)
 
 
-                            Bag = Bag & "\par" & vbNewLine & "\f1\fs40 " & " " & Cashier & encodedChinese & " \f0\fs20"
+                            addX = addX & "\par" & vbNewLine & "\f1\fs40 " & " " & Cashier & encodedChinese & " \f0\fs20"
                         End If
 
 
