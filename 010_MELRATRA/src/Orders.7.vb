@@ -328,7 +328,7 @@ Partial Public Class Orders
                                                 Dim newText As String = mQuery.SelectString(chitField, 0)
                                                 Dim newChit As String = ""
                                                 newChit = AsciiEncode(newText)
-                                                chitName = chitName & "\par" & vbNewLine & "\f1\fs40  " & newQ & newChit & " \f0\fs20"
+                                                chitPrice = chitPrice & "\par" & vbNewLine & "\f1\fs40  " & newQ & newChit & " \f0\fs20"
                                             End If
                                             mytext1 = mytext1 + "\fs24 " + qualCheck & chitString & " " & readerModi.GetString(0) + " " + chitPrice + "\fs20\par" & vbNewLine
                                         End While
@@ -499,7 +499,7 @@ Partial Public Class Orders
                                 Dim newText As String = mQuery.SelectString(chitField, 0)
                                 Dim newChit As String = ""
                                 newChit = AsciiEncode(newText)
-                                chitName = chitName & "\par" & vbNewLine & "\f1\fs40  " & newQ & newChit & " \f0\fs20"
+                                chitPrice = chitPrice & "\par" & vbNewLine & "\f1\fs40  " & newQ & newChit & " \f0\fs20"
                             End If
 
                             mytext1 = mytext1 & "\fs24 " & qualCheck & chitString & " " & readerModi.GetString(0) & " " & chitPrice & "\fs20\par" & vbNewLine
