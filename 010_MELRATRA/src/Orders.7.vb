@@ -185,6 +185,7 @@ Partial Public Class Orders
                 ' If no seat has matching items, the function returns an empty string, not a
                 ' ticket with only the header.
                 If reader.HasRows = False Then
+                    conn.Dispose()
                     Return ""
                 End If
                 While reader.Read
@@ -199,13 +200,17 @@ Partial Public Class Orders
                         mConn.Open()
                         mCommand = New SqlCommand(query, mConn)
                         mReader = mCommand.ExecuteReader()
-                        'Exit Function if there no items
+                        'Skip a seat with no items; exit if no item was added yet
                         If mReader.HasRows = False Then
-                            mytext1 = ""
                             mReader.Close()
                             mConn.Close()
                             mConn.Dispose()
-                            Return mytext1
+                            If totalStationItems = 0 Then
+                                mytext1 = ""
+                                conn.Dispose()
+                                Return mytext1
+                            End If
+                            Continue While
                         End If
                         Dim connMod As SqlConnection
                         Dim reader2 As SqlDataReader
