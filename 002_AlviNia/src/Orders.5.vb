@@ -183,14 +183,21 @@ Partial Public Class Orders
                         mCommand = New MySql.Data.MySqlClient.MySqlCommand(mSQL, mConn)
                         mReader = mCommand.ExecuteReader()
 
-                        ' An empty item result for any seat throws away everything built so far,
-                        ' header included, and returns an empty string.
+                        ' A seat with no item rows is skipped. Everything built so far, header
+                        ' included, is dropped and an empty string returned only when no item has
+                        ' been added yet.
                         If mReader.HasRows = 0 Then
-                            kitchen_rtf = ""
                             mReader.Close()
                             mConn.Close()
                             mConn.Dispose()
-                            Return kitchen_rtf
+                            If coItems = 0 Then
+                                kitchen_rtf = ""
+                                seatReader.Close()
+                                seatConn.Close()
+                                seatConn.Dispose()
+                                Return kitchen_rtf
+                            End If
+                            Continue Do
                         End If
 
                         Do While mReader.Read
