@@ -95,20 +95,7 @@ Public Class User
 
         ' find out if they are tardy
         strClockinTime = Format(Now, "HHmm")
-        lngTimeDiff = strScheduleStartTime - strClockinTime
-        intMod = 23
-
-        Do Until intMod = 0
-            If lngTimeDiff > 100 * intMod Then
-                lngTimeDiff = lngTimeDiff - 40 * intMod
-                Exit Do
-            ElseIf lngTimeDiff < -100 * intMod Then
-                lngTimeDiff = lngTimeDiff + 40 * intMod
-                Exit Do
-            Else
-                intMod = intMod - 1
-            End If
-        Loop
+        lngTimeDiff = (CInt(strScheduleStartHour) * 60 + CInt(strScheduleStartMin)) - (CInt(Left(strClockinTime, 2)) * 60 + CInt(Right(strClockinTime, 2)))
 
         ' Find out if they are just too early
         mSQL = "SELECT early_limit FROM employees_schedule_settings"
