@@ -85,6 +85,27 @@ Public Class BackOfficeTests
         Assert.Equal(2, q.SelectInteger("SELECT COUNT(*) FROM employees_clock WHERE employee_id = 1", 0))
     End Sub
 
+    ' With schedules on, Ann clocks in a few minutes before a shift that starts on the next hour; her
+    ' early limit is one minute more than that, so she is let in.
+    <Fact>
+    Public Sub ScheduledClockInJustBeforeTheHourIsNotTooEarly()
+        Dim t As Date = Now
+        Dim h As Integer = Math.Min(t.Hour + 1, 23), m As Integer = If(t.Hour = 23, 59, 0)
+        Dim monday As String = Format(t.AddDays(-((CInt(t.DayOfWeek) + 6) Mod 7)), "yyyyMMdd")
+        Dim q = Db("backoffice_schedule", "INSERT INTO employees_jobs (job_title) VALUES ('Cook')",
+                   "INSERT INTO employees_employee2job (employee_id, job_id, payrate) VALUES (1, 1, 12.5)",
+                   "UPDATE settings_pos SET schedule = 'Y'", "INSERT INTO employees_schedules (start_date, status) VALUES ('" & monday & "', 'A')",
+                   "INSERT INTO employees_schedules_data (schedule_id, day_of_week, job_id, employee_id, start_hour, start_min) VALUES (1, " & ((CInt(t.DayOfWeek) + 6) Mod 7 + 1) & ", 1, 1, '" & h.ToString("00") & "', '" & m.ToString("00") & "')",
+                   "INSERT INTO employees_schedule_settings (early_limit, tardy_limit, tardy_notify) VALUES (" & (h * 60 + m - t.Hour * 60 - t.Minute + 1) & ", 0, 'N')")
+        Dim login As frmLogin = FormDriver.Login()
+        login.Capturer = New DPFP.Capture.Capture()
+
+        FormDriver.Drive(New frmClock(0, True) With {.formLogin = login}, Key(Of frmClock)("txtInput", "1234"), Press(Of frmClock)("btnSubmit"))
+
+        Assert.DoesNotContain("Too Early.", FormDriver.Messages)
+        Assert.Equal("I|1", q.SelectString("SELECT type + '|' + job FROM employees_clock WHERE employee_id = 1", 0))
+    End Sub
+
     <Fact>
     Public Sub FingerprintEnrolledForAnEmployee()
         Dim q = Db("backoffice_finger", "INSERT INTO employees (active, fname, lname) VALUES ('Y', ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE', 'Bo'), ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE', 'Ray'))")
