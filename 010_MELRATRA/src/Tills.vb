@@ -115,7 +115,7 @@ Public Class Tills
             mReader.Close()
             mConn.Close()
             mConn.Dispose()
-            mSQL = "UPDATE tills_register SET status = 'T' WHERE terminal = '" & Replace(fromTerminal, "'", "''") & "' AND register_id = '" & fromRegisterID & "' AND status = 'U'"
+            mSQL = "UPDATE tills_register SET status = 'T' WHERE terminal = '" & Replace(fromTerminal, "'", "''") & "' AND register_id = '" & fromRegisterID & "' AND status = 'O'"
             mQuery.NonQuery(mSQL)
         Catch ex As SqlException
             mConn.Dispose()
@@ -130,6 +130,7 @@ Public Class Tills
     ''' status update does not run.
     ''' </summary>
     Public Sub ChangeEmployeeToRegister(ByVal fromEmployeeID As Integer, ByVal toTerminal As String, ByVal toRegisterID As Integer)
+        Dim toTillID As Integer = CheckTillOpen(toRegisterID, toTerminal)
         mSQL = "SELECT cash_paid, credit_paid, check_paid, giftcard_paid, tips, trans_date, invoice_id FROM tills_employees WHERE employee_id = '" & fromEmployeeID & "' AND " & _
                "status = 'O'"
         Try
@@ -138,7 +139,7 @@ Public Class Tills
             mCommand = New SqlCommand(mSQL, mConn)
             mReader = mCommand.ExecuteReader
             Do While mReader.Read
-                mSQL = "INSERT INTO tills_register_trans (terminal, register_id, employee_id, cash_paid, credit_paid, check_paid, giftcard_paid, tips, trans_date, invoice_id, trans_datetime) VALUES ('" & Replace(toTerminal, "'", "''") & "','" & _
+                mSQL = "INSERT INTO tills_register_trans (till_id, terminal, register_id, employee_id, cash_paid, credit_paid, check_paid, giftcard_paid, tips, trans_date, invoice_id, trans_datetime) VALUES ('" & toTillID & "','" & Replace(toTerminal, "'", "''") & "','" & _
                        toRegisterID & "','" & fromEmployeeID & "','" & mReader.GetDecimal(0) & "','" & mReader.GetDecimal(1) & "','" & mReader.GetDecimal(2) & "','" & _
                        mReader.GetDecimal(3) & "','" & mReader.GetDecimal(4) & "','" & mReader.GetDecimal(5) & "','" & mReader.GetDecimal(6) & "', CURRENT_TIMESTAMP)"
                 Call mQuery.NonQuery(mSQL)
@@ -217,7 +218,7 @@ Public Class Tills
         Dim tDate As String = Format(Now, "yyyyMMddHHmmss")
         mSQL = "INSERT INTO tills_register (terminal, register_id, employee_id, open_date, starting_funds) VALUES ('" & Replace(terminal, "'", "''") & "','" & registerID & "','" & employeeID & "','" & tDate & "','" & startingFunds & "')"
         mQuery.NonQuery(mSQL)
-        mSQL = "SELECT MAX(till_id) AS tillID FROM tills_register"
+        mSQL = "SELECT MAX(till_id) AS tillID FROM tills_register WHERE terminal = '" & Replace(terminal, "'", "''") & "' AND register_id = '" & registerID & "'"
         Return mQuery.SelectInteger(mSQL, 0)
     End Function
 
