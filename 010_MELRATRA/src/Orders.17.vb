@@ -323,9 +323,7 @@ Partial Public Class Orders
 
 					rev_total = 0
 
-					' Unlike the split queries in the next loop, this percentage is not filtered
-					' by group_id.
-					p = "SELECT percentage FROM fee_groups_split WHERE split_type = 'revenue' AND group_cat = " & catID
+					p = "SELECT percentage FROM fee_groups_split WHERE split_type = 'revenue' AND group_id = " & fee_group & " AND group_cat = " & catID
 					rev_total = rev_total + (mQuery.SelectDecimal(p, 0) / 100) * total_sold
 					' Each category's revenue share comes out of credit tips, and the deductions
 					' add up across all categories. Example: total_sold 1000 and a 2% share take
@@ -522,7 +520,7 @@ Partial Public Class Orders
 
 							rev_total = 0
 
-							p = "SELECT percentage FROM fee_groups_split WHERE split_type = 'revenue' AND group_cat = " & catID
+							p = "SELECT percentage FROM fee_groups_split WHERE split_type = 'revenue' AND group_id = " & feeGroupToUse & " AND group_cat = " & catID
 							rev_total = rev_total + (mQuery.SelectDecimal(p, 0) / 100) * total_sold
 							creditTips = creditTips - rev_total
 						End While
