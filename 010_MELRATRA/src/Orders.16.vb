@@ -480,7 +480,7 @@ Partial Public Class Orders
                     Dim vPercent As Decimal = 0.0
 
                     'this is the percentages for each category
-                    vSQL = "SELECT percentage FROM fee_groups_split WHERE split_type = 'revenue' AND group_cat = " & vCatID
+                    vSQL = "SELECT percentage FROM fee_groups_split WHERE split_type = 'revenue' AND group_id = " & fee_group & " AND group_cat = " & vCatID
                     vPercent += (mQuery.SelectDecimal(vSQL, 0) / 100) * v_totalCash
 
                     ' This pass only reduces vCreditTips. Its vPercent is neither printed nor
@@ -695,7 +695,7 @@ Partial Public Class Orders
                             Dim vPercent As Decimal = 0.0
 
                             'this is the percentages for each category
-                            vSQL = "SELECT percentage FROM fee_groups_split WHERE split_type = 'revenue' AND group_cat = " & vCatID
+                            vSQL = "SELECT percentage FROM fee_groups_split WHERE split_type = 'revenue' AND group_id = " & selected_fee_group & " AND group_cat = " & vCatID
                             vPercent += (mQuery.SelectDecimal(vSQL, 0) / 100) * v_totalCash
 
                             vCreditTips -= vPercent
