@@ -477,13 +477,13 @@ Public Class Tills
                 mCommand = New SqlCommand(mSQL, mConn)
                 mReader = mCommand.ExecuteReader
                 ' Each category's revenue share is subtracted from feeCreditTips before any split
-                ' is computed. This lookup filters on group_cat only, not on fee_group. For
+                ' is computed, at this fee group's percentage for the category. For
                 ' example, a totalRevenue of 1000 and a 5 percent row deduct 50.
                 Do While mReader.Read
                     Dim catID As Integer = CInt(mReader.GetValue(0))
                     Dim catName As String = mReader.GetString(1)
                     Dim catRevenue As Decimal = 0
-                    mSQL = "SELECT percentage FROM fee_groups_split WHERE split_type = 'revenue' AND group_cat = " & catID
+                    mSQL = "SELECT percentage FROM fee_groups_split WHERE split_type = 'revenue' AND group_id = " & fee_group & " AND group_cat = " & catID
                     catRevenue = catRevenue + mQuery.SelectDecimal(mSQL, 0) / 100 * totalRevenue
                     feeCreditTips = feeCreditTips - catRevenue
                 Loop
