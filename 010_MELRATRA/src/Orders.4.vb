@@ -124,7 +124,7 @@ Partial Public Class Orders
                 dCustNameStr = mQuery.SelectString(query, 0)
                 dCustPhoneStr = mQuery.SelectString(query, 1)
                 receiptStr = red & CR.Value & "|4CTakeout Order" & CR.Value & "|N" & vbNewLine & CR.Value & "|N" & dCustNameStr & vbNewLine & dCustPhoneStr & vbNewLine & vbNewLine & "Order should be ready at: " & dTimeStr
-                If dTimeStr > Format(Now.AddHours(1), "yyyyMMddHHmmss") Then
+                If (Mid(dTimeStr, 7, 4) & Mid(dTimeStr, 1, 2) & Mid(dTimeStr, 4, 2) & Mid(dTimeStr, 12, 2) & Mid(dTimeStr, 15, 2)) > Format(Now.AddHours(1), "yyyyMMddHHmm") Then
                     sendSchedOrder = True
                 End If
 
@@ -137,7 +137,7 @@ Partial Public Class Orders
                 dCustNameStrP = mQuery.SelectString(query, 0)
                 dCustPhoneStrP = mQuery.SelectString(query, 1)
                 receiptStr = red & CR.Value & "|4CTakeout Order" & CR.Value & "|N" & vbNewLine & CR.Value & "|N" & dCustNameStrP & vbNewLine & dCustPhoneStrP & vbNewLine & vbNewLine & "Order should be ready at: " & dTimeStr
-                If dTimeStr > Format(Now.AddHours(1), "yyyyMMddHHmmss") Then
+                If (Mid(dTimeStr, 7, 4) & Mid(dTimeStr, 1, 2) & Mid(dTimeStr, 4, 2) & Mid(dTimeStr, 12, 2) & Mid(dTimeStr, 15, 2)) > Format(Now.AddHours(1), "yyyyMMddHHmm") Then
                     sendSchedOrder = True
                 End If
 
@@ -154,7 +154,7 @@ Partial Public Class Orders
                 query = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',address1)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',address2)), city + ', ' + state + ' ' + CONVERT(varchar(5), zipcode) FROM customers_addresses WHERE address_id = " & dAddID
                 dAddressStr = mQuery.SelectString(query, 0) & vbNewLine & mQuery.SelectString(query, 1)
                 receiptStr = red & CR.Value & "|4CDelivery Order" & CR.Value & "|N" & vbNewLine & CR.Value & "|N" & dCustNameStr & vbNewLine & dCustPhoneStr & vbNewLine & dAddressStr & vbNewLine & "Order should be ready at: " & dTimeStr
-                If dTimeStr > Format(Now.AddHours(1), "yyyyMMddHHmmss") Then
+                If (Mid(dTimeStr, 7, 4) & Mid(dTimeStr, 1, 2) & Mid(dTimeStr, 4, 2) & Mid(dTimeStr, 12, 2) & Mid(dTimeStr, 15, 2)) > Format(Now.AddHours(1), "yyyyMMddHHmm") Then
                     sendSchedOrder = True
                 End If
 
@@ -170,7 +170,7 @@ Partial Public Class Orders
                 query = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',address1)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',address2)), city + ', ' + state + ' ' + CONVERT(varchar(5), zipcode) FROM customers_addresses WHERE address_id = " & dAddIDP
                 dAddressStrP = mQuery.SelectString(query, 0) & vbNewLine & mQuery.SelectString(query, 1)
                 receiptStr = red & CR.Value & "|4CDelivery Order" & CR.Value & "|N" & vbNewLine & CR.Value & "|N" & dCustNameStrP & vbNewLine & dCustPhoneStrP & vbNewLine & dAddressStrP & vbNewLine & "Order should be ready at: " & dTimeStr
-                If dTimeStr > Format(Now.AddHours(1), "yyyyMMddHHmmss") Then
+                If (Mid(dTimeStr, 7, 4) & Mid(dTimeStr, 1, 2) & Mid(dTimeStr, 4, 2) & Mid(dTimeStr, 12, 2) & Mid(dTimeStr, 15, 2)) > Format(Now.AddHours(1), "yyyyMMddHHmm") Then
                     sendSchedOrder = True
                 End If
 
