@@ -87,7 +87,7 @@ Partial Public Class Orders
                 ' separate lines.
                 orderTitle = red & chr27.Value & "|4CTakeout Order" & chr27.Value & "|N" & Chr(13) & Chr(10) & chr27.Value & "|N" & fname & Chr(13) & Chr(10) & lname & Chr(13) & Chr(10) & Chr(13) & Chr(10) & "Order should be ready at: " & padding
 
-                If padding > Format(Now.AddHours(1), "yyyyMMddHHmmss") Then
+                If (Mid(padding, 7, 4) & Mid(padding, 1, 2) & Mid(padding, 4, 2) & Mid(padding, 12, 2) & Mid(padding, 15, 2)) > Format(Now.AddHours(1), "yyyyMMddHHmm") Then
                     scheduled = True
                 End If
 
@@ -103,7 +103,7 @@ Partial Public Class Orders
 
                 orderTitle = red & chr27.Value & "|4CTakeout Order" & chr27.Value & "|N" & Chr(13) & Chr(10) & chr27.Value & "|N" & fname & Chr(13) & Chr(10) & lname & Chr(13) & Chr(10) & Chr(13) & Chr(10) & "Order should be ready at: " & padding
 
-                If padding > Format(Now.AddHours(1), "yyyyMMddHHmmss") Then
+                If (Mid(padding, 7, 4) & Mid(padding, 1, 2) & Mid(padding, 4, 2) & Mid(padding, 12, 2) & Mid(padding, 15, 2)) > Format(Now.AddHours(1), "yyyyMMddHHmm") Then
                     scheduled = True
                 End If
             Case "V"
@@ -125,7 +125,7 @@ Partial Public Class Orders
 
                 orderTitle = red & chr27.Value & "|4CDelivery Order" & chr27.Value & "|N" & Chr(13) & Chr(10) & chr27.Value & "|N" & fname & Chr(13) & Chr(10) & lname & Chr(13) & Chr(10) & address & Chr(13) & Chr(10) & "Order should be ready at: " & padding
 
-                If padding > Format(Now.AddHours(1), "yyyyMMddHHmmss") Then
+                If (Mid(padding, 7, 4) & Mid(padding, 1, 2) & Mid(padding, 4, 2) & Mid(padding, 12, 2) & Mid(padding, 15, 2)) > Format(Now.AddHours(1), "yyyyMMddHHmm") Then
                     scheduled = True
                 End If
 
@@ -145,7 +145,7 @@ Partial Public Class Orders
 
                 orderTitle = red & chr27.Value & "|4CDelivery Order" & chr27.Value & "|N" & Chr(13) & Chr(10) & chr27.Value & "|N" & fname & Chr(13) & Chr(10) & lname & Chr(13) & Chr(10) & address & Chr(13) & Chr(10) & "Order should be ready at: " & padding
 
-                If padding > Format(Now.AddHours(1), "yyyyMMddHHmmss") Then
+                If (Mid(padding, 7, 4) & Mid(padding, 1, 2) & Mid(padding, 4, 2) & Mid(padding, 12, 2) & Mid(padding, 15, 2)) > Format(Now.AddHours(1), "yyyyMMddHHmm") Then
                     scheduled = True
                 End If
             Case "L"
