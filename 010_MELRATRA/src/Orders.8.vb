@@ -196,7 +196,7 @@ Partial Public Class Orders
 
         ' The first pass takes rows with item_id = 0. The second pass takes rows with itemID <> 0,
         ' grouped and ordered by print_priority.
-        sql = "SELECT SUM(quantity), item_name, itemID, printed, print_priority, printer1, printer2, price, printer3 FROM pending_order WHERE id = '" & orderID & "' AND " & send & " AND (printer1 = '" & stationID & "' OR printer2 = '" & stationID & "' OR printer3 = '" & stationID & "') AND item_id = 0"
+        sql = "SELECT SUM(quantity), item_name, itemID, printed, print_priority, printer1, printer2, price, printer3, unique_id FROM pending_order WHERE id = '" & orderID & "' AND " & send & " AND (printer1 = '" & stationID & "' OR printer2 = '" & stationID & "' OR printer3 = '" & stationID & "') AND item_id = 0 GROUP BY unique_id"
 
         Try
             mConn = New SqlConnection(mConnString)
@@ -204,8 +204,8 @@ Partial Public Class Orders
             mCommand = New SqlCommand(sql, mConn)
             mReader = mCommand.ExecuteReader()
 
-            ' An empty result ends the call with an empty ticket, and the footer is never built.
-            If Not mReader.HasRows Then
+            ' With neither open nor regular items, the call ends with an empty ticket and no footer.
+            If Not mReader.HasRows And NumRows("SELECT null FROM pending_order WHERE id = '" & orderID & "' AND " & send & " AND (printer1 = '" & stationID & "' OR printer2 = '" & stationID & "' OR printer3 = '" & stationID & "') AND itemID <> 0") = 0 Then
                 'No items for this screen so get out
                 retVal = ""
                 mReader.Close()
@@ -240,9 +240,9 @@ Partial Public Class Orders
                 End If
 
 
-                ' item_abb is looked up by item name, with single quotes doubled. A non-empty
+                ' item_abb is looked up by itemID, with single quotes doubled. A non-empty
                 ' abbreviation replaces the full name on the ticket.
-                htmlCmd = "SELECT item_abb FROM menu_items WHERE item_id = '" & Replace(mReader.GetValue(1).ToString(), "'", "''") & "'"
+                htmlCmd = "SELECT item_abb FROM menu_items WHERE item_id = '" & Replace(mReader.GetValue(2).ToString(), "'", "''") & "'"
                 If SelectString(htmlCmd, 0) <> "" Then
                     itemID = itemID & qty & sql & SelectString(htmlCmd, 0) & " " & itemPrice
                 Else
@@ -277,14 +277,14 @@ Partial Public Class Orders
 
                 'update the printed flag
                 If mReader.GetValue(5) <= stationID And mReader.GetValue(6) <= stationID And mReader.GetValue(8) <= stationID Then
-                    sql = "UPDATE pending_order SET printed = 'Y', kitchen_id = " & kitchenID & ", datetime_printed = CURRENT_TIMESTAMP WHERE unique_id = '" & mReader.GetValue(0) & "'"
+                    sql = "UPDATE pending_order SET printed = 'Y', kitchen_id = " & kitchenID & ", datetime_printed = CURRENT_TIMESTAMP WHERE unique_id = '" & mReader.GetValue(9) & "'"
                     NonQuery(sql)
                 End If
 
 
-                ' These are the individual rows behind the summed line. Each one has its own
-                ' unique_id for the printed flag and its options.
-                sql = "SELECT unique_id, quantity FROM pending_order WHERE id = '" & orderID & "' AND " & send & " AND (printer1 = '" & stationID & "' OR printer2 = '" & stationID & "' OR printer3 = '" & stationID & "') AND itemID = '" & mReader.GetValue(2) & "'"
+                ' This is the pending row of this open item, read again for its printed flag
+                ' and its options.
+                sql = "SELECT unique_id, quantity FROM pending_order WHERE id = '" & orderID & "' AND " & send & " AND (printer1 = '" & stationID & "' OR printer2 = '" & stationID & "' OR printer3 = '" & stationID & "') AND unique_id = '" & mReader.GetValue(9) & "'"
 
 
                 Dim conn1 As New SqlConnection(mConnString)
@@ -441,7 +441,7 @@ Partial Public Class Orders
         i = 0
         ' Quantities are summed per itemID. Ordering by print_priority keeps each priority level
         ' together, so the divider below appears once per level change.
-        sql = "SELECT SUM(quantity), item_name, itemID, printed, print_priority, printer1, printer2, price, printer3 FROM pending_order WHERE id = '" & orderID & "' AND " & send & " AND (printer1 = '" & stationID & "' OR printer2 = '" & stationID & "' OR printer3 = '" & stationID & "') AND itemID <> 0 GROUP BY itemID ORDER BY print_priority"
+        sql = "SELECT SUM(quantity), item_name, itemID, printed, print_priority, printer1, printer2, price, printer3, unique_id FROM pending_order WHERE id = '" & orderID & "' AND " & send & " AND (printer1 = '" & stationID & "' OR printer2 = '" & stationID & "' OR printer3 = '" & stationID & "') AND itemID <> 0 GROUP BY itemID ORDER BY print_priority"
 
         Try
             mConn = New SqlConnection(mConnString)
@@ -449,9 +449,9 @@ Partial Public Class Orders
             mCommand = New SqlCommand(sql, mConn)
             mReader = mCommand.ExecuteReader()
 
-            ' If this pass finds no rows, the whole ticket is discarded, including anything the
-            ' first pass appended.
-            If Not mReader.HasRows Then
+            ' If neither pass finds rows, the whole ticket is discarded and an empty string
+            ' returned.
+            If Not mReader.HasRows And totalItemsStation = 0 Then
                 'No items for this screen so get out
                 retVal = ""
                 mReader.Close()
@@ -484,7 +484,7 @@ Partial Public Class Orders
                 End If
 
 
-                htmlCmd = "SELECT item_abb FROM menu_items WHERE item_id = '" & Replace(mReader.GetValue(1).ToString(), "'", "''") & "'"
+                htmlCmd = "SELECT item_abb FROM menu_items WHERE item_id = '" & Replace(mReader.GetValue(2).ToString(), "'", "''") & "'"
                 If SelectString(htmlCmd, 0) <> "" Then
                     itemID = itemID & qty & sql & SelectString(htmlCmd, 0) & " " & itemPrice
                 Else
@@ -518,7 +518,7 @@ Partial Public Class Orders
 
                 'update the printed flag
                 If mReader.GetValue(5) <= stationID And mReader.GetValue(6) <= stationID And mReader.GetValue(8) <= stationID Then
-                    sql = "UPDATE pending_order SET printed = 'Y', kitchen_id = " & kitchenID & ", datetime_printed = CURRENT_TIMESTAMP WHERE unique_id = '" & mReader.GetValue(0) & "'"
+                    sql = "UPDATE pending_order SET printed = 'Y', kitchen_id = " & kitchenID & ", datetime_printed = CURRENT_TIMESTAMP WHERE unique_id = '" & mReader.GetValue(9) & "'"
                     NonQuery(sql)
                 End If
 
