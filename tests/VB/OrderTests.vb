@@ -165,6 +165,19 @@ Public Class OrderTests
         Assert.Equal(1, Rows("SELECT null FROM printer_receipts WHERE type = 'K' AND printer_name = 'Kitchen' AND receipt LIKE '%Burger%'"))
     End Sub
 
+    ' With kitchen grouping on, an order of regular items only goes to the kitchen under the item's
+    ' abbreviation.
+    <Fact>
+    Public Sub GroupedKitchenTicketPrintsTheItemByItsAbbreviation()
+        Assert.True(q.NonQuery("UPDATE settings_pos SET kitchen_group = 'Y'"))
+        Assert.True(q.NonQuery("UPDATE menu_items SET item_abb = 'BRG' WHERE item_id = 1"))
+        Click("btnDineIn")
+        Click("btnCat1")
+        Click("btnMenu1")
+        Click("btnSaveOrder", "btnYes")
+        Assert.Equal(1, Rows("SELECT null FROM printer_receipts WHERE type = 'K' AND printer_name = 'Kitchen' AND receipt LIKE '%1    BRG%'"))
+    End Sub
+
     <Fact>
     Public Sub TakeoutOrderIsPaidOutAndCancelledFromThePendingList()
         Click("btnTakeout")
