@@ -63,6 +63,7 @@ Partial Public Class Orders
         Catch exSQL As SqlClient.SqlException
             mConn.Dispose()
             AppEventLog(exSQL, "")
+            Return ""
         End Try
 
         ' With cutting on, seven line feeds clear the text past the cutter before the ESC|fP cut.
@@ -128,6 +129,7 @@ Partial Public Class Orders
         Catch exSQL As SqlClient.SqlException
             mConn.Dispose()
             AppEventLog(exSQL, "")
+            Return ""
         End Try
 
         If My.Settings.kitchen_cut Then
@@ -190,6 +192,7 @@ Partial Public Class Orders
         Catch exSQL As SqlClient.SqlException
             mConn.Dispose()
             AppEventLog(exSQL, "")
+            Return ""
         End Try
 
         If My.Settings.kitchen_cut Then
