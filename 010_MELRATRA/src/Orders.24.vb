@@ -54,6 +54,7 @@ Partial Public Class Orders
         Catch myerror As SqlException
             mConn.Dispose()
             ErrorLog.AppEventLog(myerror, "")
+            text &= vbCrLf & ESC.Value & "|N" & ESC.Value & "|bC" & "*** INCOMPLETE - DATABASE ERROR ***" & vbCrLf
         End Try
         text &= vbCrLf & ESC.Value & "|N" & ESC.Value & "|bC" & MakePrintString(My.Settings.register_chars, "Total", Format(discount, "c")) & vbCrLf & vbCrLf & vbCrLf & vbCrLf & vbCrLf & ESC.Value & "|N"
         Return text
