@@ -122,6 +122,7 @@ Partial Public Class Orders
         Catch Ex As SqlException
             mConn.Dispose()
             ErrorLog.AppEventLog(Ex, "")
+            Return
 
         End Try
         sql = "UPDATE pending_order SET status = 'C', datetime_sold = CURRENT_TIMESTAMP, invoice_id = '" & invoiceID & "' WHERE id = '" & orderID & "' AND ticket = '" & ticketID & "'"
