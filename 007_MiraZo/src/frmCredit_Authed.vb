@@ -24,7 +24,7 @@ Public Class frmCredit_Authed
         ' Pages up ten rows, stopping at the top: index 15 goes to 5, index 7 to 0.
         If currentIndex > 10 Then
             dgvCredit.FirstDisplayedScrollingRowIndex = currentIndex - 10
-        Else
+        ElseIf currentIndex >= 0 Then
             dgvCredit.FirstDisplayedScrollingRowIndex = 0
         End If
     End Sub
