@@ -174,7 +174,7 @@ Partial Public Class frmMain
         ' row 7 gives 0.
         If row > 10 Then
             dgvUntipped.FirstDisplayedScrollingRowIndex = row - 10
-        Else
+        ElseIf row >= 0 Then
             dgvUntipped.FirstDisplayedScrollingRowIndex = 0
         End If
     End Sub
