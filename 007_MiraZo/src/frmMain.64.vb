@@ -332,7 +332,7 @@ Partial Public Class frmMain
 
         If i > 20 Then
             dgvTabs.FirstDisplayedScrollingRowIndex = i - 20
-        Else
+        ElseIf i >= 0 Then
             dgvTabs.FirstDisplayedScrollingRowIndex = 0
         End If
     End Sub
