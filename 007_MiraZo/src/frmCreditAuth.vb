@@ -173,8 +173,8 @@ L0:
 
                 Dim indexOfEqual As Integer
 
-                track2Data.Replace(";", "")
-                track2Data.Replace("?", "")
+                track2Data = track2Data.Replace(";", "")
+                track2Data = track2Data.Replace("?", "")
 
                 indexOfEqual = track2Data.IndexOf("=")
 
