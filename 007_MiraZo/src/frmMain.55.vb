@@ -143,12 +143,10 @@ Partial Public Class frmMain
 
                 ' The entered name is stored encrypted, and the new customer row is flagged
                 ' discard = 'Y'.
-                SQL = "INSERT INTO customers (fname, discard) VALUES (ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE',@fname),'Y')"
-                ExecuteNonQueryWithParameters(SQL, VarCharParameter("@fname", txtAddFName.Text))
-                ' The new customer's id is read back as the highest customer_id and then linked to
-                ' the pending order.
-                SQL = "SELECT MAX(customer_id) FROM customers"
-                customerID = Query.SelectInteger(SQL, 0)
+                SQL = "INSERT INTO customers (fname, discard) VALUES (ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE',@fname),'Y'); SELECT CAST(SCOPE_IDENTITY() AS int)"
+                ' The new customer's id is the one this insert generated, and it is linked to the
+                ' pending order.
+                customerID = SelectIntegerWithParameters(SQL, VarCharParameter("@fname", txtAddFName.Text))
                 SQL = "UPDATE orders_pending SET customer_id = " & customerID & " WHERE id = " & orderID
                 Query.NonQuery(SQL)
             ElseIf method = "G" And (customerID = 1 Or customerID = 0) And Query.GetSetting("togo_full", "settings_pos", False, "") = "Y" Then
