@@ -150,6 +150,15 @@ Public Class CheckoutTests
     End Sub
 
     <Fact>
+    Public Sub CreditSlipBoxCentresAReceiptLineBetweenItsBorders()
+        ' A 5-character line in the 40 places of the box leaves 35 spaces: 17 before it, 18 after.
+        Assert.True(q.NonQuery("UPDATE settings_pos SET receipt_box = 'Y', receipt_credit_combined_merchant = '1'"))
+        Assert.True(q.NonQuery("INSERT INTO receipt_lines (line_num, line_text) VALUES (1, 'Hello')"))
+        Checkout(12D, Card("12.00", "4111111111111111", "1230").Concat({Press(Of frmChange)("btnOK")}).ToArray())
+        Assert.Contains("*" & Space(17) & "Hello" & Space(18) & "*", q.SelectString("SELECT receipt FROM printer_receipts WHERE receipt LIKE '%MERCHANT COPY%'", 0))
+    End Sub
+
+    <Fact>
     Public Sub CreditSaleDeclinedForAnExpiredCardRecordsNoCharge()
         Dim orderID As Integer = Checkout(12D, Card("12.00", "4111111111111111", "0120").Concat({CloseForm(Of frmCheckout)()}).ToArray())
 
@@ -230,6 +239,7 @@ Public Class CheckoutTests
         Dim auth() As String = Ledger().Single().Split(ControlChars.Tab)
         Assert.Equal({"PREAUTH", "APPROVED", "1111", "20"}, auth.Skip(1).Take(4).ToArray())
         Assert.Equal(auth(0), q.SelectString("SELECT CONVERT(varchar(20), trans_id) FROM orders_credit_auth WHERE order_id = " & orderID, 0))
+        Assert.Equal("1111", q.SelectString("SELECT last4 FROM orders_credit_auth WHERE order_id = " & orderID, 0))
 
         ' The 12.00 due completes the held authorisation (a charge above the amount due is refused).
         Pay(orderID, Key(Of frmCheckout)("txtInput", "12.00"), Press(Of frmCheckout)("btnCredit"), Sub() CType(Find(Of frmCredit_Authed)("dgvCredit"), DataGridView).Rows(0).Selected = True,
