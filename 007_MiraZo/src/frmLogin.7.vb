@@ -126,7 +126,7 @@ Partial Public Class frmLogin
                             Query.NonQuery(SQL3)
 
                             ' Get Customer Local ID
-                            SQL3 = "SELECT MAX(customer_id) FROM customers"
+                            SQL3 = "SELECT customer_id FROM customers WHERE online_id = " & CustID
                             CustLocalID = Query.SelectInteger(SQL3, 0)
 
                             ' Check for sync_vip, if yes, check customer card
