@@ -91,11 +91,12 @@ Partial Public Class Orders
         objCart = New Cart(mConnString)
 
         ' Preset totals are used only when subtotal, tax and grand total are all nonzero. On that
-        ' path totDiscount stays 0 and strCartTaxes stays empty, so no discount, tax or coupon
-        ' lines print.
+        ' path totDiscount stays 0, so no discount or coupon lines print, and the preset tax
+        ' prints as one tax line.
         If setGrandTotal <> 0 And setSubTotal <> 0 And setTaxTotal <> 0 Then
             strCartItems = String.Format("{0:c}", setSubTotal)
             strTaxTotal = String.Format("{0:c}", setTaxTotal)
+            strCartTaxes = MakePrintString(chars, "          Tax:", strTaxTotal) & vbCrLf
             strEOD = String.Format("{0:c}", setGrandTotal)
 
         Else
