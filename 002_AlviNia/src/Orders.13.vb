@@ -90,8 +90,8 @@ Partial Public Class Orders
             cart = New Cart(mConnString)
             subTotal = String.Format("{0:c}", cart.GetSubTotal(orderID, ticketID, False, 0))
             mSQL = "SELECT taxcode_id, taxrate FROM menu_taxcodes"
-            ' If the query fails, the error is logged and the receipt continues with whatever tax
-            ' lines were built, possibly none.
+            ' If the query fails, the error is logged and passed on, so no receipt without its tax
+            ' lines is printed.
             Try
                 mConn = New MySqlConnection(mConnString)
                 mConn.Open()
@@ -110,6 +110,7 @@ Partial Public Class Orders
             Catch ex As MySqlException
                 mConn.Dispose()
                 ErrorLog.AppEventLog(ex, "")
+                Throw
             End Try
             grandTotal = String.Format("{0:c}", cart.GetGrandTotal(orderID, taxRate, ticketID, "menu_", False))
             discount = cart.getDiscount(orderID, ticketID)
