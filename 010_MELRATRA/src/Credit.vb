@@ -53,11 +53,12 @@ Public Class Credit
                 myDateStr = myReader.GetString(3)
                 myTransID = myReader.GetValue(4)
                 ' Expects the date column as yyyyMMddHHmm... with at least 12 characters and turns
-                ' it into "MM/dd/yyyy HH:mm" for DateTime.Parse. Seconds are dropped. A shorter
-                ' string throws here, and the outer Catch then stops every remaining row.
+                ' it into "MM/dd/yyyy HH:mm" for DateTime.Parse under the invariant culture. Seconds
+                ' are dropped. A shorter string throws here, and the outer Catch then stops every
+                ' remaining row.
                 myDateStr = myDateStr.ToString.Substring(4, 2) & "/" & myDateStr.ToString.Substring(6, 2) & "/" & myDateStr.ToString.Substring(0, 4) & " " & _
                     myDateStr.ToString.Substring(8, 2) & ":" & myDateStr.ToString.Substring(10, 2)
-                myDateCredit = DateTime.Parse(myDateStr)
+                myDateCredit = DateTime.Parse(myDateStr, System.Globalization.CultureInfo.InvariantCulture)
                 ' The wall-clock date minus the epoch, shifted to local time, gives Unix-style
                 ' seconds. These are passed to ClockInAsJob.
                 myDateDiff = myDateCredit - New DateTime(1970, 1, 1, 0, 0, 0, 0).ToLocalTime()
