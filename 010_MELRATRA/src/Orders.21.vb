@@ -94,8 +94,9 @@ Partial Public Class Orders
         Query = "SELECT TOP 1 order_date FROM orders WHERE eod_status = 'O' ORDER BY order_date"
         startString = mQuery.SelectString(Query, 0)
         ' Keeping the first ten characters (yyyyMMddHH) and appending "0000" moves the oldest open
-        ' order's time back to the start of its hour. Substring throws if fewer than ten
-        ' characters come back.
+        ' order's time back to the start of its hour. With no open order there is no hour to
+        ' report, and the empty report is returned.
+        If String.IsNullOrEmpty(startString) Then Return report & vbCrLf & vbCrLf & vbCrLf & vbCrLf & vbCrLf & esc.Value & "|N"
         startString = startString.Substring(0, 10)
         startString = startString & "0000"
         startHour = CDbl(startString)
@@ -117,8 +118,8 @@ Partial Public Class Orders
             dateString = startHour.ToString().Substring(4, 2) & "/" & startHour.ToString().Substring(6, 2) & "/" & startHour.ToString().Substring(0, 4) & " " & startHour.ToString().Substring(8, 2) & ":" & startHour.ToString().Substring(10, 2)
             ' The next hour is found through DateTime so that hour 23 rolls over into the next
             ' day, month or year. Adding 10000 would give an hour of 24. The built string puts the
-            ' month first, so parsing expects a culture that reads dates that way.
-            startTime = DateTime.Parse(dateString)
+            ' month first, so it is parsed with that exact format, whatever the current culture.
+            startTime = DateTime.ParseExact(dateString, "MM/dd/yyyy HH:mm", System.Globalization.CultureInfo.InvariantCulture)
             startHour = CDbl(Format(startTime.AddHours(1), "yyyyMMddHHmmss"))
         Loop
         report = report & vbCrLf & vbCrLf & vbCrLf & vbCrLf & vbCrLf & esc.Value & "|N"

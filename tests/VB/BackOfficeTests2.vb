@@ -157,6 +157,14 @@ Public Class BackOfficeTests2
     End Sub
 
     <Fact>
+    Public Sub EndOfDayWithNoOpenOrderPrintsAnEmptyHourlyReport()
+        Dim q = Db("backoffice2_eod_hourly", "UPDATE settings_pos SET eod_hourly = 'Y'")
+        ClickOn(Main(), "btnEOD")
+        Assert.Equal(1, q.SelectInteger("SELECT COUNT(*) FROM end_of_day", 0))
+        Assert.Equal(1, q.SelectInteger("SELECT COUNT(*) FROM printer_receipts WHERE receipt LIKE '%Hourly Report%'", 0))
+    End Sub
+
+    <Fact>
     Public Sub DataCompilerCompilesHourlySales()
         Dim q = Db("backoffice2_compiler", "INSERT INTO employees_privaledges (employee_id, settings) VALUES (1, 'Y')",
                    "INSERT INTO orders (status, order_id, invoice_id, method, subtotal, taxtotal, grand_total, cash_paid, order_datetime) VALUES ('C', 1, 1, 'T', 10, 0.8, 10.8, 10.8, CURRENT_TIMESTAMP)")
