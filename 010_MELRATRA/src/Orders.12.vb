@@ -75,9 +75,8 @@ Partial Public Class Orders
             scheduledStr += esc.Value & "|cA*** PAID ***" & Chr(13) & Chr(10) & Chr(13) & Chr(10)
         End If
 
-        header = ""
         If terminal = "Online" Then
-            header = esc.Value & "|cA" & esc.Value & "|4C**** ONLINE ORDER ****" & Chr(13) & Chr(10) & Chr(13) & Chr(10)
+            header = header & esc.Value & "|cA" & esc.Value & "|4C**** ONLINE ORDER ****" & Chr(13) & Chr(10) & Chr(13) & Chr(10)
         End If
 
         header = header & scheduledStr & esc.Value & "|N"
@@ -228,13 +227,15 @@ Partial Public Class Orders
         Return footer
     End Function
 
+    Private Shared ReadOnly SharedGenerator As New Random()
+
     ''' <summary>
     ''' Returns a number from MinNumber up to, but not including, MaxNumber. For example,
     ''' RandomNumber(10) gives 0 to 9, and equal bounds always return that bound.
     ''' </summary>
     Public Function RandomNumber(ByVal MaxNumber As Integer, Optional ByVal MinNumber As Integer = 0) As Integer
-        'initialize random number generator
-        Dim r As New Random(System.DateTime.Now.Millisecond)
+        'one generator is shared by all calls
+        Dim r As Random = SharedGenerator
 
         'if passed incorrect arguments, swap them
         If (MinNumber > MaxNumber) Then
@@ -245,8 +246,7 @@ Partial Public Class Orders
             MaxNumber = t
         End If
 
-        ' The seed is the current millisecond, 0 to 999, so two calls within the same millisecond
-        ' return the same number.
+        ' Calls made close together continue the one generator's sequence.
         RandomNumber = r.Next(MinNumber, MaxNumber)
     End Function
 

@@ -24,6 +24,7 @@ Public Class OnlineOrderTests
         ' The site's server is reached on the fixture's port, given with the server setting.
         Dim port As UInteger = New MySql.Data.MySqlClient.MySqlConnectionStringBuilder(cs).Port
         For Each s As String In {"UPDATE settings_online SET online_active = 'Y', terminal = '0001', db_server = '127.0.0.1;port=" & port & "', db_username = 'pos', db_password = 'pos', db_database = 'remote', db_custdb = 'remote'",
+                                 "UPDATE settings_pos SET print_address = 'Y', restName = 'Corner Cafe'",
                                  "INSERT INTO menu_menus (menu_name) VALUES ('Mains')",
                                  "INSERT INTO menu_items (item_name, item_price, menu_id) VALUES ('Burger', 9.50, 1)"}
             Assert.True(q.NonQuery(s), s)
@@ -51,6 +52,8 @@ Public Class OnlineOrderTests
         Assert.Matches("  Total: +" & Text.RegularExpressions.Regex.Escape(Format(19D, "c")), receipt)
         ' Unpaid, the order has no invoice yet: its stored receipt is filed under none (0), not another invoice.
         Assert.Equal("0", q.SelectString("SELECT STRING_AGG(CONVERT(varchar(20), invoice_id), '|') FROM orders_receipts", 0))
+        ' Under print_address the restaurant's header heads it, above the online banner.
+        Assert.Matches("Corner Cafe(.|\n)*ONLINE ORDER", receipt)
         Assert.Equal("Ann", q.SelectString("SELECT CONVERT(varchar(20), DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE', fname)) FROM customers WHERE online_id = 77", 0))
         Assert.Equal("C|C", r.SelectString("SELECT CONCAT(p.status, '|', o.status) FROM orders_pending p, online_order o WHERE o.id = p.id", 0))
     End Sub
