@@ -645,17 +645,17 @@ Partial Public Class Orders
                     ' their tip and paid sums still filter on fee_group = 0.
                     If fee_group = 0 Then selected_fee_group = mQuery.SelectInteger(vSQL, 0)
 
-                    ' Takeout and delivery fee totals are not filtered by fee group, so each pass
-                    ' reads the full totals for the log.
+                    ' Takeout and delivery fee totals are filtered by fee group, so each pass
+                    ' reads only its own group's fees.
                     vSQL = "SELECT SUM(price) FROM pending_order WHERE item_name = 'Takeout Fee' AND status = 'C' AND id IN " & _
                            "(SELECT order_id FROM orders WHERE invoice_id IN (SELECT invoice_id FROM tills_employees WHERE employee_id = " & serverID & _
-                           " AND log_id = " & vLogNum & "))"
+                           " AND log_id = " & vLogNum & " AND fee_group = " & fee_group & "))"
 
                     Dim vTakeoutFees As Decimal = mQuery.SelectDecimal(vSQL, 0)
 
                     vSQL = "SELECT SUM(price) FROM pending_order WHERE item_name = 'Delivery Fee' AND status = 'C' AND id IN " & _
                            "(SELECT order_id FROM orders WHERE invoice_id IN (SELECT invoice_id FROM tills_employees WHERE employee_id = " & serverID & _
-                           " AND log_id = " & vLogNum & "))"
+                           " AND log_id = " & vLogNum & " AND fee_group = " & fee_group & "))"
 
                     Dim vDeliveryFees As Decimal = mQuery.SelectDecimal(vSQL, 0)
 
