@@ -477,12 +477,12 @@ Partial Public Class Orders
 						feeGroupToUse = mQuery.SelectInteger(p, 0)
 					End If
 
-					' Takeout and delivery fees are not filtered by group, so each group's pass
-					' applies the full fee amounts.
-					p = "SELECT SUM(price) FROM pending_order WHERE item_name = 'Takeout Fee' AND status = 'C' AND id IN (SELECT order_id FROM orders WHERE invoice_id IN (SELECT invoice_id FROM tills_employees WHERE employee_id = " & serverID & " AND log_id = " & logID & "))"
+					' Takeout and delivery fees are filtered by group, so each group's pass
+					' applies only its own fee amounts.
+					p = "SELECT SUM(price) FROM pending_order WHERE item_name = 'Takeout Fee' AND status = 'C' AND id IN (SELECT order_id FROM orders WHERE invoice_id IN (SELECT invoice_id FROM tills_employees WHERE employee_id = " & serverID & " AND log_id = " & logID & " AND fee_group = " & fee_group & "))"
 					takeoutFee = mQuery.SelectDecimal(p, 0)
 
-					p = "SELECT SUM(price) FROM pending_order WHERE item_name = 'Delivery Fee' AND status = 'C' AND id IN (SELECT order_id FROM orders WHERE invoice_id IN (SELECT invoice_id FROM tills_employees WHERE employee_id = " & serverID & " AND log_id = " & logID & "))"
+					p = "SELECT SUM(price) FROM pending_order WHERE item_name = 'Delivery Fee' AND status = 'C' AND id IN (SELECT order_id FROM orders WHERE invoice_id IN (SELECT invoice_id FROM tills_employees WHERE employee_id = " & serverID & " AND log_id = " & logID & " AND fee_group = " & fee_group & "))"
 					deliveryFee = mQuery.SelectDecimal(p, 0)
 
 					p = "SELECT SUM(cash_tips), SUM(credit_tips), SUM(check_tips), SUM(giftcard_tips) FROM tills_employees WHERE employee_id = " & serverID & " AND log_id = " & logID & " AND invoice_id <> 1 AND fee_group = " & fee_group
