@@ -418,8 +418,8 @@ Public Class Tills
         printReport = printReport + MakePrintString(42, "Credit Gratuity", Format(creditGrat, "c")) & vbCrLf
         printReport = printReport + MakePrintString(42, "Check Tips", Format(checkTipsGrat - checkGrat, "c")) & vbCrLf
         printReport = printReport + MakePrintString(42, "Check Gratuity", Format(checkGrat, "c")) & vbCrLf
-        printReport = printReport + MakePrintString(42, "Giftcard Tips", Format(giftcardTipsGrat - giftcardGrat, "c")) & vbCrLf & vbCrLf
-        printReport = printReport + MakePrintString(42, "Giftcard Gratuity", Format(giftcardGrat, "c")) & vbCrLf
+        printReport = printReport + MakePrintString(42, "Giftcard Tips", Format(giftcardTipsGrat - giftcardGrat, "c")) & vbCrLf
+        printReport = printReport + MakePrintString(42, "Giftcard Gratuity", Format(giftcardGrat, "c")) & vbCrLf & vbCrLf
         printReport = printReport + MakePrintString(42, "Expected Cash", Format(expectedCash, "c")) & vbCrLf
         printReport = printReport + MakePrintString(42, "Expected Credit", Format(expectedCredit, "c")) & vbCrLf
         printReport = printReport + MakePrintString(42, "Expected Check", Format(expectedCheck, "c")) & vbCrLf
@@ -803,8 +803,8 @@ Public Class Tills
         printReport = printReport + MakePrintString(42, "Credit Gratuity", Format(creditGrat, "c")) & vbCrLf
         printReport = printReport + MakePrintString(42, "Check Tips", Format(checkTipsGrat - checkGrat, "c")) & vbCrLf
         printReport = printReport + MakePrintString(42, "Check Gratuity", Format(checkGrat, "c")) & vbCrLf
-        printReport = printReport + MakePrintString(42, "Giftcard Tips", Format(giftcardTipsGrat - giftcardGrat, "c")) & vbCrLf & vbCrLf
-        printReport = printReport + MakePrintString(42, "Giftcard Gratuity", Format(giftcardGrat, "c")) & vbCrLf
+        printReport = printReport + MakePrintString(42, "Giftcard Tips", Format(giftcardTipsGrat - giftcardGrat, "c")) & vbCrLf
+        printReport = printReport + MakePrintString(42, "Giftcard Gratuity", Format(giftcardGrat, "c")) & vbCrLf & vbCrLf
         printReport = printReport + MakePrintString(42, "Expected Cash", Format(expectedCash, "c")) & vbCrLf
         printReport = printReport + MakePrintString(42, "Expected Credit", Format(expectedCredit, "c")) & vbCrLf
         printReport = printReport + MakePrintString(42, "Expected Check", Format(expectedCheck, "c")) & vbCrLf
