@@ -69,7 +69,7 @@ Partial Public Class Orders
                         Dim out_time As Integer
                         Dim hourly_rate As Decimal = mReader2.GetDecimal(2)
 
-                        query = "SELECT TOP 1 timestamp FROM employees_clock WHERE employee_id = '" & mReader2.GetValue(1) & "' AND timestamp > '" & in_time & "' AND type = 'O'"
+                        query = "SELECT TOP 1 timestamp FROM employees_clock WHERE employee_id = '" & mReader2.GetValue(1) & "' AND timestamp > '" & in_time & "' AND type = 'O' ORDER BY timestamp"
                         ' With no later clock-out, the employee is treated as still on the clock,
                         ' and time is counted up to now.
                         If Me.mQuery.NumRows(query) = 0 Then
