@@ -21,6 +21,8 @@ Friend Class DBConn
             ' must check for it. A freshly created key has no values, so first use always lands
             ' here.
             If cybemexReg.ValueCount = 0 Or cybemexReg.GetValue("server") = "" Then
+                sk.Close()
+                cybemexReg.Close()
                 Return "CONN NOT SET!"
             End If
 
@@ -61,6 +63,7 @@ Friend Class DBConn
             cybemexReg.Close()
         Catch ex As Exception
             AppEventLog(ex, "")
+            sk.Close()
         End Try
     End Function
 
@@ -78,6 +81,7 @@ Friend Class DBConn
             cybemexReg.Close()
         Catch ex As Exception
             AppEventLog(ex, "")
+            sk.Close()
         End Try
 
     End Function
