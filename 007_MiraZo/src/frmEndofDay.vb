@@ -360,10 +360,9 @@ Public Class frmEndofDay
                 ' days below.
                 SafeEnd = Query.SelectDecimal(SQL, 2)
                 recdate = Query.SelectString(SQL, 0)
-                ' The stored date is yyyyMMdd text. It is rebuilt as day/month/year and parsed
-                ' with a fixed culture, so the result does not depend on the machine's regional
-                ' settings. recdate must hold at least eight characters.
-                OriginalDate = Date.Parse(recdate.Substring(6, 2) & "/" & recdate.Substring(4, 2) & "/" & recdate.Substring(0, 4), System.Globalization.CultureInfo.CreateSpecificCulture("en-CA"))
+                ' The stored date is yyyyMMdd text, parsed in that exact layout, so the result does
+                ' not depend on the machine's regional settings. recdate must hold at least eight characters.
+                OriginalDate = Date.ParseExact(recdate.Substring(0, 8), "yyyyMMdd", System.Globalization.CultureInfo.InvariantCulture)
                 ' The latest row is already for this business day, so its totals are overwritten
                 ' instead of adding a second row.
                 If checkdate = Format(OriginalDate, "yyyyMMdd") Then
@@ -436,7 +435,7 @@ Public Class frmEndofDay
 
                 'do we overwrite today
                 recdate = Query.SelectString(SQL, 0)
-                OriginalDate = Date.Parse(recdate.Substring(6, 2) & "/" & recdate.Substring(4, 2) & "/" & recdate.Substring(0, 4), System.Globalization.CultureInfo.CreateSpecificCulture("en-CA"))
+                OriginalDate = Date.ParseExact(recdate.Substring(0, 8), "yyyyMMdd", System.Globalization.CultureInfo.InvariantCulture)
                 ' Same business day as the latest row, so it is overwritten with this closing's
                 ' expected and actual amounts.
                 If checkdate = Format(OriginalDate, "yyyyMMdd") Then

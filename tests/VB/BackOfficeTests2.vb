@@ -150,7 +150,7 @@ Public Class BackOfficeTests2
     Public Sub EndOfDayRunsWhenTheLastDepositRowIsDatedAhead()
         ' A deposit row dated after the business day (a clock change or a manual entry) must not stop the closing.
         Dim q = Db("backoffice2_eod_ahead", "UPDATE settings_pos SET deposit_auto_log = 'Y'",
-                   "INSERT INTO tills_deposits (date) VALUES ('" & (Now.Year + 1) & "0101')",
+                   "INSERT INTO tills_deposits (date) VALUES ('" & (Now.Year + 1) & "0131')",
                    "INSERT INTO orders (status, order_id, invoice_id, method, subtotal, grand_total, cash_paid, order_date, order_datetime) VALUES ('C', 1, 1, 'T', 10, 10.8, 10.8, '" & Format(Now, "yyyyMMddHHmmss") & "', CURRENT_TIMESTAMP)")
         ClickOn(Main(), "btnEOD")
         Assert.Equal(0, q.SelectInteger("SELECT COUNT(*) FROM orders WHERE eod_status = 'O'", 0))
