@@ -295,7 +295,7 @@ Partial Public Class frmCheckout
                                 Exit Sub
                             End Using
                         Else
-                            Cart.ApplyCoupon(couponID, orderID, ticketID, formMain._UserID, formMain.managerID)
+                            Cart.ApplyCoupon(couponID, orderID, ticketID, formMain._UserID, 0)
                             Cart.AddRoundOffItem(orderID, formMain.cartItems, formMain.cartOptions, ticketID, Order.GetUniqueID(My.Settings.terminal), My.Settings.terminal)
                             balance = Format((Cart.GetGrandTotal(orderID, formMain.cartItems, formMain.cartOptions, ticketID) - cash_paid - credit_paid - check_paid - giftcard_paid + gratuityAmt), "c")
                             mSQL = "SELECT auto_add_multiple FROM coupons_advanced WHERE coupon_id = " & couponID
@@ -304,7 +304,7 @@ Partial Public Class frmCheckout
                                 While mBool = True
                                     Dim msg_auto As String = Cart.CanUseCoupon(couponID, orderID, ticketID)
                                     If msg_auto = "" Then
-                                        Cart.ApplyCoupon(couponID, orderID, ticketID, formMain._UserID, formMain.managerID)
+                                        Cart.ApplyCoupon(couponID, orderID, ticketID, formMain._UserID, 0)
                                         Cart.AddRoundOffItem(orderID, formMain.cartItems, formMain.cartOptions, ticketID, Order.GetUniqueID(My.Settings.terminal), My.Settings.terminal)
                                         balance = Format((Cart.GetGrandTotal(orderID, formMain.cartItems, formMain.cartOptions, ticketID) - cash_paid - credit_paid - check_paid - giftcard_paid + gratuityAmt), "c")
                                     Else
