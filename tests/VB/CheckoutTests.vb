@@ -81,6 +81,17 @@ Public Class CheckoutTests
         Assert.Equal(1, q.SelectInteger("SELECT COUNT(*) FROM printer_receipts WHERE type = 'D' AND printer_name = 'Drawer 1'", 0))
     End Sub
 
+    <Fact>
+    Public Sub EbtInTwoPartsTakesTheTaxOfBothOff()
+        ' 1.00 of EBT twice on the 8% taxed, EBT tax-free 10.00 line takes 0.08 of tax off each time.
+        Assert.True(q.NonQuery("INSERT INTO menu_taxcodes (ebt_taxfree, reverse, taxrate) VALUES ('Y', 'N', 8)"))
+        Dim orderID As Integer = Pay(NewOrder(10D, 1), Key(Of frmCheckout)("txtInput", "1"), Press(Of frmCheckout)("btnEBT"), Key(Of frmCheckout)("txtInput", "1"), Press(Of frmCheckout)("btnEBT"),
+                                     Key(Of frmCheckout)("txtInput", "20"), Press(Of frmCheckout)("btnCash"), Press(Of frmChange)("btnOK"))
+
+        Assert.Empty(FormDriver.Messages)
+        Assert.Equal("8.64|2.00|0.64|10.64", q.SelectString("SELECT CONVERT(varchar(20), cash_paid) + '|' + CONVERT(varchar(20), ebt_paid) + '|' + CONVERT(varchar(20), taxtotal) + '|' + CONVERT(varchar(20), grand_total) FROM orders WHERE order_id = " & orderID, 0))
+    End Sub
+
     ''' <summary>Opens the coupon panel from Checkout Functions, presses the coupon of the given title and takes the steps after.</summary>
     Private Shared Function Coupon(ByVal title As String, ParamArray after() As Action) As Action()
         Return {Press(Of frmCheckout)("Button4"), Press(Of frmCheckout)("Button33"),
