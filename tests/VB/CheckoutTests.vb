@@ -92,6 +92,16 @@ Public Class CheckoutTests
         Assert.Equal("8.64|2.00|0.64|10.64", q.SelectString("SELECT CONVERT(varchar(20), cash_paid) + '|' + CONVERT(varchar(20), ebt_paid) + '|' + CONVERT(varchar(20), taxtotal) + '|' + CONVERT(varchar(20), grand_total) FROM orders WHERE order_id = " & orderID, 0))
     End Sub
 
+    <Fact>
+    Public Sub GiftcardPaidInTwoPartsCountsBoth()
+        Assert.True(q.NonQuery("UPDATE settings_pos SET accept_giftcard = 'Y'"))
+        Dim orderID As Integer = Checkout(20D, Key(Of frmCheckout)("txtInput", "10"), Press(Of frmCheckout)("btnGiftCard"), Key(Of frmCheckout)("txtInput", "10"), Press(Of frmCheckout)("btnGiftCard"),
+                                          Press(Of frmChange)("btnOK"))
+
+        Assert.Empty(FormDriver.Messages)
+        Assert.Equal("0.00|20.00|20.00", q.SelectString("SELECT CONVERT(varchar(20), cash_paid) + '|' + CONVERT(varchar(20), giftcard_paid) + '|' + CONVERT(varchar(20), grand_total) FROM orders WHERE order_id = " & orderID, 0))
+    End Sub
+
     ''' <summary>Opens the coupon panel from Checkout Functions, presses the coupon of the given title and takes the steps after.</summary>
     Private Shared Function Coupon(ByVal title As String, ParamArray after() As Action) As Action()
         Return {Press(Of frmCheckout)("Button4"), Press(Of frmCheckout)("Button33"),
