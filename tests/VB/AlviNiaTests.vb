@@ -40,6 +40,32 @@ Public Class AlviNiaTests
         Assert.Equal("50|7", r.SelectString("SELECT CONCAT(SUM(points), '|', MAX(location_id)) FROM customers_vip_points WHERE customer_id = " & vipID, 0))
     End Sub
 
+    ' Checkout records each paid order of a VIP card holder through VIPCard.AddOrder, which awards the qualifiers'
+    ' points: 2 points for each whole 50.00 spent (D), 3 points for each 2 orders (O).
+    <Fact>
+    Public Sub HostedVipOrdersEarnTheQualifiersPoints()
+        Dim q As New MELRATRA.Query(PosDatabase.Create("hosted_vip_orders"))
+        Dim secret = Function(v As String) "ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE', '" & v & "')"
+        Assert.True(q.NonQuery("UPDATE settings_vip SET hosted_vip = 'Y', hosted_server = " & secret("127.0.0.1;port=" & New MySql.Data.MySqlClient.MySqlConnectionStringBuilder(cs).Port) &
+                               ", hosted_user = " & secret("pos") & ", hosted_pass = " & secret("pos") & ", hosted_db = " & secret("remote") & ", hosted_location = '7'"))
+        Dim r As New AlviNia.Query(cs)
+        Assert.True(r.NonQuery("INSERT INTO customers (customer_id) VALUES (900)"))
+        Assert.True(r.NonQuery("INSERT INTO customers_vip_points_qualifiers (points_id, type, points_received, points_condition, date) VALUES (901, 'D', 2, 50, '20000101000000'), (902, 'O', 3, 2, '20000101000000')"))
+        Try
+            Dim vip As New VIPCard(900)
+            For Each total As Decimal In {130D, 70D, 1D, 1D}
+                Dim invoice As Integer = q.SelectInteger("SELECT COUNT(*) + 901 FROM orders", 0)
+                Assert.True(q.NonQuery("INSERT INTO orders (invoice_id, order_id, ticket, grand_total) VALUES (" & invoice & ", " & invoice & ", 1, " & total & ")"))
+                vip.AddOrder(invoice)
+            Next
+
+            ' 202.00 spent holds 4 whole 50.00 (8 points); 4 orders hold 2 pairs (6 points).
+            Assert.Equal("8|6", r.SelectString("SELECT CONCAT(SUM(CASE WHEN points_id = 901 THEN points ELSE 0 END), '|', SUM(CASE WHEN points_id = 902 THEN points ELSE 0 END)) FROM customers_vip_points WHERE customer_id = 900", 0))
+        Finally
+            r.NonQuery("DELETE FROM customers_vip_points_qualifiers WHERE points_id IN (901, 902)")
+        End Try
+    End Sub
+
     ' Sold, charged on an order (open until checkout closes it), balance and printed history.
     <Fact>
     Public Sub OnlineGiftcardSoldChargedAndBalanceRead()
