@@ -190,10 +190,10 @@ Partial Public Class Orders
                             receivedPoints = mQuery.SelectInteger(mSQL, 0)
 
                             'subtract points already received
-                            mSQL = "SELECT SUM(points) FROM customers_vip_points WHERE points_id = " & mReader.GetValue(4)
-                            ' Earlier awards are removed as summed points times the order
-                            ' condition. For example, with condition 5, 12 orders and earlier
-                            ' awards summing to 1: 12 - 5 = 7, which is at least 5, so one more
+                            mSQL = "SELECT COUNT(*) FROM customers_vip_points WHERE points_id = " & mReader.GetValue(4)
+                            ' Earlier awards are removed as their count times the order
+                            ' condition. For example, with condition 5, 12 orders and one
+                            ' earlier award: 12 - 5 = 7, which is at least 5, so one more
                             ' row of points_received is written.
                             receivedPoints = receivedPoints - (mQuery.SelectInteger(mSQL, 0) * mReader.GetValue(2))
 
@@ -208,10 +208,10 @@ Partial Public Class Orders
 
                             'subtract already received
                             mSQL = "SELECT SUM(points) FROM customers_vip_points WHERE points_id = " & mReader.GetValue(4)
-                            ' Dollars already rewarded are the summed points times the dollar
-                            ' condition. They are subtracted from spend on orders still marked
-                            ' vip_points_used_d = 'N'.
-                            ptAward = mQuery.SelectInteger(mSQL, 0) * mReader.GetDecimal(2) ' *points received* dollars spent
+                            ' Dollars already rewarded are the summed points, divided by the points
+                            ' per award, times the dollar condition. They are subtracted from spend
+                            ' on orders still marked vip_points_used_d = 'N'.
+                            ptAward = mQuery.SelectInteger(mSQL, 0) / mReader.GetValue(1) * mReader.GetDecimal(2) ' *points received* dollars spent
                             points = points - ptAward
 
 
