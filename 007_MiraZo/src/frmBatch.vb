@@ -230,7 +230,7 @@ Public Class frmBatch
 
                 Dim finaldate As String = AllDatesArray(0) & AllDatesArray(1) & AllDatesArray(2) & AllDatesArray(3) & AllDatesArray(4) & AllDatesArray(5) & AllDatesArray(6) & AllDatesArray(7) & AllDatesArray(8)
                 'now convert it to int for a better query
-                tempdate = DateTime.Parse(finaldate)
+                tempdate = DateTime.Parse(finaldate, System.Globalization.CultureInfo.InvariantCulture)
                 ' The epoch has no Kind, so ToLocalTime treats it as UTC and shifts it to local
                 ' time. The result counts seconds from the local-time epoch.
                 int_tempdate = (tempdate - New DateTime(1970, 1, 1, 0, 0, 0, 0).ToLocalTime).TotalSeconds
