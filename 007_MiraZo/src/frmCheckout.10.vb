@@ -244,10 +244,10 @@ Partial Public Class frmCheckout
                     SQL = "UPDATE pending_order SET coup_used = 'N', discounted = 'N' WHERE id = " & orderID & " AND ticket = " & ticketID
                     Query.NonQuery(SQL)
                     ShowItems(orderID, "menu_")
-                    ' The balance is the grand total minus every tender. For example, a 50.00
-                    ' total with 20.00 cash and 10.00 giftcard leaves 20.00. Format rounds it to
+                    ' The balance is the grand total minus every tender, plus gratuity. For example, a
+                    ' 50.00 total with 20.00 cash and 10.00 giftcard leaves 20.00. Format rounds it to
                     ' currency places before it is stored back as Decimal.
-                    balance = Format((Cart.GetGrandTotal(orderID, formMain.cartItems, formMain.cartOptions, ticketID) - cash_paid - credit_paid - check_paid - giftcard_paid), "c")
+                    balance = Format((Cart.GetGrandTotal(orderID, formMain.cartItems, formMain.cartOptions, ticketID) - cash_paid - credit_paid - check_paid - giftcard_paid + gratuityAmt), "c")
                     lblBalance.Text = String.Format("{0:c}", balance)
                     CheckBalance()
                     pnlCoupons.Visible = False
