@@ -381,9 +381,9 @@ Partial Public Class frmMain
 
         Dim localAddress As String = Query.GetSetting("address1", "settings_pos", False, "") & ", " & Query.GetSetting("city", "settings_pos", False, "") & ", " & Query.GetSetting("state", "settings_pos", False, "") & " " & Query.GetSetting("zipcode", "settings_pos", False, "")
 
-        ' Spaces become "+" for the URL query. For example, "12 Main St" becomes "12+Main+St".
-        destadd = destadd.Replace(" ", "+")
-        localAddress = localAddress.Replace(" ", "+")
+        ' Both addresses are percent-encoded so every character stays inside its own query value.
+        destadd = Uri.EscapeDataString(destadd)
+        localAddress = Uri.EscapeDataString(localAddress)
 
         Dim directions As String = "http://maps.google.com/maps?f=d&saddr=" & localAddress & "&daddr=" & destadd
 
