@@ -108,8 +108,8 @@ Partial Public Class frmMain
         Dim EndAddress As String
         StartAddress = txtAdd1.Text & ", " & txtCity.Text & ", " & cmbState.Text & " " & txtZipcode.Text
         EndAddress = Query.GetSetting("address1", "settings_pos", False, "") & ", " & Query.GetSetting("city", "settings_pos", False, "") & ", " & Query.GetSetting("state", "settings_pos", False, "") & " " & Query.GetSetting("zipcode", "settings_pos", False, "")
-        StartAddress = StartAddress.Replace(" ", "+")
-        EndAddress = EndAddress.Replace(" ", "+")
+        StartAddress = Uri.EscapeDataString(StartAddress)
+        EndAddress = Uri.EscapeDataString(EndAddress)
         Dim MyUrl As String = "http://maps.google.com/maps?f=d&saddr=" & EndAddress & "&daddr=" & StartAddress
         Process.Start(MyUrl)
         SendToBack()
