@@ -137,6 +137,13 @@ Partial Public Class frmMain
             Catch ex As Exception
                 ErrorLog.AppEventLog(ex, SQL)
                 myConn.Dispose()
+                SQL = "UPDATE orders_tickets SET tax_exempt = 'Y' WHERE ticket = " & ticket &
+                " AND order_id = " & orderID
+                Query.NonQuery(SQL)
+                SQL = "UPDATE pending_order SET taxcode = 0 WHERE ticket = " & ticket &
+                      " AND id = " & orderID & " AND status = 'O'"
+                Query.NonQuery(SQL)
+                Exit Sub
             End Try
 
             DirectCast(sender, Button).Tag = "btnColorPink"
