@@ -237,6 +237,11 @@ Partial Public Class frmMain
             Catch ex As Exception
                 ErrorLog.AppEventLog(ex, SQL)
                 myConn.Dispose()
+                ' Put the order back to exempt so the flag and its open lines agree.
+                SQL = "UPDATE orders_pending SET tax_exempt = 'Y' WHERE id = " & orderID
+                Query.NonQuery(SQL)
+                SQL = "UPDATE pending_order SET taxcode = 0 WHERE id = " & orderID & " AND status = 'O'"
+                Query.NonQuery(SQL)
             End Try
         End If
     End Sub
