@@ -477,7 +477,11 @@ Partial Public Class frmMain
         ShowKitchenOut(orderID)
 
         Dim d As New frmDialog("Items sent to kitchen.")
-        d.ShowDialog()
+        Try
+            d.ShowDialog()
+        Finally
+            d.Dispose()
+        End Try
         pnlKitchen.Visible = False
     End Sub
 
