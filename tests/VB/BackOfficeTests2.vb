@@ -406,6 +406,17 @@ Public Class BackOfficeTests2
         Assert.Equal({"You have entered an invalid password.  Please Try Again."}, Messages.ToArray())
     End Sub
     <Fact>
+    Public Sub SignOffLogsAndTakesOffEachOpenItemOfADriveThruOrder()
+        Dim q = Db("backoffice2_signoff_items", "INSERT INTO pending_order (unique_id, id, ticket, terminal, itemID, item_name, price, quantity, status) VALUES (11, 5, 1, '0001', 1, 'Burger', 8, 1, 'O')",
+                   "INSERT INTO pending_order (unique_id, id, ticket, terminal, itemID, item_name, price, quantity, status) VALUES (12, 5, 1, '0001', 2, 'Fries', 3, 1, 'O')")
+        Dim m As frmMain = Main()
+        Play(Sub() m.Show())
+        m._Method = "U"
+        m.orderID = 5
+        ClickOn(m, "btnSignOff")
+        Assert.Equal("1,2|0", q.SelectString("SELECT STRING_AGG(CONVERT(varchar(9), item_id), ',') + '|' + CONVERT(varchar(9), (SELECT COUNT(*) FROM pending_order WHERE id = 5)) FROM orders_removals WHERE order_id = 5", 0))
+    End Sub
+    <Fact>
     Public Sub TransferFundsMovesCashToAnotherBank()
         Dim q = Db("backoffice2_transfer", "INSERT INTO tills_employees (employee_id, cash_paid) VALUES (1, 50)",
                    "INSERT INTO employees (active) VALUES ('Y')", "INSERT INTO employees_passwords VALUES (2, ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE', '5555'))")
