@@ -478,6 +478,18 @@ Public Class OrderTests
     End Sub
 
     <Fact>
+    Public Sub DriveThruLetterStartsAgainAtAAfterZ()
+        Assert.True(q.NonQuery("INSERT INTO orders_drivethru_letter (terminal, letter) VALUES ('0001', 'Z')"))
+        settings("start_order") = "U"
+        Click("btnOrder")
+        Dim orderID As Integer = CInt(main.orderID)
+        Click("btnCat1")
+        Click("btnMenu1")
+        Click("btnContinue")
+        Assert.Equal("A|A", q.SelectString("SELECT order_num + '|' + (SELECT letter FROM orders_drivethru_letter) FROM orders_pending WHERE id = " & orderID))
+    End Sub
+
+    <Fact>
     Public Sub KitchenTicketIsReprinted()
         For Each sql As String In {
             "INSERT INTO employees_privaledges (employee_id, reprint_kitchen) VALUES (2, 'Y')",
