@@ -189,10 +189,9 @@ Public Class VIPCard
 
     Public Function CreateCustomer(ByVal custFName As String, ByVal custLName As String, ByVal custEmail As String, ByVal custPhone As String, ByVal custAddress1 As String, ByVal custAddress2 As String, ByVal custCity As String, ByVal custState As String, ByVal custZipcode As String) As Integer
         mSQL = "INSERT INTO customers (fname, lname, email, phone, address1, address2, city, state, zipcode) VALUES (AES_ENCRYPT('" & mQuery.EscapeString(custFName) & "','ENCRYPTION_KEY'), AES_ENCRYPT('" & mQuery.EscapeString(custLName) & "','ENCRYPTION_KEY'), AES_ENCRYPT('" & mQuery.EscapeString(custEmail) & "','ENCRYPTION_KEY'), AES_ENCRYPT('" & mQuery.EscapeString(custPhone) & "','ENCRYPTION_KEY'), AES_ENCRYPT('" & mQuery.EscapeString(custAddress1) & "','ENCRYPTION_KEY'), AES_ENCRYPT('" & mQuery.EscapeString(custAddress2) & "','ENCRYPTION_KEY'), '" & mQuery.EscapeString(custCity) & "', '" & mQuery.EscapeString(custState) & "', '" & mQuery.EscapeString(custZipcode) & "')"
-        mQuery.NonQuery(mSQL)
 
-        ' The highest customer_id is taken as the row just inserted.
-        mSQL = "SELECT MAX(customer_id) FROM customers"
+        ' The customer_id is the one this insert generated.
+        mSQL = mSQL & "; SELECT LAST_INSERT_ID()"
         vipCustID = mQuery.SelectInteger(mSQL, 0)
 
         LoadVIP(vipCustID)
