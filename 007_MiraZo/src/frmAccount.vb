@@ -232,6 +232,8 @@ Public Class frmAccount
                 cmbInfoState.SelectedIndex = 49
             Case "WY"
                 cmbInfoState.SelectedIndex = 50
+            Case Else
+                cmbInfoState.SelectedIndex = -1
         End Select
         txtInfoZipcode.Text = mQuery.SelectString(mSQL, 4)
     End Sub

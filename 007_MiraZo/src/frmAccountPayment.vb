@@ -255,6 +255,8 @@ Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.Event
 				cmbInfoState.SelectedIndex = 49
 			Case "WY"
 				cmbInfoState.SelectedIndex = 50
+			Case Else
+				cmbInfoState.SelectedIndex = -1
 
 		End Select
 

@@ -216,6 +216,8 @@ Public Class frmCustomer_Edit
                 cmbState.SelectedIndex = 49
             Case "WY"
                 cmbState.SelectedIndex = 50
+            Case Else
+                cmbState.SelectedIndex = -1
         End Select
 
     End Sub
