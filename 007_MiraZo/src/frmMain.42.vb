@@ -234,7 +234,7 @@ Partial Public Class frmMain
                 myReader = myCommand.ExecuteReader()
                 Do While myReader.Read()
                     If myReader.GetValue(0) = 0 Then
-                        SQL = "INSERT INTO pending_options (unique_id, id, terminal, timestamp, price, option_name, modifier, qty_mod, datetime_inserted) VALUES (" & uniqueID & "," & orderID & ",'" & My.Settings.terminal & "'," & Time.returnTimeStamp(Now) & "," & myReader.GetDecimal(1) & ",'" & myReader.GetString(3).Replace("'", "''") & "','" & myReader.GetString(2).Replace("'", "''") & "','" & myReader.GetValue(4) & "',CURRENT_TIMESTAMP)"
+                        SQL = "INSERT INTO pending_options (unique_id, id, terminal, timestamp, price, option_name, modifier, qty_mod, datetime_inserted) VALUES (" & uniqueID & "," & orderID & ",'" & My.Settings.terminal & "'," & Time.returnTimeStamp(Now) & "," & myReader.GetDecimal(1).ToString(System.Globalization.CultureInfo.InvariantCulture) & ",'" & myReader.GetString(3).Replace("'", "''") & "','" & myReader.GetString(2).Replace("'", "''") & "','" & myReader.GetValue(4) & "',CURRENT_TIMESTAMP)"
                         Query.NonQuery(SQL)
                     Else
                         Cart.AddOptions(orderID, CInt(myReader.GetValue(0)), myReader.GetDecimal(1), uniqueID, myReader.GetString(2), "", My.Settings.terminal, CInt(myReader.GetValue(4)))
