@@ -253,7 +253,7 @@ Partial Public Class frmMain
                     Finally
                         formMELRATRA.Dispose()
                     End Try
-                    conn.Dispose()
+                    myConn.Dispose()
                 End Try
                 'End of update manager on duty
             End If
@@ -520,7 +520,7 @@ Partial Public Class frmMain
                         Finally
                             formMELRATRA.Dispose()
                         End Try
-                        conn.Dispose()
+                        myConn.Dispose()
                     End Try
                 End If
 
