@@ -325,9 +325,10 @@ Partial Public Class frmMain
                 Dim lookUpID As Integer = Query.SelectInteger(SQL, 0) + 1
                 SQL = "INSERT INTO orders_lookup (lookup_id, order_id, method, ticket_id) VALUES (" & lookUpID & "," & orderID & ",'" & method & "', '" & ticketID & "')"
                 Query.NonQuery(SQL)
-                ' Cleared so the number prompt below starts empty. The same text is written as
-                ' order_num further down.
-                txtOrderNum.Text = ""
+                ' Loaded with any stored order number, so the number prompt below starts empty
+                ' only when none is stored. The same text is written as order_num further down.
+                SQL = "SELECT order_num FROM orders_pending WHERE id = " & orderID
+                txtOrderNum.Text = Query.SelectString(SQL, 0)
 
                 Dim ordernumb As String
                 ' Maps the order method to the setting that turns order-number entry on for it.
