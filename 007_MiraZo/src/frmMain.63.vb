@@ -95,11 +95,11 @@ Partial Public Class frmMain
             ' statement has no WHERE clause, so it updates every settings_pos row.
             SQL = "UPDATE settings_pos SET last_backup = '" & Format(Now, "yyyyMMdd") & "'"
             Query.NonQuery(SQL)
-        End If
 
-        Using frm As New frmDialog("Backup Complete.")
-            frm.ShowDialog()
-        End Using
+            Using frm As New frmDialog("Backup Complete.")
+                frm.ShowDialog()
+            End Using
+        End If
     End Sub
 
     Private Sub Button116_Click(sender As System.Object, e As System.EventArgs) Handles Button116.Click
@@ -220,7 +220,7 @@ Partial Public Class frmMain
             ' An order already recorded with status 'C' in orders loses the Cancel button. With no
             ' selection, SelectedRows(0) throws and the empty Catch leaves only the buttons shown.
             SQL = "SELECT null FROM orders WHERE status = 'C' AND order_id = " & dgvDriveThruPending.SelectedRows(0).Cells(0).Value
-            If Query.NumRows(SQL) > 0 Then btnCancel.Visible = False
+            If Query.NumRows(SQL) > 0 Then btnDriveThruCancel.Visible = False
             ShowDriveThruItems(dgvDriveThruPending.SelectedRows(0).Cells(0).Value)
         Catch
         End Try
