@@ -409,8 +409,11 @@ Partial Public Class frmMain
 
         'confirmation
         Dim frmConfirm = New frmConfirm("Close out order for exact cash?", True, "", "")
-        If frmConfirm.ShowDialog <> Windows.Forms.DialogResult.Yes Then Exit Sub
-        frmConfirm.Dispose()
+        Try
+            If frmConfirm.ShowDialog <> Windows.Forms.DialogResult.Yes Then Exit Sub
+        Finally
+            frmConfirm.Dispose()
+        End Try
 
         Dim frmCheckout = New frmCheckout
         frmCheckout.chars = chars
