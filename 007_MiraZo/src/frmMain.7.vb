@@ -313,8 +313,8 @@ Partial Public Class frmMain
                 If Cart.CheckCatTime(myReader.GetValue(0)) Or
                     (showAllItems And Query.GetSetting("showall_timeset", "settings_pos", False, "") = "Y") Then
                     ' The slot column indexes btnCatList directly, so it must be 0 to Count - 1.
-                    ' An out-of-range slot throws an exception that is not a SqlException and is
-                    ' not caught here.
+                    ' An out-of-range slot throws an exception that is not a SqlException; the
+                    ' last Catch logs it and closes the connection.
                     With btnCatList(myReader.GetValue(2))
                         Dim menuCatId As Integer = myReader.GetValue(0)
                         ' Doubling & makes the button show a literal ampersand instead of a
@@ -346,6 +346,9 @@ Partial Public Class frmMain
             Dim dialog As New frmDialog("An error has occured with the database connection." & vbCrLf & "Error: " & myerror.Message)
             dialog.Show()
             ErrorLog.AppEventLog(myerror, "")
+            myConn.Dispose()
+        Catch ex As Exception
+            ErrorLog.AppEventLog(ex, SQL)
             myConn.Dispose()
         End Try
 
@@ -402,10 +405,9 @@ Partial Public Class frmMain
             ImageData = mySqlCmd.ExecuteScalar
             blob = CType(ImageData, Byte())
             mySqlConn.Close()
-            Dim fs As IO.FileStream
-            fs = IO.File.Create(DestFilePath)
-            fs.Write(blob, 0, blob.Length)
-            fs.Dispose()
+            Using fs As IO.FileStream = IO.File.Create(DestFilePath)
+                fs.Write(blob, 0, blob.Length)
+            End Using
         Catch ex As Exception
             'users don't care =)
         End Try
@@ -428,10 +430,9 @@ Partial Public Class frmMain
             ImageData = mySqlCmd.ExecuteScalar
             blob = CType(ImageData, Byte())
             mySqlConn.Close()
-            Dim fs As IO.FileStream
-            fs = IO.File.Create(DestFilePath)
-            fs.Write(blob, 0, blob.Length)
-            fs.Dispose()
+            Using fs As IO.FileStream = IO.File.Create(DestFilePath)
+                fs.Write(blob, 0, blob.Length)
+            End Using
         Catch ex As Exception
             'users don't care =)
         End Try
@@ -445,17 +446,18 @@ Partial Public Class frmMain
         Try
             Dim blob() As Byte
             Dim ColumnNumber As Int32 = 0
-            Dim mySqlConn As New SqlConnection(myConnString)
-            Dim mySqlCmd As New SqlCommand("SELECT picture FROM menu_category_images WHERE cat_id='" & mCatID & "'", mySqlConn)
-            mySqlConn.Open()
-            Dim myReader As SqlDataReader = mySqlCmd.ExecuteReader ' --fetch file from sql server
-            myReader.Read()
-            ' Passing Nothing as the buffer makes GetBytes return the full length. ReDim takes an
-            ' upper bound, so a 5000-byte picture gives blob(4999), which holds 5000 elements.
-            ReDim blob(CInt(myReader.GetBytes(ColumnNumber, 0, Nothing, 0, Integer.MaxValue) - 1))
-            myReader.GetBytes(ColumnNumber, 0, blob, 0, blob.Length)
-            myReader.Close()
-            mySqlConn.Close()
+            Using mySqlConn As New SqlConnection(myConnString)
+                Dim mySqlCmd As New SqlCommand("SELECT picture FROM menu_category_images WHERE cat_id='" & mCatID & "'", mySqlConn)
+                mySqlConn.Open()
+                Dim myReader As SqlDataReader = mySqlCmd.ExecuteReader ' --fetch file from sql server
+                myReader.Read()
+                ' Passing Nothing as the buffer makes GetBytes return the full length. ReDim takes an
+                ' upper bound, so a 5000-byte picture gives blob(4999), which holds 5000 elements.
+                ReDim blob(CInt(myReader.GetBytes(ColumnNumber, 0, Nothing, 0, Integer.MaxValue) - 1))
+                myReader.GetBytes(ColumnNumber, 0, blob, 0, blob.Length)
+                myReader.Close()
+                mySqlConn.Close()
+            End Using
             IO.File.Delete(DestFilePath)
             Dim fs As New IO.FileStream(DestFilePath, IO.FileMode.Create, IO.FileAccess.Write)
             fs.Write(blob, 0, blob.Length)
