@@ -21,6 +21,7 @@ Partial Public Class frmMain
         ' Every tile is hidden and cleared first, so slots not used by this category stay hidden.
         For Each ctl As Button In btnMenuList
             ctl.Visible = False
+            If ctl.Image IsNot Nothing Then ctl.Image.Dispose()
             ctl.Image = Nothing
         Next
 
@@ -56,7 +57,7 @@ Partial Public Class frmMain
             SelectUnavailable = "AND unavailable = 'N'"
         End If
 
-        SQL = "SELECT menu_id, menu_name, slot, color, sub_items, pos_image, option_id, unavailable, btn_width, btn_height FROM menu_menus WHERE cat_id = '" & catID & "' AND active = 'Y' " & SelectTime
+        SQL = "SELECT menu_id, menu_name, slot, color, sub_items, pos_image, option_id, unavailable, btn_width, btn_height FROM menu_menus WHERE cat_id = '" & catID & "' AND active = 'Y' " & SelectTime & " " & SelectUnavailable
 
         Try
             myConn = New SqlClient.SqlConnection(myConnString)
@@ -192,6 +193,9 @@ Partial Public Class frmMain
             Dim popup As frmDialog = New frmDialog("An error has occured with the database connection." & vbNewLine & "Error: " & ex.Message)
             popup.Show()
             ErrorLog.AppEventLog(ex, "")
+            myConn.Dispose()
+        Catch ex As Exception
+            ErrorLog.AppEventLog(ex, SQL)
             myConn.Dispose()
         End Try
 
