@@ -14,9 +14,15 @@ Public Class frmMemberNumber
     End Sub
 
     Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
-        ' Caller must set formMemberships first; CInt throws on empty or non-numeric text, so the
+        ' Caller must set formMemberships first; empty or non-numeric text prompts the user, so the
         ' dialog stays open.
-        formMemberships.memberNum = CInt(txtMemNum.Text)
+        Dim num As Integer
+        If Not Integer.TryParse(txtMemNum.Text, num) Then
+            MessageBox.Show("Please enter a valid member number.")
+            txtMemNum.Focus()
+            Exit Sub
+        End If
+        formMemberships.memberNum = num
 
         DialogResult = Windows.Forms.DialogResult.OK
         Close()
