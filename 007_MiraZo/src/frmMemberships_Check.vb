@@ -13,6 +13,7 @@ Public Class frmMemberships_Check
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
 
+        lbxMemberships.Items.Clear()
         mSQL = "SELECT membership_id FROM memberships_customer2membership WHERE member_num = @member_num"
 
         Try
