@@ -213,6 +213,7 @@ Partial Public Class frmMenu
             btnExpand.Tag = "btnColorOrange"
             resetButton = False
             btnResetSize.Tag = "btnColorOrange"
+            movingItemID = 0
             movingItem = True
             btnMoveItem.Tag = "btnColorBlue"
         End If
