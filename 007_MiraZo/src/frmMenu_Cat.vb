@@ -14,6 +14,7 @@ Public Class frmMenu_Cat
     Dim mSlot As Integer
     Dim mPage As Integer
     Dim mCatID As Integer
+    Dim mLoadingTimesets As Boolean
 
 
     Sub New(ByVal catID As Integer, ByVal slot As Integer)
@@ -162,6 +163,7 @@ Public Class frmMenu_Cat
     End Sub
     Private Sub PopulateTimeset()
         Me.lbxTimeSets.Items.Clear()
+        mLoadingTimesets = True
 
         SQL = "SELECT timeset_id, timeset_name FROM menu_timesets ORDER BY timeset_name"
 
@@ -179,7 +181,8 @@ Public Class frmMenu_Cat
                 SQL = "SELECT timeset_id FROM menu_category2timeset WHERE timeset_id = '" & myReader.GetValue(0) & "' AND cat_id = '" & mCatID & "'"
                 If Query.SelectInteger(SQL, 0) <> 0 Then
                     ' SetItemChecked raises ItemCheck, so lbxTimeSets_ItemCheck runs for every
-                    ' time set that is already linked to this category.
+                    ' time set that is already linked to this category and returns at once
+                    ' while mLoadingTimesets is set.
                     lbxTimeSets.SetItemChecked(lbxTimeSets.Items.Count - 1, True)
                 End If
             End While
@@ -193,6 +196,7 @@ Public Class frmMenu_Cat
             myConn.Dispose()
 
         End Try
+        mLoadingTimesets = False
     End Sub
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         SaveCat()
@@ -253,6 +257,11 @@ Public Class frmMenu_Cat
             SQL = "DELETE FROM menu_category2timeset WHERE cat_id = '" & mCatID & "'"
             Query.NonQuery(SQL)
 
+            For Each c As Category In lbxTimeSets.CheckedItems
+                SQL = "INSERT INTO menu_category2timeset (timeset_id, cat_id) VALUES ('" & c._CatID & "','" & mCatID & "')"
+                Query.NonQuery(SQL)
+            Next
+
         Else
 
             SQL = "INSERT INTO menu_category (cat_name, description, page, slot, color, hasOnline, hasTakeout, hasDelivery, hasDineIn, hasTable, hasBar, set_order, online_store) " _
@@ -302,6 +311,7 @@ Public Class frmMenu_Cat
 
         If Me.imgDialog.ShowDialog = Windows.Forms.DialogResult.OK Then
             im = System.Drawing.Image.FromFile(Me.imgDialog.FileName)
+            im.Dispose()
 
             ' The old picture row is removed first, so the category has a single row in
             ' menu_category_images.
@@ -351,6 +361,9 @@ Public Class frmMenu_Cat
         Me.btnImage.BackgroundImage = Nothing
     End Sub
     Private Sub lbxTimeSets_ItemCheck(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ItemCheckEventArgs) Handles lbxTimeSets.ItemCheck
+        If mLoadingTimesets Then
+            Exit Sub
+        End If
         ' A time-set link needs a real cat_id, so a new category is inserted from the current
         ' field values before its first link is written.
         If mCatID = 0 Then
