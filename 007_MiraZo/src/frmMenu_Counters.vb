@@ -33,6 +33,7 @@ Public Class frmMenu_Counters
         Catch ex As Exception
             ' On failure the grid is bound to an empty table.
             mConn.Dispose()
+            MessageBox.Show("Unable to load counters: " & ex.Message, "Counters", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
         dgvCounters.DataSource = mDT
