@@ -34,12 +34,11 @@ Partial Public Class frmMenu_Items
         Dim err As String = ""
 
         If Me.txtName.Text = "" Then err &= "You must enter a name for the item." & vbNewLine
-        Me.SQL = "DELETE FROM menu_specials WHERE menu_id = '" & mItemID & "'"
-        Query.NonQuery(Me.SQL)
 
         If itemType = "N" Then
             If Me.txtPrice.Text = "" Then err &= "You must enter a price for this item." & vbNewLine
             If Not IsNumeric(Me.txtPrice.Text) Then err &= "Price must be a positive number."
+            If Me.chkInventory.CheckState = CheckState.Checked AndAlso Me.txtInvCost.Text <> "" AndAlso Not IsNumeric(Me.txtInvCost.Text) Then err &= "Inventory cost must be a number." & vbNewLine
         End If
 
         If err <> "" Then
@@ -47,6 +46,8 @@ Partial Public Class frmMenu_Items
                 frm.ShowDialog()
             End Using
         Else
+            Me.SQL = "DELETE FROM menu_specials WHERE menu_id = '" & mItemID & "'"
+            Query.NonQuery(Me.SQL)
             Dim menuOnlineOrder As String = "Y"
             Dim menuTakeOut As String = "Y"
             Dim menuDelivery As String = "Y"
@@ -132,7 +133,7 @@ Partial Public Class frmMenu_Items
                         Query.NonQuery(Me.SQL)
 
                         'get the item_id
-                        Me.SQL = "SELECT MAX(item_id) AS itemID FROM menu_items"
+                        Me.SQL = "SELECT MAX(item_id) AS itemID FROM menu_items WHERE menu_id = '" & mItemID & "' AND active = 'Y'"
                         itemID = Query.SelectInteger(Me.SQL, 0)
 
                         'item reference
@@ -207,7 +208,7 @@ Partial Public Class frmMenu_Items
 
                     Me.SQL = "DELETE FROM menu_counters WHERE item_id = " & itemID
                     Query.NonQuery(Me.SQL)
-                    Me.SQL = "DELETE FROM menu_item2counter WHERE item_id = " & itemID & " AND counter_id NOT IN (SELECT counter_id FROM menu_counters)"
+                    Me.SQL = "DELETE FROM menu_item2counter WHERE item_id = " & itemID & " AND counter_id NOT IN (SELECT id FROM menu_counters)"
                     Query.NonQuery(Me.SQL)
 
                     If Me.chkCounter.CheckState = CheckState.Checked Then
@@ -231,7 +232,7 @@ Partial Public Class frmMenu_Items
                 End If
             Else
 
-                Me.SQL = "INSERT INTO menu_menus (menu_name, menu_abb, cat_id, slot, color, sub_items, hasOnline, hasTakeout, hasDelivery, hasDineIn, hasTable, hasBar, set_order, unavailable, hasForHere, hasToGo, hasDriveThru) VALUES ('" & Query.EscapeString(Me.txtName.Text) & "','" & Query.EscapeString(Me.txtAbb.Text) & "','" & mCatID & "','" & mSlot & "','" & Me.txtColor.SelectedItem & "','" & itemType & "','" & menuOnlineOrder & "','" & menuTakeOut & "','" & menuDelivery & "','" & menuDineIn & "','" & menuTables & "','" & menuBar & "','" & Query.EscapeString(Me.txtPos.Text) & "','" & unavailable & "','" & forHere & "','" & toGo & "','" & driveThru & "')"
+                Me.SQL = "INSERT INTO menu_menus (menu_name, menu_abb, cat_id, slot, color, sub_items, hasOnline, hasTakeout, hasDelivery, hasDineIn, hasTable, hasBar, set_order, unavailable, hasForHere, hasToGo, hasDriveThru) VALUES ('" & Query.EscapeString(Me.txtName.Text) & "','" & Query.EscapeString(Me.txtAbb.Text) & "','" & mCatID & "','" & mSlot & "','" & Me.txtColor.SelectedItem.ToString.Replace(" ", "") & "','" & itemType & "','" & menuOnlineOrder & "','" & menuTakeOut & "','" & menuDelivery & "','" & menuDineIn & "','" & menuTables & "','" & menuBar & "','" & Query.EscapeString(Me.txtPos.Text) & "','" & unavailable & "','" & forHere & "','" & toGo & "','" & driveThru & "')"
 
                 Query.NonQuery(Me.SQL)
 
