@@ -214,6 +214,7 @@ Partial Public Class frmMenu_Items
             ' The image is loaded before anything is deleted. A file that is not a readable image
             ' throws here and leaves the current image row untouched.
             img = Image.FromFile(ImgDialog.FileName)
+            img.Dispose()
             ' The old row is removed before the insert so each item keeps only one picture row.
             SQL = "DELETE FROM menu_items_images WHERE item_id = " & mItemID
             Query.NonQuery(SQL)
@@ -244,7 +245,7 @@ Partial Public Class frmMenu_Items
 
             ' Your SQL, connection and command
             Dim strSQL As String = "SELECT picture FROM menu_items_images WHERE item_id='" & mItemID & "'"
-            Dim conn As New SqlConnection(myConnString)
+            Using conn As New SqlConnection(myConnString)
             Dim cmd As New SqlCommand(strSQL, conn)
 
             ' Column ID (should be "0"!)
@@ -264,6 +265,7 @@ Partial Public Class frmMenu_Items
 
             dr.Close()
             conn.Close()
+            End Using
 
             ' The old file is removed first so the new picture fully replaces it.
             System.IO.File.Delete(DestFilePath)
