@@ -95,10 +95,6 @@ Public Class frmMenu_Items_Giftcard
             mDialogText &= "You must enter a name for the item." & vbNewLine
         End If
 
-        'Removing any specials entry for this item
-        SQL = "DELETE FROM menu_specials WHERE menu_id = '" & mItemID & "'"
-        Query.NonQuery(SQL)
-
         If txtPrice.Text = "" Then
             mDialogText &= "You must enter a price for this item." & vbNewLine
         End If
@@ -116,6 +112,10 @@ Public Class frmMenu_Items_Giftcard
             End Using
         Else
 
+
+            'Removing any specials entry for this item
+            SQL = "DELETE FROM menu_specials WHERE menu_id = '" & mItemID & "'"
+            Query.NonQuery(SQL)
 
             'Does the menu have an ITEM ID already - this is only used in the situation where we are editing an item
             If mItemID <> 0 Then
@@ -188,7 +188,7 @@ Public Class frmMenu_Items_Giftcard
         Dim mTxt As String = "Are you sure you want to delete this item and all sub-items?"
 
         'We need to check if this items is attached to any of the recommended sets menus
-        SQL = "SELECT set_name FROM menu_recommended_set WHERE item_id IN (SELECT item_id FROM menu_menus WHERE menu_id = " & mItemID & ")"
+        SQL = "SELECT set_name FROM menu_recommended_set WHERE item_id IN (SELECT item_id FROM menu_items WHERE menu_id = " & mItemID & ")"
 
         Try
             myConn = New SqlConnection(MELRATRA.Security.returnConnStr(""))
