@@ -127,6 +127,8 @@ Public Class frmMenu_Items_Sub
             ' fill then count as empty in ClickMenu.
             btn.Tag = New ButtonTag("btnColorLightGray", 0, "", "")
             btn.Text = ""
+            btn.Width = 71
+            btn.Height = 71
         Next
 
         SQL = "SELECT item_id, item_name, slot, unavailable, color, btn_width, btn_height FROM menu_items WHERE menu_id = '" & mMenuID & "' AND active = 'Y' AND page = " & page
@@ -276,6 +278,7 @@ Public Class frmMenu_Items_Sub
 
         If movingItem = True Then
             movingItem = False
+            movingItemID = 0
             btnMoveItem.Tag = "btnColorOrange"
         Else
             movingItem = True
