@@ -467,6 +467,7 @@ Public Class frmMenu_MultiItems
             Catch myerror As SqlException
                 Dim dialog As New frmDialog("An error has occured with the database connection." & vbNewLine & "Error: " & myerror.Message)
                 dialog.Show()
+                Exit Sub
             End Try
             Using dialog As New frmDialog("Update complete.")
                 dialog.ShowDialog()
@@ -882,6 +883,7 @@ Public Class frmMenu_MultiItems
     End Sub
 
     Private Sub Button26_Click(sender As System.Object, e As System.EventArgs) Handles Button26.Click
+        If txtSetCounter.SelectedItem Is Nothing Then Exit Sub
         Using confirm As New frmConfirm("This will add the selected Counter Set to all of the checked items." & vbCrLf & "Continue?", False, "", "")
             If confirm.ShowDialog() <> DialogResult.Yes Then
                 Exit Sub
@@ -903,6 +905,7 @@ Public Class frmMenu_MultiItems
     End Sub
 
     Private Sub Button28_Click(sender As System.Object, e As System.EventArgs) Handles Button28.Click
+        If txtSetRecommended.SelectedItem Is Nothing Then Exit Sub
         Using confirm As New frmConfirm("This will add the selected Recommended Item Set to all of the checked items." & vbCrLf & "Continue?", False, "", "")
             If confirm.ShowDialog() <> DialogResult.Yes Then
                 Exit Sub
@@ -924,6 +927,7 @@ Public Class frmMenu_MultiItems
     End Sub
 
     Private Sub Button25_Click(sender As System.Object, e As System.EventArgs) Handles Button25.Click
+        If txtSetCounter.SelectedItem Is Nothing Then Exit Sub
         Using confirm As New frmConfirm("This will remove the selected Counter Set from all of the checked items." & vbCrLf & "Continue?", False, "", "")
             If confirm.ShowDialog() <> DialogResult.Yes Then
                 Exit Sub
