@@ -57,6 +57,9 @@ Public Class frmMenu_Recommended
             myConn.Dispose()
         End Try
         okToPopulate = True
+        If lbxSets.SelectedIndex >= 0 Then
+            PopulateItems(CType(lbxSets.SelectedItem, Category)._CatID)
+        End If
     End Sub
 
     Private Sub frmMenu_Recommended_Load(sender As Object, e As EventArgs) Handles Me.Load
