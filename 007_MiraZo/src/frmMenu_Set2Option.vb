@@ -213,7 +213,7 @@ Public Class frmMenu_Set2Option
     ''' </summary>
     Private Sub CheckChange(ByVal sender As Object, ByVal e As System.Windows.Forms.ItemCheckEventArgs) Handles lbxOptionsets.ItemCheck, lbxTypesets.ItemCheck
 
-        If okToInsert Then
+        If okToInsert AndAlso lbxOptions.SelectedItem IsNot Nothing Then
             Select Case e.NewValue
                 Case CheckState.Checked
                     'SELECT TRUE
