@@ -295,6 +295,7 @@ Public Class frmMenu_Sets
             PopulateTypesets(CType(lbxItems.SelectedItem, Category)._CatID)
             PopulateTimeset(CType(lbxItems.SelectedItem, Category)._CatID)
             PopulateSets(CType(lbxItems.SelectedItem, Category)._CatID)
+            okToInsert = False
             PopulateCounterSets(CType(lbxItems.SelectedItem, Category)._CatID)
         End If
 
@@ -309,7 +310,7 @@ Public Class frmMenu_Sets
     Private Sub CheckChange(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ItemCheckEventArgs) Handles _
     lbxTypesets.ItemCheck, lbxOptionsets.ItemCheck
 
-        If okToInsert = True Then
+        If okToInsert = True And lbxItems.SelectedIndex >= 0 Then
             Select Case e.NewValue
                 Case CheckState.Checked
                     ' The item id comes from the current lbxItems selection; a list change is only
@@ -337,7 +338,7 @@ Public Class frmMenu_Sets
         ' ItemCheck fires before the box changes, so e.NewValue is the state being saved. Time
         ' sets hang off the item's menu, not the item, so every item on the same menu shares these
         ' ticks.
-        If okToInsert = True Then
+        If okToInsert = True And lbxItems.SelectedIndex >= 0 Then
 
             Dim menu_id As Integer
             SQL = "SELECT menu_id FROM menu_items WHERE item_id = '" & CType(lbxItems.SelectedItem, Category)._CatID & "'"
@@ -420,7 +421,7 @@ Public Class frmMenu_Sets
 
     Private Sub lbxCounterSets_ItemCheck(ByVal sender As Object, ByVal e As System.Windows.Forms.ItemCheckEventArgs) Handles lbxCounterSets.ItemCheck
 
-        If okToInsert = True Then
+        If okToInsert = True And lbxItems.SelectedIndex >= 0 Then
             Select Case e.NewValue
                 Case CheckState.Checked
                     SQL = "INSERT INTO menu_item2counter (counter_id, item_id) VALUES ('" & _
