@@ -82,6 +82,7 @@ Public Class frmMenu_Specials
             Me.DialogResult = Windows.Forms.DialogResult.OK
             Me.Close()
         Else
+            If cmbItems.SelectedItem Is Nothing Then Return
             mSQL = "INSERT INTO menu_specials_items (group_id, item_id, special_price) " + _
                    "VALUES ('" & mSpecialID & "','" & CType(cmbItems.SelectedItem, Category)._CatID & "','" & txtPrice.Text.Replace("'", "''") & "')"
             mQuery.NonQuery(mSQL)
