@@ -52,9 +52,12 @@ Public Class frmMenu_Specials_Group
             myReader.Close()
             myConn.Close()
             myConn.Dispose()
-        Catch sqlEx As SqlException
+        Catch sqlEx As Exception
             Dim d As New frmDialog("An error has occured with the database connection." & vbNewLine & "Error: " & sqlEx.Message)
             d.Show()
+            myConn.Dispose()
+        Finally
+            If myReader IsNot Nothing Then myReader.Close()
             myConn.Dispose()
         End Try
 
@@ -100,12 +103,14 @@ Public Class frmMenu_Specials_Group
         Else
             ' Create New Group First
             SQL = "INSERT INTO menu_specials_groups (menu_id, group_name, num_items) VALUES (" & mMenuID & ",'" & Query.EscapeString(txtName.Text) & "','" & Query.EscapeString(txtItems.Text) & "')"
-            Call Query.NonQuery(SQL)
-
-            SQL = "SELECT MAX(group_id) FROM menu_specials_groups"
             ' Keeping the new id makes a later Save update this row instead of inserting a second
             ' one.
-            mGroupID = Query.SelectInteger(SQL, 0)
+            Using conn As New SqlConnection(CStr(MELRATRA.Security.returnConnStr("")))
+                conn.Open()
+                Using cmd As New SqlCommand(SQL & "; SELECT CAST(SCOPE_IDENTITY() AS INT)", conn)
+                    mGroupID = CInt(cmd.ExecuteScalar())
+                End Using
+            End Using
 
             Using frmSpecial As New frmMenu_Specials(0, mGroupID)
                 If frmSpecial.ShowDialog() = DialogResult.OK Then
