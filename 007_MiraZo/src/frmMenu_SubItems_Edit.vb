@@ -23,6 +23,8 @@ Public Class frmMenu_SubItems_Edit
     Dim mItemRef As Integer 'Ref ID
     Dim mPage As Integer
     Dim mSlot As Integer
+    Dim mSaved As Boolean 'True when the last SaveItem wrote the item
+    Dim mDbError As Boolean 'Set when RunNonQuery met a database error
 
     'When form loads, the itemID is passed, to do a lookup for that itemID and populate all the textboxes
     'if this subitem already exists
@@ -435,6 +437,7 @@ Public Class frmMenu_SubItems_Edit
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         SaveItem()
+        If Not mSaved Then Exit Sub
         Me.DialogResult = Windows.Forms.DialogResult.OK
         Me.Close()
     End Sub
@@ -460,6 +463,7 @@ Public Class frmMenu_SubItems_Edit
             Dim dialog As New frmDialog("An error has occured with the database connection." + ControlChars.NewLine + _
                                         "Error: " + myerror.Message)
             dialog.Show()
+            mDbError = True
         End Try
     End Sub
 
@@ -470,6 +474,7 @@ Public Class frmMenu_SubItems_Edit
     Private Sub SaveItem()
         'Check some form aspects before you save
         Dim messageStr As String = ""
+        mSaved = False
         If txtName.Text = "" Then
             messageStr = messageStr & "You must enter a name for this sub item."
         End If
@@ -543,7 +548,7 @@ Public Class frmMenu_SubItems_Edit
                 Query.NonQuery(SQL)
 
                 'Delete old item2counter
-                SQL = "DELETE FROM menu_item2counter WHERE item_id = " & mItemID & " AND counter_id NOT IN (SELECT counter_id FROM menu_counters)"
+                SQL = "DELETE FROM menu_item2counter WHERE item_id = " & mItemID & " AND counter_id NOT IN (SELECT id FROM menu_counters)"
                 Query.NonQuery(SQL)
 
                 If chkCounter.CheckState = CheckState.Checked Then
@@ -571,12 +576,15 @@ Public Class frmMenu_SubItems_Edit
                 ' The INSERT lists its columns in a different order from the UPDATE. Here price is
                 ' @p2, printer3 is @p21 and color is @p22, so the argument lists of the two
                 ' branches are not interchangeable.
+                mDbError = False
                 RunNonQuery(SQL, txtName.Text, txtAbb.Text, txtPrice.Text, _
                     CType(txtPrinter1.SelectedItem, Category)._CatID, CType(txtPrinter2.SelectedItem, Category)._CatID, CType(txtKDS1.SelectedItem, Category)._CatID, CType(txtKDS2.SelectedItem, Category)._CatID, _
                     CType(txtTax.SelectedItem, Category)._CatID, txtBarcode.Text, Unavail, _
                     CStr(DateTimePicker1.Value), txtPrice1.Text, txtPrice2.Text, _
                     txtPrice3.Text, txtPrice4.Text, txtPrice5.Text, txtPrice6.Text, _
                     txtPrice7.Text, txtPrice8.Text, txtPrice9.Text, txtPrice10.Text, CType(txtPrinter3.SelectedItem, Category)._CatID, txtColor.SelectedItem.ToString.Replace(" ", ""))
+
+                If mDbError Then Exit Sub
 
                 'Then get the item id we just created:
                 SQL = "SELECT MAX(item_id) AS itemID FROM menu_items"
@@ -614,6 +622,7 @@ Public Class frmMenu_SubItems_Edit
                     Query.NonQuery(SQL)
                 End If
             End If
+            mSaved = True
         End If
     End Sub
 
@@ -708,8 +717,8 @@ Public Class frmMenu_SubItems_Edit
 
     'Add An Image
     Private Sub File2SqlBlob(ByVal SourceFilePath As String)
-        Dim conn As SqlConnection = New SqlConnection(myConnString)
-        Dim cmd As SqlCommand = New SqlCommand("INSERT INTO  menu_subitems_images (item_id, picture) VALUES ('" & mItemID & "',@Picture)", conn)
+        Using conn As SqlConnection = New SqlConnection(myConnString)
+        Using cmd As SqlCommand = New SqlCommand("INSERT INTO  menu_subitems_images (item_id, picture) VALUES ('" & mItemID & "',@Picture)", conn)
 
         ' Read the file and convert it to Byte Array
         Dim fileName As String = SourceFilePath
@@ -723,11 +732,14 @@ Public Class frmMenu_SubItems_Edit
         conn.Open()
         cmd.ExecuteNonQuery()
         conn.Close()
+        End Using
+        End Using
     End Sub
 
     Private Sub Button7_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button7.Click
         'Add An Image
         SaveItem() '---Save The Item Before Adding The Image
+        If mItemID = 0 Then Exit Sub
         Dim img As Image
 
         With imgDialog
@@ -738,6 +750,7 @@ Public Class frmMenu_SubItems_Edit
 
         If imgDialog.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
             img = Image.FromFile(imgDialog.FileName)
+            img.Dispose()
 
             'Delete Current Image
             SQL = "DELETE FROM menu_subitems_images WHERE item_id = " & mItemID
