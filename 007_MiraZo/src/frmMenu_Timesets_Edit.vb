@@ -295,12 +295,15 @@ Public Class frmMenu_Timesets_Edit
             "' WHERE timeset_id = '" & mTimesetID & "'"
             Query.NonQuery(mSQL)
         Else
-            mSQL = "INSERT INTO menu_timesets (timeset_name) VALUES ('" & txtName.Text.Replace("'", "''") & "')"
-            Query.NonQuery(mSQL)
-            ' The new row's id is taken as the highest timeset_id, and the times row below is
-            ' keyed to that id.
-            mSQL = "SELECT MAX(timeset_id) FROM menu_timesets"
-            mTimesetID = Query.SelectInteger(mSQL, 0)
+            ' The insert returns the new row's id, and the times row below is keyed to that id.
+            mSQL = "INSERT INTO menu_timesets (timeset_name) VALUES ('" & txtName.Text.Replace("'", "''") & "'); SELECT CAST(SCOPE_IDENTITY() AS int)"
+            myCommand = New SqlCommand(mSQL, myConn)
+            myConn.Open()
+            Try
+                mTimesetID = CInt(myCommand.ExecuteScalar())
+            Finally
+                myConn.Close()
+            End Try
             ' This column list is in Monday-to-Sunday order, and each day's four values follow the
             ' same order.
             mSQL = "INSERT INTO menu_times (timeset_id, mon_start_hour, mon_start_min, mon_end_hour, mon_end_min, tues_start_hour, tues_start_min, tues_end_hour, tues_end_min, wed_start_hour, wed_start_min, wed_end_hour, wed_end_min, thur_start_hour, thur_start_min, thur_end_hour, thur_end_min, fri_start_hour, fri_start_min, fri_end_hour, fri_end_min, sat_start_hour, sat_start_min, sat_end_hour, sat_end_min, sun_start_hour, sun_start_min, sun_end_hour, sun_end_min) VALUES ('" _
