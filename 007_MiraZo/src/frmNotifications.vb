@@ -7,6 +7,9 @@ Public Class frmNotifications
 
     Private mQuery As MELRATRA.Query = New MELRATRA.Query(mConnString)
 
+    Private Shared ReadOnly mOpenFont As New Font("Microsoft Sans Serif", 14, FontStyle.Bold)
+    Private Shared ReadOnly mClosedFont As New Font("Microsoft Sans Serif", 14, FontStyle.Regular)
+
     Public Sub New()
         ' This call is required by the designer.
         InitializeComponent()
@@ -34,6 +37,8 @@ Public Class frmNotifications
             mConn.Dispose()
         Catch ex As Exception
             mConn.Dispose()
+            MessageBox.Show(ex.Message)
+            Exit Sub
         End Try
 
         dgvNotifications.DataSource = mDt
@@ -81,10 +86,10 @@ Public Class frmNotifications
         If dgvNotifications.Columns(e.ColumnIndex).Name = "Status" Then
             If e.Value = "O" Then
                 e.Value = "Open"
-                dgvNotifications.Rows(e.RowIndex).DefaultCellStyle.Font = New Font("Microsoft Sans Serif", 14, FontStyle.Bold)
+                dgvNotifications.Rows(e.RowIndex).DefaultCellStyle.Font = mOpenFont
             ElseIf e.Value = "C" Then
                 e.Value = "Closed"
-                dgvNotifications.Rows(e.RowIndex).DefaultCellStyle.Font = New Font("Microsoft Sans Serif", 14, FontStyle.Regular)
+                dgvNotifications.Rows(e.RowIndex).DefaultCellStyle.Font = mClosedFont
             End If
         End If
     End Sub
