@@ -138,7 +138,7 @@ Public Class frmPrinterError
             mConn.Dispose()
         End Try
 
-        cmbPrinters.SelectedIndex = 0
+        If cmbPrinters.Items.Count > 0 Then cmbPrinters.SelectedIndex = 0
         pnlRedirect.Visible = True
 
     End Sub
@@ -146,6 +146,7 @@ Public Class frmPrinterError
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
         ' Redirect moves only this receipt to the chosen printer; other failed jobs on the old
         ' printer keep status 'E'. Single quotes in the name are doubled for the SQL literal.
+        If cmbPrinters.SelectedItem Is Nothing Then Exit Sub
         mSQL = "UPDATE printer_receipts SET printer_name = '" & Replace(DirectCast(cmbPrinters.SelectedItem, Category)._CatName, "'", "''") & "', " + _
                 "status = 'O', redirect = 'Y' " + _
                 "WHERE receipt_id = '" & mReceiptID & "'"
