@@ -368,6 +368,7 @@ Partial Public Class frmPrinterSettings
         ' ShowDialog is modal, so this form waits until the keyboard closes before the handler
         ' returns.
         frmK.ShowDialog()
+        frmK.Dispose()
 
     End Sub
 
