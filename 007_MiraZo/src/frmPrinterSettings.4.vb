@@ -13,9 +13,10 @@ Partial Public Class frmPrinterSettings
     End Sub
 
     Sub txtEnterNum(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtNumPrinters.Click
-        Dim frmnum As New frmNumPad("", False, False)
-        frmnum.textBox = CType(sender, TextBox)
-        frmnum.ShowDialog()
+        Using frmnum As New frmNumPad("", False, False)
+            frmnum.textBox = CType(sender, TextBox)
+            frmnum.ShowDialog()
+        End Using
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
