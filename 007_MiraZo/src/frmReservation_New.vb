@@ -52,8 +52,8 @@ Public Class frmReservation_New
 
             dateFrom = mQuery.SelectString(mSQL, 2)
             ' The stored value is read by position as yyyyMMddHHmm, and the date is rebuilt here
-            ' as month/day/year.
-            cmbDate.Value = Mid(dateFrom, 5, 2) & "/" & Mid(dateFrom, 7, 2) & "/" & Mid(dateFrom, 1, 4)
+            ' from its year, month and day parts.
+            cmbDate.Value = New Date(CInt(Mid(dateFrom, 1, 4)), CInt(Mid(dateFrom, 5, 2)), CInt(Mid(dateFrom, 7, 2)))
 
             fromHr = Mid(dateFrom, 9, 2)
             fromMin = Mid(dateFrom, 11, 2)
