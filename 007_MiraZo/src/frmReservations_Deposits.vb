@@ -48,7 +48,7 @@ Public Class frmReservations_Deposits
 
                 Dim uniqueid As Integer = orders.GetUniqueID(My.Settings.terminal)
                 Dim taxCode As Integer
-                Dim taxAmount As Decimal
+                Dim taxAmount As Decimal = depositAmount
 
                 ' The setting is read again in each branch. "Y" and "N" both post the full deposit
                 ' and differ only in tax code.
