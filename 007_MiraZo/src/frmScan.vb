@@ -147,7 +147,8 @@ Public Class frmScan
 
                         mSQL = "SELECT item_id, item_price, item_name, taxable, printer, printer2, printer3 " & _
                             "FROM menu_items " & _
-                            "WHERE barcode = '" & mQuery.EscapeString(itemNoVariable) & "'"
+                            "WHERE barcode = '" & mQuery.EscapeString(itemNoVariable) & "' " & _
+                                "AND active = 'Y'"
 
                         If mQuery.SelectInteger(mSQL, 0) <> 0 Then
 
@@ -395,7 +396,7 @@ Public Class frmScan
         Dim currentrow As Integer = dgvCart.FirstDisplayedScrollingRowIndex()
 
         ' At index 0 there is nothing above, so no change is made.
-        If currentrow <> 0 Then
+        If currentrow > 0 Then
 
             dgvCart.FirstDisplayedScrollingRowIndex = currentrow - 1
 
@@ -407,7 +408,11 @@ Public Class frmScan
 
         Dim currentrow As Integer = dgvCart.FirstDisplayedScrollingRowIndex()
 
-        dgvCart.FirstDisplayedScrollingRowIndex = currentrow + 1
+        If currentrow >= 0 AndAlso currentrow + 1 < dgvCart.RowCount Then
+
+            dgvCart.FirstDisplayedScrollingRowIndex = currentrow + 1
+
+        End If
 
     End Sub
 
