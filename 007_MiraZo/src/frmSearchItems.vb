@@ -100,7 +100,9 @@ Public Class frmSearchItems
     End Sub
 
     Private Sub btnTop2_Click(sender As System.Object, e As System.EventArgs) Handles btnTop2.Click
-        dgvResults.FirstDisplayedScrollingRowIndex = 0
+        If dgvResults.Rows.Count > 0 Then
+            dgvResults.FirstDisplayedScrollingRowIndex = 0
+        End If
     End Sub
 
     Private Sub btnUp2_Click(sender As System.Object, e As System.EventArgs) Handles btnUp2.Click
