@@ -18,7 +18,7 @@ Public Class frmSections
         Dim rc As Integer = dgvSections.RowCount
 
         If rc > 22 Then
-            dgvSections.FirstDisplayedScrollingRowIndex = rc - 20
+            dgvSections.FirstDisplayedScrollingRowIndex = 0
         End If
     End Sub
 
