@@ -33,6 +33,12 @@ Public Class frmServerUser
             myConn.Dispose()
 
         Catch ex As SqlClient.SqlException
+            MsgBox(ex.Message)
+        Finally
+            If myReader IsNot Nothing Then myReader.Close()
+            If myCommand IsNot Nothing Then myCommand.Dispose()
+            myConn.Close()
+            myConn.Dispose()
         End Try
 
         ' Setting SelectedIndex to 0 on an empty list throws, so the first server is preselected
@@ -44,6 +50,7 @@ Public Class frmServerUser
 
     Private Sub Button1_Click(sender As System.Object, e As System.EventArgs) Handles Button1.Click
         ' The caller must assign textBox before Submit is pressed.
+        If cmbServer.SelectedItem Is Nothing Then Exit Sub
         textBox.Text = CType(cmbServer.SelectedItem, MELRATRA.Employee).employeeID
         Me.DialogResult = Windows.Forms.DialogResult.OK
         Me.Close()
