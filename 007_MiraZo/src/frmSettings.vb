@@ -314,6 +314,9 @@ Public Class frmSettings
         End If
         ' This caps the timeout at 60 minutes before it is converted and saved. The text is
         ' compared with a number through Visual Basic's implicit conversion.
+        If Not IsNumeric(txtTimeOut.Text) Then
+            txtTimeOut.Text = My.Settings.time_out / 60
+        End If
         If (txtTimeOut.Text > 60) Then
             txtTimeOut.Text = 60
         End If
