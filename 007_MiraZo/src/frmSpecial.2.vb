@@ -202,7 +202,7 @@ Partial Public Class frmSpecial
 
         ' At most six groups are read because there are only six group buttons. A seventh row
         ' would index past the end of btnGroupList.
-        SQL = "SELECT TOP 6 group_id, group_name, num_items FROM menu_specials_groups WHERE menu_id = " & mSpecialID
+        SQL = "SELECT TOP 6 group_id, group_name, num_items FROM menu_specials_groups WHERE menu_id = " & mSpecialID & " ORDER BY group_id"
         Try
             mConn = New SqlConnection(Security.returnConnStr(""))
             mConn.Open()
