@@ -321,10 +321,10 @@ Partial Public Class frmSpecial
             myReader = myCommand.ExecuteReader
 
             ' i is not reset after the size and type sets, so 'O' sets continue on the next free
-            ' buttons of the same btnSizeTypeList. The method returns as soon as ten buttons are
+            ' buttons of the same btnSizeTypeList. The loop stops as soon as ten buttons are
             ' filled.
             While myReader.Read
-                If i = 10 Then Exit Sub
+                If i = 10 Then Exit While
                 ' Only the first set listed overall is remembered. It is opened automatically at
                 ' the end as position 1.
                 If i = 0 Then optionsetID = myReader.GetValue(0)
@@ -356,6 +356,7 @@ Partial Public Class frmSpecial
         ' loaded, matching position 1.
         If i > 0 Then
             btnSizeType1.BackgroundImage = My.Resources.menu_orange
+            btnSizeType1.BackgroundImage.Tag = 1
             PopulateOptionType(optionsetID, 1)
         Else : End If
     End Sub
