@@ -53,8 +53,6 @@ Partial Public Class frmSpecial
                     End If
                 End Using
 
-                CType(sender, Button).BackgroundImage = My.Resources.menu_dblue_checked
-
                 ' With no modifier, the query reads option_price plus a null second column.
                 ' Modifier ids 1 to 6 switch to the matching modN price and hasModN flag. Any
                 ' other id keeps the default.
@@ -88,6 +86,8 @@ Partial Public Class frmSpecial
                     End Using
                     Exit Sub
                 End If
+
+                CType(sender, Button).BackgroundImage = My.Resources.menu_dblue_checked
 
                 'add the item to the pending options
                 mCart.AddOptions(mOrderID, CType(CType(sender, Button).Tag, Integer), optPrice, mUniqueID, modifierType, "", My.Settings.terminal, formMain.typeQty)
@@ -129,13 +129,6 @@ Partial Public Class frmSpecial
                 btnMod.BackgroundImage = My.Resources.mod_orange
             Next
         Else                '   for regular options
-            ' Regular options are single choice. Every option button is reset, then only the
-            ' clicked one is marked checked.
-            For Each btnMod As Button In btnOptionList
-                btnMod.BackgroundImage = My.Resources.menu_dblue
-            Next
-            CType(sender, Button).BackgroundImage = My.Resources.menu_dblue_checked
-
             Dim modColumn As String = "option_price, null"
             If modifierType <> "" Then
                 'get the mod number
@@ -164,6 +157,13 @@ Partial Public Class frmSpecial
                 End Using
                 Exit Sub
             End If
+
+            ' Regular options are single choice. Every option button is reset, then only the
+            ' clicked one is marked checked.
+            For Each btnMod As Button In btnOptionList
+                btnMod.BackgroundImage = My.Resources.menu_dblue
+            Next
+            CType(sender, Button).BackgroundImage = My.Resources.menu_dblue_checked
 
             'add the item to the pending options
             mCart.AddOptionTypes(mOrderID, CType(CType(sender, Button).Tag, Integer), optPrice, mUniqueID, My.Settings.terminal, modifierType)
@@ -339,6 +339,10 @@ Partial Public Class frmSpecial
                         incompleteSpecialMessage.ShowDialog()
                     End Using
                     ' Leaving here keeps the form open so staff can add the missing items.
+                    mReader.Close()
+                    mCommand.Dispose()
+                    mConn.Close()
+                    mConn.Dispose()
                     Exit Sub
                 End If
             Loop
@@ -376,8 +380,9 @@ Partial Public Class frmSpecial
             ' Type "A" adds the special's items one at a time. numItemsAdded counts those added
             ' and stops further adds once numItems is reached.
             If numItems <= numItemsAdded Then
-                Dim allItemsAdded As New frmDialog("This special already has the required items.")
-                allItemsAdded.ShowDialog()
+                Using allItemsAdded As New frmDialog("This special already has the required items.")
+                    allItemsAdded.ShowDialog()
+                End Using
             Else
                 numItemsAdded += 1
                 ' The offset is the count before this add. Example: numItemsAdded goes from 0 to
