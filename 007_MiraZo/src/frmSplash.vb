@@ -43,6 +43,7 @@ Public Class frmSplash
                 ' connection configured.
                 MessageBox.Show("CONNECTION NOT SET!")
                 Application.Exit()
+                Exit Sub
 
             ElseIf My.Settings.terminal <> "" And regMELRATRA.GetValue("terminal") = "" Then
                 ' A terminal name held only in My.Settings is copied into the registry, so the
@@ -60,6 +61,7 @@ Public Class frmSplash
             Else
                 MessageBox.Show("TERMINAL NOT SET!")
                 Application.Exit()
+                Exit Sub
             End If
 
             'Close reg & regMELRATRA
@@ -1242,8 +1244,7 @@ Public Class frmSplash
     ''' <summary>
     ''' Seeds ten default price levels. UpdateDatabase calls this outside any Try, so an exception
     ''' here ends the worker early and every schema step after the call is skipped.
-    ''' RunWorkerCompleted does not look at e.Error, so the load timers still start and login still
-    ''' opens.
+    ''' RunWorkerCompleted then finds e.Error set, logs it and exits instead of opening login.
     ''' </summary>
     Private Sub CheckPriceLevels()
 
@@ -1328,10 +1329,8 @@ Public Class frmSplash
             sqlString = "INSERT INTO settings_terminals (terminal) VALUES ('" & Replace(My.Settings.terminal, "'", "''") & "')"
             qry.NonQuery(sqlString)
 
-            ' The new terminal's id is taken as the highest terminal_id in the table after the
-            ' insert.
-            sqlString = "SELECT MAX(terminal_id) FROM settings_terminals"
-            terminal_id = qry.SelectInteger(sqlString, 0)
+            ' The new terminal's id is looked up by this terminal's name after the insert.
+            terminal_id = qry.GetTerminalID(My.Settings.terminal)
 
             'upload settings
             Call MiraZo.Settings.UploadSettings(terminal_id)
@@ -1361,8 +1360,14 @@ Public Class frmSplash
     End Sub
 
     Private Sub bgwUpdateDatabase_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bgwUpdateDatabase.RunWorkerCompleted
-        ' Runs on the UI thread once the worker ends, whether or not it threw, and starts the
-        ' timer chain that leads to LoadConfig.
+        ' Runs on the UI thread once the worker ends. If it threw, the error is logged and the
+        ' program exits; otherwise it starts the timer chain that leads to LoadConfig.
+        If e.Error IsNot Nothing Then
+            Call ErrorLog.AppEventLog(e.Error, "")
+            MessageBox.Show("DATABASE UPDATE FAILED!")
+            Application.Exit()
+            Return
+        End If
         tmrLoad1.Enabled = True
     End Sub
 
