@@ -348,6 +348,9 @@ Public Class frmTableTransfer
             MessageBox.Show("Error!" & myerror.Message)
             ErrorLog.AppEventLog(myerror, "")
             conn.Dispose()
+        Finally
+            If myReader IsNot Nothing AndAlso Not myReader.IsClosed Then myReader.Close()
+            conn.Dispose()
         End Try
     End Sub
 
@@ -400,6 +403,9 @@ Public Class frmTableTransfer
         Catch myerror As SqlException
             MessageBox.Show("Error!" & myerror.Message)
             ErrorLog.AppEventLog(myerror, "")
+            conn.Dispose()
+        Finally
+            If myReader IsNot Nothing AndAlso Not myReader.IsClosed Then myReader.Close()
             conn.Dispose()
         End Try
         ' Theming runs after the buttons are added so it can read each ButtonTag colour key.
