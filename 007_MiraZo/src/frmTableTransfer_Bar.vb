@@ -45,6 +45,12 @@ Public Class frmTableTransfer_Bar
 
         '====================
         ' -> Delete all controls
+        For i As Integer = pnlDiagram.Controls.Count - 1 To 0 Step -1
+            Dim oldControl As Control = pnlDiagram.Controls(i)
+            Dim oldFont As Font = oldControl.Font
+            oldControl.Dispose()
+            oldFont.Dispose()
+        Next
         pnlDiagram.Controls.Clear()
 
         SQL = "SELECT scale FROM tables_sections WHERE section_id = '" & section & "'"
@@ -374,12 +380,12 @@ Public Class frmTableTransfer_Bar
 
     Private Sub frmTableTransfer_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         ' Initialize from MySettings
-        PopulateSections()
         section = My.Settings.first_section
         ' A stored value of 0 means no first section is set, so section 1 is shown.
         If (section = 0) Then
             section = 1
         End If
+        PopulateSections()
         PopulateTables()
     End Sub
 
