@@ -282,6 +282,11 @@ Public Partial Class frmTableTransfer_Order
             MessageBox.Show("Error!" & ex.Message)
             ErrorLog.AppEventLog(ex, "")
             conn.Dispose()
+        Catch ex As Exception
+            MessageBox.Show("Error!" & ex.Message)
+        Finally
+            If myReader IsNot Nothing Then myReader.Close()
+            conn.Dispose()
         End Try
     End Sub
 
@@ -302,8 +307,7 @@ Public Partial Class frmTableTransfer_Order
             While myReader.Read()
                 Dim btnSection As New Button()
                 Dim btnTag As MELRATRA.ButtonTag
-                ' On load this runs before section is assigned, so at that point the comparison is
-                ' against 0.
+                ' On load this runs after section is assigned, so the starting section is compared.
                 If section = myReader.GetValue(0) Then
                     btnTag = New MELRATRA.ButtonTag("btnColorBlue", myReader.GetValue(0), "", "")
                 Else
@@ -347,12 +351,12 @@ Public Partial Class frmTableTransfer_Order
     ''' Sections are listed first, and then the starting section's tables are drawn.
     ''' </summary>
     Private Sub frmTableTransfer_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        PopulateSections()
         section = My.Settings.first_section
         ' A first_section setting of 0 counts as unset, so the form falls back to section 1.
         If section = 0 Then
             section = 1
         End If
+        PopulateSections()
         PopulateTables()
     End Sub
     ''' <summary>
