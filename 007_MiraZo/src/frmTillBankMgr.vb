@@ -281,7 +281,7 @@ Public Class frmTillBankMgr
         tCurrent.CloseTill(till2)
 
         If mQuery.GetSetting("print_close_till", "settings_pos", False, "") = "Y" Then
-            Dim report As String = tCurrent.CloseTillReport(My.Settings.terminal, 1, formMain.managerID, 42, till2, formMain.feeGroup)
+            Dim report As String = tCurrent.CloseTillReport(My.Settings.terminal, 2, formMain.managerID, 42, till2, formMain.feeGroup)
             Dim printer As New MELRATRA.Printer(MELRATRA.Security.returnConnStr(""))
             printer.Print(My.Settings.station_printer, report, My.Settings.terminal, "", "N", 0)
         End If
@@ -538,10 +538,10 @@ Public Class frmTillBankMgr
                 e.Value = Format(e.Value + mQuery.SelectDecimal(mSQL, 0), "c")
 
                 ' Subtracts cash tips recorded with invoice_id = 1 only. Example: Cash 90,
-                ' starting 100 and such tips of 15 shows $175.00. SelectInteger drops any cents in
+                ' starting 100 and such tips of 15 shows $175.00. SelectDecimal keeps any cents in
                 ' the tip sum.
                 mSQL = "SELECT SUM(cash_tips) FROM tills_employees WHERE employee_id = " & dgvBanks.Rows(e.RowIndex).Cells(1).Value & " AND status = 'O' AND invoice_id = 1"
-                e.Value = Format(CDec(e.Value) - mQuery.SelectInteger(mSQL, 0), "c")
+                e.Value = Format(CDec(e.Value) - mQuery.SelectDecimal(mSQL, 0), "c")
 
                 ' Compares the formatted currency string through late binding. Positive values
                 ' turn green, negative red, and zero keeps the style it had before.
@@ -767,8 +767,13 @@ Public Class frmTillBankMgr
 
             ' Reloads the grid so a closed bank drops out, since only status 'O' rows are listed.
             PopulateBanks()
-        Catch
-
+        Catch ex As Exception
+            ErrorLog.AppEventLog(ex, mSQL)
+            MessageBox.Show("The bank could not be closed: " & ex.Message)
+            Try
+                PopulateBanks()
+            Catch
+            End Try
         End Try
     End Sub
 
