@@ -53,6 +53,22 @@ Public Class frmTransferBank
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnTransfer.Click
+        Dim mCash, mCredit, mCheck, mGiftcard As Decimal
+        Try
+            mCash = CDec(txtCash.Text)
+            mCredit = CDec(txtCredit.Text)
+            mCheck = CDec(txtCheck.Text)
+            mGiftcard = CDec(txtGiftcard.Text)
+        Catch ex As InvalidCastException
+            Dim mAmountDialog As New frmDialog("Enter an amount in every box.")
+            Try
+                mAmountDialog.ShowDialog()
+            Finally
+                mAmountDialog.Dispose()
+            End Try
+            Return
+        End Try
+
         Dim pswdFrm As New frmPassword("Enter the password of the cashier/server to transfer to.", 0, "Main", "", True, "")
         pswdFrm.formMain = formMain
         pswdFrm.formLogin = formLogin
@@ -90,8 +106,8 @@ Public Class frmTransferBank
 
         mTransferTo = formMain.managerID
 
-        ' Each box must hold a number, or CDec throws; "Input All" fills them.
-        Dim bankTo As New frmTransferBankTo(transferType, mTransferFrom, mTransferTo, CDec(txtCash.Text), CDec(txtCredit.Text), CDec(txtCheck.Text), CDec(txtGiftcard.Text), tillID)
+        ' The amounts were read from the boxes before the password prompt; "Input All" fills them.
+        Dim bankTo As New frmTransferBankTo(transferType, mTransferFrom, mTransferTo, mCash, mCredit, mCheck, mGiftcard, tillID)
         Try
             bankTo.ShowDialog()
         Finally
