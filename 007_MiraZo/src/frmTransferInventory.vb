@@ -190,6 +190,7 @@ Public Class frmTransferInventory
                     cmd.ExecuteNonQuery()
                 Catch ex As SqlClient.SqlException
                     ErrorLog.AppEventLog(ex, sql)
+                    MessageBox.Show(ex.Message)
                 End Try
             End Using
         End Using
@@ -326,9 +327,13 @@ Public Class frmTransferInventory
             mSQL = "SELECT item_id, amount " & _
                 "FROM inventory_transfer_items"
 
+            Dim tConn As New SqlClient.SqlConnection(myConnString)
+            Dim tTran As SqlClient.SqlTransaction
             Try 'load table with items to transfer --------------------------------------------
                 mConn = New SqlClient.SqlConnection(Security.returnConnStr(""))
                 mConn.Open()
+                tConn.Open()
+                tTran = tConn.BeginTransaction()
 
                 mCommand = New SqlClient.SqlCommand(mSQL, mConn)
                 mReader = mCommand.ExecuteReader
@@ -336,26 +341,33 @@ Public Class frmTransferInventory
                 While mReader.Read
                     mSQL = "INSERT INTO inventory_items_count (item_id, count, date, database_id) VALUES (" & _
                         mReader.GetValue(0) & ",-" & mReader.GetValue(1) & ",'" & nowstr & "'," & id1 & ")"
-                    mQuery.NonQuery(mSQL)
+                    Using cmd As New SqlClient.SqlCommand(mSQL, tConn, tTran)
+                        cmd.ExecuteNonQuery()
+                    End Using
                     mSQL = "INSERT INTO inventory_items_count (item_id, count, date, database_id) VALUES (" & _
                         mReader.GetValue(0) & "," & mReader.GetValue(1) & ",'" & nowstr & "'," & id2 & ")"
-                    mQuery.NonQuery(mSQL)
+                    Using cmd As New SqlClient.SqlCommand(mSQL, tConn, tTran)
+                        cmd.ExecuteNonQuery()
+                    End Using
                 End While
 
                 mReader.Close()
+                tTran.Commit()
                 mCommand.Dispose()
                 mConn.Close()
 
             Catch ex As Exception
                 ErrorLog.AppEventLog(ex, mSQL)
+                MessageBox.Show(ex.Message)
+                Return
             Finally
                 mConn.Dispose()
+                tConn.Dispose()
             End Try
 
             'purge table after we're done
             mSQL = "DELETE FROM inventory_transfer_items"
-            ' This runs after the loop whether it finished or its exception was only logged, so
-            ' the list is emptied either way.
+            ' This runs only after the loop finished and its inserts were committed.
             mQuery.NonQuery(mSQL)
 
             'close
@@ -396,14 +408,16 @@ Public Class frmTransferInventory
     Private Sub btnDown2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDown2.Click
         Dim currentPos As Integer = dgvCart.FirstDisplayedScrollingRowIndex
         ' Stops at row 0 so the index never goes below zero.
-        If Not currentPos = 0 Then
+        If currentPos > 0 Then
             dgvCart.FirstDisplayedScrollingRowIndex = currentPos - 1
         End If
     End Sub
 
     Private Sub btnUp2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnUp2.Click
         Dim currentPos As Integer = dgvCart.FirstDisplayedScrollingRowIndex
-        dgvCart.FirstDisplayedScrollingRowIndex = currentPos + 1
+        If currentPos + 1 < dgvCart.RowCount Then
+            dgvCart.FirstDisplayedScrollingRowIndex = currentPos + 1
+        End If
     End Sub
 
     Private Sub btnTop2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnTop2.Click
@@ -411,6 +425,7 @@ Public Class frmTransferInventory
     End Sub
 
     Private Sub dgvCart_CellClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvCart.CellClick
+        If e.RowIndex < 0 Then Return
         ' Cleared so the quantity dialog starts empty.
         txtQty.Text = ""
 
@@ -420,15 +435,14 @@ Public Class frmTransferInventory
             ' OK stores the typed quantity, Abort deletes the row, and any other result leaves the
             ' list unchanged.
             If form.ShowDialog = Windows.Forms.DialogResult.OK Then
-                ' FullRowSelect with MultiSelect off makes the clicked row the only selected row,
-                ' and cell 0 holds its row_id.
-                Dim key As Integer = dgvCart.SelectedRows(0).Cells(0).Value
+                ' Cell 0 of the clicked row holds its row_id.
+                Dim key As Integer = dgvCart.Rows(e.RowIndex).Cells(0).Value
                 mSQL = "UPDATE inventory_transfer_items SET amount = @amount" & _
                         " WHERE row_id = " & key
                 NonQueryWithParameters(mSQL, New SqlClient.SqlParameter("@amount", txtQty.Text))
                 ShowItems()
             ElseIf form.DialogResult = Windows.Forms.DialogResult.Abort Then
-                Dim key As Integer = dgvCart.SelectedRows(0).Cells(0).Value
+                Dim key As Integer = dgvCart.Rows(e.RowIndex).Cells(0).Value
                 mSQL = "DELETE FROM inventory_transfer_items WHERE row_id = " & key
                 mQuery.NonQuery(mSQL)
                 ShowItems()
