@@ -70,9 +70,9 @@ Public Class frmVIPHosted
                 Select Case typeAndCond
                     Case "VP"
                         Dim pointsNeeded As Decimal = mReader.GetValue(2)
-                        ' Strictly greater-than: with 500 points available, a 500-point reward
-                        ' shows red and disabled. Only one point more (501) makes it selectable.
-                        If CInt(mPointsAvailable) > pointsNeeded Then
+                        ' Greater-than-or-equal: with 500 points available, a 500-point reward
+                        ' is selectable. One point less (499) shows red and disabled.
+                        If CInt(mPointsAvailable) >= pointsNeeded Then
                             If mQuery.SelectInteger(mSQL, 0) = mReader.GetValue(0) Then
                                 btn.BackgroundImage = My.Resources.menu_button_blue_checked
                                 AddHandler btn.Click, AddressOf RemoveCoupon
@@ -88,7 +88,7 @@ Public Class frmVIPHosted
                         Dim pointsNeeded As Decimal = mReader.GetValue(2)
                         ' VT rewards are judged against total points, not available ones, so
                         ' points already spent still count toward them.
-                        If CInt(mPointsTotal) > pointsNeeded Then
+                        If CInt(mPointsTotal) >= pointsNeeded Then
                             If mQuery.SelectInteger(mSQL, 0) = mReader.GetValue(0) Then
                                 btn.BackgroundImage = My.Resources.menu_button_blue_checked
                                 AddHandler btn.Click, AddressOf RemoveCoupon
@@ -171,7 +171,7 @@ Public Class frmVIPHosted
         'Record points used for coupons_advanced
         mSQL = "SELECT condition_variable, condition_coup FROM coupons_advanced WHERE coupon_id = " & couponID
         ' VT rewards never deduct points, here or in RemoveCoupon.
-        If mQuery.SelectString(mSQL, 1) <> "VT" Then
+        If mQuery.SelectString(mSQL, 1).Trim <> "VT" Then
             mVIPCard.UsePoints(mQuery.SelectInteger(mSQL, 0), couponID, CInt(formMain.orderID))
         End If
 
