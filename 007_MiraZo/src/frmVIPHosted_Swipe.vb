@@ -29,6 +29,9 @@ Public Class frmVIPHosted_Swipe
                 Finally
                     mDialog.Dispose()
                 End Try
+                If pnlSwipe.Visible Then
+                    txtNumber.Clear()
+                End If
                 Exit Sub
             Else
                 ' Set the customer first, because every UPDATE below writes this ID.
