@@ -94,7 +94,7 @@ Public Class frmVip
                 End With
                 Select Case mReader.GetString(3).Trim
                     Case "VP"
-                        If mPointsAvailable > mReader.GetValue(2) Then
+                        If mPointsAvailable >= mReader.GetValue(2) Then
                             If mQuery.SelectInteger(mSQL, 0) = mReader.GetValue(0) Then
                                 btnCoup.BackgroundImage = My.Resources.menu_button_blue_checked
                                 AddHandler btnCoup.Click, AddressOf RemoveCoupon
@@ -107,7 +107,7 @@ Public Class frmVip
                             btnCoup.Enabled = False
                         End If
                     Case "VT"
-                        If mPointsTotal > mReader.GetValue(2) Then
+                        If mPointsTotal >= mReader.GetValue(2) Then
                             If mQuery.SelectInteger(mSQL, 0) = mReader.GetValue(0) Then
                                 btnCoup.BackgroundImage = My.Resources.menu_button_blue_checked
                                 AddHandler btnCoup.Click, AddressOf RemoveCoupon
