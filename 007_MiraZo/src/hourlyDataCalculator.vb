@@ -195,6 +195,7 @@ Public Class hourlyDataCalculator
         ' can always make new connections without needing to pass it from the
         ' external apps
         myConnString = constr
+        endOfDayID = eodID
         noReturn = New Query(constr)
     End Sub
 
@@ -331,7 +332,7 @@ Public Class hourlyDataCalculator
                     Dim query As String
                     query = "SELECT SUM(comp) FROM orders_comps WHERE (CONVERT(varchar(max),YEAR(datetime_inserted)) + '-' + " + _
                     "CONVERT(varchar(max),MONTH(datetime_inserted)) + '-' + CONVERT(varchar(max),DAY(datetime_inserted)) + ' ' + " + _
-                    "CONVERT(varchar(max),DATEPART(hh, datetime_inserted)) + ':00:00') = '" + hourString + "';"
+                    "CONVERT(varchar(max),DATEPART(hh, datetime_inserted)) + ':00:00') = '" + prevDate + "';"
                     Dim period_reader2 As SqlDataReader
                     connectCon2.Open()
                     myCommand2 = New SqlCommand(query, connectCon2)
@@ -489,7 +490,7 @@ Public Class hourlyDataCalculator
             End If
         Finally
             ' cleanup
-            myCommand.Dispose()
+            If Not IsNothing(myCommand) Then myCommand.Dispose()
             connectCon.Dispose()
         End Try
         If Not isEod Then
@@ -520,6 +521,7 @@ Public Class hourlyDataCalculator
         Dim connectCon As SqlConnection
         Dim gcHourTotal As Double
         Dim gcHourTotalCC As Double
+        Dim gcHourCount As Integer = 0
         If Not isEod Then
             If startDate <> "" And endDate <> "" And Not IsNothing(bgWorker) Then
                 startDate = startDate.Replace("'", "''")
@@ -609,13 +611,14 @@ Public Class hourlyDataCalculator
                         CStr(gcHourTotalCC) + ", '" + _
                         pStatusHistory + "', '" + _
                         CStr(Me.now) + "', " + _
-                        CStr(Me.todayTotalGcS) + ", " + _
+                        CStr(gcHourCount) + ", " + _
                         CStr(Me.endOfDayID) + _
                         ");"
 
                         ' reset comp tallies
                         gcHourTotal = 0
                         gcHourTotalCC = 0
+                        gcHourCount = 0
 
                         noReturn.NonQuery(bDate)
                         bDate = ""
@@ -623,6 +626,7 @@ Public Class hourlyDataCalculator
 
                     ' did not change row...add the current totals to the rodup and move along...
                     Me.todayTotalGcS += 1
+                    gcHourCount += 1
 
                     gcHourTotal += total
                     Me.todayTotalGc += total
@@ -644,7 +648,7 @@ Public Class hourlyDataCalculator
                     CStr(gcHourTotalCC) + ", '" + _
                     pStatusHistory + "', '" + _
                     CStr(Me.now) + "', " + _
-                    CStr(Me.todayTotalGcS) + ", " + _
+                    CStr(gcHourCount) + ", " + _
                     CStr(Me.endOfDayID) + _
                     ");"
                 End If
@@ -858,7 +862,7 @@ Public Class hourlyDataCalculator
 
                         Me.resultsStr += "Insert Query: " + insertString
                         ' add the thing to the cat tally
-                        Me.todayCatSales(numToUse) += Me.hourTotals
+                        Me.todayCatSales(numToUse) += catTotal
                         ' set vars for comparison
                         Me.hourTotals = 0
                         ' insert the rows
@@ -956,6 +960,7 @@ Public Class hourlyDataCalculator
                 bDate = ""
             End If
             connectCon2.Close()
+            connectCon3.Close()
 
 
         Catch ex As Exception
@@ -1103,6 +1108,7 @@ Public Class hourlyDataCalculator
                     ' cleanup
                     dReader.Close()
                     myCommand.Dispose()
+                    connCon.Close()
                 Catch ex As System.Exception
                     ' error
                     Me.resultsStr = "Exception: " + ex.Message + vbNewLine + _
@@ -2462,8 +2468,8 @@ Public Class hourlyDataCalculator
 
             Do While myReader.Read
                 Dim newDate As String = myReader.GetValue(3)
-                empID = myReader.GetValue(0)
-                mgrID = myReader.GetValue(1)
+                empID = myReader.GetValue(1)
+                mgrID = myReader.GetValue(0)
                 compVar = myReader.GetValue(2)
                 Dim empNameQuery As String = myReader.GetValue(4)
                 Dim mgrNameQuery As String = myReader.GetValue(5)
@@ -2505,8 +2511,10 @@ Public Class hourlyDataCalculator
                         End If
 
                     Next
-                    Me.todayMgrCompArray(mgrID) += hourMgrCompArray(mgrID)
-                    Me.todayEmpCompArray(empID) += hourEmpCompArray(empID)
+                    For i As Integer = 0 To Me.numEmps
+                        Me.todayMgrCompArray(i) += hourMgrCompArray(i)
+                        Me.todayEmpCompArray(i) += hourEmpCompArray(i)
+                    Next
                     ' Flush the arrays
                     hourEmpCompArray = New Double(Me.numEmps) {}
                     hourMgrCompArray = New Double(Me.numEmps) {}
@@ -2555,8 +2563,10 @@ Public Class hourlyDataCalculator
                 Next
             End If
             ' Flush the arrays
-            Me.todayMgrCompArray(mgrID) += hourMgrCompArray(mgrID)
-            Me.todayEmpCompArray(empID) += hourEmpCompArray(empID)
+            For i As Integer = 0 To Me.numEmps
+                Me.todayMgrCompArray(i) += hourMgrCompArray(i)
+                Me.todayEmpCompArray(i) += hourEmpCompArray(i)
+            Next
             hourEmpCompArray = New Double(Me.numEmps) {}
             hourMgrCompArray = New Double(Me.numEmps) {}
             Me.flaggedRows = ""
@@ -2709,8 +2719,8 @@ Public Class hourlyDataCalculator
             If myReader.HasRows Then
                 Do While myReader.Read
                     newDate = myReader.GetValue(3)
-                    empID = myReader.GetValue(0)
-                    mgrID = myReader.GetValue(1)
+                    empID = myReader.GetValue(1)
+                    mgrID = myReader.GetValue(0)
                     coupVar = myReader.GetValue(2)
                     Dim empNameQuery As String = myReader.GetValue(4)
                     Dim mgrNameQuery As String = myReader.GetString(5)
@@ -2751,7 +2761,7 @@ Public Class hourlyDataCalculator
                                 Me.prevDate + "', " + _
                                 CStr(i) + ", " + _
                                 "'e', " + _
-                                CStr(hourMgrPostSIRArray(i)) + _
+                                CStr(hourEmpPostSIRArray(i)) + _
                                 ", '" + CStr(Me.now) + "'" + _
                                 ", " + CStr(Me.endOfDayID) + _
                                  ");"
@@ -2801,7 +2811,7 @@ Public Class hourlyDataCalculator
                             Me.prevDate + "', " + _
                             CStr(i) + ", " + _
                             "'e', " + _
-                            CStr(hourMgrPostSIRArray(i)) + _
+                            CStr(hourEmpPostSIRArray(i)) + _
                             ", '" + CStr(Me.now) + "'" + _
                             ", " + CStr(Me.endOfDayID) + _
                              ");"
@@ -2975,8 +2985,8 @@ Public Class hourlyDataCalculator
             If myReader.HasRows Then
                 Do While myReader.Read
                     Dim newDate As String = myReader.GetValue(3)
-                    empID = myReader.GetValue(0)
-                    mgrID = myReader.GetValue(1)
+                    empID = myReader.GetValue(1)
+                    mgrID = myReader.GetValue(0)
                     coupVar = myReader.GetValue(2)
                     Dim empNameQuery As String = myReader.GetValue(4)
                     Dim mgrNameQuery As String
@@ -3022,7 +3032,7 @@ Public Class hourlyDataCalculator
                                 Me.prevDate + "', " + _
                                 CStr(i) + ", " + _
                                 "'e', " + _
-                                CStr(hourMgrPreSIRArray(i)) + _
+                                CStr(hourEmpPreSIRArray(i)) + _
                                 ", '" + CStr(Me.now) + "'" + _
                                 ", " + CStr(Me.endOfDayID) + _
                                  ");"
@@ -3078,7 +3088,7 @@ Public Class hourlyDataCalculator
                         Me.prevDate + "', " + _
                         CStr(i) + ", " + _
                         "'e', " + _
-                        CStr(hourMgrPreSIRArray(i)) + _
+                        CStr(hourEmpPreSIRArray(i)) + _
                         ", '" + CStr(Me.now) + "'" + _
                         ", " + CStr(Me.endOfDayID) + _
                          ");"
@@ -3188,6 +3198,17 @@ Public Class hourlyDataCalculator
            " OR method = 'G'" + _
         " OR method = 'P') ORDER BY row_id ASC;"
 
+        Me.prevDate = "0000-00-00 00:00:00"
+        Me.hourNettotals = 0
+        Me.hourNettotalsCC = 0
+        Me.hourTaxtotals = 0
+        Me.hourTaxtotalsCC = 0
+        Me.hourGrosstotals = 0
+        Me.hourGrosstotalsCC = 0
+        Me.hourDiscounttotals = 0
+        Me.hourDiscounttotalscc = 0
+        Me.orderCounter = 0
+        Me.flaggedRows = ""
         Try
             connectCon = New SqlConnection(myConnString)
             connectCon.Open()
