@@ -106,6 +106,7 @@ Public Class Credit
                             Catch ex As Exception
                                 ErrorLog.AppEventLog(ex, mSQL)
                                 myConnection4.Dispose()
+                                Throw
                             End Try
                             ' If no one in the job was clocked in, its share is not written and
                             ' falls into the remainder given to the card's user.
@@ -144,6 +145,7 @@ Public Class Credit
                     Catch ex As Exception
                         ErrorLog.AppEventLog(ex, mSQL)
                         myConnection3.Dispose()
+                        Throw
                     End Try
                     ' Example: a 10.00 tip, 30% to a job with 2 clocked in (1.50 each), 20% to a
                     ' job with none. The card's user gets 7.00. If the percentages add up to more
