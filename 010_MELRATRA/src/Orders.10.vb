@@ -246,7 +246,7 @@ Partial Public Class Orders
 
 					'Kill any item lines longer than 32
 					If itemLine.Length > 32 Then
-						itemLine = itemLine.Substring(0, 31)
+						itemLine = itemLine.Substring(0, 32)
 					End If
 
 					If mReader.GetValue(6) <> seat Then
@@ -319,10 +319,7 @@ Partial Public Class Orders
 									op_Add = op_Add & op_tabs
 								End If
 
-								sqlOerr = sqlOerr & chgComp & chgmod & mRead.GetString(0) & upchrg
-
-
-								If sqlOerr.Length > 24 Then
+								If (sqlOerr & chgComp & chgmod & mRead.GetString(0) & upchrg).Length > 24 Then
 									op_Add = op_Add & vbNewLine & op_tabs
 									op_char = 0
 									sqlOerr = ""
@@ -346,7 +343,7 @@ Partial Public Class Orders
 						mRead.Close()
 						mCon.Close()
 						mCon.Dispose()
-					Catch ex As SqlException
+					Catch ex As Exception
 						mCon.Dispose()
 						ErrorLog.AppEventLog(ex, "")
 					End Try
@@ -362,9 +359,10 @@ Partial Public Class Orders
 				mConn.Close()
 				mConn.Dispose()
 			End If
-		Catch ex As SqlException
+		Catch ex As Exception
 			mConn.Dispose()
 			ErrorLog.AppEventLog(ex, "")
+			Return ""
 		End Try
 
 		header = header & open_char.Value & "|N" & vbNewLine & vbNewLine & "Station Items: " & open_char.Value & "|bC" & stationItems & open_char.Value & "|N" & vbNewLine & "Total Items: " & open_char.Value & "|bC" & red & totalItems & open_char.Value & "|N" & vbNewLine & vbNewLine & "Term: " & terminal _
