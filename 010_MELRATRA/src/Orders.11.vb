@@ -333,7 +333,7 @@ Partial Public Class Orders
             ' The border is a fixed 42 asterisks, while the centred lines use chars as their
             ' width.
             header = header & binaryTop.Value & "|N" & "******************************************" & vbCrLf
-            header = header & MakePrintString(chars, "*", "*")
+            header = header & MakePrintString(chars, "*", "*") & vbCrLf
             sql = "SELECT line_text FROM receipt_lines ORDER BY line_num"
 
             Try
