@@ -146,12 +146,12 @@ Partial Public Class Orders
         todayNetSales = todayAdjGross - todayTotalTa - todayRefunds - todayGcardSold
 
         'get the sales tax, grand total and discounts for the same day last year
-        query = "SELECT SUM(taxtotal), SUM(grand_total), SUM(discount) FROM orders WHERE status = 'C' AND eod_status = 'O' AND (method = 'B' OR method = 'V' OR method = 'T' OR method = 'D' OR method = 'L' OR method = 'A' OR method = 'U' OR method = 'F' OR method = 'G') AND order_date BETWEEN '" & setStart & "' AND '" & setEnd & "'"
+        query = "SELECT SUM(taxtotal), SUM(grand_total), SUM(discount) FROM orders WHERE status = 'C' AND (method = 'B' OR method = 'V' OR method = 'T' OR method = 'D' OR method = 'L' OR method = 'A' OR method = 'U' OR method = 'F' OR method = 'G') AND order_date BETWEEN '" & setStart & "' AND '" & setEnd & "'"
         lastYearTax = mQuery.SelectDecimal(query, 0)
         lastYearTotal = mQuery.SelectDecimal(query, 1)
         lastYearDisc = mQuery.SelectDecimal(query, 2)
 
-        lastYearTotal += todayTotalDi
+        lastYearTotal += lastYearDisc
         lastYearGross = lastYearTotal - lastYearDisc
         lastYearNetSales = lastYearGross - lastYearTax
 
