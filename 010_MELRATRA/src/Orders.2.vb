@@ -169,11 +169,12 @@ Partial Public Class Orders
                             sqlQuery = "SELECT COUNT(*) FROM orders WHERE vip_card_id = " & vipCard & " AND order_date > " & mReader.GetString(3)
                             orderCount = mQuery.SelectInteger(sqlQuery, 0)
                             sqlQuery = "SELECT SUM(points) FROM customers_vip_points WHERE vip_card_id = " & vipCard & " AND points_id = " & mReader.GetValue(4)
-                            ' This subtracts the points already summed for this qualifier,
-                            ' multiplied by the order condition. With 1 point per award, condition
-                            ' 5, 12 orders since the date and 2 earlier awards, the result is 12 -
-                            ' 10 = 2, so nothing is awarded.
-                            orderCount = orderCount - (mQuery.SelectInteger(sqlQuery, 0) * mReader.GetValue(2))
+                            ' This subtracts the awards already given for this qualifier (summed
+                            ' points divided by points per award), multiplied by the order
+                            ' condition. With 1 point per award, condition 5, 12 orders since the
+                            ' date and 2 earlier awards, the result is 12 - 10 = 2, so nothing is
+                            ' awarded.
+                            orderCount = orderCount - ((mQuery.SelectInteger(sqlQuery, 0) \ CInt(mReader.GetValue(1))) * mReader.GetValue(2))
                             If orderCount >= mReader.GetValue(2) Then
                                 sqlQuery = "INSERT INTO customers_vip_points (vip_card_id, points, date, points_id, order_id) VALUES (" & vipCard & ",'" & mReader.GetValue(1) & "','" & Format(Now, "yyyyMMddHHmmss") & "'," & _
                                 "'" & mReader.GetValue(4) & "'," & orderID & ")"
@@ -186,13 +187,13 @@ Partial Public Class Orders
                             totAmount = mQuery.SelectDecimal(sqlQuery, 0)
                             sqlQuery = "SELECT SUM(points) FROM customers_vip_points WHERE vip_card_id = " & vipCard & " AND points_id = " & mReader.GetValue(4)
                             ' amount is reused here, and again in the tax-code loop below.
-                            amount = mQuery.SelectInteger(sqlQuery, 0) * mReader.GetValue(2)
+                            amount = (mQuery.SelectInteger(sqlQuery, 0) \ CInt(mReader.GetValue(1))) * mReader.GetValue(2)
                             totAmount = totAmount - amount
                             If totAmount >= mReader.GetValue(2) Then
-                                ' Assigning to an Integer rounds to the nearest whole number, with
-                                ' halves going to even. For example, 130 spent against a condition
-                                ' of 50 gives 2.6, which becomes 3 awards.
-                                Dim pointCount As Integer = totAmount / (mReader.GetValue(2))
+                                ' The quotient is rounded down to a whole number of awards. For
+                                ' example, 130 spent against a condition of 50 gives 2.6, which
+                                ' becomes 2 awards.
+                                Dim pointCount As Integer = CInt(Math.Floor(totAmount / CDec(mReader.GetValue(2))))
                                 sqlQuery = "INSERT INTO customers_vip_points (vip_card_id, points, date, points_id, order_id) VALUES (" & vipCard & ",'" & mReader.GetValue(1) * pointCount & "','" & Format(Now, "yyyyMMddHHmmss") & "'," & _
                                 "'" & mReader.GetValue(4) & "'," & orderID & ")"
                                 mQuery.NonQuery(sqlQuery)
