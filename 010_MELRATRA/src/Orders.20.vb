@@ -148,13 +148,13 @@ Partial Public Class Orders
         Dim net_total As Decimal = (net_total_fee) - tax_total - refunds_total - giftcard_purchased_total
 
         'get same period last year data
-        query = "SELECT SUM(taxtotal), SUM(grand_total), SUM(discount) FROM orders WHERE status = 'C' AND order_date BETWEEN '" & start_date & "' AND '" & end_date & _
-           "' AND (method = 'B' OR method = 'V' OR method = 'T' OR method = 'D' OR method = 'L' OR method = 'A' OR method = 'U' OR method = 'F' OR method = 'G') AND order_date BETWEEN '" & bs_sql & "' AND '" & be_sql & "'"
+        query = "SELECT SUM(taxtotal), SUM(grand_total), SUM(discount) FROM orders WHERE status = 'C' AND order_date BETWEEN '" & bs_sql & "' AND '" & be_sql & _
+           "' AND (method = 'B' OR method = 'V' OR method = 'T' OR method = 'D' OR method = 'L' OR method = 'A' OR method = 'U' OR method = 'F' OR method = 'G')"
         Dim py_tax As Decimal = SelectDecimal(query, 0)
         Dim py_gross As Decimal = SelectDecimal(query, 1)
         Dim py_disc As Decimal = SelectDecimal(query, 2)
-        py_gross = py_gross + disc_total
-        Dim py_net1 As Decimal = gross_total - disc_total
+        py_gross = py_gross + py_disc
+        Dim py_net1 As Decimal = py_gross - py_disc
         Dim py_net2 As Decimal = py_net1 - py_tax
 
         'get deposit expected
