@@ -134,7 +134,7 @@ Partial Public Class Orders
                     & MakePrintString(My.Settings.register_chars, invoiceNum, mReader.GetString(2)) & vbCrLf & vbCrLf
 
                     ' The total covers only printed rows. After a SqlException it holds the rows
-                    ' read so far, and the report is still returned.
+                    ' read so far, and the report is marked incomplete.
                     totalCompsAmount = totalCompsAmount + mReader.GetDecimal(0)
                 End If
 
@@ -145,6 +145,7 @@ Partial Public Class Orders
         Catch ex As SqlClient.SqlException
             mConn.Dispose()
             ErrorLog.AppEventLog(ex, "")
+            printString &= vbCrLf & ESC_Code.Value & "|N" & ESC_Code.Value & "|cA" & "*** REPORT INCOMPLETE ***" & vbCrLf & ESC_Code.Value & "|N"
         End Try
 
         printString &= vbCrLf & ESC_Code.Value & "|N" _
@@ -209,6 +210,7 @@ Partial Public Class Orders
         Catch ex As SqlClient.SqlException
             mConn.Dispose()
             ErrorLog.AppEventLog(ex, "")
+            printString &= vbCrLf & ESC_Code.Value & "|N" & ESC_Code.Value & "|cA" & "*** REPORT INCOMPLETE ***" & vbCrLf & ESC_Code.Value & "|N"
         End Try
 
         'second section
@@ -260,6 +262,7 @@ Partial Public Class Orders
         Catch ex As SqlClient.SqlException
             mConn.Dispose()
             ErrorLog.AppEventLog(ex, "")
+            printString &= vbCrLf & ESC_Code.Value & "|N" & ESC_Code.Value & "|cA" & "*** REPORT INCOMPLETE ***" & vbCrLf & ESC_Code.Value & "|N"
         End Try
 
         printString &= vbCrLf & vbCrLf & vbCrLf & vbCrLf & vbCrLf & ESC_Code.Value & "|N"
