@@ -205,6 +205,7 @@ Partial Public Class Orders
                     Catch ex As SqlClient.SqlException
                         vConn.Dispose()
                         ErrorLog.AppEventLog(ex, "")
+                        receiptStr = receiptStr & "*** RECEIPT INCOMPLETE ***" & vbCrLf
                     End Try
                 End If
 
@@ -227,6 +228,7 @@ Partial Public Class Orders
         Catch ex As SqlClient.SqlException
             mConn.Dispose()
             ErrorLog.AppEventLog(ex, "")
+            receiptStr = receiptStr & "*** RECEIPT INCOMPLETE ***" & vbCrLf
         End Try
 
     End Sub
