@@ -78,7 +78,7 @@ Partial Public Class Orders
         Dim specialUID As Integer
         sqlSpec = "INSERT INTO orders_special_id (special_id, order_id, terminal) VALUES ('" & specialID & "','" & orderID & "','" & terminal & "')"
         mQuery.NonQuery(sqlSpec)
-        sqlSpec = "SELECT MAX(special_uid) AS maximum FROM orders_special_id"
+        sqlSpec = "SELECT MAX(special_uid) AS maximum FROM orders_special_id WHERE terminal = '" & terminal & "'"
         specialUID = mQuery.SelectInteger(sqlSpec, 0)
         Return specialUID
     End Function
@@ -124,6 +124,9 @@ Partial Public Class Orders
             ErrorLog.AppEventLog(Ex, "")
             Return
 
+        Finally
+            If mReader IsNot Nothing AndAlso Not mReader.IsClosed Then mReader.Close()
+            mConn.Dispose()
         End Try
         sql = "UPDATE pending_order SET status = 'C', datetime_sold = CURRENT_TIMESTAMP, invoice_id = '" & invoiceID & "' WHERE id = '" & orderID & "' AND ticket = '" & ticketID & "'"
         mQuery.NonQuery(sql)
