@@ -70,7 +70,7 @@ Public Class Query
               ' as its digits.
               result = Reader.GetValue(index)
             Else
-              result = Reader.GetString(index)
+              result = Reader.GetValue(index).ToString()
             End If
           End If
         End While
@@ -303,7 +303,7 @@ Public Class Query
       where = " WHERE terminal_id = '" & EscapeString(terminal) & "'"
     End If
 
-    Dim sSQL As String = "SELECT " & setting & " FROM " & table
+    Dim sSQL As String = "SELECT " & setting & " FROM " & table & where
     Return SelectString(sSQL, 0)
   End Function
 
