@@ -11,16 +11,18 @@ Public Class RegistryReader
   Function ReadValue(ByVal value As String)
     Dim softwareKey As RegistryKey = Registry.CurrentUser.OpenSubKey(key, True)
     Dim retValue As String
+    Dim myKey As RegistryKey = Nothing
     Try
-      Dim myKey As RegistryKey = softwareKey.OpenSubKey(subKey, True)
+      myKey = softwareKey.OpenSubKey(subKey, True)
       If IsNothing(myKey) Then
         myKey = softwareKey.CreateSubKey(subKey)
       End If
       retValue = myKey.GetValue(value)
-      softwareKey.Close()
-      myKey.Close()
     Catch ex As Exception
       ErrorLog.AppEventLog(ex, "")
+    Finally
+      If myKey IsNot Nothing Then myKey.Close()
+      If softwareKey IsNot Nothing Then softwareKey.Close()
     End Try
     Return retValue
   End Function
