@@ -36,14 +36,15 @@ Public Class ScheduleGofer
                         update = True
                     End If
                     If update Then
-                        sql = "DELETE FROM [employees_schedules] WHERE [start_date] = '" & startDate.Replace("'", "''") & "'"
-                        qry.NonQuery(sql)
+                        Dim deleteSql As String = "DELETE FROM [employees_schedules_data] WHERE [schedule_id] IN (SELECT [schedule_id] FROM [employees_schedules] WHERE [start_date] = @start_date); DELETE FROM [employees_schedules] WHERE [start_date] = @start_date"
 
-                        sql = "INSERT INTO [employees_schedules] ([start_date], [status], [manager_approved], [date_approved], [manager_created], [date_created]) VALUES (@start_date, @status, @manager_approved, @date_approved, @manager_created, @date_created)"
+                        sql = "INSERT INTO [employees_schedules] ([start_date], [status], [manager_approved], [date_approved], [manager_created], [date_created]) VALUES (@start_date, @status, @manager_approved, @date_approved, @manager_created, @date_created); SELECT CAST(SCOPE_IDENTITY() AS int)"
                         Dim conn As New SqlClient.SqlConnection(mConnStr)
+                        Dim imported As Boolean = False
                         Try
                             conn.Open()
-                            Dim cmd As New SqlClient.SqlCommand(sql, conn)
+                            Dim tran As SqlClient.SqlTransaction = conn.BeginTransaction()
+                            Dim cmd As New SqlClient.SqlCommand(sql, conn, tran)
 
                             cmd.Parameters.AddWithValue("@start_date", startDate)
                             cmd.Parameters.AddWithValue("@status", status)
@@ -51,10 +52,13 @@ Public Class ScheduleGofer
                             cmd.Parameters.AddWithValue("@date_approved", dateApproved)
                             cmd.Parameters.AddWithValue("@manager_created", managerApproved)
                             cmd.Parameters.AddWithValue("@date_created", dateCreated)
+                            cmd.CommandText = deleteSql
                             cmd.ExecuteNonQuery()
 
-                            cmd.CommandText = "SELECT MAX([schedule_id]) FROM [employees_schedules]"
+                            cmd.CommandText = sql
                             ocScheduleId = cmd.ExecuteScalar()
+                            tran.Commit()
+                            imported = True
 
                             cmd.Dispose()
                             conn.Close()
@@ -65,7 +69,9 @@ Public Class ScheduleGofer
                             conn.Dispose()
                         End Try
 
-                        ImportShifts(ocScheduleId, sgScheduleId)
+                        If imported Then
+                            ImportShifts(ocScheduleId, sgScheduleId)
+                        End If
                     End If
 
 
@@ -144,6 +150,7 @@ Public Class ScheduleGofer
         Dim type As String
         Dim jobID As Integer
         Dim punchDate As Date
+        Dim found As Boolean = False
 
         sql = "SELECT [employee_id], [type], [job], [datetime_punch] FROM [employees_clock] WHERE [clock_id] = @clockID"
         Dim conn As New SqlClient.SqlConnection(mConnStr)
@@ -157,6 +164,7 @@ Public Class ScheduleGofer
                 type = reader.GetString(1)
                 jobID = reader.GetValue(2)
                 punchDate = reader.GetDateTime(3)
+                found = True
             End While
 
             reader.Close()
@@ -167,6 +175,10 @@ Public Class ScheduleGofer
         Finally
             conn.Dispose()
         End Try
+
+        If Not found Then
+            Exit Sub
+        End If
 
         Dim params As New Dictionary(Of String, String)
 
