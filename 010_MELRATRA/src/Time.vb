@@ -6,7 +6,7 @@ Public Class Time
 
         mTimeSpan = thisDate - mDate.ToLocalTime
         mTimeStamp = mTimeSpan.TotalSeconds
-        If Now.IsDaylightSavingTime = True Then mTimeStamp -= 3600
+        If thisDate.IsDaylightSavingTime = True Then mTimeStamp -= 3600
         returnTimeStamp = mTimeStamp
     End Function
     Public Function returnDateTime(ByVal timestamp As Integer) As Object

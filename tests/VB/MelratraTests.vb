@@ -168,8 +168,7 @@ Public Class MelratraTests
     <Fact>
     Public Sub ReturnTimeStampGivesUnixSeconds()
         Dim local As Date = DateTimeOffset.FromUnixTimeSeconds(1577836800).LocalDateTime
-        Dim expected As Integer = 1577836800 - If(Now.IsDaylightSavingTime, 3600, 0)
-        Assert.Equal(expected, CInt(New MELRATRA.Time().returnTimeStamp(local)))
+        Assert.Equal(1577836800, CInt(New MELRATRA.Time().returnTimeStamp(local)))
     End Sub
 
     <Fact>
