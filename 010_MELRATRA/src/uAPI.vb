@@ -83,22 +83,20 @@ Public Class uAPI
 
             ' Step 7:
             ' Open a byte stream to write to the endpoint
-            Dim dataStream As Stream = request.GetRequestStream()
+            Using dataStream As Stream = request.GetRequestStream()
 
-            ' Step 8: 
-            ' Write the outbound string to the end point and close the stream
-            dataStream.Write(encoding, 0, encoding.Length)
-            dataStream.Close()
+                ' Step 8: 
+                ' Write the outbound string to the end point and close the stream
+                dataStream.Write(encoding, 0, encoding.Length)
+            End Using
 
             ' Step 9:
             ' Get the response from the webserver
-            Dim response As WebResponse = request.GetResponse()
-            dataStream = response.GetResponseStream()
-            Dim sReader As StreamReader = New StreamReader(dataStream)
-            webResult = sReader.ReadToEnd
-            sReader.Close()
-            dataStream.Close()
-            response.Close()
+            Using response As WebResponse = request.GetResponse()
+                Using sReader As StreamReader = New StreamReader(response.GetResponseStream())
+                    webResult = sReader.ReadToEnd
+                End Using
+            End Using
 
             ' Step 10: 
             ' Return the result to the caller of this sub-proceedure
@@ -129,16 +127,15 @@ Public Class uAPI
             request.Method = "POST"
             request.ContentType = "application/x-www-form-urlencoded"
             request.ContentLength = encoding.Length
-            Dim dataStream As Stream = request.GetRequestStream()
-            dataStream.Write(encoding, 0, encoding.Length)
-            dataStream.Close()
-            Dim response As WebResponse = request.GetResponse()
-            dataStream = response.GetResponseStream()
-            Dim sReader As StreamReader = New StreamReader(dataStream)
-            Dim webResult As String = sReader.ReadToEnd
-            sReader.Close()
-            dataStream.Close()
-            response.Close()
+            Using dataStream As Stream = request.GetRequestStream()
+                dataStream.Write(encoding, 0, encoding.Length)
+            End Using
+            Dim webResult As String
+            Using response As WebResponse = request.GetResponse()
+                Using sReader As StreamReader = New StreamReader(response.GetResponseStream())
+                    webResult = sReader.ReadToEnd
+                End Using
+            End Using
             Result = webResult
         Catch ex As Exception
             AppEventLog(ex, "")
