@@ -49,9 +49,15 @@ Public Class frmSettings
         My.Settings.drawer2 = txtDrawer2.Text
 
         My.Settings.logo_path = txtLogo.Text
-        ' CInt throws on empty or non-numeric text, so nothing after this line runs, including
-        ' Save. Decimals are rounded half to even, so "2.5" becomes 2.
-        My.Settings.image_width = CInt(txtWidth.Text)
+        ' Empty or non-numeric text is refused here, before Save runs, and the form stays open.
+        ' Decimals are rounded half to even, so "2.5" becomes 2.
+        Dim imageWidth As Double
+        If Not Double.TryParse(txtWidth.Text, imageWidth) Then
+            MessageBox.Show("Please enter a number for the image width.")
+            txtWidth.Focus()
+            Exit Sub
+        End If
+        My.Settings.image_width = CInt(imageWidth)
         If Me.chkDrawer1.CheckState = CheckState.Checked Then
             My.Settings.epson_drawers1 = True
         Else
