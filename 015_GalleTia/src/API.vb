@@ -39,6 +39,8 @@ Public Class API
             myKey.Close()
         Catch ex As Exception
             ErrorLog.AppEventLog(ex, "") 'Writes exception details to Windows Event Log
+        Finally
+            If (software_key IsNot Nothing) Then software_key.Close()
         End Try
 
         ' The database helpers are rebuilt even when the registry write failed, so they pick up
