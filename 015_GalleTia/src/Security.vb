@@ -52,10 +52,11 @@ Friend Class Security
             Dim DESDecrypter As ICryptoTransform = AES.CreateDecryptor
             Dim Buffer As Byte() = Convert.FromBase64String(input)
             decrypted = ASCIIEncoding.ASCII.GetString(DESDecrypter.TransformFinalBlock(Buffer, 0, Buffer.Length))
-            ' A wrong pass or malformed Base64 throws, and the caller gets Nothing instead of an
-            ' error.
+            ' A wrong pass or malformed Base64 throws; the error is logged and the caller gets
+            ' Nothing.
             Return decrypted
         Catch ex As Exception
+            AppEventLog(ex, "")
 
         End Try
 
