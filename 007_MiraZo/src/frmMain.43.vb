@@ -279,7 +279,8 @@ Partial Public Class frmMain
                 End If
 
                 '----Resets The Order Page to the proper state----
-                txtOrderNum.Text = ""
+                SQL = "SELECT order_num FROM orders_pending WHERE id = " & orderID
+                txtOrderNum.Text = Query.SelectString(SQL, 0)
 
                 Select Case method
                     Case "T"
