@@ -241,19 +241,19 @@ Partial Public Class frmMain
 
 
     Private Sub Button1_Click_1(sender As Object, e As EventArgs) Handles Button1.Click
-        dgvCart.FirstDisplayedScrollingRowIndex = 0
+        If dgvCart.RowCount > 0 Then dgvCart.FirstDisplayedScrollingRowIndex = 0
     End Sub
 
     Private Sub Button3_Click_1(sender As Object, e As EventArgs) Handles Button3.Click
         Dim i1 As Integer = dgvCart.FirstDisplayedScrollingRowIndex
-        If i1 <> 0 Then
+        If i1 > 0 Then
             dgvCart.FirstDisplayedScrollingRowIndex = i1 - 1
         End If
     End Sub
 
     Private Sub Button4_Click_1(sender As Object, e As EventArgs) Handles Button4.Click
         Dim i1 As Integer = dgvCart.FirstDisplayedScrollingRowIndex
-        dgvCart.FirstDisplayedScrollingRowIndex = i1 + 1
+        If i1 + 1 < dgvCart.RowCount Then dgvCart.FirstDisplayedScrollingRowIndex = i1 + 1
     End Sub
 
     Private Sub Button5_Click_1(sender As Object, e As EventArgs) Handles Button5.Click
