@@ -12,7 +12,7 @@ Public Class frmItemRemove
     End Sub
 
     Private Sub btnTop_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        dgvCart.FirstDisplayedScrollingRowIndex = 0
+        If dgvCart.RowCount > 0 Then dgvCart.FirstDisplayedScrollingRowIndex = 0
     End Sub
 
     Private Sub btnUp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
