@@ -13,7 +13,7 @@ Public Class frmItemPrice
     End Sub
 
     Private Sub btnTop_Click(sender As System.Object, e As System.EventArgs) Handles Button1.Click
-        dgvCart.FirstDisplayedScrollingRowIndex = 0
+        If dgvCart.RowCount > 0 Then dgvCart.FirstDisplayedScrollingRowIndex = 0
     End Sub
 
     Private Sub btnUp_Click(sender As System.Object, e As System.EventArgs) Handles Button3.Click
