@@ -439,6 +439,7 @@ Partial Public Class frmMain
                 ' 2, with allow3 "N" and allow4 "Y", gives two more calls and iconOption4. A sum
                 ' outside 0 to 10 matches no case and changes nothing.
                 SQL = "SELECT SUM(qty_mod) FROM pending_options WHERE unique_id = " & lastUnique & " AND optionID = " & tmpID
+                Dim oldOptionImage As Image = CType(sender, Button).Image
                 ' Every AddOptionsMultiple call below passes the same price, modifier fields and
                 ' terminal, with a final argument of 0.
                 Select Case Query.SelectInteger(SQL, 0)
@@ -1032,6 +1033,7 @@ Partial Public Class frmMain
                         CType(sender, Button).Image = Nothing
                         CType(sender, Button).BackgroundImage.Tag = "Unchecked"
                 End Select
+                If oldOptionImage IsNot Nothing AndAlso oldOptionImage IsNot CType(sender, Button).Image Then oldOptionImage.Dispose()
 
                 ' This runs after every case, so a chosen modifier applies to one option tap only.
                 ' modifierPizza is not cleared here, unlike the rejection path above.
