@@ -179,6 +179,15 @@ Public Class OrderTests
     End Sub
 
     <Fact>
+    Public Sub UnavailableMenuIsLeftOffItsCategory()
+        Assert.True(q.NonQuery("INSERT INTO menu_menus (cat_id, active, color, hasdinein, hastakeout, hasdelivery, hasbar, hastable, menu_name, slot, sub_items, unavailable, pos_image) VALUES (1, 'Y', 'Blue', 'Y', 'Y', 'Y', 'Y', 'Y', 'Fries', 1, 'N', 'Y', 'N')"))
+        Click("btnDineIn")
+        Click("btnCat1")
+        Assert.True(Ctl(Of Button)("btnMenu1").Visible)
+        Assert.False(Ctl(Of Button)("btnMenu2").Visible)
+    End Sub
+
+    <Fact>
     Public Sub TakeoutOrderIsPaidOutAndCancelledFromThePendingList()
         Click("btnTakeout")
         Click("btnDefault")
