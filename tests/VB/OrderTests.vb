@@ -223,6 +223,19 @@ Public Class OrderTests
     End Sub
 
     <Fact>
+    Public Sub SavePrintKeepsTheOrderNumberAlreadyStored()
+        Click("btnTakeout")
+        Click("btnDefault")
+        Dim orderID As Integer = CInt(main.orderID)
+        Click("btnCat1")
+        Click("btnMenu1")
+        ' A number already on the pending row, as a sent order leaves it.
+        Assert.True(q.NonQuery("INSERT INTO orders_pending (id, terminal, method, paid, status, customer_id, address_id, sched_print, order_num) VALUES (" & orderID & ", '0001', 'T', 'N', 'P', 2, 0, 'N', '7')"))
+        Click("btnSavePrint", "btnYes")
+        Assert.Equal("7", q.SelectString("SELECT order_num FROM orders_pending WHERE id = " & orderID))
+    End Sub
+
+    <Fact>
     Public Sub DeliveryOrderGoesOutWithADriverAndIsCompleted()
         ' Two delivery orders waiting for a driver, as a saved delivery order leaves them; another
         ' already out with the driver; and a paid sale whose invoice number is the customer's id.
