@@ -227,6 +227,7 @@ Partial Public Class frmMenu
             movingCat = False
             btnMovingCat.Tag = "btnColorOrange"
         Else
+            movingCatID = 0
             movingCat = True
             btnMovingCat.Tag = "btnColorBlue"
         End If
