@@ -329,7 +329,7 @@ Partial Public Class frmMenu_Items
                     Else
                         Me.SQL = "DELETE FROM menu_counters WHERE item_id = " & itemID
                         Query.NonQuery(Me.SQL)
-                        Me.SQL = "DELETE FROM menu_item2counter WHERE item_id = " & itemID & " AND counter_id NOT IN (SELECT counter_id FROM menu_counters)"
+                        Me.SQL = "DELETE FROM menu_item2counter WHERE item_id = " & itemID & " AND counter_id NOT IN (SELECT id FROM menu_counters)"
                         Query.NonQuery(Me.SQL)
                     End If
                 ElseIf itemType = "S" Then
