@@ -605,7 +605,7 @@ Public Class frmMenu_SubItems_Edit
                 Query.NonQuery(SQL)
 
                 'Delete old item2counter
-                SQL = "DELETE FROM menu_item2counter WHERE item_id = " & mItemID & " AND counter_id NOT IN (SELECT counter_id FROM menu_counters)"
+                SQL = "DELETE FROM menu_item2counter WHERE item_id = " & mItemID & " AND counter_id NOT IN (SELECT id FROM menu_counters)"
                 Query.NonQuery(SQL)
 
                 If chkCounter.CheckState = CheckState.Checked Then
