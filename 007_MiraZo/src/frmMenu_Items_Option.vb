@@ -231,7 +231,7 @@ Public Class frmMenu_Items_Option
         Dim mTitle As String = "Are you sure you want to delete this stand alone option?"
 
         'check recommended sets first
-        SQL = "SELECT set_name FROM menu_recommended_set WHERE item_id IN (SELECT item_id FROM menu_menus WHERE menu_id = " & mItemID & ")"
+        SQL = "SELECT set_name FROM menu_recommended_set WHERE item_id IN (SELECT item_id FROM menu_items WHERE menu_id = " & mItemID & ")"
         Try
             ' A fresh connection is opened here because the form-level one may already have been
             ' disposed by an earlier run.
