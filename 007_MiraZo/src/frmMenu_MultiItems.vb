@@ -945,6 +945,7 @@ Public Class frmMenu_MultiItems
     End Sub
 
     Private Sub Button27_Click(sender As System.Object, e As System.EventArgs) Handles Button27.Click
+        If txtSetRecommended.SelectedItem Is Nothing Then Exit Sub
         Using confirm As New frmConfirm("This will remove the selected Recommended Item Set from all of the checked items." & vbCrLf & "Continue?", False, "", "")
             If confirm.ShowDialog() <> DialogResult.Yes Then
                 Exit Sub
