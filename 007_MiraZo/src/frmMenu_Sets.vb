@@ -401,9 +401,9 @@ Public Class frmMenu_Sets
 
     Private Sub lbxRecommended_ItemCheck(ByVal sender As Object, ByVal e As System.Windows.Forms.ItemCheckEventArgs) Handles lbxRecommended.ItemCheck
 
-        ' A change is saved only while a row of this list is selected, on top of the okToInsert
-        ' rule.
-        If okToInsert = True And lbxRecommended.SelectedIndex >= 0 Then
+        ' A change is saved only while a row of this list and an item are selected, on top of
+        ' the okToInsert rule.
+        If okToInsert = True And lbxRecommended.SelectedIndex >= 0 And lbxItems.SelectedIndex >= 0 Then
             Select Case e.NewValue
                 Case CheckState.Checked
                     SQL = "INSERT INTO menu_item2recommended (item_id, set_id) VALUES ('" & _
