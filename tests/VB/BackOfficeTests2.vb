@@ -267,6 +267,16 @@ Public Class BackOfficeTests2
     End Sub
 
     <Fact>
+    Public Sub CategorySavedInFrmMenuKeepsItsTimeset()
+        Dim q = Db("backoffice2_cattimes", "INSERT INTO menu_category (cat_name, color, page, slot) VALUES ('Pizza', 'Blue', 1, 0)",
+                   "INSERT INTO menu_timesets (timeset_name) VALUES ('Lunch')", "INSERT INTO menu_category2timeset (cat_id, timeset_id) VALUES (1, 1)")
+        ' The category with its time set ticked is opened and saved as it is.
+        ClickOn(Main(), "btnMenu", S(Of frmMenu)("Button11"), S(Of frmMenu)("btnCat1"), S(Of frmMenu_Cat)("Button1"), S(Of frmMenu)("Button13"))
+        Assert.Equal(1, q.SelectInteger("SELECT COUNT(*) FROM menu_category2timeset WHERE cat_id = 1 AND timeset_id = 1", 0))
+        Assert.Equal(1, q.SelectInteger("SELECT COUNT(*) FROM menu_category2timeset", 0))
+    End Sub
+
+    <Fact>
     Public Sub ReportOpensItsAddressOnTheServerAndTheQuickReportPrintsOnce()
         Dim q = Db("backoffice2_reports", "INSERT INTO employees_privaledges (employee_id, reports_sales) VALUES (1, 'Y')", "UPDATE settings_pos SET quick_report_allowed = '1'")
         ' Mono 6.8 never hands an address to its URL handler: it runs the address as a program found on
