@@ -418,7 +418,11 @@ Public Class frmScan
 
     Private Sub btnTop2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnTop2.Click
 
-        dgvCart.FirstDisplayedScrollingRowIndex = 0
+        If dgvCart.RowCount > 0 Then
+
+            dgvCart.FirstDisplayedScrollingRowIndex = 0
+
+        End If
 
     End Sub
 
