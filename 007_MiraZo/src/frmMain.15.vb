@@ -101,8 +101,6 @@ Partial Public Class frmMain
           Try : If inputQty.ShowDialog <> Windows.Forms.DialogResult.OK Then Exit Sub
           Finally : inputQty.Dispose() : End Try
 
-          sender.Image = Drawing.Image.FromFile(frmLogin.Theme.themePath & "icons/iconOptionCheck.png")
-
           ' mValue puts two columns in the SELECT: the price column, then the availability flag
           ' for the active modifier. With no modifier, the second column is a SQL NULL rather than
           ' a hasMod flag. A modifier_id outside 1 to 12 also keeps option_price.
@@ -142,6 +140,8 @@ Partial Public Class frmMain
             Next
             Exit Sub
           End If
+
+          sender.Image = Drawing.Image.FromFile(frmLogin.Theme.themePath & "icons/iconOptionCheck.png")
 
           ' "W" options are added with an empty value where the other paths pass modifierPizza.
           Cart.AddOptions(orderID, sender.Tag, cost, uniqueID, modifierType, "", My.Settings.terminal, typeQty)
@@ -1156,14 +1156,6 @@ Partial Public Class frmMain
           frmLogin.applyButtonTheme(btn)
         Next
       Else
-        ' Single choice: every option button loses its mark before the new one is shown. If a
-        ' check below exits, the buttons stay cleared.
-        For Each btn As Button In btnOptionList
-          Dim oldImage As Image = btn.Image
-          btn.Image = Nothing
-          If oldImage IsNot Nothing Then oldImage.Dispose()
-        Next
-
         Dim mValue As String = "option_price, null"
         If modifierType <> "" Then
           SQL = "SELECT modifier_id FROM menu_modifiers WHERE modifier_abb = '" & modifierType & "'"
@@ -1215,6 +1207,13 @@ Partial Public Class frmMain
           Try : If inputPassword.ShowDialog <> Windows.Forms.DialogResult.OK Then Exit Sub
           Finally : inputPassword.Dispose() : End Try
         End If
+
+        ' Single choice: every option button loses its mark before the new one is shown.
+        For Each btn As Button In btnOptionList
+          Dim oldImage As Image = btn.Image
+          btn.Image = Nothing
+          If oldImage IsNot Nothing Then oldImage.Dispose()
+        Next
 
         ' Set again after the clear above. TopLeft is applied here too, so this button's mark
         ' matches the layout set at the top.
