@@ -75,6 +75,7 @@ Public Class frmSearchItems
             Dim frmKeyboard As New frmKeyboard
             frmKeyboard.textBox = Me.txtSearch
             frmKeyboard.ShowDialog()
+            frmKeyboard.Dispose()
         End If
     End Sub
 
