@@ -366,6 +366,7 @@ Public Class frmScan
         Dim keyboard As New frmKeyboard()
         keyboard.textBox = txtInput
         keyboard.ShowDialog()
+        keyboard.Dispose()
         ' The scan runs however the keyboard was closed, using whatever is then in txtInput.
         btnEnter.PerformClick()
 
