@@ -532,6 +532,7 @@ Public Class frmSettings
         Dim tampNumPad As New frmNumPad("", False, False)
         tampNumPad.textBox = sender
         tampNumPad.ShowDialog()
+        tampNumPad.Dispose()
     End Sub
 
     ''' <summary>
