@@ -26,6 +26,7 @@ Public Class frmEmployeeSelect
             End While
 
         Catch ex As SqlClient.SqlException
+            MsgBox(ex.Message)
         Finally
             If myReader IsNot Nothing Then myReader.Close()
             If myCommand IsNot Nothing Then myCommand.Dispose()
