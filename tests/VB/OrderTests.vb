@@ -545,6 +545,17 @@ Public Class OrderTests
     End Sub
 
     <Fact>
+    Public Sub ScaleLabelOfAnInactiveItemIsNotSold()
+        ' A 12-digit label carries the item number in characters 2-6; the item it names is no longer sold.
+        Assert.True(q.NonQuery("INSERT INTO barcodes (barcode_length, item_number_beg, item_number_end) VALUES (12, 1, 6)"))
+        Assert.True(q.NonQuery("INSERT INTO menu_items (menu_id, active, item_name, item_price, taxable, barcode) VALUES (0, 'N', 'Old Cheese', 2.50, '1', '54321')"))
+        Click("btnDineIn")
+        Click("btnScan", "txtInput=254321000009", "btnEnter", "Button5")
+        Assert.Equal({"Item Not Found."}, messages.ToArray())
+        Assert.Equal(0, Rows("SELECT null FROM pending_order WHERE item_name = 'Old Cheese'"))
+    End Sub
+
+    <Fact>
     Public Sub TableIsOpenedAndItsOrderSentToTheKitchen()
         For Each sql As String In {
             "INSERT INTO tables_sections (scale, section_name) VALUES (1, 'Main')",
