@@ -34,6 +34,12 @@ Public Class frmTableTransfer
     Public Sub PopulateTables()
 
         'Clear our panel
+        For i As Integer = pnlDiagram.Controls.Count - 1 To 0 Step -1
+            Dim oldControl As Control = pnlDiagram.Controls(i)
+            Dim oldFont As Font = oldControl.Font
+            oldControl.Dispose()
+            oldFont.Dispose()
+        Next
         pnlDiagram.Controls.Clear()
 
         'Loading tables will be in the background. Let's create the project.
@@ -420,13 +426,11 @@ Public Class frmTableTransfer
 
     Private Sub frmTableTransfer_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
 
-        ' The sections are built before section is read from settings, so during this call section
-        ' still holds its starting value.
-        PopulateSections()
         'Set our first_section
         section = My.Settings.first_section
         ' A first_section of 0 is treated as unset and falls back to section 1.
         If section = 0 Then section = 1
+        PopulateSections()
         PopulateTables()
     End Sub
 
