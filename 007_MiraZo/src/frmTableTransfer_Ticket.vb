@@ -48,6 +48,12 @@ Public Class frmTableTransfer_Ticket
     ''' sections replaces the buttons instead of adding to them.
     ''' </summary>
     Sub PopulateTables()
+        For i As Integer = pnlDiagram.Controls.Count - 1 To 0 Step -1
+            Dim oldControl As Control = pnlDiagram.Controls(i)
+            Dim oldFont As Font = oldControl.Font
+            oldControl.Dispose()
+            oldFont.Dispose()
+        Next
         pnlDiagram.Controls.Clear()
         SQL = "SELECT scale FROM tables_sections WHERE section_id = '" & section & "'"
         ' Per-section scale for table shapes. With a scale of 0.75, a 100-unit table is 75 px, and
@@ -362,16 +368,13 @@ Public Class frmTableTransfer_Ticket
     End Sub
 
     Private Sub frmTableTransfer_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        ' Sections are built while section is still 0, so no section button is tagged as the
-        ' current one at load.
-        PopulateSections()
-
         ' A first_section setting of 0 falls back to section 1.
         section = My.Settings.first_section
         If section = 0 Then
             section = 1
         End If
 
+        PopulateSections()
         PopulateTables()
     End Sub
 
