@@ -44,6 +44,12 @@ Public Partial Class frmTableTransfer_Order
     ''' </summary>
     Sub PopulateTables()
         ' Clearing first stops buttons from the previous section from staying under the new plan.
+        For i As Integer = pnlDiagram.Controls.Count - 1 To 0 Step -1
+            Dim oldControl As Control = pnlDiagram.Controls(i)
+            Dim oldFont As Font = oldControl.Font
+            oldControl.Dispose()
+            oldFont.Dispose()
+        Next
         pnlDiagram.Controls.Clear()
         'Get scaling info
         SQL = "SELECT scale FROM tables_sections WHERE section_id = '" & section & "'"
