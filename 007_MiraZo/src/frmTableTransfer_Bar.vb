@@ -300,6 +300,9 @@ Public Class frmTableTransfer_Bar
 
             'Code to perform necessary action when database error occurs goes here
             conn.Dispose()
+        Finally
+            If myReader IsNot Nothing AndAlso Not myReader.IsClosed Then myReader.Close()
+            conn.Dispose()
         End Try
     End Sub
 
@@ -367,6 +370,9 @@ Public Class frmTableTransfer_Bar
             AppEventLog(ex, "")
 
             'Code to perform necessary action when database error occurs goes here
+            conn.Dispose()
+        Finally
+            If myReader IsNot Nothing AndAlso Not myReader.IsClosed Then myReader.Close()
             conn.Dispose()
         End Try
         ' This runs after the loop so the theme also reaches the buttons just added.
