@@ -342,6 +342,9 @@ Public Partial Class frmTableTransfer_Order
             MessageBox.Show("Error!" & ex.Message)
             ErrorLog.AppEventLog(ex, "")
             conn.Dispose()
+        Finally
+            If myReader IsNot Nothing AndAlso Not myReader.IsClosed Then myReader.Close()
+            conn.Dispose()
         End Try
         ' This runs after the loop so that the theme reaches the section buttons just added.
         frmLogin.applyTheme(pnlSections.Controls)
