@@ -300,6 +300,9 @@ Public Class frmTableTransfer_Ticket
             MessageBox.Show("Error!" & ex.Message)
             ErrorLog.AppEventLog(ex, "")
             conn.Dispose()
+        Finally
+            If myReader IsNot Nothing AndAlso Not myReader.IsClosed Then myReader.Close()
+            conn.Dispose()
         End Try
     End Sub
     ''' <summary>
@@ -355,6 +358,9 @@ Public Class frmTableTransfer_Ticket
         Catch ex As SqlException
             MessageBox.Show("Error!" & ex.Message)
             ErrorLog.AppEventLog(ex, "")
+            conn.Dispose()
+        Finally
+            If myReader IsNot Nothing AndAlso Not myReader.IsClosed Then myReader.Close()
             conn.Dispose()
         End Try
 
