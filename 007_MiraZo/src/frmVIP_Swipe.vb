@@ -36,6 +36,9 @@ Public Class frmVIP_Swipe
                 Using dialog As New frmDialog("This VIP card could not be found.")
                     dialog.ShowDialog()
                 End Using
+                If pnlSwipe.Visible Then
+                    txtNumber.Clear()
+                End If
                 Exit Sub
             End If
             Dim levelID As Integer = mQuery.SelectInteger(mSQL, 0)
