@@ -673,9 +673,9 @@ Public Class hourlyDataCalculator
             End If
         Finally
             ' cleanup
-            myCommand.Dispose()
+            If Not IsNothing(myCommand) Then myCommand.Dispose()
             connectCon.Dispose()
-            myReader.Close()
+            If Not IsNothing(myReader) Then myReader.Close()
         End Try
         If Not isEod Then
             Me.resultsStr += "Report End" + vbNewLine + vbNewLine + vbNewLine
@@ -1221,7 +1221,7 @@ Public Class hourlyDataCalculator
             End If
         Finally
             ' cleanup
-            myCommand.Dispose()
+            If Not IsNothing(myCommand) Then myCommand.Dispose()
             connectCon.Dispose()
         End Try
         If Not isEod Then
@@ -1359,7 +1359,7 @@ Public Class hourlyDataCalculator
             End If
         Finally
             ' cleanup
-            myCommand.Dispose()
+            If Not IsNothing(myCommand) Then myCommand.Dispose()
             connectCon.Dispose()
         End Try
         If Not isEod Then
@@ -1631,7 +1631,7 @@ Public Class hourlyDataCalculator
             End If
         Finally
             ' cleanup
-            myCommand.Dispose()
+            If Not IsNothing(myCommand) Then myCommand.Dispose()
             connectCon.Dispose()
         End Try
         If Not isEod Then
@@ -2341,7 +2341,7 @@ Public Class hourlyDataCalculator
             End If
         Finally
             ' cleanup
-            myCommand.Dispose()
+            If Not IsNothing(myCommand) Then myCommand.Dispose()
             connectCon.Dispose()
         End Try
         If Not isEod Then
@@ -2589,7 +2589,7 @@ Public Class hourlyDataCalculator
             End If
         Finally
             ' cleanup
-            myCommand.Dispose()
+            If Not IsNothing(myCommand) Then myCommand.Dispose()
             connectCon.Dispose()
         End Try
         If Not isEod Then
@@ -2845,7 +2845,7 @@ Public Class hourlyDataCalculator
             End If
         Finally
             ' cleanup
-            myCommand.Dispose()
+            If Not IsNothing(myCommand) Then myCommand.Dispose()
             connectCon.Dispose()
         End Try
         If Not isEod Then
@@ -3124,7 +3124,7 @@ Public Class hourlyDataCalculator
             End If
         Finally
             ' cleanup
-            myCommand.Dispose()
+            If Not IsNothing(myCommand) Then myCommand.Dispose()
             connectCon.Dispose()
         End Try
         If Not isEod Then
@@ -3417,7 +3417,7 @@ Public Class hourlyDataCalculator
             End If
         Finally
             ' cleanup
-            myCommand.Dispose()
+            If Not IsNothing(myCommand) Then myCommand.Dispose()
             connectCon.Dispose()
         End Try
         If Not isEod Then
