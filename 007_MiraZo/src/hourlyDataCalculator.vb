@@ -2773,8 +2773,10 @@ Public Class hourlyDataCalculator
                             noReturn.NonQuery(pStatusHistory)
                             pStatusHistory = ""
                         End If
-                        Me.todayMgrPostSIRArray(mgrID) += hourMgrPostSIRArray(mgrID)
-                        Me.todayEmpPostSIRArray(empID) += hourEmpPostSIRArray(empID)
+                        For i As Integer = 0 To Me.numEmps
+                            Me.todayMgrPostSIRArray(i) += hourMgrPostSIRArray(i)
+                            Me.todayEmpPostSIRArray(i) += hourEmpPostSIRArray(i)
+                        Next
 
                         ' Flush the arrays
                         hourEmpPostSIRArray = New Double(Me.numEmps) {}
@@ -2820,8 +2822,10 @@ Public Class hourlyDataCalculator
                     Next
                 End If
                 ' Flush the arrays
-                Me.todayMgrPostSIRArray(mgrID) += hourMgrPostSIRArray(mgrID)
-                Me.todayEmpPostSIRArray(empID) += hourEmpPostSIRArray(empID)
+                For i As Integer = 0 To Me.numEmps
+                    Me.todayMgrPostSIRArray(i) += hourMgrPostSIRArray(i)
+                    Me.todayEmpPostSIRArray(i) += hourEmpPostSIRArray(i)
+                Next
                 hourEmpPostSIRArray = New Double(Me.numEmps) {}
                 hourMgrPostSIRArray = New Double(Me.numEmps) {}
                 Me.flaggedRows = ""
@@ -3044,8 +3048,10 @@ Public Class hourlyDataCalculator
                             pStatusHistory = ""
                         End If
                         ' 11-11-08
-                        Me.todayMgrPreSIRArray(mgrID) += hourMgrPreSIRArray(mgrID)
-                        Me.todayEmpPreSIRArray(empID) += hourEmpPreSIRArray(empID)
+                        For i As Integer = 0 To Me.numEmps
+                            Me.todayMgrPreSIRArray(i) += hourMgrPreSIRArray(i)
+                            Me.todayEmpPreSIRArray(i) += hourEmpPreSIRArray(i)
+                        Next
 
                         ' 11-11-08
                         ' Flush the arrays
@@ -3097,8 +3103,10 @@ Public Class hourlyDataCalculator
                 Next
 
                 ' Flush the arrays
-                Me.todayMgrPreSIRArray(mgrID) += hourMgrPreSIRArray(mgrID)
-                Me.todayEmpPreSIRArray(empID) += hourEmpPreSIRArray(empID)
+                For i As Integer = 0 To Me.numEmps
+                    Me.todayMgrPreSIRArray(i) += hourMgrPreSIRArray(i)
+                    Me.todayEmpPreSIRArray(i) += hourEmpPreSIRArray(i)
+                Next
                 hourEmpPreSIRArray = New Double(Me.numEmps) {}
                 hourMgrPreSIRArray = New Double(Me.numEmps) {}
                 Me.flaggedRows = ""
