@@ -3269,7 +3269,7 @@ Public Class hourlyDataCalculator
                 If Me.prevDate <> hourString And Me.prevDate <> "0000-00-00 00:00:00" Then
                     ' 7-24-08 -v-
                     Dim query As String
-                    query = "SELECT SUM(comp) FROM orders_comps WHERE (CONVERT(varchar(max),YEAR(datetime_inserted)) + '-' + CONVERT(varchar(max),MONTH(datetime_inserted)) + '-' + CONVERT(varchar(max),DAY(datetime_inserted)) + ' ' + CONVERT(varchar(max),DATEPART(hh, datetime_inserted)) + ':00:00') = '" + hourString + "';"
+                    query = "SELECT SUM(comp) FROM orders_comps WHERE (CONVERT(varchar(max),YEAR(datetime_inserted)) + '-' + CONVERT(varchar(max),MONTH(datetime_inserted)) + '-' + CONVERT(varchar(max),DAY(datetime_inserted)) + ' ' + CONVERT(varchar(max),DATEPART(hh, datetime_inserted)) + ':00:00') = '" + Me.prevDate + "';"
                     Dim period_reader2 As SqlDataReader
                     connectCon2.Open()
                     myCommand2 = New SqlCommand(query, connectCon2)
