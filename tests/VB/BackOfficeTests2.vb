@@ -157,6 +157,14 @@ Public Class BackOfficeTests2
     End Sub
 
     <Fact>
+    Public Sub EndOfDayBooksTheHourlySalesUnderItsEndOfDay()
+        Dim q = Db("backoffice2_eod_id", "UPDATE settings_pos SET eod_print = 'Y'", "INSERT INTO end_of_day (manager_id, date) VALUES (1, '20000101000000')",
+                   "INSERT INTO orders (status, order_id, invoice_id, method, subtotal, grand_total, cash_paid, order_date, order_datetime) VALUES ('C', 1, 1, 'T', 10, 10.8, 10.8, '" & Format(Now, "yyyyMMddHHmmss") & "', CURRENT_TIMESTAMP)")
+        ClickOn(Main(), "btnEOD")
+        Assert.Equal("2", q.SelectString("SELECT CONVERT(varchar(9), eod_id) FROM hourly_gross", 0))
+    End Sub
+
+    <Fact>
     Public Sub EndOfDayWithNoOpenOrderPrintsAnEmptyHourlyReport()
         Dim q = Db("backoffice2_eod_hourly", "UPDATE settings_pos SET eod_hourly = 'Y'")
         ClickOn(Main(), "btnEOD")
