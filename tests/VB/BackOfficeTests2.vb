@@ -455,6 +455,12 @@ Public Class BackOfficeTests2
         Assert.Equal(-30D, q.SelectDecimal("SELECT MIN(cash_paid) FROM tills_employees WHERE employee_id = 1 AND cash_paid > -50", 0))
     End Sub
     <Fact>
+    Public Sub TransferFundsWithAnEmptyAmountAsksForIt()
+        Db("backoffice2_transfer_empty")
+        ClickOn(Main(), "btnTransferFunds", S(Of frmTransferBank)("btnTransfer"), S(Of frmTransferBank)("Button2"))
+        Assert.Equal({"Enter an amount in every box."}, Messages.ToArray())
+    End Sub
+    <Fact>
     Public Sub ScheduledOrdersOfTheDayArePrinted()
         Dim q = Db("backoffice2_sched", "UPDATE settings_pos SET print_scheduled_time = '0000', print_scheduled_printer = 'Kitchen1', station1 = 'Kitchen', station1_active = 'Y', sched_10 = '90'",
                    "UPDATE settings_terminals SET num_printers = '1', printer1_takeout = 'Kitchen'",
