@@ -125,6 +125,13 @@ Public Class BackOfficeTests2
         Assert.Equal(-20D, q.SelectDecimal("SELECT cash_read FROM tills_register_log WHERE till_id = 1", 0))
         Assert.Contains("100.00", q.SelectString("SELECT receipt FROM printer_receipts WHERE receipt LIKE '%Till%' ORDER BY receipt_id DESC", 0))
     End Sub
+    <Fact>
+    Public Sub SecondTillClosedPrintsItsOwnDrawer()
+        Dim q = Db("backoffice2_till2", "UPDATE settings_terminals SET dual_till = 'Y'", "UPDATE settings_pos SET print_close_till = 'Y'",
+                   "INSERT INTO employees_privaledges (employee_id, till_close_own, till_bank_close_all) VALUES (1, 'Y', 'Y')", "INSERT INTO tills_register (terminal, register_id) VALUES ('0001', 2)")
+        ClickOn(Main(), "btnTillManager", {S(Of frmTillBankMgr)("btnTill2")}.Concat(Password("1234")).Concat({S(Of frmTillBankMgr)("Button1")}).ToArray())
+        Assert.Contains("Drawer #2", q.SelectString("SELECT receipt FROM printer_receipts WHERE receipt LIKE '%Till Reference%'", 0))
+    End Sub
     ''' <summary>MiraZo's own My.Settings (Friend): what the program holds in memory and reloads from disk on start.</summary>
     Private Shared Function Settings() As Configuration.ApplicationSettingsBase
         Return CType(GetType(frmLogin).Assembly.GetType("MiraZo.My.MySettings").GetProperty("Default", Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing), Configuration.ApplicationSettingsBase)
