@@ -225,6 +225,15 @@ Public Class BackOfficeTests
     End Sub
 
     <Fact>
+    Public Sub VipRewardOfExactlyTheAvailablePointsCanBeChosen()
+        Db("backoffice_vip_reward", "INSERT INTO customers_vip (card_num) VALUES ('5001')", "INSERT INTO customers_vip_points (vip_card_id, points) VALUES (1, 50)",
+           "INSERT INTO coupons_advanced (title, condition_coup, condition_variable, start_date, expiration_date, vip) VALUES ('Pie', 'VP', '50', '20000101', '29991231', 'Y')")
+        Dim enabled As Boolean
+        FormDriver.Drive(New frmVip(1) With {.formMain = New frmMain With {.formLogin = Login()}}, Sub() enabled = Find(Of frmVip)("flwCoups").Controls(0).Enabled, CloseForm(Of frmVip)())
+        Assert.True(enabled)
+    End Sub
+
+    <Fact>
     Public Sub ReservationTakesADeposit()
         Dim q = Db("backoffice_reservation", CashSetup.Concat({"INSERT INTO customers (fname, lname) VALUES (ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE', 'Ann'), ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE', 'Lee'))"}).ToArray())
         Dim main As New frmMain With {.formLogin = Login()}
