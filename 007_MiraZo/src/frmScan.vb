@@ -429,9 +429,9 @@ Public Class frmScan
 
     ''' <summary>
     ''' An OK result with numeric text sets the line's quantity, and Abort deletes the line.
-    ''' SelectedRows(0) depends on the designer's FullRowSelect and MultiSelect = False.
     ''' </summary>
     Private Sub dgvCart_CellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvCart.CellClick
+        If e.RowIndex < 0 Then Return
 
         txtQty.Text = ""
 
@@ -445,7 +445,7 @@ Public Class frmScan
 
                     Dim mUniqueID As Integer
 
-                    mUniqueID = dgvCart.SelectedRows(0).Cells(0).Value
+                    mUniqueID = dgvCart.Rows(e.RowIndex).Cells(0).Value
 
                     mSQL = "UPDATE pending_order SET quantity = @quantity WHERE unique_id = @uniqueID"
 
@@ -476,7 +476,7 @@ Public Class frmScan
                 'Delete item "by hand" here.
                 Dim mUniqueID As Integer
 
-                mUniqueID = dgvCart.SelectedRows(0).Cells(0).Value
+                mUniqueID = dgvCart.Rows(e.RowIndex).Cells(0).Value
 
                 mSQL = "DELETE FROM pending_order WHERE unique_id = " & mUniqueID
 
