@@ -91,7 +91,7 @@ Public Class frmEndofDay
 
         'Close Tills
         'Server connection
-        SQL = "SELECT till_id, terminal, employee_id FROM tills_register WHERE status = 'O'"
+        SQL = "SELECT till_id, terminal, employee_id, register_id FROM tills_register WHERE status = 'O'"
         Try
             myConn = New SqlConnection(MELRATRA.Security.returnConnStr(""))
             myConn.Open()
@@ -132,7 +132,7 @@ Public Class frmEndofDay
 
                 ' Each till's report is appended, so a single print job covers every till closed
                 ' here.
-                TillReport &= Till.CloseTillReport(myReader.GetValue(1), 1, myReader.GetValue(2), chars, myReader.GetValue(0), formMain.feeGroup)
+                TillReport &= Till.CloseTillReport(myReader.GetValue(1), myReader.GetValue(3), myReader.GetValue(2), chars, myReader.GetValue(0), formMain.feeGroup)
 
             End While
             myReader.Close()
