@@ -133,10 +133,11 @@ Public Class Credit
                                 conn_user.Close()
                                 conn_user.Dispose()
                             Catch ex As Exception
-                                ' The failure is logged and the loop moves on to the next job. The
-                                ' logged mSQL is the last statement built.
+                                ' The failure is logged and passed on, so the job's share does not fall
+                                ' to the row's user. The logged mSQL is the last statement built.
                                 AppEventLog(ex, mSQL)
                                 conn_user.Dispose()
+                                Throw
                             End Try
                             ' Each person clocked in as the job gets tip_split / user_count, so
                             ' 3.00 among two gives 1.50 each. With user_count 0 nothing is paid
@@ -180,10 +181,11 @@ Public Class Credit
                         conn_job.Close()
                         conn_job.Dispose()
                     Catch ex As Exception
-                        ' A failure here skips the remaining jobs of this transaction, but the
-                        ' remainder insert below still runs.
+                        ' A failure here is passed on to the outer Catch, which ends the run, so
+                        ' no remainder is booked to the row's user.
                         AppEventLog(ex, mSQL)
                         conn_job.Dispose()
+                        Throw
                     End Try
 
                     'end tip by job splitting, start split by individual
