@@ -245,9 +245,9 @@ Partial Public Class Orders
                 Else
                     item_string = mReader.GetValue(1) & space_string & mReader.GetString(2)
                 End If
-                ' Text of 33 or more characters is cut to 31. Text of exactly 32 is kept.
+                ' Text of 33 or more characters is cut to 32. Text of exactly 32 is kept.
                 If item_string.Length > 32 Then
-                    item_string = item_string.Substring(0, 31)
+                    item_string = item_string.Substring(0, 32)
                 End If
 
                 'Seat Layout
