@@ -276,7 +276,7 @@ Partial Public Class Orders
             ' The top and bottom borders are a fixed 42 stars, while the side rows follow chars,
             ' so the box lines up only when chars is 42.
             receipt_string = receipt_string & chr27.Value & "|N" & "******************************************" & vbNewLine
-            receipt_string = receipt_string & MakePrintString(chars, "*", "*")
+            receipt_string = receipt_string & MakePrintString(chars, "*", "*") & vbNewLine
 
             mSQL = "SELECT line_text FROM receipt_lines ORDER BY line_num"
             Try
