@@ -84,6 +84,9 @@ Partial Public Class Orders
             mConn.Dispose()
             ErrorLog.AppEventLog(ex, "")
             Return
+        Finally
+            If mReader IsNot Nothing AndAlso Not mReader.IsClosed Then mReader.Close()
+            mConn.Dispose()
         End Try
 
         ' These updates sit after the Try and are skipped when copying lines to sales_items
