@@ -29,20 +29,21 @@ Public Class RegistryReader
 
   Sub SetValue(ByVal value As String, content As String)
     Dim softwareKey As RegistryKey = Registry.CurrentUser.OpenSubKey(key, True)
+    Dim myKey As RegistryKey = Nothing
 
     Try
-      Dim myKey As RegistryKey = softwareKey.OpenSubKey(subKey, True)
+      myKey = softwareKey.OpenSubKey(subKey, True)
 
       If IsNothing(myKey) Then
         myKey = softwareKey.CreateSubKey(subKey)
       End If
       ' The value is stored as a registry string.
       myKey.SetValue(value, content)
-
-      softwareKey.Close()
-      myKey.Close()
     Catch ex As Exception
       ErrorLog.AppEventLog(ex, "")
+    Finally
+      If myKey IsNot Nothing Then myKey.Close()
+      If softwareKey IsNot Nothing Then softwareKey.Close()
     End Try
 
   End Sub
