@@ -141,6 +141,7 @@ Partial Public Class Orders
                     Catch tempEx As MySqlException
                         tempMySqlConn.Dispose()
                         AppEventLog(tempEx, "")
+                        receiptStr &= "*** RECEIPT INCOMPLETE ***" & vbNewLine
                     End Try
 
                 End If
@@ -161,6 +162,7 @@ Partial Public Class Orders
         Catch ex
             mConn.Dispose()
             AppEventLog(ex, "")
+            receiptStr &= "*** RECEIPT INCOMPLETE ***" & vbNewLine
         End Try
 
 
