@@ -165,6 +165,23 @@ Public Class MelratraTests
         Assert.Equal("5|2|9:0-17:30", q.SelectString("SELECT CONVERT(varchar(5), employee_id) + '|' + CONVERT(varchar(5), job_id) + '|' + CONVERT(varchar(5), start_hour) + ':' + CONVERT(varchar(5), start_min) + '-' + CONVERT(varchar(5), end_hour) + ':' + CONVERT(varchar(5), end_min) FROM employees_schedules_data WHERE schedule_id = " & scheduleID))
     End Sub
 
+    ' The service approves a schedule again with a new date: its old row is replaced and takes its shifts with it.
+    <Fact>
+    Public Sub ScheduleApprovedAgainIsSyncedWithoutItsOldShifts()
+        Dim q As New MELRATRA.Query(connStr)
+        q.NonQuery("DELETE FROM settings_api")
+        q.NonQuery("INSERT INTO settings_api (api_id, api_key, location_id) VALUES ('L1', ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE', 'k-123'), '9')")
+        For Each approved As String In {"2026-12-17 09:30:00", "2026-12-18 10:00:00"}
+            Dim port As Integer = StartWebApi("{""locations"":[{""api_id"":""L1"",""api_key"":""k-123""}]," &
+                """schedules"":[{""schedID"":8,""start_date"":""2026-12-21"",""date_approved"":""" & approved & """,""date_created"":""20261216"",""manager_approved"":3,""status"":""A""}]," &
+                """shifts"":[{""schedID"":8,""day_of_week"":""Mon"",""empID"":5,""jobID"":2,""start_hour"":""09"",""start_min"":""00"",""end_hour"":""17"",""end_min"":""30"",""status"":""A"",""work_date"":""2026-12-21""}]}")
+            q.NonQuery("UPDATE settings_api SET api_url = '127.0.0.1:" & port & "/api/'")
+            Call New MELRATRA.ScheduleGofer(connStr, "T1").SyncSchedule()
+        Next
+        Assert.Equal("20261218100000", q.SelectString("SELECT date_approved FROM employees_schedules WHERE start_date = '20261221'", 0))
+        Assert.Equal(0, q.SelectInteger("SELECT COUNT(*) FROM employees_schedules_data WHERE schedule_id NOT IN (SELECT schedule_id FROM employees_schedules)", 0))
+    End Sub
+
     <Fact>
     Public Sub ReturnTimeStampGivesUnixSeconds()
         Dim local As Date = DateTimeOffset.FromUnixTimeSeconds(1577836800).LocalDateTime
