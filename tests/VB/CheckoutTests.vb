@@ -102,6 +102,19 @@ Public Class CheckoutTests
         Assert.Equal("0.00|20.00|20.00", q.SelectString("SELECT CONVERT(varchar(20), cash_paid) + '|' + CONVERT(varchar(20), giftcard_paid) + '|' + CONVERT(varchar(20), grand_total) FROM orders WHERE order_id = " & orderID, 0))
     End Sub
 
+    ' Customer 4's VIP card earns 2 points for each whole 50.00 spent: 130.00 holds two, not three.
+    <Fact>
+    Public Sub VipCardEarnsPointsForEachWholeSpendCondition()
+        For Each s As String In {"INSERT INTO customers (active) VALUES ('Y'), ('Y'), ('Y'), ('Y')", "UPDATE customers SET vip_card_id = 7 WHERE customer_id = 4",
+                                 "INSERT INTO customers_vip_points_qualifier (type, points_received, points_condition, date) VALUES ('D', 2, 50, '20000101000000')"}
+            Assert.True(q.NonQuery(s), s)
+        Next
+        main._CustID = 4
+        Checkout(130D, Key(Of frmCheckout)("txtInput", "130"), Press(Of frmCheckout)("btnCash"), Press(Of frmChange)("btnOK"))
+
+        Assert.Equal(4, q.SelectInteger("SELECT SUM(points) FROM customers_vip_points WHERE vip_card_id = 7", 0))
+    End Sub
+
     ''' <summary>Opens the coupon panel from Checkout Functions, presses the coupon of the given title and takes the steps after.</summary>
     Private Shared Function Coupon(ByVal title As String, ParamArray after() As Action) As Action()
         Return {Press(Of frmCheckout)("Button4"), Press(Of frmCheckout)("Button33"),
