@@ -548,9 +548,9 @@ Partial Public Class Orders
                             End If
 
 
-                            ' The option text is added to optionsStr both before and after the
-                            ' length check, so each option counts twice toward the 24-character
-                            ' limit.
+                            ' The option text is added to optionsStr before the length check, so
+                            ' each option counts once toward the 24-character limit; a wrapped
+                            ' line starts with it.
                             optionsStr = optionsStr & optName & optModifier & rdr.GetString(0) & itemPrice
 
                             'count the string length to verify it is 24 characters or less.
@@ -558,12 +558,9 @@ Partial Public Class Orders
                                 'Add an optModifyStr to allow enough space for further options (if there is any)
                                 optStr &= vbNewLine & optModifyStr
                                 priProtect = 0
-                                optionsStr = ""
+                                optionsStr = optName & optModifier & rdr.GetString(0) & itemPrice
                             End If
                             optStr = optStr & optName & optModifier & rdr.GetString(0) & itemPrice
-
-
-                            optionsStr = optionsStr & optName & optModifier & rdr.GetString(0) & itemPrice
                         Else
 
                             ' Without commas, each option gets its own indented line ending in a
