@@ -300,7 +300,7 @@ Partial Public Class Orders
             ' printed with appetizers before the rest, ordered by seat.
             If GetSetting("kitchen_group", "settings_pos", False, "") = "Y" Then
                 'loop thru seat
-                temp = "SELECT seat FROM pending_order WHERE id = '" & orderID & "' AND " & stat4 & " AND (printer1 = '" & stationID & "' OR printer2 = '" & stationID & " ') GROUP BY seat ORDER BY seat"
+                temp = "SELECT seat FROM pending_order WHERE id = '" & orderID & "' AND " & stat4 & " AND (printer1 = '" & stationID & "' OR printer2 = '" & stationID & "' OR printer3 = '" & stationID & "') GROUP BY seat ORDER BY seat"
                 Dim sqlConnection1 As New SqlConnection(mConnString)
                 Dim sqlQuery As SqlCommand
                 Dim sqlReader As SqlDataReader
@@ -393,7 +393,7 @@ Partial Public Class Orders
                                 ' appears only when the row has at least one option.
                                 lastUID = 0
 
-                                temp = "SELECT unique_id, quantity FROM pending_order WHERE id = " & orderID & " AND " & stat4 & " AND (printer1 = '" & stationID & "' OR printer2 = '" & stationID & "') AND itemID = '" & mReader.GetValue(4) & "' AND seat = " & mReader.GetValue(10)
+                                temp = "SELECT unique_id, quantity FROM pending_order WHERE id = " & orderID & " AND " & stat4 & " AND (printer1 = '" & stationID & "' OR printer2 = '" & stationID & "' OR printer3 = '" & stationID & "') AND itemID = '" & mReader.GetValue(4) & "' AND seat = " & mReader.GetValue(10)
 
                                 Try
                                     sqlConnection3.Open()
