@@ -311,6 +311,8 @@ Partial Public Class Orders
                     ' No seat with a matching item means nothing for this station, and the ticket
                     ' is abandoned.
                     If Not sqlReader.HasRows() Then
+                        sqlReader.Close()
+                        sqlConnection1.Dispose()
                         Return ""
                     End If
 
