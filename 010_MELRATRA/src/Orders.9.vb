@@ -322,7 +322,7 @@ Partial Public Class Orders
                         ' combined count. Options are then read per underlying row through the
                         ' unique_id query below. Column map: 1 quantity, 2 name, 3 price, 4
                         ' itemID, 5 printed, 7 and 8 printer1 and printer2, 10 seat, 11 printer3.
-                        temp = "SELECT null, SUM(quantity), item_name, price, itemID, printed, print_priority, printer1, printer2, special_id, seat, printer3 FROM pending_order WHERE id = '" & orderID & "' AND " & stat4 & " AND (printer1 = '" & stationID & "' OR printer2 = '" & stationID & "' OR printer3 = '" & stationID & "') AND seat = " & sqlReader.GetValue(0) & " GROUP BY itemID ORDER BY print_priority"
+                        temp = "SELECT null, SUM(quantity), MAX(item_name), MAX(price), itemID, MIN(CASE WHEN printed = 'E' OR printed = 'X' THEN 'E' ELSE printed END), MIN(print_priority), MAX(printer1), MAX(printer2), MAX(special_id), seat, MAX(printer3) FROM pending_order WHERE id = '" & orderID & "' AND " & stat4 & " AND (printer1 = '" & stationID & "' OR printer2 = '" & stationID & "' OR printer3 = '" & stationID & "') AND seat = " & sqlReader.GetValue(0) & " GROUP BY itemID, seat ORDER BY MIN(print_priority)"
 
                         Try
                             mConn = New SqlConnection(mConnString)
