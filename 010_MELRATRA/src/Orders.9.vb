@@ -435,7 +435,7 @@ Partial Public Class Orders
                                                     optionName = "-" & optionName & "-"
                                                 End If
 
-                                                If reader2.GetValue(3) <> 0 Then optionName = optionName & reader2.GetString(3) & " "
+                                                If reader2.GetValue(3) <> 0 Then optionName = optionName & reader2.GetValue(3) & " "
 
 
                                                 ' optionID 0 marks an option that gets the "CO "
