@@ -462,16 +462,15 @@ Partial Public Class Orders
                                                     tempComma += modifier & optionName & reader2.GetString(0) & optPrice
 
                                                     ' In comma mode tempComma tracks the text on the
-                                                    ' current line. Once it passes 24 characters a new
-                                                    ' indented line is started.
+                                                    ' current line, each option once. Once it passes 24
+                                                    ' characters a new indented line starts with it.
                                                     If tempComma.Length > 24 Then
                                                         tempoptions += Chr(13) & Chr(10) & tempHead
                                                         tempRows = 0
-                                                        tempComma = ""
+                                                        tempComma = modifier & optionName & reader2.GetString(0) & optPrice
                                                     End If
 
                                                     tempoptions += modifier & optionName & reader2.GetString(0) & optPrice
-                                                    tempComma += modifier & optionName & reader2.GetString(0) & optPrice
                                                 Else
                                                     tempoptions += tempHead & modifier & optionName & reader2.GetString(0) & optPrice & Chr(13) & Chr(10)
                                                 End If
