@@ -480,7 +480,7 @@ Partial Public Class Orders
                                             reader2.Close()
                                             sqlConnection2.Close()
                                             sqlConnection2.Dispose()
-                                        Catch ex As SqlException
+                                        Catch ex As Exception
                                             sqlConnection2.Dispose()
                                             AppEventLog(ex, "")
                                         End Try
