@@ -369,7 +369,7 @@ Partial Public Class Orders
                                         optionReader2.Close()
                                         oConnection.Close()
                                         oConnection.Dispose()
-                                    Catch ex As MySqlException
+                                    Catch ex As Exception
                                         oConnection.Dispose()
                                         AppEventLog(ex, "")
                                     End Try
