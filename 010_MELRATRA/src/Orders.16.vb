@@ -808,7 +808,7 @@ Partial Public Class Orders
                 trans_conn.Dispose()
             Catch ex As Exception
                 ErrorLog.AppEventLog(ex, trans_sql)
-                mConn.Dispose()
+                trans_conn.Dispose()
             End Try
 
             vReport &= vbCrLf & Chr(27) & "|cA" & Chr(27) & "|bC" & "Fee Group" & vbCrLf & Chr(27) & "|N"
