@@ -573,7 +573,7 @@ Partial Public Class Orders
                 connection.Dispose()
             Catch ex As Exception
                 ErrorLog.AppEventLog(ex, selectString)
-                mConn.Dispose()
+                connection.Dispose()
             End Try
 
             printString2 &= vbCrLf & FSTR.Value & "|cA" & _
