@@ -621,7 +621,7 @@ Partial Public Class Orders
 
 			Catch ex As Exception
 				ErrorLog.AppEventLog(ex, Str)
-				mConn.Dispose()
+				sqlConnection1.Dispose()
 			End Try
 
 			outString += vbNewLine & Chr(27) & "|cA" & Chr(27) & "|bCFee Group" & vbNewLine & Chr(27) & "|N"
