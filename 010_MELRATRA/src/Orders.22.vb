@@ -94,6 +94,7 @@ Partial Public Class Orders
                 Catch ex As Exception
                     ErrorLog.AppEventLog(ex, query2)
                     mConn2.Dispose()
+                    Continue While
                 End Try
 
                 ' The check on zero sales avoids dividing by zero. For example, 54 / 600 * 100 = 9
