@@ -92,6 +92,7 @@ Partial Public Class Orders
 
                     '// CLOSE CONNECTION
                     conn2.Dispose()
+                    Continue While
                 End Try
                 ' Guards the division when gross is zero. Otherwise labour is a share of gross
                 ' sales, so 450 labour over 3000 gross gives 15.
