@@ -141,7 +141,7 @@ Public Class Tills
             Do While mReader.Read
                 mSQL = "INSERT INTO tills_register_trans (till_id, terminal, register_id, employee_id, cash_paid, credit_paid, check_paid, giftcard_paid, tips, trans_date, invoice_id, trans_datetime) VALUES ('" & toTillID & "','" & Replace(toTerminal, "'", "''") & "','" & _
                        toRegisterID & "','" & fromEmployeeID & "','" & mReader.GetDecimal(0) & "','" & mReader.GetDecimal(1) & "','" & mReader.GetDecimal(2) & "','" & _
-                       mReader.GetDecimal(3) & "','" & mReader.GetDecimal(4) & "','" & mReader.GetDecimal(5) & "','" & mReader.GetDecimal(6) & "', CURRENT_TIMESTAMP)"
+                       mReader.GetDecimal(3) & "','" & mReader.GetDecimal(4) & "','" & mReader.GetValue(5) & "','" & mReader.GetValue(6) & "', CURRENT_TIMESTAMP)"
                 Call mQuery.NonQuery(mSQL)
             Loop
             mReader.Close()
