@@ -85,7 +85,7 @@ Partial Public Class Orders
                     "FROM customers_addresses WHERE address_id = " & addressID
                 deliveryAddy = mQuery.SelectString(sql, 0) & "\par" & vbNewLine & mQuery.SelectString(sql, 1)
 
-                OrderType = "Delivery Order" & vbNewLine & custName & "\par" & vbNewLine & custPhone & "\par" & vbNewLine & deliveryAddy & "\par" & vbNewLine & _
+                OrderType = "Delivery Order\par" & vbNewLine & custName & "\par" & vbNewLine & custPhone & "\par" & vbNewLine & deliveryAddy & "\par" & vbNewLine & _
                             "Order should be ready at: " & readyDate
 
             Case "L"
