@@ -343,7 +343,7 @@ Partial Public Class Orders
 
 
                     'get menu_id, then special_name
-                    sql = "SELECT special_id FROM orders_special_id WHERE special_uid = '" & mReader.GetValue(8) & "'"
+                    sql = "SELECT special_id FROM orders_special_id WHERE special_uid = '" & mReader.GetValue(9) & "'"
                     Dim holdMenuID As Integer = mQuery.SelectInteger(sql, 0)
 
                     sql = "SELECT menu_name FROM menu_menus WHERE menu_id = '" & holdMenuID & "'"
