@@ -426,8 +426,9 @@ Partial Public Class Orders
                     connectionMod.Dispose()
 
                 Catch ex As SqlException
-                    connectionMod.Dispose()
                     ErrorLog.AppEventLog(ex, "")
+                Finally
+                    connectionMod.Dispose()
                 End Try
 
             Loop
@@ -437,9 +438,10 @@ Partial Public Class Orders
             mConn.Dispose()
 
         Catch ex As SqlException
-            mConn.Dispose()
             ErrorLog.AppEventLog(ex, "")
 
+        Finally
+            mConn.Dispose()
         End Try
 
         ' Station Items counts only what this ticket lists. Total Items is the caller's figure for
