@@ -427,6 +427,7 @@ Partial Public Class Orders
 
                 Catch ex As SqlException
                     ErrorLog.AppEventLog(ex, "")
+                    Print = Print & "\fs24 *** MODIFIERS NOT AVAILABLE ***\fs20\par" & vbNewLine
                 Finally
                     connectionMod.Dispose()
                 End Try
