@@ -416,9 +416,10 @@ Partial Public Class Orders
                     mConnOption.Close()
                     mConnOption.Dispose()
                 Catch oEx As MySqlException
-                    mConnOption.Dispose()
                     AppEventLog(oEx, "")
                     Throw
+                Finally
+                    mConnOption.Dispose()
                 End Try
 
             Loop
@@ -426,9 +427,10 @@ Partial Public Class Orders
             mConn.Close()
             mConn.Dispose()
         Catch oEx As MySqlException
-            mConn.Dispose()
             AppEventLog(oEx, "")
             Throw
+        Finally
+            mConn.Dispose()
         End Try
 
         ' The footer is added after all item rows have been read.
