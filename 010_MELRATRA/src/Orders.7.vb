@@ -174,7 +174,7 @@ Partial Public Class Orders
         ' With kitchen_group set to "Y", items are grouped under each seat. Otherwise they are
         ' split into appetisers and entrees, then ordered by seat.
         If mQuery.GetSetting("kitchen_group", "settings_pos", False, "") = "Y" Then
-            query = "SELECT seat FROM pending_order WHERE id = '" & orderID & "' AND " & myPrinted & " AND (printer1 = '" & stationID & "' OR printer2 = '" & stationID & " ') GROUP BY seat ORDER BY seat"
+            query = "SELECT seat FROM pending_order WHERE id = '" & orderID & "' AND " & myPrinted & " AND (printer1 = '" & stationID & "' OR printer2 = '" & stationID & "' OR printer3 = '" & stationID & "') GROUP BY seat ORDER BY seat"
             Dim conn As New SqlConnection(mConnString)
             Dim comm As SqlCommand
             Dim reader As SqlDataReader
@@ -279,7 +279,7 @@ Partial Public Class Orders
                             Dim lastOption As Integer = 0
                             ' This query selects every underlying row for the grouped item on this
                             ' seat, so options and printed flags are handled per row.
-                            query = "SELECT unique_id, quantity FROM pending_order WHERE id = " & orderID & " AND " & myPrinted & " AND (printer1 = '" & stationID & "' OR printer2 = '" & stationID & "') AND itemID = '" & mReader.GetValue(4) & "' AND seat = " & mReader.GetValue(10)
+                            query = "SELECT unique_id, quantity FROM pending_order WHERE id = " & orderID & " AND " & myPrinted & " AND (printer1 = '" & stationID & "' OR printer2 = '" & stationID & "' OR printer3 = '" & stationID & "') AND itemID = '" & mReader.GetValue(4) & "' AND seat = " & mReader.GetValue(10)
                             Try
                                 connMod.Open()
                                 command = New SqlCommand(query, connMod)
