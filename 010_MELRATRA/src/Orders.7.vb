@@ -192,7 +192,7 @@ Partial Public Class Orders
                     ' SUM(quantity) grouped by itemID prints the same item on one seat as a single
                     ' line with the combined quantity. The individual rows are fetched again below
                     ' so their options can be printed and each row can be marked.
-                    query = "SELECT null, SUM(quantity), item_name, price, itemID, printed, print_priority, printer1, printer2, special_id, seat, printer3 FROM pending_order WHERE id = '" & orderID & "' AND " & myPrinted & " AND (printer1 = '" & stationID & "' OR printer2 = '" & stationID & "' OR printer3 = '" & stationID & "') AND seat = " & reader.GetValue(0) & " GROUP BY itemID ORDER BY print_priority"
+                    query = "SELECT null, SUM(quantity), MAX(item_name), MAX(price), itemID, MIN(CASE WHEN printed = 'E' OR printed = 'X' THEN 'E' ELSE printed END), MIN(print_priority), MAX(printer1), MAX(printer2), MAX(special_id), seat, MAX(printer3) FROM pending_order WHERE id = '" & orderID & "' AND " & myPrinted & " AND (printer1 = '" & stationID & "' OR printer2 = '" & stationID & "' OR printer3 = '" & stationID & "') AND seat = " & reader.GetValue(0) & " GROUP BY itemID, seat ORDER BY MIN(print_priority)"
 
 
                     Try
