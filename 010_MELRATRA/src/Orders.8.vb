@@ -196,7 +196,7 @@ Partial Public Class Orders
 
         ' The first pass takes rows with item_id = 0. The second pass takes rows with itemID <> 0,
         ' grouped and ordered by print_priority.
-        sql = "SELECT SUM(quantity), item_name, itemID, printed, print_priority, printer1, printer2, price, printer3, unique_id FROM pending_order WHERE id = '" & orderID & "' AND " & send & " AND (printer1 = '" & stationID & "' OR printer2 = '" & stationID & "' OR printer3 = '" & stationID & "') AND item_id = 0 GROUP BY unique_id"
+        sql = "SELECT SUM(quantity), item_name, itemID, printed, print_priority, printer1, printer2, price, printer3, unique_id FROM pending_order WHERE id = '" & orderID & "' AND " & send & " AND (printer1 = '" & stationID & "' OR printer2 = '" & stationID & "' OR printer3 = '" & stationID & "') AND item_id = 0 GROUP BY unique_id, item_name, itemID, printed, print_priority, printer1, printer2, price, printer3"
 
         Try
             mConn = New SqlConnection(mConnString)
@@ -441,7 +441,7 @@ Partial Public Class Orders
         i = 0
         ' Quantities are summed per itemID. Ordering by print_priority keeps each priority level
         ' together, so the divider below appears once per level change.
-        sql = "SELECT SUM(quantity), item_name, itemID, printed, print_priority, printer1, printer2, price, printer3, unique_id FROM pending_order WHERE id = '" & orderID & "' AND " & send & " AND (printer1 = '" & stationID & "' OR printer2 = '" & stationID & "' OR printer3 = '" & stationID & "') AND itemID <> 0 GROUP BY itemID ORDER BY print_priority"
+        sql = "SELECT SUM(quantity), MAX(item_name), itemID, MIN(CASE WHEN printed = 'E' OR printed = 'X' THEN 'E' ELSE printed END), MIN(print_priority), MAX(printer1), MAX(printer2), MAX(price), MAX(printer3), MAX(unique_id) FROM pending_order WHERE id = '" & orderID & "' AND " & send & " AND (printer1 = '" & stationID & "' OR printer2 = '" & stationID & "' OR printer3 = '" & stationID & "') AND itemID <> 0 GROUP BY itemID ORDER BY MIN(print_priority)"
 
         Try
             mConn = New SqlConnection(mConnString)
