@@ -516,9 +516,9 @@ Partial Public Class Orders
                 'add to station item count
                 totalItemsStation = totalItemsStation + qty
 
-                'update the printed flag
+                'record the kitchen and print time
                 If mReader.GetValue(5) <= stationID And mReader.GetValue(6) <= stationID And mReader.GetValue(8) <= stationID Then
-                    sql = "UPDATE pending_order SET printed = 'Y', kitchen_id = " & kitchenID & ", datetime_printed = CURRENT_TIMESTAMP WHERE unique_id = '" & mReader.GetValue(9) & "'"
+                    sql = "UPDATE pending_order SET kitchen_id = " & kitchenID & ", datetime_printed = CURRENT_TIMESTAMP WHERE id = '" & orderID & "' AND " & send & " AND (printer1 = '" & stationID & "' OR printer2 = '" & stationID & "' OR printer3 = '" & stationID & "') AND itemID = '" & mReader.GetValue(2) & "'"
                     NonQuery(sql)
                 End If
 
