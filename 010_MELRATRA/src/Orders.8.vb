@@ -367,8 +367,9 @@ Partial Public Class Orders
                                 optionCount += 1
 
                                 ' In comma mode a row's options run on one indented line separated
-                                ' by commas. A new indented line starts once the running text
-                                ' passes 24 characters. Otherwise each option gets its own line.
+                                ' by commas. A new indented line, starting with the option, begins once
+                                ' the running text, each option counted once, passes 24 characters.
+                                ' Otherwise each option gets its own line.
                                 If GetSetting("print_options_comma", "settings_pos", False, "") = "Y" Then
 
                                     If optionCount > 1 Then
@@ -383,11 +384,10 @@ Partial Public Class Orders
                                     If OptionsStr.Length > 24 Then
                                         ModiStr = ModiStr & vbNewLine & str1
                                         optionCount = 0
-                                        OptionsStr = ""
+                                        OptionsStr = option_name & reader2.GetString(0) & optionPrice
                                     End If
 
                                     ModiStr = ModiStr & option_name & reader2.GetString(0) & optionPrice
-                                    OptionsStr = OptionsStr & option_name & reader2.GetString(0) & optionPrice
                                 Else
                                     ModiStr = ModiStr & str1 & option_name & reader2.GetString(0) & optionPrice & vbNewLine
                                 End If
