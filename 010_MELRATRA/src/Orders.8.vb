@@ -345,7 +345,7 @@ Partial Public Class Orders
                                 End If
 
                                 If reader2.GetValue(2) <> 0 Then
-                                    option_name = option_name & reader2.GetString(2) & " "
+                                    option_name = option_name & reader2.GetValue(2) & " "
                                 End If
 
                                 Dim optionPrice As String = ""
@@ -569,7 +569,7 @@ Partial Public Class Orders
                                 End If
 
                                 If reader2.GetValue(2) <> 0 Then
-                                    option_name = option_name & reader2.GetString(2) & " "
+                                    option_name = option_name & reader2.GetValue(2) & " "
                                 End If
 
                                 Dim optionPrice As String = ""
