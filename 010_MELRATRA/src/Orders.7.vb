@@ -310,7 +310,7 @@ Partial Public Class Orders
                                             End If
                                             ' A nonzero qty_mod is appended after the modifier.
                                             If readerModi.GetValue(3) <> 0 Then
-                                                chitString = chitString & readerModi.GetString(3) & " "
+                                                chitString = chitString & readerModi.GetValue(3) & " "
                                             End If
                                             Dim qualCheck As String
                                             ' Options with optionID 0 get the "CO " prefix. Column
@@ -484,7 +484,7 @@ Partial Public Class Orders
                                 chitString = "-" & chitString & "-"
                             End If
                             If readerModi.GetValue(3) <> 0 Then
-                                chitString = chitString & readerModi.GetString(3) & " "
+                                chitString = chitString & readerModi.GetValue(3) & " "
                             End If
                             Dim qualCheck As String
                             If readerModi.GetValue(2) = 0 Then
