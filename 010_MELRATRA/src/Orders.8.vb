@@ -401,8 +401,9 @@ Partial Public Class Orders
                         Catch ex2 As SqlException
                             ' Only SqlException is caught. It is logged and the ticket continues
                             ' without this row's options. Other exceptions propagate.
-                            conn2.Dispose()
                             ErrorLog.AppEventLog(ex2, "")
+                        Finally
+                            conn2.Dispose()
                         End Try
 
                         If GetSetting("print_options_comma", "settings_pos", False, "") = "Y" Then
@@ -419,10 +420,11 @@ Partial Public Class Orders
                     conn1.Dispose()
 
                 Catch ex As SqlException
-                    conn1.Dispose()
                     ' A failure here drops the detail rows and options for this item only. The
                     ' item line itself is already appended.
                     ErrorLog.AppEventLog(ex, "")
+                Finally
+                    conn1.Dispose()
                 End Try
             End While
             'close the reader and connection
@@ -432,8 +434,9 @@ Partial Public Class Orders
         Catch ex As SqlException
             ' A SqlException on the item query is logged, and the ticket is still built with
             ' whatever was appended before it.
-            mConn.Dispose()
             ErrorLog.AppEventLog(ex, "")
+        Finally
+            mConn.Dispose()
         End Try
 
         ' i is reset so the second pass does not draw a divider against the last priority of the
@@ -595,8 +598,9 @@ Partial Public Class Orders
                             conn2.Close()
                             conn2.Dispose()
                         Catch ex2 As SqlException
-                            conn2.Dispose()
                             ErrorLog.AppEventLog(ex2, "")
+                        Finally
+                            conn2.Dispose()
                         End Try
                     End While
 
@@ -606,8 +610,9 @@ Partial Public Class Orders
                     conn1.Dispose()
 
                 Catch ex As SqlException
-                    conn1.Dispose()
                     ErrorLog.AppEventLog(ex, "")
+                Finally
+                    conn1.Dispose()
                 End Try
             End While
             'close the reader and connection
@@ -615,8 +620,9 @@ Partial Public Class Orders
             mConn.Close()
             mConn.Dispose()
         Catch ex As SqlException
-            mConn.Dispose()
             ErrorLog.AppEventLog(ex, "")
+        Finally
+            mConn.Dispose()
         End Try
 
         ' -------------------------------------------------------
