@@ -178,6 +178,19 @@ Public Class OrderTests
         Assert.Equal(1, Rows("SELECT null FROM printer_receipts WHERE type = 'K' AND printer_name = 'Kitchen' AND receipt LIKE '%1    BRG%'"))
     End Sub
 
+    ' With kitchen grouping on, the item's option goes to the kitchen with it.
+    <Fact>
+    Public Sub GroupedKitchenTicketPrintsTheItemsOption()
+        Assert.True(q.NonQuery("UPDATE settings_pos SET kitchen_group = 'Y'"))
+        Assert.True(q.NonQuery("UPDATE menu_options SET option_type = 'O' WHERE option_id = 1"))
+        Click("btnDineIn")
+        Click("btnCat1")
+        Click("btnMenu1")
+        Click("btnOptions1")
+        Click("btnSaveOrder", "btnYes")
+        Assert.Equal(1, Rows("SELECT null FROM printer_receipts WHERE type = 'K' AND printer_name = 'Kitchen' AND receipt LIKE '%Cheese%'"))
+    End Sub
+
     <Fact>
     Public Sub UnavailableMenuIsLeftOffItsCategory()
         Assert.True(q.NonQuery("INSERT INTO menu_menus (cat_id, active, color, hasdinein, hastakeout, hasdelivery, hasbar, hastable, menu_name, slot, sub_items, unavailable, pos_image) VALUES (1, 'Y', 'Blue', 'Y', 'Y', 'Y', 'Y', 'Y', 'Fries', 1, 'N', 'Y', 'N')"))
