@@ -165,29 +165,19 @@ Public Class OrderTests
         Assert.Equal(1, Rows("SELECT null FROM printer_receipts WHERE type = 'K' AND printer_name = 'Kitchen' AND receipt LIKE '%Burger%'"))
     End Sub
 
-    ' With kitchen grouping on, an order of regular items only goes to the kitchen under the item's
-    ' abbreviation.
+    ' With kitchen grouping on, an order of regular items goes to the kitchen under the item's
+    ' abbreviation, with the item's option.
     <Fact>
     Public Sub GroupedKitchenTicketPrintsTheItemByItsAbbreviation()
         Assert.True(q.NonQuery("UPDATE settings_pos SET kitchen_group = 'Y'"))
         Assert.True(q.NonQuery("UPDATE menu_items SET item_abb = 'BRG' WHERE item_id = 1"))
-        Click("btnDineIn")
-        Click("btnCat1")
-        Click("btnMenu1")
-        Click("btnSaveOrder", "btnYes")
-        Assert.Equal(1, Rows("SELECT null FROM printer_receipts WHERE type = 'K' AND printer_name = 'Kitchen' AND receipt LIKE '%1    BRG%'"))
-    End Sub
-
-    ' With kitchen grouping on, the item's option goes to the kitchen with it.
-    <Fact>
-    Public Sub GroupedKitchenTicketPrintsTheItemsOption()
-        Assert.True(q.NonQuery("UPDATE settings_pos SET kitchen_group = 'Y'"))
         Assert.True(q.NonQuery("UPDATE menu_options SET option_type = 'O' WHERE option_id = 1"))
         Click("btnDineIn")
         Click("btnCat1")
         Click("btnMenu1")
         Click("btnOptions1")
         Click("btnSaveOrder", "btnYes")
+        Assert.Equal(1, Rows("SELECT null FROM printer_receipts WHERE type = 'K' AND printer_name = 'Kitchen' AND receipt LIKE '%1    BRG%'"))
         Assert.Equal(1, Rows("SELECT null FROM printer_receipts WHERE type = 'K' AND printer_name = 'Kitchen' AND receipt LIKE '%Cheese%'"))
     End Sub
 
