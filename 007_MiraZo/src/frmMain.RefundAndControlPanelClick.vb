@@ -127,7 +127,7 @@ Partial Public Class frmMain
                     ' The reference is the order ID, then "00", then the ticket ID. For example,
                     ' order 512 with ticket 1 gives "512001". The connection is closed before the
                     ' status is checked, so every outcome below runs with it already closed.
-                    response = paymentAPI.RefundCard(creditAmt, CStr(orderID & "00" & ticketID), offlineMode)
+                    response = paymentAPI.RefundCard(creditAmt, orderID & "00" & ticketID, offlineMode)
                     paymentAPI.CloseConn()
                     Select Case Trim(response._status)
                         Case "CAPTURED", "APPROVED", "PROCESSED"
@@ -151,11 +151,11 @@ Partial Public Class frmMain
                             SQL = "INSERT INTO refunds (timestamp, admin_id, reason, type, amount, terminal) VALUES (@p0, @p1, @p2, @p3, @p4, @p5)"
                             ' On this path the refunds row stores the amount as typed, before tax.
                             ' The shared path stores the total including tax.
-                            ExecuteParameterized(SQL, Time.returnTimeStamp(Now), CStr(managerID), txtReason.Text, type, txtAmount.Text, CStr(My.Settings.terminal))
+                            ExecuteParameterized(SQL, Time.returnTimeStamp(Now), CStr(managerID), txtReason.Text, type, txtAmount.Text, My.Settings.terminal)
                             SQL = "INSERT INTO orders_credit (date, amount, approved, trans_id, auth_code,tip_added,receipt1, receipt2, applied) VALUES (@p0, @p1, @p2, @p3, @p4, 'Y', @p5, @p6, 'Y')"
                             ' The row is marked 'R' with the amount refunded, as the batch report
                             ' reads refunds. tip_added and applied are always 'Y'.
-                            ExecuteParameterized(SQL, stamp, CStr(response._tranAmount), "R", CStr(response._ocTranID), CStr(response._authCode), slipOne, slipTwo)
+                            ExecuteParameterized(SQL, stamp, response._tranAmount, "R", CStr(response._ocTranID), response._authCode, slipOne, slipTwo)
 
                             'make sure they are clocked in
                             If My.Settings.has_till = True Then
@@ -243,7 +243,7 @@ Partial Public Class frmMain
         Notifications.SendNotification("refund", CDec(txtAmount.Text), managerID, 0, 0)
 
         SQL = "INSERT INTO refunds (timestamp, admin_id, reason, type, amount, terminal) VALUES (@p0, @p1, @p2, @p3, @p4, @p5)"
-        ExecuteParameterized(SQL, Time.returnTimeStamp(Now), CStr(managerID), txtReason.Text, type, CStr(refundTotal), CStr(My.Settings.terminal))
+        ExecuteParameterized(SQL, Time.returnTimeStamp(Now), CStr(managerID), txtReason.Text, type, CStr(refundTotal), My.Settings.terminal)
 
         tillID = Till.GetTillUser(userID, My.Settings.terminal)
         ' With no open till for this user, the refund goes to the employee till instead.
