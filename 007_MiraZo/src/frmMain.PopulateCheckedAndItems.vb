@@ -304,7 +304,7 @@ Partial Public Class frmMain
                 btnItem.Height = 71
                 ' In button text a single & marks a mnemonic. Doubling it shows a literal
                 ' ampersand, so "Fish & Chips" shows as written.
-                btnItem.Text = CStr(myReader.GetString(1).Replace("&", "&&"))
+                btnItem.Text = myReader.GetString(1).Replace("&", "&&")
                 ' The "c" format uses the current culture's currency symbol and decimals.
                 If Query.GetSetting("show_price", "settings_pos") = "Y" Then btnItem.Text &= vbNewLine & Format(myReader.GetDecimal(2), "c")
                 ' The stock line is added only when the item is tied to at least one active
@@ -320,7 +320,7 @@ Partial Public Class frmMain
                 End If
                 ' Unavailable items are not filtered out here. They still appear, with a label,
                 ' and keep the ClickItem handler.
-                If CStr(myReader.GetString(3)) = "Y" Then
+                If myReader.GetString(3) = "Y" Then
                     btnItem.Text &= vbNewLine & "-Unavailable-"
                     btnItem.Font = New Font("Microsoft Sans Serif", 9, FontStyle.Bold)
                 End If
@@ -333,7 +333,7 @@ Partial Public Class frmMain
                 ' This is the same button as btnItem, themed after its new Tag is in place.
                 frmLogin.applyButtonTheme(btnMenuList(CInt(myReader.GetValue(4) + 5)))
 
-                If CStr(myReader.GetString(5)) = "Y" Then
+                If myReader.GetString(5) = "Y" Then
 
                     GetItemImage(Application.StartupPath & "/images/custom/s_" & myReader.GetValue(0) & ".jpg", CInt(myReader.GetValue(0)))
                     ' The custom image path is stored on the tag only when pos_image is "Y". Other
