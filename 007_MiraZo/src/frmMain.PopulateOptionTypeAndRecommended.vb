@@ -86,7 +86,7 @@ Partial Public Class frmMain
                     If myReader.GetString(3) = "O" Then state = "Checked"
                 End If
 
-                btnTag = New ButtonTag("btnColorSapphire", CStr(value), CStr(state), "")
+                btnTag = New ButtonTag("btnColorSapphire", value, state, "")
                 btn.Tag = btnTag
                 frmLogin.applyButtonTheme(btnOptionList.Item(count))
                 btn = Nothing
