@@ -24,9 +24,9 @@ Partial Public Class frmMain
         ' than bar.
         condition = orderID <> 0 And Query.NumRows(SQL) <> 0 And tabID <> 0 And method <> "B"
         If condition Then
-            Dim formMELRATRA As New frmConfirm("You are currently working on an order.  If this order is not saved and a new one is started, it will be removed.", False, "Start New Order", "Go To Current Order")
+            Dim confirm As New frmConfirm("You are currently working on an order.  If this order is not saved and a new one is started, it will be removed.", False, "Start New Order", "Go To Current Order")
             Try
-                Dim result As DialogResult = formMELRATRA.ShowDialog()
+                Dim result As DialogResult = confirm.ShowDialog()
                 ' Only "Go To Current Order" (No) keeps the current order. Any other result,
                 ' including closing the dialog, falls through and discards it.
                 If result = Windows.Forms.DialogResult.No Then
@@ -49,7 +49,7 @@ Partial Public Class frmMain
                     Exit Sub
                 End If
             Finally
-                formMELRATRA.Dispose()
+                confirm.Dispose()
             End Try
         End If
 
@@ -247,11 +247,11 @@ Partial Public Class frmMain
                     myConn.Close()
                     myConn.Dispose()
                 Catch ex As SqlException
-                    Dim formMELRATRA As New frmDialog("There has been an error!" & vbNewLine & ex.Message)
+                    Dim dialog As New frmDialog("There has been an error!" & vbNewLine & ex.Message)
                     Try
-                        formMELRATRA.ShowDialog()
+                        dialog.ShowDialog()
                     Finally
-                        formMELRATRA.Dispose()
+                        dialog.Dispose()
                     End Try
                     myConn.Dispose()
                 End Try
@@ -266,11 +266,11 @@ Partial Public Class frmMain
                 ' message states.
                 If Till.GetTillUser(userID, My.Settings.terminal) = 0 Then
                     If Query.GetSetting("bank_dinein", "settings_pos", False, "") <> "Y" Then
-                        Dim formMELRATRA As New frmDialog("You are not assigned to this till and personal banks are not allowed on this order type.")
+                        Dim dialog As New frmDialog("You are not assigned to this till and personal banks are not allowed on this order type.")
                         Try
-                            formMELRATRA.ShowDialog()
+                            dialog.ShowDialog()
                         Finally
-                            formMELRATRA.Dispose()
+                            dialog.Dispose()
                         End Try
                         ' Exiting here happens after the old order was flagged, voided, cancelled
                         ' and logged. orderID still holds the old order's id.
@@ -281,11 +281,11 @@ Partial Public Class frmMain
                 ' With no till on this terminal, a new order can only start when bank_dinein is
                 ' "Y".
                 If Query.GetSetting("bank_dinein", "settings_pos", False, "") <> "Y" Then
-                    Dim formMELRATRA As New frmDialog("Till not configured on this terminal and personal banks are not allowed on this order type.")
+                    Dim dialog As New frmDialog("Till not configured on this terminal and personal banks are not allowed on this order type.")
                     Try
-                        formMELRATRA.ShowDialog()
+                        dialog.ShowDialog()
                     Finally
-                        formMELRATRA.Dispose()
+                        dialog.Dispose()
                     End Try
                     Exit Sub
                 End If
@@ -387,17 +387,17 @@ Partial Public Class frmMain
 
 
                 If Query.GetSetting("numguests_bar", "settings_pos", False, "") = "Y" Then
-                    Dim formMELRATRA As New frmGuests()
-                    formMELRATRA.formMain = Me
+                    Dim guests As New frmGuests()
+                    guests.formMain = Me
                     Try
 
                         ' Cancelling the guest count leaves the screen and the current order
                         ' unchanged.
-                        If formMELRATRA.ShowDialog <> Windows.Forms.DialogResult.OK Then
+                        If guests.ShowDialog <> Windows.Forms.DialogResult.OK Then
                             Exit Sub
                         End If
                     Finally
-                        formMELRATRA.Dispose()
+                        guests.Dispose()
                     End Try
                 End If
 
@@ -514,11 +514,11 @@ Partial Public Class frmMain
                         myConn.Close()
                         myConn.Dispose()
                     Catch ex As SqlException
-                        Dim formMELRATRA As New frmDialog("There has been an error!" & vbNewLine & ex.Message)
+                        Dim dialog As New frmDialog("There has been an error!" & vbNewLine & ex.Message)
                         Try
-                            formMELRATRA.ShowDialog()
+                            dialog.ShowDialog()
                         Finally
-                            formMELRATRA.Dispose()
+                            dialog.Dispose()
                         End Try
                         myConn.Dispose()
                     End Try
