@@ -130,8 +130,8 @@ Partial Public Class frmMain
           ' "N" means the option cannot take the active modifier. The modifier is dropped and its
           ' buttons go back to gray, so the next tap prices the option plainly.
           If Query.SelectString(SQL, 1) = "N" Then
-            Dim daily As New frmDialog("This option can not be used with this modifier.")
-            Try : daily.ShowDialog() : Finally : daily.Dispose() : End Try
+            Dim modifierDialog As New frmDialog("This option can not be used with this modifier.")
+            Try : modifierDialog.ShowDialog() : Finally : modifierDialog.Dispose() : End Try
             modifierPizza = ""
             modifierType = ""
             For Each btn As Button In btnModList
@@ -399,8 +399,8 @@ Partial Public Class frmMain
         SQL = "SELECT " & mValue & ", option_type FROM menu_options WHERE option_id = '" & sender.Tag & "'"
         Dim cost As Decimal = Query.SelectDecimal(SQL, 0)
         If Query.SelectString(SQL, 1) = "N" Then
-          Dim daily As New frmDialog("This option can not be used with this modifier.")
-          Try : daily.ShowDialog() : Finally : daily.Dispose() : End Try
+          Dim modifierDialog As New frmDialog("This option can not be used with this modifier.")
+          Try : modifierDialog.ShowDialog() : Finally : modifierDialog.Dispose() : End Try
           modifierPizza = ""
           modifierType = ""
           For Each btn As Button In btnModList
@@ -1180,8 +1180,8 @@ Partial Public Class frmMain
         SQL = "SELECT " & mValue & ", option_type FROM menu_options WHERE option_id = '" & sender.Tag & "'"
         Dim cost As Decimal = Query.SelectDecimal(SQL, 0)
         If Query.SelectString(SQL, 1) = "N" Then
-          Dim daily As New frmDialog("This option can not be used with this modifier.")
-          Try : daily.ShowDialog() : Finally : daily.Dispose() : End Try
+          Dim modifierDialog As New frmDialog("This option can not be used with this modifier.")
+          Try : modifierDialog.ShowDialog() : Finally : modifierDialog.Dispose() : End Try
           modifierPizza = ""
           modifierType = ""
           For Each btn As Button In btnModList
