@@ -27,7 +27,7 @@ Public Class frmQtySet
             ' of 6 gives 4, and the submit check, quick-picks and ALL all use that count.
             mQuantityLeft = CInt(Math.Floor(QuantityLeft / mQuery.SelectInteger(mSQL, 0)))
 
-            lblQuantity.Text = "Enter Quantity for this Option" & Chr(13) & Chr(10) & "Quantity Remaining: " & Chr(13) & Chr(10)
+            lblQuantity.Text = "Enter Quantity for this Option" & vbCrLf & "Quantity Remaining: " & vbCrLf
 
             mSQL = "SELECT name, value FROM menu_multisets WHERE optionset_id = " & optionsetID & " ORDER BY value"
             Dim conn As SqlConnection = Nothing
@@ -56,7 +56,7 @@ Public Class frmQtySet
             End Try
         Else
             mQuantityLeft = QuantityLeft
-            lblQuantity.Text = "Enter Quantity for this Option" & Chr(13) & Chr(10) & "Quantity Remaining: " & mQuantityLeft
+            lblQuantity.Text = "Enter Quantity for this Option" & vbCrLf & "Quantity Remaining: " & mQuantityLeft
         End If
         ' Quick-picks above the remaining count are hidden, so they never exceed the limit.
         If mQuantityLeft < 50 Then btn50.Visible = False
