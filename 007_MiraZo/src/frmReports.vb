@@ -511,7 +511,7 @@ Public Class frmReports
 
         ' This call is required by the designer.
         InitializeComponent()
-        Call frmLogin.setFormBackground(CType(Me, Form), True)
+        Call frmLogin.setFormBackground(Me, True)
         Call frmLogin.applyTheme(Me.Controls)
 
     End Sub
