@@ -47,18 +47,18 @@ Public Class frmVip
     End Sub
 
     Private Sub btnManual_Click(sender As Object, e As EventArgs) Handles btnManual.Click
-        Dim formPasswordz As New frmPassword("Change Percentage Off for VIP Card", MELRATRA.Security.password_level.vip, MELRATRA.Logs.Classes.VIP, _
-                                             MELRATRA.Logs.Entries.vip_percent, True, "")
-        formPasswordz.formMain = formMain
-        formPasswordz.formLogin = formMain.formLogin
-        Using formPasswordz
-            If formPasswordz.ShowDialog() <> Windows.Forms.DialogResult.OK Then Return
+        Dim formPassword As New frmPassword("Change Percentage Off for VIP Card", MELRATRA.Security.password_level.vip, MELRATRA.Logs.Classes.VIP, _
+                                            MELRATRA.Logs.Entries.vip_percent, True, "")
+        formPassword.formMain = formMain
+        formPassword.formLogin = formMain.formLogin
+        Using formPassword
+            If formPassword.ShowDialog() <> Windows.Forms.DialogResult.OK Then Return
         End Using
 
-        Dim formNumPadZ As New frmNumPad("Enter Percentage Off", False, False)
-        formNumPadZ.textBox = txtPercent
-        Using formNumPadZ
-            If formNumPadZ.ShowDialog() <> Windows.Forms.DialogResult.OK Then Return
+        Dim formNumPad As New frmNumPad("Enter Percentage Off", False, False)
+        formNumPad.textBox = txtPercent
+        Using formNumPad
+            If formNumPad.ShowDialog() <> Windows.Forms.DialogResult.OK Then Return
         End Using
         mSQL = "UPDATE customers_vip SET percent_off = '" & txtPercent.Text.Replace("'", "''") & "' WHERE vip_card_id = " & mVipCardID
         mQuery.NonQuery(mSQL)
