@@ -27,7 +27,7 @@ Public Class frmMenu_Set_Edit
 
     Private Sub frmMenu_Set_Edit_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
-        Dim sa As String
+        Dim setType As String
 
         If mSetID <> 0 Then
 
@@ -37,15 +37,15 @@ Public Class frmMenu_Set_Edit
             mSQL = "SELECT optionset_name, type, required, quantity, print_options, online, multiples, max_multiple, has_dinein, has_takeout, has_delivery, has_table, has_bar, has_forhere, has_togo, has_drivethru, multiset, sort_order, auto_add FROM menu_optionsets WHERE optionset_id = '" & mSetID & "'"
 
             txtSetName.Text = mQuery.SelectString(mSQL, 0)
-            sa = mQuery.SelectString(mSQL, 1)
+            setType = mQuery.SelectString(mSQL, 1)
             ' Type codes map to combo indices O=0, S=1, W=2, the same mapping Button1_Click writes
             ' back. Setting SelectedIndex raises txtType_SelectedIndexChanged, which sets the
             ' visibility of the quantity, multiples and required controls.
-            If sa = "O" Then
+            If setType = "O" Then
                 txtType.SelectedIndex = 0
-            ElseIf sa = "S" Then
+            ElseIf setType = "S" Then
                 txtType.SelectedIndex = 1
-            ElseIf sa = "W" Then
+            ElseIf setType = "W" Then
                 txtType.SelectedIndex = 2
                 lblQuantity.Visible = True
                 txtQuantity.Visible = True
