@@ -529,10 +529,10 @@ Public Class frmSettings
     ''' Clicking the terminal box opens the number pad and hands it the clicked box.
     ''' </summary>
     Private Sub txtEnterNum(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtTerminal.Click
-        Dim tampNumPad As New frmNumPad("", False, False)
-        tampNumPad.textBox = sender
-        tampNumPad.ShowDialog()
-        tampNumPad.Dispose()
+        Dim numPad As New frmNumPad("", False, False)
+        numPad.textBox = sender
+        numPad.ShowDialog()
+        numPad.Dispose()
     End Sub
 
     ''' <summary>
