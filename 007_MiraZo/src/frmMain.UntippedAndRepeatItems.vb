@@ -210,9 +210,8 @@ Partial Public Class frmMain
                 SQL = "SELECT item_name, taxcode, printer1, printer2, printer3 FROM pending_order WHERE unique_id = " & oldUniqueID
                 Cart.AddCustomItem(orderID, price, uniqueID, My.Settings.terminal, Query.EscapeString(Query.SelectString(SQL, 0)), Query.SelectInteger(SQL, 2), Query.SelectInteger(SQL, 3), Query.SelectInteger(SQL, 4), Query.SelectInteger(SQL, 1), ticketID, -1)
             Else
-                Dim price2 As String = "SELECT item_price FROM menu_items WHERE item_id = " & id
-                price = Query.SelectDecimal(price2, 0)
-                Cart.AddItem(orderID, id, price, CInt(Query.SelectInteger(SQL, 2)), uniqueID, My.Settings.terminal, Query.SelectInteger(SQL, 3), Query.SelectInteger(SQL, 4), Query.SelectString(SQL, 5), userID, 9999, False)
+                price = Query.SelectDecimal("SELECT item_price FROM menu_items WHERE item_id = " & id, 0)
+                Cart.AddItem(orderID, id, price, Query.SelectInteger(SQL, 2), uniqueID, My.Settings.terminal, Query.SelectInteger(SQL, 3), Query.SelectInteger(SQL, 4), Query.SelectString(SQL, 5), userID, 9999, False)
             End If
 
             If My.Settings.pole_display = True Then
