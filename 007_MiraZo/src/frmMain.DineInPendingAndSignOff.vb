@@ -177,13 +177,13 @@ Partial Public Class frmMain
         Query.NonQuery(SQL)
 
         Dim pPrint As New Printer(myConnString)
-        Dim coun As Integer = 1
+        Dim slipIndex As Integer = 1
         Dim station As String
         Dim arrayReceipt(9) As String
         ' One cancel slip is built per configured printer. arrayReceipt only has indexes 0 to 9,
         ' so numPrinters must not exceed 10.
-        For coun = 0 To My.Settings.numPrinters - 1
-            Dim printerX As Integer = coun + 1
+        For slipIndex = 0 To My.Settings.numPrinters - 1
+            Dim printerX As Integer = slipIndex + 1
             Select Case printerX
                 Case 1
                     station = Query.GetSetting("station1", "settings_pos", False, "")
@@ -206,9 +206,9 @@ Partial Public Class frmMain
                 Case 10
                     station = Query.GetSetting("station10", "settings_pos", False, "")
             End Select
-            ' Slip index coun pairs with printerX = coun + 1. For example, slot 0 goes to printer
+            ' slipIndex pairs with printerX = slipIndex + 1. For example, slot 0 goes to printer
             ' 1 with the station1 label.
-            arrayReceipt(coun) = cOrder.CreateCancelReceipt(chars, dgvDineIn.SelectedRows(0).Cells(0).Value, dgvDineIn.SelectedRows(0).Cells(1).Value, printerX, station, My.Settings.terminal)
+            arrayReceipt(slipIndex) = cOrder.CreateCancelReceipt(chars, dgvDineIn.SelectedRows(0).Cells(0).Value, dgvDineIn.SelectedRows(0).Cells(1).Value, printerX, station, My.Settings.terminal)
         Next
         Dim printer1, printer2, printer3, printer4, printer5, printer6, printer7, printer8, printer9, printer10 As String
         ' Printer names follow the method of the order being cancelled, read from orders_pending
@@ -406,18 +406,18 @@ Partial Public Class frmMain
     ''' </summary>
     Public Sub subDetectIdle()
         Dim CurPos As POINTAPI
-        Dim bIsident As Boolean = True
+        Dim cursorUnmoved As Boolean = True
         Dim intIdle As Integer
-        CurPos.X = Cursor.Position.X.ToString
-        CurPos.Y = Cursor.Position.Y.ToString
+        CurPos.X = Cursor.Position.X
+        CurPos.Y = Cursor.Position.Y
         ' MousePos starts at 0,0, so the first tick with the cursor anywhere else counts as
         ' movement and starts the idle clock.
         If MousePos.X <> CurPos.X Or MousePos.Y <> CurPos.Y Then
-            bIsident = False
+            cursorUnmoved = False
             MousePos.X = CurPos.X
             MousePos.Y = CurPos.Y
         End If
-        If Not bIsident Then
+        If Not cursorUnmoved Then
             mdtLastKBorMouseEvent = Now
             mbIsIdle = False
         Else
