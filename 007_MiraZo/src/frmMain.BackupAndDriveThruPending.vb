@@ -71,14 +71,13 @@ Partial Public Class frmMain
             pwFrm.Dispose()
         End Try
 
-        Dim friendlyName As FolderBrowserDialog = New FolderBrowserDialog()
-        friendlyName.Description = "Choose a location to save your backup."
-        Dim dlgResult As DialogResult = friendlyName.ShowDialog
-        If dlgResult = Windows.Forms.DialogResult.OK Then
+        Dim folderDialog As FolderBrowserDialog = New FolderBrowserDialog()
+        folderDialog.Description = "Choose a location to save your backup."
+        If folderDialog.ShowDialog = Windows.Forms.DialogResult.OK Then
             ' The folder path is embedded in a T-SQL string, so its quotes are doubled. WITH
             ' FORMAT writes a new media header, overwriting an existing <database>.bak in that
             ' folder.
-            SQL = "BACKUP DATABASE " & My.Settings.database & " TO DISK = '" + Replace(friendlyName.SelectedPath, "'", "''") + "\" + My.Settings.database + ".bak' WITH FORMAT, MEDIANAME = 'Z_SQLServerBackups', NAME = 'Full Backup of " & My.Settings.database & "';"
+            SQL = "BACKUP DATABASE " & My.Settings.database & " TO DISK = '" + Replace(folderDialog.SelectedPath, "'", "''") + "\" + My.Settings.database + ".bak' WITH FORMAT, MEDIANAME = 'Z_SQLServerBackups', NAME = 'Full Backup of " & My.Settings.database & "';"
 
             Using myconn3 As New SqlConnection(myConnString)
                 myconn3.Open()
