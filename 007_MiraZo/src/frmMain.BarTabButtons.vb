@@ -29,13 +29,13 @@ Partial Public Class frmMain
                 ' paid. For example, paid tickets 1 and 2 give ticket 3, while paid tickets 1 and
                 ' 3 give ticket 2.
                 ticketID = 1
-                Dim test As Integer = 0
-                Do Until test = 1
+                Dim freeTicketFound As Integer = 0
+                Do Until freeTicketFound = 1
                     SQL = "SELECT null FROM orders_tickets WHERE paid = 'Y' AND ticket = " & ticketID & " AND order_id = " & orderID
                     If Query.NumRows(SQL) > 0 Then
                         ticketID = ticketID + 1
                     Else
-                        test = 1
+                        freeTicketFound = 1
                     End If
                 Loop
             End If
