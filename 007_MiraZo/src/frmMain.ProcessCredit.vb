@@ -313,46 +313,46 @@ Partial Public Class frmMain
     Private Sub Button255_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button255.Click
 
         If btnTIcket.Text > 1 Then
-            Dim temp As Object
-            temp = btnTIcket.Text
-            temp = temp - 1
+            Dim newTicket As Object
+            newTicket = btnTIcket.Text
+            newTicket = newTicket - 1
 
             If method = "L" Then
-                SQL = "SELECT ticket_id FROM tables_orders WHERE table_id = '" & tableID & "' AND order_id = '" & orderID & "' AND ticket_id = '" & temp & "'"
+                SQL = "SELECT ticket_id FROM tables_orders WHERE table_id = '" & tableID & "' AND order_id = '" & orderID & "' AND ticket_id = '" & newTicket & "'"
                 If Query.SelectInteger(SQL, 0) = 0 Then
-                    SQL = "INSERT INTO tables_orders (table_id, order_id, ticket_id) VALUES ('" & tableID & "','" & orderID & "','" & temp & "')"
+                    SQL = "INSERT INTO tables_orders (table_id, order_id, ticket_id) VALUES ('" & tableID & "','" & orderID & "','" & newTicket & "')"
                     Query.NonQuery(SQL)
                 End If
             End If
 
-            ticketID = temp
+            ticketID = newTicket
             SQL = "UPDATE pending_order SET ticket='" & ticketID & "' WHERE unique_id = '" & uniqueID & "'"
             Query.NonQuery(SQL)
 
-            btnTIcket.Text = temp
+            btnTIcket.Text = newTicket
             btnTicketShow.Text = "Ticket #" & ticketID
 
         End If
     End Sub
 
     Private Sub Button254_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button254.Click
-        Dim temp As Object
-        temp = btnTIcket.Text
-        temp = temp + 1
+        Dim newTicket As Object
+        newTicket = btnTIcket.Text
+        newTicket = newTicket + 1
 
         If method = "L" Then
-            SQL = "SELECT ticket_id FROM tables_orders WHERE table_id = '" & tableID & "' AND order_id = '" & orderID & "' AND ticket_id = '" & temp & "'"
+            SQL = "SELECT ticket_id FROM tables_orders WHERE table_id = '" & tableID & "' AND order_id = '" & orderID & "' AND ticket_id = '" & newTicket & "'"
             If Query.SelectInteger(SQL, 0) = 0 Then
-                SQL = "INSERT INTO tables_orders (table_id, order_id, ticket_id) VALUES ('" & tableID & "','" & orderID & "','" & temp & "')"
+                SQL = "INSERT INTO tables_orders (table_id, order_id, ticket_id) VALUES ('" & tableID & "','" & orderID & "','" & newTicket & "')"
                 Query.NonQuery(SQL)
             End If
         End If
 
-        ticketID = temp
+        ticketID = newTicket
         SQL = "UPDATE pending_order SET ticket='" & ticketID & "' WHERE unique_id = '" & uniqueID & "'"
         Query.NonQuery(SQL)
 
-        btnTIcket.Text = temp
+        btnTIcket.Text = newTicket
         btnTicketShow.Text = "Ticket #" & ticketID
 
     End Sub
