@@ -268,8 +268,7 @@ Partial Public Class frmMain
             ' A VP order can be settled only after its orders_pending status is 'D'. Otherwise the
             ' lookup stops before loading anything.
             If Query.SelectString(SQL, 2) = "VP" Then
-                Dim status As String = "SELECT status FROM orders_pending WHERE id = '" & Query.SelectInteger(SQL, 0) & "'"
-                If Query.SelectString(status, 0) <> "D" Then
+                If Query.SelectString("SELECT status FROM orders_pending WHERE id = '" & Query.SelectInteger(SQL, 0) & "'", 0) <> "D" Then
                     Using danger As New frmDialog("This order has not been signed out for delivery yet and can not be settled until then.")
                         danger.ShowDialog()
                     End Using
@@ -543,9 +542,9 @@ Partial Public Class frmMain
         ' Employee names are stored encrypted and are decrypted in the query. The tab's first-name
         ' field is set to "Started By" followed by the name.
         SQL = "SELECT CONVERT(VARCHAR(MAX), DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',fname)), CONVERT(VARCHAR(MAX), DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',lname)) FROM employees WHERE employee_id = " & userID & ""
-        Dim SQLM As String = "Started By " & Query.SelectString(SQL, 0) & " " & Query.SelectString(SQL, 1)
+        Dim tabName As String = "Started By " & Query.SelectString(SQL, 0) & " " & Query.SelectString(SQL, 1)
         ' The date is written as an unquoted 14-digit yyyyMMddHHmmss number.
-        SQL = "INSERT INTO orders_tabs (order_id, status, total, customer_fname, customer_lname, customer_id, troutID, numGuests, employee_id, date, terminal) VALUES ('" & orderID & "','O',0,'" & SQLM.Replace("'", "''") & "','','0','0','" & numGuests & "'," & userID & "," & Format(Now, "yyyyMMddHHmmss") & ",'" & My.Settings.terminal & "')"
+        SQL = "INSERT INTO orders_tabs (order_id, status, total, customer_fname, customer_lname, customer_id, troutID, numGuests, employee_id, date, terminal) VALUES ('" & orderID & "','O',0,'" & tabName.Replace("'", "''") & "','','0','0','" & numGuests & "'," & userID & "," & Format(Now, "yyyyMMddHHmmss") & ",'" & My.Settings.terminal & "')"
         Query.NonQuery(SQL)
         ' tab_id is read back by order_id after the insert.
         SQL = "SELECT tab_id FROM orders_tabs WHERE order_id = " & orderID
