@@ -416,8 +416,7 @@ Partial Public Class frmMain
             SendKitchen(orderID, "")
             pnlCartReset()
             If Query.GetSetting("kitchen_popup", "settings_pos", False, "") = "Y" Then
-                Dim msg1 As String = "The order has been sent to the kitchen."
-                Dim frm As New frmDialog(msg1)
+                Dim frm As New frmDialog("The order has been sent to the kitchen.")
                 Try
                     frm.ShowDialog()
                 Finally
