@@ -301,8 +301,7 @@ Partial Public Class frmMain
             If Query.GetSetting("driver_banks", "settings_pos", False, "") = "Y" Then
                 ' orders_delivery is matched on invoice_id against orderID, not against the
                 ' invoiceID read above.
-                Dim sql2 = "SELECT driver_id FROM orders_delivery WHERE invoice_id = '" & orderID & "'"
-                till_user = Query.SelectInteger(sql2, 0)
+                till_user = Query.SelectInteger("SELECT driver_id FROM orders_delivery WHERE invoice_id = '" & orderID & "'", 0)
             End If
             Dim tillNum As Integer = Till.GetTillUser(till_user, My.Settings.terminal)
             ' AddTill needs both a drawer (tillNum <> 0) and driver banks off. With driver banks
@@ -390,8 +389,7 @@ Partial Public Class frmMain
             Dim invoiceID As String = Query.SelectString(SQL, 1)
             Dim till_user = userID
             If Query.GetSetting("driver_banks", "settings_pos", False, "") = "Y" Then
-                Dim sql2 = "SELECT driver_id FROM orders_delivery WHERE invoice_id = '" & orderID & "'"
-                till_user = Query.SelectInteger(sql2, 0)
+                till_user = Query.SelectInteger("SELECT driver_id FROM orders_delivery WHERE invoice_id = '" & orderID & "'", 0)
             End If
             Dim tillNum As Integer = Till.GetTillUser(till_user, My.Settings.terminal)
             If tillNum <> 0 And Query.GetSetting("driver_banks", "settings_pos", False, "") <> "Y" Then
