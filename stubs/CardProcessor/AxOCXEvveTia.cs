@@ -6,7 +6,6 @@
 // run set GetErrorCode to an EvveTia.TranErrType/RespErrType value and GetErrorDesc.
 namespace AxEvveTia
 {
-    using System;
     using System.ComponentModel;
     using System.Linq;
     using System.Windows.Forms;

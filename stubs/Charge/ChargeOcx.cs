@@ -5,10 +5,8 @@
 // Error (with GetTranError) when the request itself cannot be run.
 namespace ChargeStandIn
 {
-    using System;
     using System.Collections.Generic;
     using System.Globalization;
-    using System.Linq;
     using System.Runtime.InteropServices;
     using Charge;
 

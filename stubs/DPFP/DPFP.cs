@@ -2,7 +2,6 @@
 // device and is not rebuilt: a run or a test hands the reader a sample with Capture.Present, and
 // every started capture reports it to its event handler. A sample's features are a hash of its
 // bytes, so verification matches a presented finger against what was enrolled from the same bytes.
-using System;
 using System.Collections.Generic;
 using System.Linq;
 using System.Security.Cryptography;

@@ -2,7 +2,6 @@
 // (TOP, + concatenation, CONVERT/CAST, date functions, ISNULL/LEN/LEFT/RIGHT, @@IDENTITY, catalog probes,
 // CREATE/ALTER TABLE forms, TRUNCATE, USE/CREATE DATABASE/BACKUP), and the Service Broker part that
 // SqlDependency needs (Broker).
-using System.Globalization;
 using System.Text;
 using System.Text.RegularExpressions;
 

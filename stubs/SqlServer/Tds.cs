@@ -121,7 +121,6 @@ class TdsWriter
             case 'd':
                 if (v == null) { B(0); break; }
                 decimal dv = Math.Round(Convert.ToDecimal(v), t.Scale);
-                var bits = decimal.GetBits(dv * 1m); int sc = (bits[3] >> 16) & 0xFF;
                 decimal scaled = Math.Abs(dv);
                 for (int i = 0; i < t.Scale; i++) scaled *= 10;
                 scaled = decimal.Truncate(scaled);
