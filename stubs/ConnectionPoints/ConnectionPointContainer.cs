@@ -12,7 +12,7 @@ namespace ConnectionPoints
 
     public class ConnectionPoint : IConnectionPoint
     {
-        private const int CONNECT_E_NOCONNECTION = unchecked((int)0x80040200);
+        internal const int CONNECT_E_NOCONNECTION = unchecked((int)0x80040200);
         private const int CONNECT_E_CANNOTCONNECT = unchecked((int)0x80040202);
         private readonly Dictionary<int, object> sinks = new Dictionary<int, object>();
         private readonly IConnectionPointContainer container;
@@ -73,7 +73,7 @@ namespace ConnectionPoints
             Guid iid = riid;
             ppCP = points.FirstOrDefault(p => p.SinkInterface.GUID == iid);
             if (ppCP == null)
-                throw new COMException("No connection point for " + iid, unchecked((int)0x80040200));
+                throw new COMException("No connection point for " + iid, ConnectionPoint.CONNECT_E_NOCONNECTION);
         }
 
         public void EnumConnectionPoints(out IEnumConnectionPoints ppEnum) => throw new NotSupportedException();
