@@ -374,7 +374,7 @@ namespace AxGiftCard
                 }
                 // The control stores an OLE font. AxHost.GetFontFromIFont converts it to a
                 // System.Drawing.Font on every read, so each get returns a new conversion.
-                return ((System.Drawing.Font)(System.Windows.Forms.AxHost.GetFontFromIFont(this.ocx.Font)));
+                return System.Windows.Forms.AxHost.GetFontFromIFont(this.ocx.Font);
             }
             set
             {

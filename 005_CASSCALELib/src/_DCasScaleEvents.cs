@@ -73,7 +73,7 @@ namespace CASSCALELib
             System.Runtime.InteropServices.ComTypes.IConnectionPoint pConnectionPoint = null;
             System.Guid iID = new System.Guid(new byte[] { 0x37, 0x69, 0x43, 0x17, 0x16, 0xE6, 0xDD, 0x4F, 0x99, 0x04, 0xEC, 0x97, 0xA4, 0x26, 0x1A, 0x5C });
             m_ConnectionPointContainer.FindConnectionPoint(ref iID, out pConnectionPoint);
-            m_ConnectionPoint = (System.Runtime.InteropServices.ComTypes.IConnectionPoint)pConnectionPoint;
+            m_ConnectionPoint = pConnectionPoint;
             m_aEventSinkHelpers = new System.Collections.ArrayList();
         }
 

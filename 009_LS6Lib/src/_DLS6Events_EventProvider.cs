@@ -57,7 +57,7 @@ namespace LS6Lib
             // If the container does not offer this interface, the COM call fails and the exception
             // leaves the fields unchanged, so the next add tries again.
             this.m_ConnectionPointContainer.FindConnectionPoint(ref tmpIID, out tmpConnectionPoint);
-            m_ConnectionPoint = ((System.Runtime.InteropServices.ComTypes.IConnectionPoint)(tmpConnectionPoint));
+            m_ConnectionPoint = tmpConnectionPoint;
             // A fresh list goes with every fresh connection point, because each cookie in it is
             // valid only for the point that issued it.
             this.m_aEventSinkHelpers = new System.Collections.ArrayList();

@@ -200,7 +200,7 @@ namespace Charge
 			// FindConnectionPoint will find no connection point.
 			Guid refGUID = new Guid("45956E56-DAAD-465F-9038-62B1F3171F13");
 			m_ConnectionPointContainer.FindConnectionPoint(ref refGUID, out tmp);
-			m_ConnectionPoint = (System.Runtime.InteropServices.ComTypes.IConnectionPoint)tmp;
+			m_ConnectionPoint = tmp;
 			// The list is created only here, so any add must call Init whenever m_ConnectionPoint
 			// is null.
 			m_aEventSinkHelpers = new System.Collections.ArrayList();
