@@ -398,7 +398,7 @@ Public Class API
                                 oc_TransID = CType(reader.GetValue(0), Integer)
 
                                 'Get the approval from the database if it is an approval
-                                Dim call_response As String = "SELECT [status], [response], [amount], [auth], [pcc_trans_id], [tran_type], [manual], [card_type], [invoice], [card_holder], [card_type], [credit_term], [last4] FROM [trans] WHERE [trans_id] = " & CInt(oc_TransID)
+                                Dim call_response As String = "SELECT [status], [response], [amount], [auth], [pcc_trans_id], [tran_type], [manual], [card_type], [invoice], [card_holder], [card_type], [credit_term], [last4] FROM [trans] WHERE [trans_id] = " & oc_TransID
 
                                 status = DB.SelectString(call_response, 0)
                                 responseText = DB.SelectString(call_response, 1)
@@ -456,7 +456,7 @@ Public Class API
         Dim pcc_TransID As String, status As String, responseText As String, amount As Decimal, auth As String, tran_type As String, manual_flag As Integer, card_type As String, invoice As String, card_holder As String, card_type2 As String, credit_term As String, last4 As String
 
         'Get response from trans
-        Dim call_response As String = "SELECT [status], [response], [amount], [auth], [pcc_trans_id], [tran_type], [manual], [card_type], [invoice], [card_holder], [card_type], [credit_term], [last4] FROM [trans] WHERE [trans_id] = " & CInt(ocTransID)
+        Dim call_response As String = "SELECT [status], [response], [amount], [auth], [pcc_trans_id], [tran_type], [manual], [card_type], [invoice], [card_holder], [card_type], [credit_term], [last4] FROM [trans] WHERE [trans_id] = " & ocTransID
 
         status = DB.SelectString(call_response, 0)
         responseText = DB.SelectString(call_response, 1)
