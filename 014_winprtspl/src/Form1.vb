@@ -1550,7 +1550,7 @@ Reprint:
                 ' currency format. Other items show no price.
                 If mReader.GetValue(4) = 0 Then itemInfo = "CI - "
                 Dim itemPriceDisplay As String = ""
-                If mReader.GetValue(4) = 0 Then itemPriceDisplay = Format(CDec(mReader.GetDecimal(3)), "c")
+                If mReader.GetValue(4) = 0 Then itemPriceDisplay = Format(mReader.GetDecimal(3), "c")
 
                 lookupSQL = "SELECT item_abb FROM menu_items WHERE item_id = '" & mReader.GetValue(4) & "'"
 
@@ -1912,7 +1912,7 @@ Reprint:
                             Dim itemInfo As String = ""
                             If mReader.GetValue(4) = 0 Then itemInfo = "CI - "
                             Dim itemPriceDisplay As String = ""
-                            If mReader.GetValue(4) = 0 Then itemPriceDisplay = Format(CDec(mReader.GetDecimal(3)), "c")
+                            If mReader.GetValue(4) = 0 Then itemPriceDisplay = Format(mReader.GetDecimal(3), "c")
 
                             lookupSQL = "SELECT item_abb FROM menu_items WHERE item_id = '" & mReader.GetValue(4) & "'"
 
@@ -2098,7 +2098,7 @@ Reprint:
                     Dim itemInfo As String = ""
                     If mReader.GetValue(4) = 0 Then itemInfo = "CI - "
                     Dim itemPriceDisplay As String = ""
-                    If mReader.GetValue(4) = 0 Then itemPriceDisplay = Format(CDec(mReader.GetDecimal(3)), "c")
+                    If mReader.GetValue(4) = 0 Then itemPriceDisplay = Format(mReader.GetDecimal(3), "c")
 
 
                     lookupSQL = "SELECT item_abb FROM menu_items WHERE item_id = '" & mReader.GetValue(4) & "'"
