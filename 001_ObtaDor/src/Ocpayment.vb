@@ -7,22 +7,22 @@ Public Class DBConn
         Dim regSoftware As RegistryKey = Registry.CurrentUser.OpenSubKey("SOFTWARE", True)
         Dim server, uid, pwd, database As String
         Try
-            Dim regOCPP2 As RegistryKey = regSoftware.OpenSubKey("OCPP", True)
-            If IsNothing(regOCPP2) Then
-                regOCPP2 = regSoftware.CreateSubKey("OCPP")
+            Dim regOCPP As RegistryKey = regSoftware.OpenSubKey("OCPP", True)
+            If IsNothing(regOCPP) Then
+                regOCPP = regSoftware.CreateSubKey("OCPP")
             End If
-            If regOCPP2.ValueCount = 0 Or regOCPP2.GetValue("server") = "" Then
+            If regOCPP.ValueCount = 0 Or regOCPP.GetValue("server") = "" Then
                 'CONN NOT SET
                 regSoftware.Close()
-                regOCPP2.Close()
+                regOCPP.Close()
                 Return "CONN NOT SET!"
             Else
-                server = regOCPP2.GetValue("server")
-                uid = regOCPP2.GetValue("uid")
-                pwd = regOCPP2.GetValue("pwd")
-                database = regOCPP2.GetValue("database")
+                server = regOCPP.GetValue("server")
+                uid = regOCPP.GetValue("uid")
+                pwd = regOCPP.GetValue("pwd")
+                database = regOCPP.GetValue("database")
                 regSoftware.Close()
-                regOCPP2.Close()
+                regOCPP.Close()
             End If
         Catch ex As Exception
             ErrorLog.AppEventLog(ex)
@@ -36,10 +36,10 @@ Public Class DBConn
         Dim Sec As New Security
         Dim regOCPPServer As String
         Try
-            Dim regOCPP2 As RegistryKey = regSoftware.OpenSubKey("OCPP", True)
-            regOCPPServer = regOCPP2.GetValue("server")
+            Dim regOCPP As RegistryKey = regSoftware.OpenSubKey("OCPP", True)
+            regOCPPServer = regOCPP.GetValue("server")
             regSoftware.Close()
-            regOCPP2.Close()
+            regOCPP.Close()
         Catch ex As Exception
             ErrorLog.AppEventLog(ex)
             regSoftware.Close()
@@ -52,10 +52,10 @@ Public Class DBConn
         Dim Sec As New Security
         Dim regOCPPTerminal As String
         Try
-            Dim regOCPP2 As RegistryKey = regSoftware.OpenSubKey("OCPP", True)
-            regOCPPTerminal = regOCPP2.GetValue("terminal")
+            Dim regOCPP As RegistryKey = regSoftware.OpenSubKey("OCPP", True)
+            regOCPPTerminal = regOCPP.GetValue("terminal")
             regSoftware.Close()
-            regOCPP2.Close()
+            regOCPP.Close()
         Catch ex As Exception
             ErrorLog.AppEventLog(ex)
             regSoftware.Close()
