@@ -33,7 +33,6 @@ Public Class DBConn
 
     Function returnServer() As String
         Dim regSoftware As RegistryKey = Registry.CurrentUser.OpenSubKey("SOFTWARE", True)
-        Dim Sec As New Security
         Dim regOCPPServer As String
         Try
             Dim regOCPP As RegistryKey = regSoftware.OpenSubKey("OCPP", True)
@@ -49,7 +48,6 @@ Public Class DBConn
 
     Function returnTerminal() As String
         Dim regSoftware As RegistryKey = Registry.CurrentUser.OpenSubKey("SOFTWARE", True)
-        Dim Sec As New Security
         Dim regOCPPTerminal As String
         Try
             Dim regOCPP As RegistryKey = regSoftware.OpenSubKey("OCPP", True)

@@ -51,7 +51,6 @@ Friend Class DBConn
 
     Public Function returnServer() As String
 
-        Dim Sec As New Security
         Dim sk As RegistryKey = Registry.CurrentUser.OpenSubKey("SOFTWARE", True)
 
         Try
@@ -69,7 +68,6 @@ Friend Class DBConn
 
     Public Function returnTerminal() As String
 
-        Dim Sec As New Security
         Dim sk As RegistryKey = Registry.CurrentUser.OpenSubKey("SOFTWARE", True)
 
         Try
