@@ -64,12 +64,12 @@ Module PaymentServer
                 End Try
             End If
             Try
-                For Each call_ As DataRow In Rows("SELECT [api_id], [terminal_num], [type], [amount], [invoice], [offline], [trans_id] FROM [queue_api] WHERE [status] = 'O' ORDER BY [api_id]").Rows
-                    Dim apiId As Integer = CInt(call_("api_id"))
+                For Each apiCall As DataRow In Rows("SELECT [api_id], [terminal_num], [type], [amount], [invoice], [offline], [trans_id] FROM [queue_api] WHERE [status] = 'O' ORDER BY [api_id]").Rows
+                    Dim apiId As Integer = CInt(apiCall("api_id"))
                     If Exec("UPDATE [queue_api] SET [status] = 'P' WHERE [api_id] = @id AND [status] = 'O'", "@id", apiId) = 1 Then
                         aliveId = apiId
                         Try
-                            Dim transId As Integer = Serve(call_)
+                            Dim transId As Integer = Serve(apiCall)
                             If transId = 0 Then
                                 Tr.Queue_Call_Cancel(apiId)
                             Else
