@@ -1,5 +1,5 @@
 ''' <summary>
-''' The base class that Orders.15 names. Orders' unqualified data calls (SelectString,
+''' The base class that Orders.ServerReport.vb names. Orders' unqualified data calls (SelectString,
 ''' SelectInteger, NumRows, NonQuery, GetSetting) are the Query members inherited through it, on
 ''' the same MySQL connection string as Orders' own mQuery.
 ''' </summary>
@@ -11,7 +11,7 @@ Public Class Taxes
     End Sub
 
     ''' <summary>
-    ''' Two hex digits of one byte, as an RTF \'hh escape takes them (Orders.4).
+    ''' Two hex digits of one byte, as an RTF \'hh escape takes them (AsciiEncode).
     ''' </summary>
     Protected Shared Function ByteToHex(ByVal b As Byte) As String
         Return b.ToString("x2")
