@@ -1,10 +1,10 @@
 -- The remote MySQL databases that MiraZo reaches through AlviNia and MELRATRA.QueryMySQL, served by
 -- MariaDB: hosted VIP (settings_vip hosted_*), online gift cards (My.Settings.online_gc_*), tablets
--- (frmLogin.3), online orders and their customers (settings_online db_database / db_custdb) and
+-- (frmLogin_Load), online orders and their customers (settings_online db_database / db_custdb) and
 -- notifications (settings_notifications). Each setting may name this one database. Tables and columns
 -- are those these jobs' SQL uses; dates are yyyyMMddHHmmss text, AES_ENCRYPT values are binary.
 
--- hosted VIP (VIPCard) and the online customers (frmLogin.7, userID / vip_number / regdate)
+-- hosted VIP (VIPCard) and the online customers (frmLogin.OnlineOrderCheck, userID / vip_number / regdate)
 CREATE TABLE customers (
   customer_id INT AUTO_INCREMENT PRIMARY KEY,
   userID INT,
@@ -58,14 +58,14 @@ CREATE TABLE giftcards_trans (
   employee_id INT, manager_id INT, status CHAR(1) NOT NULL, unique_id BIGINT NOT NULL DEFAULT 0
 );
 
--- tablets: the connection limit of each site (frmLogin.3)
+-- tablets: the connection limit of each site (frmLogin_Load)
 CREATE TABLE tablet_connections (
   online_id INT PRIMARY KEY,
   max_connections INT NOT NULL DEFAULT 0,
   new_connection_timeout INT NOT NULL DEFAULT 0
 );
 
--- online orders (frmLogin.7)
+-- online orders (frmLogin.OnlineOrderCheck)
 CREATE TABLE updated (time_updated VARCHAR(14));
 INSERT INTO updated (time_updated) VALUES ('');
 CREATE TABLE orders_pending (
@@ -91,7 +91,7 @@ CREATE TABLE online_options (
   status CHAR(1) NOT NULL DEFAULT 'O'
 );
 
--- notifications (frmLogin.8)
+-- notifications (frmLogin.NotificationsCheck)
 CREATE TABLE notifications (
   id INT AUTO_INCREMENT PRIMARY KEY,
   email VARCHAR(256), subject VARCHAR(256), message TEXT
