@@ -234,9 +234,6 @@ Partial Public Class Orders
     ''' RandomNumber(10) gives 0 to 9, and equal bounds always return that bound.
     ''' </summary>
     Public Function RandomNumber(ByVal MaxNumber As Integer, Optional ByVal MinNumber As Integer = 0) As Integer
-        'one generator is shared by all calls
-        Dim r As Random = SharedGenerator
-
         'if passed incorrect arguments, swap them
         If (MinNumber > MaxNumber) Then
             ' The bounds are swapped first because Random.Next throws when the minimum is above
@@ -247,7 +244,7 @@ Partial Public Class Orders
         End If
 
         ' Calls made close together continue the one generator's sequence.
-        RandomNumber = r.Next(MinNumber, MaxNumber)
+        RandomNumber = SharedGenerator.Next(MinNumber, MaxNumber)
     End Function
 
 End Class
