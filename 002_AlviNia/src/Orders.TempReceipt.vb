@@ -221,6 +221,8 @@ Partial Public Class Orders
         Return receiptItems
     End Function
 
+    ' One generator is shared by all calls, so calls made close together continue the same
+    ' sequence.
     Private Shared ReadOnly SharedGenerator As New System.Random()
 
     ''' <summary>
@@ -228,19 +230,14 @@ Partial Public Class Orders
     ''' 0 to 9. Reversed bounds are swapped first, and equal bounds return that value.
     ''' </summary>
     Function RandomNumber(ByVal MaxNumber As Integer, Optional ByVal MinNumber As Integer = 0) As Integer
-        Dim ints As Integer
         Dim tmp As Integer
-        ' One generator is shared by all calls, so calls made close together continue the same
-        ' sequence.
-        Dim Generator As System.Random = SharedGenerator
 
         If MinNumber > MaxNumber Then
             tmp = MinNumber
             MinNumber = MaxNumber
             MaxNumber = tmp
         End If
-        ints = Generator.Next(MinNumber, MaxNumber)
-        Return ints
+        Return SharedGenerator.Next(MinNumber, MaxNumber)
     End Function
 
 End Class
