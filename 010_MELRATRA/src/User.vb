@@ -50,12 +50,10 @@ Public Class User
         End If
 
         Dim intDayOfWeek As Integer
-        Dim strScheduleStartTime As String
         Dim strScheduleStartHour As String
         Dim strScheduleStartMin As String
         Dim strClockinTime As String
         Dim lngTimeDiff As Integer
-        Dim intMod As Integer
 
         ' Get the current day of the week
         Select Case Now.DayOfWeek
@@ -90,7 +88,6 @@ Public Class User
         End If
         strScheduleStartHour = mQuery.SelectString(mSQL, 1)
         strScheduleStartMin = mQuery.SelectString(mSQL, 2)
-        strScheduleStartTime = strScheduleStartHour & strScheduleStartMin
 
 
         ' find out if they are tardy
