@@ -102,7 +102,6 @@ Public Class User
         '-- Grab the information about the schedule
         Dim shiftHrStr As String = mQuery.SelectString(mSQL, 1)
         Dim shiftMinStr As String = mQuery.SelectString(mSQL, 2)
-        Dim shiftStr As String = shiftHrStr & shiftMinStr
         Dim currentHrStr As String = Format(Now, "HHmm")
 
         '-- Calculate mins
