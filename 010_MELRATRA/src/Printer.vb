@@ -137,7 +137,7 @@ Public Class Printer
                 If Not w = "Y" Then
                     ' The ticket number line is put in front of the text in place. Calling again
                     ' with the same array adds a second number line. W tickets get no number.
-                    mReceipt(num) = ESC.Value & "|cA" & ESC.Value & "|bC" & ESC.Value & "|4C #" & seq_num & Chr(13) & Chr(10) & mReceipt(num)
+                    mReceipt(num) = ESC.Value & "|cA" & ESC.Value & "|bC" & ESC.Value & "|4C #" & seq_num & vbCrLf & mReceipt(num)
                 End If
 
 
