@@ -45,7 +45,7 @@ Partial Public Class Orders
         ' Print restaurant name/address
         Dim header As String = ""
         If (mQuery.GetSetting("print_address", "settings_pos", False, "") = "Y") Then
-            header = esc.Value & "|cA" & esc.Value & "|bC" & restName & Chr(13) & Chr(10) & address1 & Chr(13) & Chr(10) & address2 & Chr(13) & Chr(10) & mQuery.GetSetting("restPhone", "settings_pos", False, "") & Chr(13) & Chr(10) & Chr(13) & Chr(10)
+            header = esc.Value & "|cA" & esc.Value & "|bC" & restName & vbCrLf & address1 & vbCrLf & address2 & vbCrLf & mQuery.GetSetting("restPhone", "settings_pos", False, "") & vbCrLf & vbCrLf
         End If
 
         ' Scheduled/paid order
@@ -57,14 +57,14 @@ Partial Public Class Orders
         If (mQuery.SelectString(sql, 0) = "Y") Then
 
             ' Build the scheduled string
-            scheduled = esc.Value & "|4C" & esc.Value & "|cA***** SCHEDULED ORDER *****" & Chr(13) & Chr(10)
+            scheduled = esc.Value & "|4C" & esc.Value & "|cA***** SCHEDULED ORDER *****" & vbCrLf
 
             sql = "SELECT ready_date FROM orders_pending WHERE id = " & orderID
             ' ready_date is read as yyyyMMddHHmm and shown as MM/dd/yyyy HH:mm. Mid is 1-based, so
             ' characters 1-4 are the year, 5-6 the month, 7-8 the day, 9-10 the hour and 11-12 the
             ' minute.
             Dim readyDate As String = Mid(mQuery.SelectString(sql, 0), 5, 2) & "/" & Mid(mQuery.SelectString(sql, 0), 7, 2) & "/" & Mid(mQuery.SelectString(sql, 0), 1, 4) & " " & Mid(mQuery.SelectString(sql, 0), 9, 2) & ":" & Mid(mQuery.SelectString(sql, 0), 11, 2)
-            scheduledStr = scheduled & esc.Value & "|NReady Date/Time: " & readyDate & Chr(13) & Chr(10) & Chr(13) & Chr(10)
+            scheduledStr = scheduled & esc.Value & "|NReady Date/Time: " & readyDate & vbCrLf & vbCrLf
         Else
             scheduledStr = ""
         End If
@@ -72,11 +72,11 @@ Partial Public Class Orders
         ' Mark if order is paid
         sql = "SELECT scheduled, paid FROM orders_pending WHERE id = " & orderID
         If (mQuery.SelectString(sql, 1) = "Y") Then
-            scheduledStr += esc.Value & "|cA*** PAID ***" & Chr(13) & Chr(10) & Chr(13) & Chr(10)
+            scheduledStr += esc.Value & "|cA*** PAID ***" & vbCrLf & vbCrLf
         End If
 
         If terminal = "Online" Then
-            header = header & esc.Value & "|cA" & esc.Value & "|4C**** ONLINE ORDER ****" & Chr(13) & Chr(10) & Chr(13) & Chr(10)
+            header = header & esc.Value & "|cA" & esc.Value & "|4C**** ONLINE ORDER ****" & vbCrLf & vbCrLf
         End If
 
         header = header & scheduledStr & esc.Value & "|N"
@@ -90,7 +90,7 @@ Partial Public Class Orders
                 Dim cName As String = mQuery.SelectString(sql, 0),
                     cPhone As String = mQuery.SelectString(sql, 1)
 
-                orderType = esc.Value & "|NTakeout Order" & Chr(13) & Chr(10) & cName & Chr(13) & Chr(10) & cPhone & Chr(13) & Chr(10) & Chr(13) & Chr(10)
+                orderType = esc.Value & "|NTakeout Order" & vbCrLf & cName & vbCrLf & cPhone & vbCrLf & vbCrLf
             Case "V"
                 ' delivery, add name, phone, address
                 Dim cName As String, cPhone As String, cAddress As String, cAddress2 As String
@@ -102,9 +102,9 @@ Partial Public Class Orders
                 cAddress = mQuery.SelectString(sql, 0)
                 cAddress2 = mQuery.SelectString(sql, 1)
 
-                orderType = esc.Value & "|NDelivery Order" & Chr(13) & Chr(10) & cName & Chr(13) & Chr(10) & cPhone & Chr(13) & Chr(10) & cAddress & Chr(13) & Chr(10) & cAddress2 & Chr(13) & Chr(10) & Chr(13) & Chr(10)
+                orderType = esc.Value & "|NDelivery Order" & vbCrLf & cName & vbCrLf & cPhone & vbCrLf & cAddress & vbCrLf & cAddress2 & vbCrLf & vbCrLf
             Case "D"
-                orderType = esc.Value & "|NDine In Order" & Chr(13) & Chr(10) & Chr(13) & Chr(10)
+                orderType = esc.Value & "|NDine In Order" & vbCrLf & vbCrLf
             Case "F"
                 orderType = "For Here"
             Case "G"
@@ -150,16 +150,16 @@ Partial Public Class Orders
         ' The text after each escape character is an OPOS printer sequence: |bC is bold, |4C is
         ' double size, |cA centres and |N resets. The closing |N stops the large bold style from
         ' carrying into the lines below.
-        Dim printStr As String = MakePrintString(numChars, "Order #:", esc.Value & "|bC" & esc.Value & "|4C" & ordernum) & esc.Value & "|N" & Chr(13) & Chr(10) & Chr(13) & Chr(10)
+        Dim printStr As String = MakePrintString(numChars, "Order #:", esc.Value & "|bC" & esc.Value & "|4C" & ordernum) & esc.Value & "|N" & vbCrLf & vbCrLf
 
-        header = header & orderType & printStr & Chr(13) & Chr(10) & Chr(13) & Chr(10)
+        header = header & orderType & printStr & vbCrLf & vbCrLf
 
         ' Display the order id.
-        header = header & esc.Value & "|NOrder ID: " & DisplayOrderID(orderID) & Chr(13) & Chr(10) & Chr(13) & Chr(10)
+        header = header & esc.Value & "|NOrder ID: " & DisplayOrderID(orderID) & vbCrLf & vbCrLf
 
         ' If we're using the Trainer database
         If InStr(mConnString, "melratra_trainer") <> 0 Then
-            header = header & Chr(13) & Chr(10) & esc.Value & "|cA*** TRAINING MODE ***" & Chr(13) & Chr(10) & Chr(13) & Chr(10) & esc.Value & "|N"
+            header = header & vbCrLf & esc.Value & "|cA*** TRAINING MODE ***" & vbCrLf & vbCrLf & esc.Value & "|N"
         End If
 
 
@@ -189,14 +189,14 @@ Partial Public Class Orders
         ' The discount line, with its own line break, appears only when the discount is above
         ' zero. Otherwise the tax line follows the subtotal directly.
         If ct.getDiscount(orderID, 1) > 0 Then
-            disocuntStr = MakePrintString(numChars, "     Discount:", String.Format("{0:c}", ct.getDiscount(orderID, 1))) & Chr(13) & Chr(10)
+            disocuntStr = MakePrintString(numChars, "     Discount:", String.Format("{0:c}", ct.getDiscount(orderID, 1))) & vbCrLf
         End If
 
         ' Add to receipt data
-        header = header & Chr(13) & Chr(10) & subtotalStr & Chr(13) & Chr(10) & disocuntStr & taxStr & Chr(13) & Chr(10) & totalStr & Chr(13) & Chr(10) & Chr(13) & Chr(10)
+        header = header & vbCrLf & subtotalStr & vbCrLf & disocuntStr & taxStr & vbCrLf & totalStr & vbCrLf & vbCrLf
 
         ' Print total item count
-        header = header & esc.Value & "|cATotal Items: " & itemCount & Chr(13) & Chr(10) & Chr(13) & Chr(10)
+        header = header & esc.Value & "|cATotal Items: " & itemCount & vbCrLf & vbCrLf
 
         ' The finished receipt is one string. The footer starts as a copy of everything built so
         ' far.
@@ -205,24 +205,24 @@ Partial Public Class Orders
         currDate As String = Format(Now, "g")
 
         ' Terminal name
-        footer = footer & MakePrintString(numChars, terminalStr, currDate) & Chr(13) & Chr(10) & Chr(13) & Chr(10) & receiptEnding
+        footer = footer & MakePrintString(numChars, terminalStr, currDate) & vbCrLf & vbCrLf & receiptEnding
 
         ' Add driver instructions
         If method = "V" Then
             ' Driver instructions appear only for delivery orders, and addressID is only used for
             ' method V.
             sql = "SELECT notes FROM customers_addresses WHERE address_id = '" & addressID & "'"
-            footer = footer & Chr(13) & Chr(10) & Chr(13) & Chr(10) & "Driver Instructions:" & Chr(13) & Chr(10) & mQuery.SelectString(sql, 0)
+            footer = footer & vbCrLf & vbCrLf & "Driver Instructions:" & vbCrLf & mQuery.SelectString(sql, 0)
         End If
 
         ' Add the order notes (if any)
         sql = "SELECT notes FROM orders WHERE order_id = " & orderID
         If mQuery.SelectString(sql, 0) <> "" Then
-            footer = footer & Chr(13) & Chr(10) & Chr(13) & Chr(10) & esc.Value & "|cA" & esc.Value & "|4C**** ORDER NOTES ****" & Chr(13) & Chr(10) & esc.Value & "|N" & mQuery.SelectString(sql, 0)
+            footer = footer & vbCrLf & vbCrLf & esc.Value & "|cA" & esc.Value & "|4C**** ORDER NOTES ****" & vbCrLf & esc.Value & "|N" & mQuery.SelectString(sql, 0)
         End If
 
         ' Add the footer to the print string
-        footer = footer & Chr(13) & Chr(10) & Chr(13) & Chr(10) & Chr(13) & Chr(10) & scheduledStr & Chr(13) & Chr(10)
+        footer = footer & vbCrLf & vbCrLf & vbCrLf & scheduledStr & vbCrLf
 
         Return footer
     End Function
