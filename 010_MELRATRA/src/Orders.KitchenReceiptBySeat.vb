@@ -85,7 +85,7 @@ Partial Public Class Orders
                 ' The customer query returns the full name in column 0 and the phone in column 1.
                 ' So fname carries the full name, lname carries the phone, and both are printed on
                 ' separate lines.
-                orderTitle = red & chr27.Value & "|4CTakeout Order" & chr27.Value & "|N" & Chr(13) & Chr(10) & chr27.Value & "|N" & fname & Chr(13) & Chr(10) & lname & Chr(13) & Chr(10) & Chr(13) & Chr(10) & "Order should be ready at: " & padding
+                orderTitle = red & chr27.Value & "|4CTakeout Order" & chr27.Value & "|N" & vbCrLf & chr27.Value & "|N" & fname & vbCrLf & lname & vbCrLf & vbCrLf & "Order should be ready at: " & padding
 
                 If (Mid(padding, 7, 4) & Mid(padding, 1, 2) & Mid(padding, 4, 2) & Mid(padding, 12, 2) & Mid(padding, 15, 2)) > Format(Now.AddHours(1), "yyyyMMddHHmm") Then
                     scheduled = True
@@ -101,7 +101,7 @@ Partial Public Class Orders
                 fname = SelectString(temp, 0)
                 lname = SelectString(temp, 1)
 
-                orderTitle = red & chr27.Value & "|4CTakeout Order" & chr27.Value & "|N" & Chr(13) & Chr(10) & chr27.Value & "|N" & fname & Chr(13) & Chr(10) & lname & Chr(13) & Chr(10) & Chr(13) & Chr(10) & "Order should be ready at: " & padding
+                orderTitle = red & chr27.Value & "|4CTakeout Order" & chr27.Value & "|N" & vbCrLf & chr27.Value & "|N" & fname & vbCrLf & lname & vbCrLf & vbCrLf & "Order should be ready at: " & padding
 
                 If (Mid(padding, 7, 4) & Mid(padding, 1, 2) & Mid(padding, 4, 2) & Mid(padding, 12, 2) & Mid(padding, 15, 2)) > Format(Now.AddHours(1), "yyyyMMddHHmm") Then
                     scheduled = True
@@ -121,9 +121,9 @@ Partial Public Class Orders
                 ' cut to five characters.
                 temp = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',address1)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',address2)), city + ', ' + state + ' ' + CONVERT(varchar(5), zipcode) FROM customers_addresses WHERE address_id = " & address_id
 
-                Dim address As String = SelectString(temp, 0) & Chr(13) & Chr(10) & SelectString(temp, 1)
+                Dim address As String = SelectString(temp, 0) & vbCrLf & SelectString(temp, 1)
 
-                orderTitle = red & chr27.Value & "|4CDelivery Order" & chr27.Value & "|N" & Chr(13) & Chr(10) & chr27.Value & "|N" & fname & Chr(13) & Chr(10) & lname & Chr(13) & Chr(10) & address & Chr(13) & Chr(10) & "Order should be ready at: " & padding
+                orderTitle = red & chr27.Value & "|4CDelivery Order" & chr27.Value & "|N" & vbCrLf & chr27.Value & "|N" & fname & vbCrLf & lname & vbCrLf & address & vbCrLf & "Order should be ready at: " & padding
 
                 If (Mid(padding, 7, 4) & Mid(padding, 1, 2) & Mid(padding, 4, 2) & Mid(padding, 12, 2) & Mid(padding, 15, 2)) > Format(Now.AddHours(1), "yyyyMMddHHmm") Then
                     scheduled = True
@@ -141,9 +141,9 @@ Partial Public Class Orders
 
                 temp = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',address1)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',address2)), city + ', ' + state + ' ' + CONVERT(varchar(5), zipcode) FROM customers_addresses WHERE address_id = " & address_id
 
-                Dim address As String = SelectString(temp, 0) & Chr(13) & Chr(10) & SelectString(temp, 1)
+                Dim address As String = SelectString(temp, 0) & vbCrLf & SelectString(temp, 1)
 
-                orderTitle = red & chr27.Value & "|4CDelivery Order" & chr27.Value & "|N" & Chr(13) & Chr(10) & chr27.Value & "|N" & fname & Chr(13) & Chr(10) & lname & Chr(13) & Chr(10) & address & Chr(13) & Chr(10) & "Order should be ready at: " & padding
+                orderTitle = red & chr27.Value & "|4CDelivery Order" & chr27.Value & "|N" & vbCrLf & chr27.Value & "|N" & fname & vbCrLf & lname & vbCrLf & address & vbCrLf & "Order should be ready at: " & padding
 
                 If (Mid(padding, 7, 4) & Mid(padding, 1, 2) & Mid(padding, 4, 2) & Mid(padding, 12, 2) & Mid(padding, 15, 2)) > Format(Now.AddHours(1), "yyyyMMddHHmm") Then
                     scheduled = True
@@ -156,7 +156,7 @@ Partial Public Class Orders
 
             Case "B"
                 temp = "SELECT customer_fname FROM orders_tabs WHERE order_id = " & orderID
-                orderTitle = red & chr27.Value & "|4CBar Order" & chr27.Value & "|N" & Chr(13) & Chr(10) & chr27.Value & "|N" & SelectString(temp, 0)
+                orderTitle = red & chr27.Value & "|4CBar Order" & chr27.Value & "|N" & vbCrLf & chr27.Value & "|N" & SelectString(temp, 0)
 
             Case "F"
 
@@ -170,7 +170,7 @@ Partial Public Class Orders
                     fname = SelectString(temp, 0) & " " & SelectString(temp, 1)
                 End If
 
-                orderTitle = red & chr27.Value & "|4CFor Here" & chr27.Value & "|N" & Chr(13) & Chr(10) & chr27.Value & "|4C" & fname
+                orderTitle = red & chr27.Value & "|4CFor Here" & chr27.Value & "|N" & vbCrLf & chr27.Value & "|4C" & fname
 
 
             Case "G"
@@ -183,7 +183,7 @@ Partial Public Class Orders
                     fname = SelectString(temp, 0) & " " & SelectString(temp, 1)
                 End If
 
-                orderTitle = red & chr27.Value & "|4CTo Go" & chr27.Value & "|N" & Chr(13) & Chr(10) & chr27.Value & "|4C" & fname
+                orderTitle = red & chr27.Value & "|4CTo Go" & chr27.Value & "|N" & vbCrLf & chr27.Value & "|4C" & fname
 
             Case "U"
                 orderTitle = red & chr27.Value & "|4CDrive Thru" & chr27.Value & "|N"
@@ -199,7 +199,7 @@ Partial Public Class Orders
         If NumRows(temp) > 0 Then
             temp = "SELECT null FROM orders_tickets WHERE order_id = " & orderID & " AND paid = 'N'"
 
-            If NumRows(temp) = 0 Then paidStatus = chr27.Value & "|cA*** PAID ***" & Chr(13) & Chr(10) & chr27.Value & "|N"
+            If NumRows(temp) = 0 Then paidStatus = chr27.Value & "|cA*** PAID ***" & vbCrLf & chr27.Value & "|N"
         End If
 
         Dim barcodeText As String = ""
@@ -234,7 +234,7 @@ Partial Public Class Orders
 
         End Select
 
-            displayOrderNum = "Order Number: " & chr27.Value & "|4C" & displayOrderNum & chr27.Value & "|N" & Chr(13) & Chr(10)
+            displayOrderNum = "Order Number: " & chr27.Value & "|4C" & displayOrderNum & chr27.Value & "|N" & vbCrLf
 
             ' For table service with a table, this block replaces orderTicket instead of appending
             ' to it. Every other case adds the employee line.
@@ -243,13 +243,13 @@ Partial Public Class Orders
                 ' The guest count prints only when the numGuests setting is 'Y'.
                 If GetSetting("numGuests", "settings_pos", False, "") = "Y" Then
                     temp = "SELECT numGuests FROM tables_info WHERE table_id = '" & tableID & "'"
-                    NumOfGuests = "Number of Guests: " & chr27.Value & "|3C" & SelectInteger(temp, 0) & Chr(13) & Chr(10)
+                    NumOfGuests = "Number of Guests: " & chr27.Value & "|3C" & SelectInteger(temp, 0) & vbCrLf
                 End If
                 temp = "SELECT table_number FROM tables_info WHERE table_id = '" & tableID & "'"
-                padding = chr27.Value & "|NTable #: " & chr27.Value & EOL & chr27.Value & "|bC" & SelectString(temp, 0) & Chr(13) & Chr(10) & Chr(13) & Chr(10) & chr27.Value & "|NServer: " & chr27.Value & EOL & cashier & Chr(13) & Chr(10) & NumOfGuests & Chr(13) & Chr(10)
+                padding = chr27.Value & "|NTable #: " & chr27.Value & EOL & chr27.Value & "|bC" & SelectString(temp, 0) & vbCrLf & vbCrLf & chr27.Value & "|NServer: " & chr27.Value & EOL & cashier & vbCrLf & NumOfGuests & vbCrLf
                 orderTicket = padding
             Else
-                orderTicket += chr27.Value & "|NEmployee: " & cashier & Chr(13) & Chr(10) & Chr(13) & Chr(10)
+                orderTicket += chr27.Value & "|NEmployee: " & cashier & vbCrLf & vbCrLf
             End If
 
             ' The scheduled column can only turn the flag on. It never clears a flag already set
@@ -259,7 +259,7 @@ Partial Public Class Orders
             If SelectString(temp, 0) = "Y" Then scheduled = True
 
             Dim scheduledOrder As Object = ""
-            If scheduled = True Then scheduledOrder = chr27.Value & "|cA" & chr27.Value & "|4C***** SCHEDULED ORDER *****" & Chr(13) & Chr(10)
+            If scheduled = True Then scheduledOrder = chr27.Value & "|cA" & chr27.Value & "|4C***** SCHEDULED ORDER *****" & vbCrLf
 
             Dim orderIn As String = "ORDER IN - FIRE"
 
@@ -270,11 +270,11 @@ Partial Public Class Orders
 
             ' Header order: station name, order ID, scheduled banner, paid marker, order number,
             ' order title, then the table or employee block.
-            q = chr27.Value & "|cA" & chr27.Value & "|bC" & chr27.Value & EOL & stationName & Chr(13) & Chr(10) & chr27.Value & "|4C" & "Order ID: " & DisplayOrderID(orderID) & Chr(13) & Chr(10) & Chr(13) & Chr(10) & scheduledOrder & chr27.Value & "|N" & paidStatus & displayOrderNum & orderTitle & Chr(13) & Chr(10) & orderTicket
+            q = chr27.Value & "|cA" & chr27.Value & "|bC" & chr27.Value & EOL & stationName & vbCrLf & chr27.Value & "|4C" & "Order ID: " & DisplayOrderID(orderID) & vbCrLf & vbCrLf & scheduledOrder & chr27.Value & "|N" & paidStatus & displayOrderNum & orderTitle & vbCrLf & orderTicket
 
             ' Training mode is detected only by the connection string naming the trainer database.
             If InStr(mConnString, "melratra_trainer") <> 0 Then
-                q = q & Chr(13) & Chr(10) & chr27.Value & "|cA*** TRAINING MODE ***" & Chr(13) & Chr(10) & Chr(13) & Chr(10) & chr27.Value & "|N"
+                q = q & vbCrLf & chr27.Value & "|cA*** TRAINING MODE ***" & vbCrLf & vbCrLf & chr27.Value & "|N"
             End If
 
             Dim stat4 As String
@@ -374,15 +374,15 @@ Partial Public Class Orders
 
                                 ' prevSeat starts at 0, so an item on seat 0 gets no seat heading
                                 ' when it comes first. prevSeat is shared by both branches.
-                                If mReader.GetValue(10) <> prevSeat Then q &= "-------- SEAT #" & mReader.GetValue(10) & " --------" & Chr(13) & Chr(10)
+                                If mReader.GetValue(10) <> prevSeat Then q &= "-------- SEAT #" & mReader.GetValue(10) & " --------" & vbCrLf
 
                                 prevSeat = mReader.GetValue(10)
 
                                 ' Rows whose printed status is 'E' or 'X' carry the edited banner.
-                                If mReader.GetString(5) = "E" Or mReader.GetString(5) = "X" Then q += " ***** EDITED ITEM ***** " & Chr(13) & Chr(10)
+                                If mReader.GetString(5) = "E" Or mReader.GetString(5) = "X" Then q += " ***** EDITED ITEM ***** " & vbCrLf
 
 
-                                q = q & Chr(13) & Chr(10) & chr27.Value & "|N" & chr27.Value & EOL & chr27.Value & "|bC" & itemName & chr27.Value & "|N" & Chr(13) & Chr(10)
+                                q = q & vbCrLf & chr27.Value & "|N" & chr27.Value & EOL & chr27.Value & "|bC" & itemName & chr27.Value & "|N" & vbCrLf
                                 total_items = total_items + itemQTY
 
 
@@ -465,14 +465,14 @@ Partial Public Class Orders
                                                     ' current line, each option once. Once it passes 24
                                                     ' characters a new indented line starts with it.
                                                     If tempComma.Length > 24 Then
-                                                        tempoptions += Chr(13) & Chr(10) & tempHead
+                                                        tempoptions += vbCrLf & tempHead
                                                         tempRows = 0
                                                         tempComma = modifier & optionName & reader2.GetString(0) & optPrice
                                                     End If
 
                                                     tempoptions += modifier & optionName & reader2.GetString(0) & optPrice
                                                 Else
-                                                    tempoptions += tempHead & modifier & optionName & reader2.GetString(0) & optPrice & Chr(13) & Chr(10)
+                                                    tempoptions += tempHead & modifier & optionName & reader2.GetString(0) & optPrice & vbCrLf
                                                 End If
                                                 tempRows = tempRows + 1
                                             End While
@@ -488,7 +488,7 @@ Partial Public Class Orders
                                         ' Comma-joined options do not end their own line, so one
                                         ' line break is added after the whole block.
                                         If GetSetting("print_options_comma", "settings_pos", False, "") = "Y" Then
-                                            q += tempoptions & Chr(13) & Chr(10)
+                                            q += tempoptions & vbCrLf
                                         Else
                                             q += tempoptions
                                         End If
@@ -584,20 +584,20 @@ Partial Public Class Orders
                             itemName = itemBarcode & qty & padding & mReader.GetString(2) & " " & itemPrice
                         End If
 
-                        If mReader.GetString(11) = "Y" And entreeType = "Q" Then q = q & Chr(13) & Chr(10) & chr27.Value & "|N" & Chr(13) & Chr(10) & chr27.Value & EOL & chr27.Value & "|bC----------APPETIZERS-----------" & Chr(13) & Chr(10) & chr27.Value & "|N" & Chr(13) & Chr(10)
+                        If mReader.GetString(11) = "Y" And entreeType = "Q" Then q = q & vbCrLf & chr27.Value & "|N" & vbCrLf & chr27.Value & EOL & chr27.Value & "|bC----------APPETIZERS-----------" & vbCrLf & chr27.Value & "|N" & vbCrLf
 
-                        If (mReader.GetString(11) = "" Or mReader.GetString(11) = "N") And entreeType = "Y" Then q = q & Chr(13) & Chr(10) & chr27.Value & "|N" & Chr(13) & Chr(10) & chr27.Value & EOL & chr27.Value & "|bC-----------ENTREES-------------" & Chr(13) & Chr(10) & chr27.Value & "|N" & Chr(13) & Chr(10)
+                        If (mReader.GetString(11) = "" Or mReader.GetString(11) = "N") And entreeType = "Y" Then q = q & vbCrLf & chr27.Value & "|N" & vbCrLf & chr27.Value & EOL & chr27.Value & "|bC-----------ENTREES-------------" & vbCrLf & chr27.Value & "|N" & vbCrLf
 
                         entreeType = mReader.GetString(11)
 
-                        If mReader.GetValue(10) <> prevSeat Then q &= Chr(13) & Chr(10) & chr27.Value & "|N" & Chr(13) & Chr(10) & chr27.Value & EOL & chr27.Value & "|bC" & "-------- SEAT #" & mReader.GetValue(10) & " --------" & Chr(13) & Chr(10) & chr27.Value & "|N" & Chr(13) & Chr(10)
+                        If mReader.GetValue(10) <> prevSeat Then q &= vbCrLf & chr27.Value & "|N" & vbCrLf & chr27.Value & EOL & chr27.Value & "|bC" & "-------- SEAT #" & mReader.GetValue(10) & " --------" & vbCrLf & chr27.Value & "|N" & vbCrLf
 
                         prevSeat = mReader.GetValue(10)
 
-                        If mReader.GetString(5) = "E" Or mReader.GetString(5) = "X" Then q += " ***** EDITED ITEM ***** " & Chr(13) & Chr(10)
+                        If mReader.GetString(5) = "E" Or mReader.GetString(5) = "X" Then q += " ***** EDITED ITEM ***** " & vbCrLf
 
 
-                        q = q & chr27.Value & "|N" & chr27.Value & EOL & chr27.Value & "|bC" & itemName & chr27.Value & "|N" & Chr(13) & Chr(10)
+                        q = q & chr27.Value & "|N" & chr27.Value & EOL & chr27.Value & "|bC" & itemName & chr27.Value & "|N" & vbCrLf
 
 
 
@@ -644,7 +644,7 @@ Partial Public Class Orders
 
                                 If sqlReader2.GetValue(4) = 0 Then optPrice = Format(sqlReader2.GetDecimal(5), "c")
 
-                                q = q & red & chr27.Value & EOL & modifier & optionName & " " & sqlReader2.GetString(0) & " " & optPrice & Chr(13) & Chr(10)
+                                q = q & red & chr27.Value & EOL & modifier & optionName & " " & sqlReader2.GetString(0) & " " & optPrice & vbCrLf
                             End While
                             sqlReader2.Close()
                             sqlConnection2.Close()
@@ -669,20 +669,20 @@ Partial Public Class Orders
 
             ' Station Items counts only what this ticket printed. Total Items is the count passed
             ' in by the caller.
-            q = q & chr27.Value & "|N" & Chr(13) & Chr(10) & Chr(13) & Chr(10) & "Station Items: " & chr27.Value & "|bC" & CStr(total_items) & chr27.Value & "|N" & Chr(13) & Chr(10) & "Total Items: " & chr27.Value & "|bC" & red & CStr(totalItems) & chr27.Value & "|N" & Chr(13) & Chr(10) & Chr(13) & Chr(10) & "Term: " & terminal & Chr(13) & Chr(10) & date1
+            q = q & chr27.Value & "|N" & vbCrLf & vbCrLf & "Station Items: " & chr27.Value & "|bC" & CStr(total_items) & chr27.Value & "|N" & vbCrLf & "Total Items: " & chr27.Value & "|bC" & red & CStr(totalItems) & chr27.Value & "|N" & vbCrLf & vbCrLf & "Term: " & terminal & vbCrLf & date1
 
             temp = "SELECT notes FROM orders WHERE order_id = " & orderID
 
             If SelectString(temp, 0) <> "" Then
-                q = q & Chr(13) & Chr(10) & Chr(13) & Chr(10) & "Order Notes: " & Chr(13) & Chr(10) & SelectString(temp, 0)
+                q = q & vbCrLf & vbCrLf & "Order Notes: " & vbCrLf & SelectString(temp, 0)
             End If
 
             ' With kitchen_cut the ticket ends with a "|fP" cut code. Otherwise ten blank lines
             ' are fed.
             If My.Settings.kitchen_cut = True Then
-                q = q & Chr(13) & Chr(10) & chr27.Value & "|fP"
+                q = q & vbCrLf & chr27.Value & "|fP"
             Else
-                q = q & Chr(13) & Chr(10) & Chr(13) & Chr(10) & Chr(13) & Chr(10) & Chr(13) & Chr(10) & Chr(13) & Chr(10) & Chr(13) & Chr(10) & Chr(13) & Chr(10) & Chr(13) & Chr(10) & Chr(13) & Chr(10) & Chr(13) & Chr(10)
+                q = q & vbCrLf & vbCrLf & vbCrLf & vbCrLf & vbCrLf & vbCrLf & vbCrLf & vbCrLf & vbCrLf & vbCrLf
             End If
 
             ' An inactive station gets an empty string even though the ticket was built.
