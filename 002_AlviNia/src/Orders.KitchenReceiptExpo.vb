@@ -81,7 +81,7 @@ Partial Public Class Orders
             mSQL = "SELECT CONCAT(AES_DECRYPT(fname,'" & My.Settings.aesKey & "'),' ',AES_DECRYPT(lname,'" & My.Settings.aesKey & "')), AES_DECRYPT(phone,'" & My.Settings.aesKey & "') FROM customers WHERE customer_id = " & rCustomer
             rName = mQuery.SelectString(mSQL, 0)
             rPhone = mQuery.SelectString(mSQL, 1)
-            table_string = red & RESET.Value & size & "Takeout Order" & RESET.Value & "|N" & Chr(13) & Chr(10) & RESET.Value & "|N" & rName & Chr(13) & Chr(10) & rPhone & Chr(13) & Chr(10) & Chr(13) & Chr(10) & "Order should be ready at: " & rPaid
+            table_string = red & RESET.Value & size & "Takeout Order" & RESET.Value & "|N" & vbCrLf & RESET.Value & "|N" & rName & vbCrLf & rPhone & vbCrLf & vbCrLf & "Order should be ready at: " & rPaid
         ElseIf method = "V" Then
             Dim rCustomer As Integer
             Dim rAddress As Integer
@@ -98,8 +98,8 @@ Partial Public Class Orders
             rPhone = mQuery.SelectString(mSQL, 1)
             mSQL = "SELECT CONCAT(AES_DECRYPT(address1,'" & My.Settings.aesKey & "'),' ',AES_DECRYPT(address2,'" & My.Settings.aesKey & "')), CONCAT(city,', ',state,' ',zipcode) FROM customers_addresses WHERE address_id = " & rAddress
             ' Holds the street line and the city/state/zip line, separated by CRLF.
-            ignore_string = mQuery.SelectString(mSQL, 0) + Chr(13) + Chr(10) + mQuery.SelectString(mSQL, 1)
-            table_string = red & RESET.Value & size & "Delivery Order" & RESET.Value & "|N" & Chr(13) & Chr(10) & RESET.Value & "|N" & rName & Chr(13) & Chr(10) & rPhone & Chr(13) & Chr(10) & ignore_string & Chr(13) & Chr(10) & "Order should be ready at: " & rPaid
+            ignore_string = mQuery.SelectString(mSQL, 0) + vbCrLf + mQuery.SelectString(mSQL, 1)
+            table_string = red & RESET.Value & size & "Delivery Order" & RESET.Value & "|N" & vbCrLf & RESET.Value & "|N" & rName & vbCrLf & rPhone & vbCrLf & ignore_string & vbCrLf & "Order should be ready at: " & rPaid
         ElseIf method = "L" Then
             table_string = red & RESET.Value & size & "Table Service Order" & RESET.Value & "|N"
         ElseIf method = "B" Then
@@ -120,7 +120,7 @@ Partial Public Class Orders
         If mQuery.NumRows(mSQL) > 0 Then
             mSQL = "SELECT null FROM orders_tickets WHERE order_id = " & orderID & " AND paid = 'N'"
             If mQuery.NumRows(mSQL) = 0 Then
-                wasPaid = RESET.Value & "|cA*** PAID ***" & Chr(13) & Chr(10) & RESET.Value & "|N"
+                wasPaid = RESET.Value & "|cA*** PAID ***" & vbCrLf & RESET.Value & "|N"
             End If
         End If
 
@@ -130,7 +130,7 @@ Partial Public Class Orders
         order_num = ""
         mSQL = "SELECT order_num FROM orders_pending WHERE id = " & orderID
         If mQuery.SelectString(mSQL, 0) <> "" Then
-            order_num = "Order Number: " & RESET.Value & "|4C" & mQuery.SelectString(mSQL, 0) & RESET.Value & "|N" & Chr(13) & Chr(10)
+            order_num = "Order Number: " & RESET.Value & "|4C" & mQuery.SelectString(mSQL, 0) & RESET.Value & "|N" & vbCrLf
         End If
 
         'Print server and table for table service orders
@@ -140,10 +140,10 @@ Partial Public Class Orders
             If mQuery.GetSetting("numGuests") = "Y" Then
                 mSQL = "SELECT numGuests FROM tables_info WHERE table_id = '" & tableID & "'"
                 ' The guest count line appears only when the numGuests setting is "Y".
-                nGuests = "Number of Guests: " & RESET.Value & "|3C" & mQuery.SelectInteger(mSQL, 0) & Chr(13) & Chr(10)
+                nGuests = "Number of Guests: " & RESET.Value & "|3C" & mQuery.SelectInteger(mSQL, 0) & vbCrLf
             End If
             mSQL = "SELECT table_number FROM tables_info WHERE table_id = '" & tableID & "'"
-            order_string = RESET.Value & "|NTable #: " & RESET.Value & size & RESET.Value & "|bC" & mQuery.SelectString(mSQL, 0) & Chr(13) & Chr(10) & Chr(13) & Chr(10) & RESET.Value & "|NServer: " & employee_name & Chr(13) & Chr(10) & nGuests & Chr(13) & Chr(10)
+            order_string = RESET.Value & "|NTable #: " & RESET.Value & size & RESET.Value & "|bC" & mQuery.SelectString(mSQL, 0) & vbCrLf & vbCrLf & RESET.Value & "|NServer: " & employee_name & vbCrLf & nGuests & vbCrLf
 
         Else
             'Standard Print (Non Table Service)
@@ -158,16 +158,16 @@ Partial Public Class Orders
                     ' "57".
                     rOrderNum = Right(invoiceID, 2)
                 End If
-                order_string = RESET.Value & "|NInvoice #: " & invoiceID & Chr(13) & Chr(10) & RESET.Value & "|NOrder #: " & RESET.Value & "|bC" & RESET.Value & "|4C" & rOrderNum & RESET.Value & "|N" & Chr(13) & Chr(10) & Chr(13) & Chr(10)
+                order_string = RESET.Value & "|NInvoice #: " & invoiceID & vbCrLf & RESET.Value & "|NOrder #: " & RESET.Value & "|bC" & RESET.Value & "|4C" & rOrderNum & RESET.Value & "|N" & vbCrLf & vbCrLf
             End If
-            order_string = order_string & RESET.Value & "|NEmployee: " & employee_name & Chr(13) & Chr(10) & Chr(13) & Chr(10)
+            order_string = order_string & RESET.Value & "|NEmployee: " & employee_name & vbCrLf & vbCrLf
         End If
 
         'Header and terminal / employee
-        receipt_string = RESET.Value & "|cA" & RESET.Value & "|bC" & "Station: " & stationName & Chr(13) & Chr(10) & RESET.Value & "|4C" & "#" & kitchenID & Chr(13) & Chr(10) & Chr(13) & Chr(10) & RESET.Value & "|N" & wasPaid & rInvoice & Chr(13) & Chr(10) & order_num & table_string & Chr(13) & Chr(10) & order_string
+        receipt_string = RESET.Value & "|cA" & RESET.Value & "|bC" & "Station: " & stationName & vbCrLf & RESET.Value & "|4C" & "#" & kitchenID & vbCrLf & vbCrLf & RESET.Value & "|N" & wasPaid & rInvoice & vbCrLf & order_num & table_string & vbCrLf & order_string
 
         'Catch for Training Database Orders
-        If InStr(mConnString, "melratra_trainer") Then receipt_string = receipt_string & Chr(13) & Chr(10) & RESET.Value & "|cA*** TRAINING MODE ***" & Chr(13) & Chr(10) & Chr(13) & Chr(10) & RESET.Value & "|N"
+        If InStr(mConnString, "melratra_trainer") Then receipt_string = receipt_string & vbCrLf & RESET.Value & "|cA*** TRAINING MODE ***" & vbCrLf & vbCrLf & RESET.Value & "|N"
 
         'Print all items that are either published for kitchen, or wait for edits if 
         'modifing a table. We then have to wait for a publsh to show the final order.
@@ -252,15 +252,15 @@ Partial Public Class Orders
 
                 'Seat Layout
                 If mReader.GetValue(6) <> current_seat Then
-                    receipt_string &= Chr(13) & Chr(10) & RESET.Value & "|N" & red & RESET.Value & "|cA" & "------------" & "SEAT #" & mReader.GetValue(6) & "----------" & Chr(13) & Chr(10)
+                    receipt_string &= vbCrLf & RESET.Value & "|N" & red & RESET.Value & "|cA" & "------------" & "SEAT #" & mReader.GetValue(6) & "----------" & vbCrLf
                 End If
                 current_seat = mReader.GetValue(6)
 
                 'Mark edited items
                 If mReader.GetString(5) = "E" Or mReader.GetString(5) = "X" Then
-                    receipt_string = receipt_string & RESET.Value & "|N ***** EDITED ITEM ***** " & Chr(13) & Chr(10)
+                    receipt_string = receipt_string & RESET.Value & "|N ***** EDITED ITEM ***** " & vbCrLf
                 End If
-                receipt_string = receipt_string & Chr(13) & Chr(10) & RESET.Value & "|N" & RESET.Value & size & RESET.Value & "|bC" & item_string & RESET.Value & "|N" & Chr(13) & Chr(10)
+                receipt_string = receipt_string & vbCrLf & RESET.Value & "|N" & RESET.Value & size & RESET.Value & "|bC" & item_string & RESET.Value & "|N" & vbCrLf
 
                 'Increment line cout
                 line_count = line_count + item_qty
@@ -282,7 +282,7 @@ Partial Public Class Orders
                         If mReader2.GetValue(2) <> 0 Then
                             my_string2 &= mReader2.GetValue(2) & " "
                         End If
-                        receipt_string = receipt_string & red & "        " & RESET.Value & size & my_string2 & " " & mReader2.GetString(0) & Chr(13) & Chr(10)
+                        receipt_string = receipt_string & red & "        " & RESET.Value & size & my_string2 & " " & mReader2.GetString(0) & vbCrLf
                     Loop
                     mReader2.Close()
                     conn2.Close()
@@ -304,19 +304,19 @@ Partial Public Class Orders
         End Try
 
         'Print out item totals
-        receipt_string = receipt_string & RESET.Value & "|N" & Chr(13) & Chr(10) & Chr(13) & Chr(10) & "Station Items: " & RESET.Value & "|bC" & line_count & RESET.Value & "|N" & Chr(13) & Chr(10) & "Total Items: " & RESET.Value & "|bC" & red & totalItems & RESET.Value & "|N" & Chr(13) & Chr(10) & Chr(13) & Chr(10) & "Term: " & terminal & Chr(13) & Chr(10) & time_string
+        receipt_string = receipt_string & RESET.Value & "|N" & vbCrLf & vbCrLf & "Station Items: " & RESET.Value & "|bC" & line_count & RESET.Value & "|N" & vbCrLf & "Total Items: " & RESET.Value & "|bC" & red & totalItems & RESET.Value & "|N" & vbCrLf & vbCrLf & "Term: " & terminal & vbCrLf & time_string
 
         'Print order notes
         mSQL = "SELECT notes FROM orders WHERE order_id = " & orderID
         If mQuery.SelectString(mSQL, 0) <> "" Then
-            receipt_string = receipt_string & Chr(13) & Chr(10) & Chr(13) & Chr(10) & "Order Notes: " & Chr(13) & Chr(10) & mQuery.SelectString(mSQL, 0)
+            receipt_string = receipt_string & vbCrLf & vbCrLf & "Order Notes: " & vbCrLf & mQuery.SelectString(mSQL, 0)
         End If
 
         'Determine printer cut settings
         If My.Settings.kitchen_cut = True Then
-            receipt_string = receipt_string & Chr(13) & Chr(10) & RESET.Value & "|fP"
+            receipt_string = receipt_string & vbCrLf & RESET.Value & "|fP"
         Else
-            receipt_string = receipt_string & Chr(13) & Chr(10) & Chr(13) & Chr(10) & Chr(13) & Chr(10) & Chr(13) & Chr(10) & Chr(13) & Chr(10) & Chr(13) & Chr(10) & Chr(13) & Chr(10) & Chr(13) & Chr(10) & Chr(13) & Chr(10) & Chr(13) & Chr(10)
+            receipt_string = receipt_string & vbCrLf & vbCrLf & vbCrLf & vbCrLf & vbCrLf & vbCrLf & vbCrLf & vbCrLf & vbCrLf & vbCrLf
         End If
 
         Return receipt_string
