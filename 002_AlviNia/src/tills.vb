@@ -483,25 +483,25 @@ Public Class Tills
 
         ' Chr(27) starts each printer control code: |cA centers, |bC sets bold, |N restores normal
         ' print, and |fP feeds and cuts the paper.
-        receipt = eBar.Value & "|cA" & eBar.Value & "|bC" & eBar.Value & "|3CTill Report" & Chr(13) & _
-            Chr(10) & "Terminal " & terminal & Chr(13) & _
-            Chr(10) & "Drawer #" & registerID & Chr(13) & Chr(10) & "Till Reference # " & tillID & Chr(13) & Chr(10) & Chr(13) & Chr(10)
+        receipt = eBar.Value & "|cA" & eBar.Value & "|bC" & eBar.Value & "|3CTill Report" & vbCrLf & _
+            "Terminal " & terminal & vbCrLf & _
+            "Drawer #" & registerID & vbCrLf & "Till Reference # " & tillID & vbCrLf & vbCrLf
 
         ' The same 42 is passed for every line of the slip, so all lines change together if it
         ' changes.
-        receipt = receipt & eBar.Value & "|N" & mOrder.MakePrintString(42, "Starting Funds", Microsoft.VisualBasic.Format(startingFunds, "c")) & Chr(13) & Chr(10)
-        receipt = receipt & mOrder.MakePrintString(42, "Cash Transactions (" & counted & ")", Microsoft.VisualBasic.Format(cash, "c")) & Chr(13) & Chr(10)
-        receipt = receipt & mOrder.MakePrintString(42, "Credit Transactions (" & ctCred & ")", Microsoft.VisualBasic.Format(credit, "c")) & Chr(13) & Chr(10)
-        receipt = receipt & mOrder.MakePrintString(42, "Check Transactions (" & ctCheck & ")", Microsoft.VisualBasic.Format([check], "c")) & Chr(13) & Chr(10)
-        receipt = receipt & mOrder.MakePrintString(42, "Giftcard Transactions (" & ctGiftCard & ")", Microsoft.VisualBasic.Format(giftcard, "c")) & Chr(13) & Chr(10) & Chr(13) & Chr(10)
-        receipt = receipt & mOrder.MakePrintString(42, "Cash Tips", Microsoft.VisualBasic.Format(tipsCash, "c")) & Chr(13) & Chr(10)
-        receipt = receipt & mOrder.MakePrintString(42, "Credit Tips", Microsoft.VisualBasic.Format(tipsCredit, "c")) & Chr(13) & Chr(10)
-        receipt = receipt & mOrder.MakePrintString(42, "Check Tips", Microsoft.VisualBasic.Format(tipsCheck, "c")) & Chr(13) & Chr(10)
-        receipt = receipt & mOrder.MakePrintString(42, "Giftcard Tips", Microsoft.VisualBasic.Format(tipsGiftcard, "c")) & Chr(13) & Chr(10) & Chr(13) & Chr(10)
-        receipt = receipt & mOrder.MakePrintString(42, "Expected Cash", Microsoft.VisualBasic.Format(expectedCash, "c")) & Chr(13) & Chr(10)
-        receipt = receipt & mOrder.MakePrintString(42, "Expected Credit", Microsoft.VisualBasic.Format(expectedCredit, "c")) & Chr(13) & Chr(10)
-        receipt = receipt & mOrder.MakePrintString(42, "Expected Check", Microsoft.VisualBasic.Format(expectedCheck, "c")) & Chr(13) & Chr(10)
-        receipt = receipt & mOrder.MakePrintString(42, "Expected Giftcard", Microsoft.VisualBasic.Format(expectedGiftcard, "c")) & Chr(13) & Chr(10) & Chr(13) & Chr(10)
+        receipt = receipt & eBar.Value & "|N" & mOrder.MakePrintString(42, "Starting Funds", Microsoft.VisualBasic.Format(startingFunds, "c")) & vbCrLf
+        receipt = receipt & mOrder.MakePrintString(42, "Cash Transactions (" & counted & ")", Microsoft.VisualBasic.Format(cash, "c")) & vbCrLf
+        receipt = receipt & mOrder.MakePrintString(42, "Credit Transactions (" & ctCred & ")", Microsoft.VisualBasic.Format(credit, "c")) & vbCrLf
+        receipt = receipt & mOrder.MakePrintString(42, "Check Transactions (" & ctCheck & ")", Microsoft.VisualBasic.Format([check], "c")) & vbCrLf
+        receipt = receipt & mOrder.MakePrintString(42, "Giftcard Transactions (" & ctGiftCard & ")", Microsoft.VisualBasic.Format(giftcard, "c")) & vbCrLf & vbCrLf
+        receipt = receipt & mOrder.MakePrintString(42, "Cash Tips", Microsoft.VisualBasic.Format(tipsCash, "c")) & vbCrLf
+        receipt = receipt & mOrder.MakePrintString(42, "Credit Tips", Microsoft.VisualBasic.Format(tipsCredit, "c")) & vbCrLf
+        receipt = receipt & mOrder.MakePrintString(42, "Check Tips", Microsoft.VisualBasic.Format(tipsCheck, "c")) & vbCrLf
+        receipt = receipt & mOrder.MakePrintString(42, "Giftcard Tips", Microsoft.VisualBasic.Format(tipsGiftcard, "c")) & vbCrLf & vbCrLf
+        receipt = receipt & mOrder.MakePrintString(42, "Expected Cash", Microsoft.VisualBasic.Format(expectedCash, "c")) & vbCrLf
+        receipt = receipt & mOrder.MakePrintString(42, "Expected Credit", Microsoft.VisualBasic.Format(expectedCredit, "c")) & vbCrLf
+        receipt = receipt & mOrder.MakePrintString(42, "Expected Check", Microsoft.VisualBasic.Format(expectedCheck, "c")) & vbCrLf
+        receipt = receipt & mOrder.MakePrintString(42, "Expected Giftcard", Microsoft.VisualBasic.Format(expectedGiftcard, "c")) & vbCrLf & vbCrLf
 
         Dim voids As Integer
         Dim voidTotal As Decimal
@@ -515,7 +515,7 @@ Public Class Tills
         voids = mQuery.SelectInteger(mSQL, 0)
         voidTotal = mQuery.SelectDecimal(mSQL, 1)
 
-        receipt = receipt & eBar.Value & "|N" & mOrder.MakePrintString(42, "Voids (" & voids & ")", Microsoft.VisualBasic.Format(voidTotal, "c")) & Chr(13) & Chr(10) & Chr(13) & Chr(10)
+        receipt = receipt & eBar.Value & "|N" & mOrder.MakePrintString(42, "Voids (" & voids & ")", Microsoft.VisualBasic.Format(voidTotal, "c")) & vbCrLf & vbCrLf
 
         'enter fee groups section
         If fee_group <> 0 Then
@@ -526,8 +526,8 @@ Public Class Tills
             mSQL = "SELECT group_name FROM fee_groups WHERE group_id = " & fee_group
             feeGroupName = mQuery.SelectString(mSQL, 0)
 
-            receipt = receipt & eBar.Value & "|cA" & eBar.Value & "|bCFee Group" & Chr(13) & Chr(10) & eBar.Value & "|cA" & _
-                eBar.Value & "|bC" & feeGroupName & Chr(13) & Chr(10) & eBar.Value & "|N"
+            receipt = receipt & eBar.Value & "|cA" & eBar.Value & "|bCFee Group" & vbCrLf & eBar.Value & "|cA" & _
+                eBar.Value & "|bC" & feeGroupName & vbCrLf & eBar.Value & "|N"
 
             Dim takeoutFees As Decimal 'total takeout to be divided into categories and added to totalDue and fee groups
             Dim deliveryFees As Decimal 'total delivery to be divided into categories and added to totalDue and fee groups
@@ -695,7 +695,7 @@ Public Class Tills
                     catSalesDue = catSalesDue + ((mQuery.SelectDecimal(mSQL, 0) / 100) * gratGiftcard)
 
 
-                    receipt = receipt & mOrder.MakePrintString(42, catName, Microsoft.VisualBasic.Format(catSalesDue, "c")) & Chr(13) & Chr(10)
+                    receipt = receipt & mOrder.MakePrintString(42, catName, Microsoft.VisualBasic.Format(catSalesDue, "c")) & vbCrLf
                     ' A negative catSalesDue lowers totalDue.
                     totalDue = totalDue + catSalesDue
 
@@ -721,18 +721,18 @@ Public Class Tills
 
             ' Example: expected cash 700 with category dues 310 and 40 prints Total Cash Due as
             ' 1050.
-            receipt = receipt & Chr(13) & Chr(10) & eBar.Value & "|cATotal Cash Due: " & Microsoft.VisualBasic.Format(totalDue, "c") & Chr(13) & Chr(10)
+            receipt = receipt & vbCrLf & eBar.Value & "|cATotal Cash Due: " & Microsoft.VisualBasic.Format(totalDue, "c") & vbCrLf
 
         End If
 
 
-        receipt = receipt & Chr(13) & Chr(10) & eBar.Value & "|cA" & windowsDate & Chr(13) & Chr(10) & Chr(13) & Chr(10)
-        receipt = receipt & "EMP SIGN: _______________________________" & Chr(13) & Chr(10) & Chr(13) & Chr(10)
-        receipt = receipt & "MGR SIGN: _______________________________" & Chr(13) & Chr(10) & Chr(13) & Chr(10)
+        receipt = receipt & vbCrLf & eBar.Value & "|cA" & windowsDate & vbCrLf & vbCrLf
+        receipt = receipt & "EMP SIGN: _______________________________" & vbCrLf & vbCrLf
+        receipt = receipt & "MGR SIGN: _______________________________" & vbCrLf & vbCrLf
         ' The extra line for attaching the counted total prints only when the till_total_line
         ' setting is "Y".
         If mQuery.GetSetting("till_total_line") = "Y" Then
-            receipt = receipt & "Total Attached: __________________" & Chr(13) & Chr(10) & Chr(13) & Chr(10)
+            receipt = receipt & "Total Attached: __________________" & vbCrLf & vbCrLf
         End If
 
         receipt = receipt & eBar.Value & "|fP"
@@ -855,25 +855,25 @@ Public Class Tills
         Dim expectedCheck As Decimal = [check] + tipsCheck
         Dim expectedGiftcard As Decimal = giftcard + tipsGiftcard
 
-        receipt = eBar.Value & "|cA" & eBar.Value & "|bC" & eBar.Value & "|3CTill Report" & Chr(13) & Chr(10) & eBar.Value & _
-            "|3C*** UNOFFICIAL COPY ***" & Chr(13) & Chr(10) & "Terminal " & terminal & Chr(13) & _
-            Chr(10) & "Register " & registerID & Chr(13) & Chr(10) & "Till Reference # " & tillID & Chr(13) & Chr(10) & Chr(13) & Chr(10)
+        receipt = eBar.Value & "|cA" & eBar.Value & "|bC" & eBar.Value & "|3CTill Report" & vbCrLf & eBar.Value & _
+            "|3C*** UNOFFICIAL COPY ***" & vbCrLf & "Terminal " & terminal & vbCrLf & _
+            "Register " & registerID & vbCrLf & "Till Reference # " & tillID & vbCrLf & vbCrLf
 
-        receipt = receipt & eBar.Value & "|N" & mOrder.MakePrintString(42, "Starting Funds", Microsoft.VisualBasic.Format(startingFunds, "c")) & Chr(13) & Chr(10)
-        receipt = receipt & mOrder.MakePrintString(42, "Cash Transactions (" & counted & ")", Microsoft.VisualBasic.Format(cash, "c")) & Chr(13) & Chr(10)
-        receipt = receipt & mOrder.MakePrintString(42, "Credit Transactions (" & ctCred & ")", Microsoft.VisualBasic.Format(credit, "c")) & Chr(13) & Chr(10)
-        receipt = receipt & mOrder.MakePrintString(42, "Check Transactions (" & ctCheck & ")", Microsoft.VisualBasic.Format([check], "c")) & Chr(13) & Chr(10)
-        receipt = receipt & mOrder.MakePrintString(42, "Giftcard Transactions (" & ctGiftCard & ")", Microsoft.VisualBasic.Format(giftcard, "c")) & Chr(13) & Chr(10) & Chr(13) & Chr(10)
-        receipt = receipt & mOrder.MakePrintString(42, "Cash Tips", Microsoft.VisualBasic.Format(tipsCash, "c")) & Chr(13) & Chr(10)
-        receipt = receipt & mOrder.MakePrintString(42, "Credit Tips", Microsoft.VisualBasic.Format(tipsCredit, "c")) & Chr(13) & Chr(10)
-        receipt = receipt & mOrder.MakePrintString(42, "Check Tips", Microsoft.VisualBasic.Format(tipsCheck, "c")) & Chr(13) & Chr(10)
-        receipt = receipt & mOrder.MakePrintString(42, "Giftcard Tips", Microsoft.VisualBasic.Format(tipsGiftcard, "c")) & Chr(13) & Chr(10) & Chr(13) & Chr(10)
-        receipt = receipt & mOrder.MakePrintString(42, "Expected Cash", Microsoft.VisualBasic.Format(expectedCash, "c")) & Chr(13) & Chr(10)
-        receipt = receipt & mOrder.MakePrintString(42, "Expected Credit", Microsoft.VisualBasic.Format(expectedCredit, "c")) & Chr(13) & Chr(10)
-        receipt = receipt & mOrder.MakePrintString(42, "Expected Check", Microsoft.VisualBasic.Format(expectedCheck, "c")) & Chr(13) & Chr(10)
-        receipt = receipt & mOrder.MakePrintString(42, "Expected Giftcard", Microsoft.VisualBasic.Format(expectedGiftcard, "c")) & Chr(13) & Chr(10) & Chr(13) & Chr(10)
+        receipt = receipt & eBar.Value & "|N" & mOrder.MakePrintString(42, "Starting Funds", Microsoft.VisualBasic.Format(startingFunds, "c")) & vbCrLf
+        receipt = receipt & mOrder.MakePrintString(42, "Cash Transactions (" & counted & ")", Microsoft.VisualBasic.Format(cash, "c")) & vbCrLf
+        receipt = receipt & mOrder.MakePrintString(42, "Credit Transactions (" & ctCred & ")", Microsoft.VisualBasic.Format(credit, "c")) & vbCrLf
+        receipt = receipt & mOrder.MakePrintString(42, "Check Transactions (" & ctCheck & ")", Microsoft.VisualBasic.Format([check], "c")) & vbCrLf
+        receipt = receipt & mOrder.MakePrintString(42, "Giftcard Transactions (" & ctGiftCard & ")", Microsoft.VisualBasic.Format(giftcard, "c")) & vbCrLf & vbCrLf
+        receipt = receipt & mOrder.MakePrintString(42, "Cash Tips", Microsoft.VisualBasic.Format(tipsCash, "c")) & vbCrLf
+        receipt = receipt & mOrder.MakePrintString(42, "Credit Tips", Microsoft.VisualBasic.Format(tipsCredit, "c")) & vbCrLf
+        receipt = receipt & mOrder.MakePrintString(42, "Check Tips", Microsoft.VisualBasic.Format(tipsCheck, "c")) & vbCrLf
+        receipt = receipt & mOrder.MakePrintString(42, "Giftcard Tips", Microsoft.VisualBasic.Format(tipsGiftcard, "c")) & vbCrLf & vbCrLf
+        receipt = receipt & mOrder.MakePrintString(42, "Expected Cash", Microsoft.VisualBasic.Format(expectedCash, "c")) & vbCrLf
+        receipt = receipt & mOrder.MakePrintString(42, "Expected Credit", Microsoft.VisualBasic.Format(expectedCredit, "c")) & vbCrLf
+        receipt = receipt & mOrder.MakePrintString(42, "Expected Check", Microsoft.VisualBasic.Format(expectedCheck, "c")) & vbCrLf
+        receipt = receipt & mOrder.MakePrintString(42, "Expected Giftcard", Microsoft.VisualBasic.Format(expectedGiftcard, "c")) & vbCrLf & vbCrLf
 
-        receipt = receipt & Chr(13) & Chr(10) & eBar.Value & "|cA" & windowsDate & Chr(13) & Chr(10) & Chr(13) & Chr(10)
+        receipt = receipt & vbCrLf & eBar.Value & "|cA" & windowsDate & vbCrLf & vbCrLf
         receipt = receipt & eBar.Value & "|fP"
 
         Return receipt
@@ -911,16 +911,16 @@ Public Class Tills
         End If
 
 
-        receipt = eBar.Value & "|cA" & eBar.Value & "|bCFunds Transfer" & Chr(13) & Chr(10) & _
-            "Terminal " & terminal & Chr(13) & Chr(10) & Chr(13) & Chr(10)
+        receipt = eBar.Value & "|cA" & eBar.Value & "|bCFunds Transfer" & vbCrLf & _
+            "Terminal " & terminal & vbCrLf & vbCrLf
 
-        receipt = receipt & eBar.Value & "|N" & mOrder.MakePrintString(42, "From", userFrom) & Chr(13) & Chr(10)
-        receipt = receipt & mOrder.MakePrintString(42, "To", userTo) & Chr(13) & Chr(10) & Chr(13) & Chr(10)
+        receipt = receipt & eBar.Value & "|N" & mOrder.MakePrintString(42, "From", userFrom) & vbCrLf
+        receipt = receipt & mOrder.MakePrintString(42, "To", userTo) & vbCrLf & vbCrLf
 
-        receipt = receipt & mOrder.MakePrintString(42, "Cash", Microsoft.VisualBasic.Format(cash, "c")) & Chr(13) & Chr(10)
-        receipt = receipt & mOrder.MakePrintString(42, "Credit", Microsoft.VisualBasic.Format(credit, "c")) & Chr(13) & Chr(10)
-        receipt = receipt & mOrder.MakePrintString(42, "Check", Microsoft.VisualBasic.Format([check], "c")) & Chr(13) & Chr(10)
-        receipt = receipt & mOrder.MakePrintString(42, "Giftcard", Microsoft.VisualBasic.Format(giftcard, "c")) & Chr(13) & Chr(10) & Chr(13) & Chr(10)
+        receipt = receipt & mOrder.MakePrintString(42, "Cash", Microsoft.VisualBasic.Format(cash, "c")) & vbCrLf
+        receipt = receipt & mOrder.MakePrintString(42, "Credit", Microsoft.VisualBasic.Format(credit, "c")) & vbCrLf
+        receipt = receipt & mOrder.MakePrintString(42, "Check", Microsoft.VisualBasic.Format([check], "c")) & vbCrLf
+        receipt = receipt & mOrder.MakePrintString(42, "Giftcard", Microsoft.VisualBasic.Format(giftcard, "c")) & vbCrLf & vbCrLf
 
         ' The date is followed directly by the feed-and-cut code, with no line break in between.
         receipt = receipt & eBar.Value & "|cA" & windowsDate & eBar.Value & "|fP"
