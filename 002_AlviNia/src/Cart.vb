@@ -136,7 +136,7 @@ Public Class Cart
                         ' If several options match, the last row read wins.
                         While addReader.Read()
                             optionsModID = CType(addReader.GetValue(0), Integer)
-                            optionsModPrice = CType(addReader.GetDecimal(1), Decimal)
+                            optionsModPrice = addReader.GetDecimal(1)
                         End While
                     Else
                         ' These variables live across loop passes, so they must be reset for each
