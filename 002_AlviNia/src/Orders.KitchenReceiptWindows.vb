@@ -325,7 +325,7 @@ Partial Public Class Orders
                     If mQuery.NumRows(itemSQL) <> 0 Then
                         spacing = mQuery.SelectString(itemSQL, 0)
                         encoded = ""
-                        encoded = AsciiEncode(CStr(spacing))
+                        encoded = AsciiEncode(spacing)
                         ' The translated text is set in font f1 at size 40 half-points, then back
                         ' to f0 at size 20.
                         string1 = string1 & "\par" & Microsoft.VisualBasic.vbCrLf & "\f1\fs40  " & spacer & encoded & " \f0\fs20"
@@ -406,7 +406,7 @@ Partial Public Class Orders
                         optEncoded = ""
                         If mQuery.NumRows(itemSQL) <> 0 Then
                             string2 = mQuery.SelectString(itemSQL, 0)
-                            optEncoded = AsciiEncode(CStr(string2))
+                            optEncoded = AsciiEncode(string2)
                             optEncoded = "\f1\fs40  " & spacer & optEncoded & " \f0\fs20\par" & Microsoft.VisualBasic.vbCrLf
                         End If
                         '*********
