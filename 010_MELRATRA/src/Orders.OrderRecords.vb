@@ -225,7 +225,7 @@ Partial Public Class Orders
                 ' option prices of those same items. For example, 2 × 3.00 plus 0.50 in options
                 ' gives 6.50.
                 sqlQuery = "SELECT SUM(price) FROM pending_options WHERE unique_id IN (SELECT unique_id FROM pending_order WHERE id = " & orderID & " AND ticket = " & ticketID & " AND taxcode = " & mReader.GetValue(0) & ")"
-                taxTem = taxTem + CDec(mQuery.SelectDecimal(sqlQuery, 0))
+                taxTem = taxTem + mQuery.SelectDecimal(sqlQuery, 0)
                 ' The tax amount comes from the same cart tables loaded once above, so it matches
                 ' the taxtotal written to orders.
                 amount = MyC.GetTaxCodeTotal(orderID, dt1, dt2, ticketID, CInt(mReader.GetValue(0)))
