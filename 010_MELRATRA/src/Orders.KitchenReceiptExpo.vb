@@ -5,7 +5,7 @@ Partial Public Class Orders
     Public Function CreateKitchenReceiptExpo(ByVal restaurantName As String, ByVal chars As Integer, ByVal orderID As Integer, ByVal method As String, ByVal stationName As String, ByVal employeeID As Integer, ByVal terminal As String, ByVal kitchenID As Integer, ByVal totalItems As Integer, Optional ByVal invoiceID As String = "0", Optional ByVal tableID As Integer = 0, Optional ByVal sendKitchen As Boolean = False, Optional ByVal classify As String = "", Optional ByVal useless As String = "") As Object
 		Dim showOrder As String
 
-		Dim open_char As New Microsoft.VisualBasic.Compatibility.VB6.FixedLengthString(1)
+		Dim esc As New Microsoft.VisualBasic.Compatibility.VB6.FixedLengthString(1)
 		Dim datestamp As String = Format(Now, "g")
 		Dim sql As String
 		Dim totalReceipt As String = ""
@@ -37,11 +37,11 @@ Partial Public Class Orders
 			esc_chars = "|4C"
 		End If
 
-		open_char.Value = Chr(27)
+		esc.Value = Chr(27)
 
 		sql = "SELECT kitchen_red FROM settings_pos"
 		If mQuery.SelectString(sql, 0) = "Y" Then
-			red = open_char.Value & "|rC"
+			red = esc.Value & "|rC"
 		Else
 			red = ""
 		End If
@@ -55,7 +55,7 @@ Partial Public Class Orders
 		Select Case method
 			Case "D"
 				'Line 1
-				totalReceipt = red & open_char.Value & "|4CDine In Order" & open_char.Value & "|N"
+				totalReceipt = red & esc.Value & "|4CDine In Order" & esc.Value & "|N"
 			Case "T"
 				'Line 1
 				sql = "SELECT customer_id, ready_date FROM orders_pending WHERE id = " & orderID
@@ -66,7 +66,7 @@ Partial Public Class Orders
 				sql = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',fname)) +' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',lname)), CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',phone)) FROM customers WHERE customer_id = " & custID
 				custName = mQuery.SelectString(sql, 0)
 				custPhone = mQuery.SelectString(sql, 1)
-				totalReceipt = red & open_char.Value & "|4CTakeout Order" & open_char.Value & "|N" & vbNewLine & open_char.Value & "|N" & custName & vbNewLine & custPhone & vbNewLine & vbNewLine & "Order should be ready at: " & deliveryTime
+				totalReceipt = red & esc.Value & "|4CTakeout Order" & esc.Value & "|N" & vbNewLine & esc.Value & "|N" & custName & vbNewLine & custPhone & vbNewLine & vbNewLine & "Order should be ready at: " & deliveryTime
 			Case "V"
 				'Line 1
 				sql = "SELECT customer_id, ready_date, address_id FROM orders_pending WHERE id = " & orderID
@@ -86,36 +86,36 @@ Partial Public Class Orders
 
 				custAddress = mQuery.SelectString(sql, 0) & vbNewLine & mQuery.SelectString(sql, 1)
 
-				totalReceipt = red & open_char.Value & "|4CDelivery Order" & open_char.Value & "|N" & vbNewLine & open_char.Value & "|N" & custName & vbNewLine & custPhone & vbNewLine & custAddress & vbNewLine & "Order should be ready at: " & deliveryTime
+				totalReceipt = red & esc.Value & "|4CDelivery Order" & esc.Value & "|N" & vbNewLine & esc.Value & "|N" & custName & vbNewLine & custPhone & vbNewLine & custAddress & vbNewLine & "Order should be ready at: " & deliveryTime
 			Case "L"
 
-				totalReceipt = red & open_char.Value & "|4CTable Service" & open_char.Value & "|N"
+				totalReceipt = red & esc.Value & "|4CTable Service" & esc.Value & "|N"
 			Case "B"
-				totalReceipt = red & open_char.Value & "|4CBar Order" & open_char.Value & "|N"
+				totalReceipt = red & esc.Value & "|4CBar Order" & esc.Value & "|N"
 			Case "F"
 				sql = "SELECT customer_id FROM orders_pending WHERE id = " & orderID
 				If mQuery.SelectInteger(sql, 0) > 3 Then
 					sql = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',fname)), CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',lname)) FROM customers WHERE customer_id = " & mQuery.SelectInteger(sql, 0)
 					servername = mQuery.SelectString(sql, 0) & " " & mQuery.SelectString(sql, 1)
 				End If
-				totalReceipt = red & open_char.Value & "|4CFor Here" & open_char.Value & "|N" & vbNewLine & open_char.Value & "|4C" & servername
+				totalReceipt = red & esc.Value & "|4CFor Here" & esc.Value & "|N" & vbNewLine & esc.Value & "|4C" & servername
 			Case "G"
 				sql = "SELECT customer_id FROM orders_pending WHERE id = " & orderID
 				If mQuery.SelectInteger(sql, 0) > 3 Then
 					sql = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',fname)), CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',lname)) FROM customers WHERE customer_id = " & mQuery.SelectInteger(sql, 0)
 					servername = mQuery.SelectString(sql, 0) & " " & mQuery.SelectString(sql, 1)
 				End If
-				totalReceipt = red & open_char.Value & "|4CTo Go" & open_char.Value & "|N" & vbNewLine & open_char.Value & "|4C" & servername
+				totalReceipt = red & esc.Value & "|4CTo Go" & esc.Value & "|N" & vbNewLine & esc.Value & "|4C" & servername
 			Case "U"
 
-				totalReceipt = red & open_char.Value & "|4CDrive Thru" & open_char.Value & "|N"
+				totalReceipt = red & esc.Value & "|4CDrive Thru" & esc.Value & "|N"
 		End Select
 		Dim paidTicket As String = ""
 		sql = "SELECT null FROM orders_tickets WHERE order_id = " & orderID
 		If mQuery.NumRows(sql) > 0 Then
 			sql = "SELECT null FROM orders_tickets WHERE order_id = " & orderID & " AND paid = 'N'"
 			If mQuery.NumRows(sql) = 0 Then
-				paidTicket = open_char.Value & "|cA*** PAID ***" & vbNewLine & open_char.Value & "|N"
+				paidTicket = esc.Value & "|cA*** PAID ***" & vbNewLine & esc.Value & "|N"
 			End If
 		End If
 
@@ -126,7 +126,7 @@ Partial Public Class Orders
 		Dim showOrderNum As String = ""
 		sql = "SELECT order_num FROM orders_pending WHERE id = " & orderID
 		If mQuery.SelectString(sql, 0) <> "" Then
-			showOrderNum = "Order Number: " & open_char.Value & "|4C" & mQuery.SelectString(sql, 0) & open_char.Value & "|N" & vbNewLine
+			showOrderNum = "Order Number: " & esc.Value & "|4C" & mQuery.SelectString(sql, 0) & esc.Value & "|N" & vbNewLine
 		End If
 
 		'#### If Inv is present use that instead of the default
@@ -134,10 +134,10 @@ Partial Public Class Orders
 			Dim guests As String = ""
 			If mQuery.GetSetting("numGuests", "settings_pos", False, "") = "Y" Then
 				sql = "SELECT numGuests FROM tables_info WHERE table_id = '" & tableID & "'"
-				guests = "Number of Guests: " & open_char.Value & "|3C" & mQuery.SelectInteger(sql, 0) & vbNewLine
+				guests = "Number of Guests: " & esc.Value & "|3C" & mQuery.SelectInteger(sql, 0) & vbNewLine
 			End If
 			sql = "SELECT table_number FROM tables_info WHERE table_id = '" & tableID & "'"
-			showTable = open_char.Value & "|NTable #: " & open_char.Value & esc_chars & open_char.Value & "|bC" & mQuery.SelectString(sql, 0) & vbNewLine & vbNewLine & open_char.Value & "|NServer: " & server & vbNewLine & guests & vbNewLine
+			showTable = esc.Value & "|NTable #: " & esc.Value & esc_chars & esc.Value & "|bC" & mQuery.SelectString(sql, 0) & vbNewLine & vbNewLine & esc.Value & "|NServer: " & server & vbNewLine & guests & vbNewLine
 		Else
 			If invoiceID <> 0 Then
 				'Line 1
@@ -147,21 +147,21 @@ Partial Public Class Orders
 				Else
 					daNum = Right(invoiceID, 2)
 				End If
-				showTable = open_char.Value & "|NInvoice #: " & invoiceID & vbNewLine & open_char.Value & "|NOrder #: " & open_char.Value & "|bC" & open_char.Value & "|4C" & daNum & open_char.Value & "|N" & vbNewLine & vbNewLine
+				showTable = esc.Value & "|NInvoice #: " & invoiceID & vbNewLine & esc.Value & "|NOrder #: " & esc.Value & "|bC" & esc.Value & "|4C" & daNum & esc.Value & "|N" & vbNewLine & vbNewLine
 			End If
 
 			'add employee line to header
-			showTable = showTable & open_char.Value & "|NEmployee: " & server & vbNewLine & vbNewLine
+			showTable = showTable & esc.Value & "|NEmployee: " & server & vbNewLine & vbNewLine
 		End If
 		'#### end
 
 
 		'add header
-		header = open_char.Value & "|cA" & open_char.Value & "|bC" & open_char.Value & esc_chars & stationName & vbNewLine & open_char.Value & "|4C" & "Order ID: " & DisplayOrderID(orderID) & vbNewLine & vbNewLine & open_char.Value & "|N" & paidTicket & showOrder & vbNewLine & showOrderNum & totalReceipt & vbNewLine & showTable
+		header = esc.Value & "|cA" & esc.Value & "|bC" & esc.Value & esc_chars & stationName & vbNewLine & esc.Value & "|4C" & "Order ID: " & DisplayOrderID(orderID) & vbNewLine & vbNewLine & esc.Value & "|N" & paidTicket & showOrder & vbNewLine & showOrderNum & totalReceipt & vbNewLine & showTable
 
 		'Warning --------------------------------------------------------------------------------------------------
 		If InStr(mConnString, "melratra_trainer") Then
-			header = header & vbNewLine & open_char.Value & "|cA*** TRAINING MODE ***" & vbNewLine & vbNewLine & open_char.Value & "|N"
+			header = header & vbNewLine & esc.Value & "|cA*** TRAINING MODE ***" & vbNewLine & vbNewLine & esc.Value & "|N"
 		End If
 		'---------------------------------------------------------------------------------------------------------
 		Dim printCode As String
@@ -173,7 +173,7 @@ Partial Public Class Orders
 		End If
 		'Warning --------------------------------------------------------------------------------------------------
 		If classify <> "" Then
-			header = header & open_char.Value & "|cA" & open_char.Value & "|4C" & classify
+			header = header & esc.Value & "|cA" & esc.Value & "|4C" & classify
 		End If
 		Dim sqlPrinterExp As String = ""
 		sql = "SELECT kitchen_id FROM printers WHERE send_expo = 'Y'"
@@ -252,7 +252,7 @@ Partial Public Class Orders
 					If mReader.GetValue(6) <> seat Then
 
 						'Add new seat header-------------------------------------
-						header = header & vbNewLine & open_char.Value & "|N" & red & open_char.Value & "|cA" & "---------- SEAT #" & mReader.GetValue(6) & "------------" & vbNewLine
+						header = header & vbNewLine & esc.Value & "|N" & red & esc.Value & "|cA" & "---------- SEAT #" & mReader.GetValue(6) & "------------" & vbNewLine
 					End If
 					seat = mReader.GetValue(6)
 					If mReader.GetValue(9) <> 0 And mReader.GetValue(9) <> special Then
@@ -266,21 +266,21 @@ Partial Public Class Orders
 						Dim sidName As String = mQuery.SelectString(sql, 0)
 						sql = "SELECT SUM(price) FROM pending_order WHERE special_id = '" & mReader.GetValue(6) & "'"
 
-						header = header & open_char.Value & "|bC" & sidName & vbNewLine & open_char.Value & "|N"
+						header = header & esc.Value & "|bC" & sidName & vbNewLine & esc.Value & "|N"
 
 					End If
 					special = mReader.GetValue(9)
 					If mReader.GetString(5) = "E" Or mReader.GetString(5) = "X" Then
-						header = header & open_char.Value & "|N ***** EDITED ITEM ***** " & vbNewLine
+						header = header & esc.Value & "|N ***** EDITED ITEM ***** " & vbNewLine
 					End If
 
-					header = header & vbNewLine & open_char.Value & "|N" & open_char.Value & esc_chars & open_char.Value & "|bC" & itemLine & open_char.Value & "|N" & vbNewLine
+					header = header & vbNewLine & esc.Value & "|N" & esc.Value & esc_chars & esc.Value & "|bC" & itemLine & esc.Value & "|N" & vbNewLine
 
 					stationItems = stationItems + itemQuan
 
 					Dim op_Add As String = ""
 					'***************added Option CO code before options*****************
-					Dim op_tabs As String = red & "        " & open_char.Value & esc_chars
+					Dim op_tabs As String = red & "        " & esc.Value & esc_chars
 					Dim op_char As Integer = 0
 					Dim sqlOerr As String = ""
 					Dim mCon As New SqlConnection(mConnString)
@@ -365,7 +365,7 @@ Partial Public Class Orders
 			Return ""
 		End Try
 
-		header = header & open_char.Value & "|N" & vbNewLine & vbNewLine & "Station Items: " & open_char.Value & "|bC" & stationItems & open_char.Value & "|N" & vbNewLine & "Total Items: " & open_char.Value & "|bC" & red & totalItems & open_char.Value & "|N" & vbNewLine & vbNewLine & "Term: " & terminal _
+		header = header & esc.Value & "|N" & vbNewLine & vbNewLine & "Station Items: " & esc.Value & "|bC" & stationItems & esc.Value & "|N" & vbNewLine & "Total Items: " & esc.Value & "|bC" & red & totalItems & esc.Value & "|N" & vbNewLine & vbNewLine & "Term: " & terminal _
 		& vbNewLine & datestamp
 		sql = "SELECT notes FROM orders WHERE order_id = " & orderID
 
@@ -374,7 +374,7 @@ Partial Public Class Orders
 		End If
 
 		If My.Settings.kitchen_cut Then
-			header = header & vbNewLine & open_char.Value & "|fP"
+			header = header & vbNewLine & esc.Value & "|fP"
 		Else
 			header = header & vbNewLine & vbNewLine & vbNewLine & vbNewLine & vbNewLine & vbNewLine & vbNewLine & vbNewLine & vbNewLine & vbNewLine
 		End If
