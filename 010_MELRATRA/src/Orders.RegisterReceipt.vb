@@ -11,8 +11,8 @@ Partial Public Class Orders
         Dim orderNumFormatted As String
         ' Every layout code is ESC followed by a "|" sequence in the UnifiedPOS style: |cA
         ' centres, |bC is bold, |uC underlines, |4C is double size and |N returns to normal.
-        Dim binaryTop As New FixedLengthString(1)
-        binaryTop.Value = Chr(27)
+        Dim esc As New FixedLengthString(1)
+        esc.Value = Chr(27)
         Dim orderTypeString As String
         Dim header As String
         Dim totalItems As Integer
@@ -54,9 +54,9 @@ Partial Public Class Orders
 
         'make some more necessary changes and add it to the top string
         If mQuery.GetSetting("print_address", "settings_pos", False, "") = "Y" Then
-            header = binaryTop.Value + "|cA" + binaryTop.Value + "|bC" + restName + vbCrLf + binaryTop.Value + "|cA" + binaryTop.Value + "|bC" + restAddress1 + vbCrLf + binaryTop.Value + "|cA" + binaryTop.Value + "|bC" + restAddress2 + vbCrLf
+            header = esc.Value + "|cA" + esc.Value + "|bC" + restName + vbCrLf + esc.Value + "|cA" + esc.Value + "|bC" + restAddress1 + vbCrLf + esc.Value + "|cA" + esc.Value + "|bC" + restAddress2 + vbCrLf
         End If
-        header = header & binaryTop.Value & "|cA" & binaryTop.Value & "|bC" & mQuery.GetSetting("restPhone", "settings_pos", False, "") & vbCrLf + vbCrLf
+        header = header & esc.Value & "|cA" & esc.Value & "|bC" & mQuery.GetSetting("restPhone", "settings_pos", False, "") & vbCrLf + vbCrLf
 
         Select Case method
             Case "D"
@@ -70,7 +70,7 @@ Partial Public Class Orders
                 takeoutName = mQuery.SelectString(sql, 0)
                 takeoutPhone = mQuery.SelectString(sql, 1)
 
-                orderTypeString = binaryTop.Value & "|NTakeout Order" & vbCrLf & takeoutName & vbCrLf & takeoutPhone & vbCrLf & vbCrLf
+                orderTypeString = esc.Value & "|NTakeout Order" & vbCrLf & takeoutName & vbCrLf & takeoutPhone & vbCrLf & vbCrLf
             Case "V"
                 sql = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',fname)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',lname)) AS name, CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',phone)) AS phone FROM customers WHERE customer_id = '" & customerID & "'"
                 Dim deliveryName As String
@@ -86,20 +86,20 @@ Partial Public Class Orders
                 deliveryAddress1 = mQuery.SelectString(sql, 0)
                 deliveryAddress2 = mQuery.SelectString(sql, 1)
 
-                orderTypeString = binaryTop.Value & "|NDelivery Order" & vbCrLf & deliveryName & vbCrLf & deliveryPhone & vbCrLf & deliveryAddress1 & vbCrLf & deliveryAddress2 & vbCrLf & vbCrLf
+                orderTypeString = esc.Value & "|NDelivery Order" & vbCrLf & deliveryName & vbCrLf & deliveryPhone & vbCrLf & deliveryAddress1 & vbCrLf & deliveryAddress2 & vbCrLf & vbCrLf
             Case "L"
                 orderTypeString = "Table Service Order"
             Case "R"
                 orderTypeString = "Bar Order"
             Case "F"
                 sql = "SELECT billing_fname + ' ' + billing_lname FROM orders WHERE invoice_id = '" & Replace(invoiceID, "'", "''") & "'"
-                orderTypeString = "For Here" & binaryTop.Value & "|N" & vbCrLf & mQuery.SelectString(sql, 0)
+                orderTypeString = "For Here" & esc.Value & "|N" & vbCrLf & mQuery.SelectString(sql, 0)
             Case "G"
                 sql = "SELECT billing_fname + ' ' + billing_lname FROM orders WHERE invoice_id = '" & Replace(invoiceID, "'", "''") & "'"
-                orderTypeString = "To Go" & binaryTop.Value & "|N" & vbCrLf & mQuery.SelectString(sql, 0)
+                orderTypeString = "To Go" & esc.Value & "|N" & vbCrLf & mQuery.SelectString(sql, 0)
             Case "U"
                 sql = "SELECT billing_fname + ' ' + billing_lname FROM orders WHERE invoice_id = '" & Replace(invoiceID, "'", "''") & "'"
-                orderTypeString = "Drive Thru" & binaryTop.Value & "|N" & vbCrLf & mQuery.SelectString(sql, 0)
+                orderTypeString = "Drive Thru" & esc.Value & "|N" & vbCrLf & mQuery.SelectString(sql, 0)
             Case Else
                 orderTypeString = ""
         End Select
@@ -139,21 +139,21 @@ Partial Public Class Orders
                     orderID2 = "D" & orderID2
             End Select
             ''Order id for non dine-in
-            orderNumFormatted = MakePrintString(chars, "Order #:", binaryTop.Value & "|bC" & binaryTop.Value & "|4C" & orderID2) & binaryTop.Value & "|N" & vbCrLf + vbCrLf
+            orderNumFormatted = MakePrintString(chars, "Order #:", esc.Value & "|bC" & esc.Value & "|4C" & orderID2) & esc.Value & "|N" & vbCrLf + vbCrLf
         End If
 
         'If voided then print voided
         If voided Then
             ' The voided banner goes above the order type, so it sits near the top of the receipt.
-            header = header & binaryTop.Value & "|N" & binaryTop.Value & "|cA******** VOIDED TRANSACTION ********" & vbCrLf
+            header = header & esc.Value & "|N" & esc.Value & "|cA******** VOIDED TRANSACTION ********" & vbCrLf
         End If
 
         'add the top to the top string
-        header = header & binaryTop.Value & "|N" & orderTypeString & vbCrLf & orderNumFormatted
+        header = header & esc.Value & "|N" & orderTypeString & vbCrLf & orderNumFormatted
 
         'add a training label if necessary
         If InStr(mConnString, "melratra_trainer") Then
-            header = header & vbCrLf & binaryTop.Value & "|cA*** TRAINING MODE ***" + vbCrLf + vbCrLf & binaryTop.Value & "|N"
+            header = header & vbCrLf & esc.Value & "|cA*** TRAINING MODE ***" + vbCrLf + vbCrLf & esc.Value & "|N"
         End If
 
         'compose the items being purchases and retrieve their quantity
@@ -272,10 +272,10 @@ Partial Public Class Orders
         ' $2.50.
         changeString = MakePrintString(chars, "     Change:", String.Format("{0:c}", Math.Abs(change)))
         header = header + changeString & vbCrLf + vbCrLf
-        header = header + binaryTop.Value & "|cA" & "Total Items: " & totalItems & vbCrLf + vbCrLf
+        header = header + esc.Value & "|cA" & "Total Items: " & totalItems & vbCrLf + vbCrLf
 
         If cart.getDiscount(orderID, ticketID) > 0 Then
-            couponString = binaryTop.Value & "|bC" & binaryTop.Value & "|uCCoupons Used" & vbCrLf
+            couponString = esc.Value & "|bC" & esc.Value & "|uCCoupons Used" & vbCrLf
             ' Lists the titles of the coupons attached to this order and ticket, one per line.
             sql = "SELECT title FROM coupons_advanced WHERE coupon_id IN (SELECT coupon_id FROM orders_coupons WHERE order_id = " & orderID & " AND ticket_id = " & ticketID & ")"
             mConn = New SqlConnection(mConnString)
@@ -287,7 +287,7 @@ Partial Public Class Orders
                 mReader = mCommand.ExecuteReader
 
                 While mReader.Read
-                    couponString = couponString + binaryTop.Value & "|N" & mReader.GetString(0) & vbCrLf
+                    couponString = couponString + esc.Value & "|N" & mReader.GetString(0) & vbCrLf
                 End While
 
                 'CLOSE DB CONNECTIONS
@@ -303,9 +303,9 @@ Partial Public Class Orders
             header = header + couponString & vbCrLf + vbCrLf
         End If
 
-        header = header & binaryTop.Value & "|N" & "Order ID: " & DisplayOrderID(orderID) & vbCrLf
+        header = header & esc.Value & "|N" & "Order ID: " & DisplayOrderID(orderID) & vbCrLf
 
-        header = header + binaryTop.Value & "|N" & "Ticket: " & ticketID & vbCrLf + vbCrLf
+        header = header + esc.Value & "|N" & "Ticket: " & ticketID & vbCrLf + vbCrLf
 
         terminalString = "Term: " & terminal
         ' The time is the moment of printing, in general date/short time form, not the order time.
@@ -332,7 +332,7 @@ Partial Public Class Orders
 
             ' The border is a fixed 42 asterisks, while the centred lines use chars as their
             ' width.
-            header = header & binaryTop.Value & "|N" & "******************************************" & vbCrLf
+            header = header & esc.Value & "|N" & "******************************************" & vbCrLf
             header = header & MakePrintString(chars, "*", "*") & vbCrLf
             sql = "SELECT line_text FROM receipt_lines ORDER BY line_num"
 
@@ -376,7 +376,7 @@ Partial Public Class Orders
             header = header & MakePrintString(chars, "*", "*") & vbCrLf & "******************************************" & vbCrLf
         End If
         ' The final |fP asks the printer to cut the paper after the footer.
-        header = header & vbCrLf & binaryTop.Value & "|fP"
+        header = header & vbCrLf & esc.Value & "|fP"
 
         Return header
     End Function
