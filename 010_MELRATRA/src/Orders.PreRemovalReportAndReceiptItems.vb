@@ -5,8 +5,8 @@ Partial Public Class Orders
     '07-09-2009
     Public Function CreateEmpPreRemovalReport(ByVal calc)
         ' Each printer command begins with the ESC character held here.
-        Dim FL As New VB6.FixedLengthString(1)
-        FL.Value = Chr(27)
+        Dim esc As New VB6.FixedLengthString(1)
+        esc.Value = Chr(27)
 
         ' This must run before the per-employee arrays below are read.
         calc.compilePreSIR()
@@ -16,14 +16,14 @@ Partial Public Class Orders
         Dim empTotalCount As Integer
         Dim totalAmtRemoved As Double
 
-        sl = FL.Value & "|cA" & FL.Value & "|3CEmployee Pre Send Item Removal Report" & vbCrLf & Format(Now(), "g") & vbCrLf & vbCrLf
+        sl = esc.Value & "|cA" & esc.Value & "|3CEmployee Pre Send Item Removal Report" & vbCrLf & Format(Now(), "g") & vbCrLf & vbCrLf
 
         ' Training mode is detected only by the database name in the connection string.
         If InStr(mConnString, "melratra_trainer") Then
-            sl = sl & vbCrLf & FL.Value & "|cA*** TRAINING MODE ***" & vbCrLf & vbCrLf & FL.Value & "|N"
+            sl = sl & vbCrLf & esc.Value & "|cA*** TRAINING MODE ***" & vbCrLf & vbCrLf & esc.Value & "|N"
         End If
 
-        sl = sl & FL.Value & "|N" & FL.Value & "|bC" & FL.Value & "|uC" & Me.MakePrintString(My.Settings.register_chars, "Employee (#)", "Amount") & vbCrLf
+        sl = sl & esc.Value & "|N" & esc.Value & "|bC" & esc.Value & "|uC" & Me.MakePrintString(My.Settings.register_chars, "Employee (#)", "Amount") & vbCrLf
 
         empTotalCount = 0
         totalAmtRemoved = 0
@@ -32,14 +32,14 @@ Partial Public Class Orders
             ' And does not short-circuit, so the amount is read even when the name is Nothing.
             ' Employees with no removals are left out.
             If Not IsNothing(calc.empNameArray(w)) And calc.todayEmpPreSIRArray(w) <> 0 Then
-                sl = sl & FL.Value & "|N" & Me.MakePrintString(My.Settings.register_chars, calc.empNameArray(w) & "(" & calc.todayEmpPreSIRCount(w) & ")", Format(calc.todayEmpPreSIRArray(w), "c")) & vbCrLf
+                sl = sl & esc.Value & "|N" & Me.MakePrintString(My.Settings.register_chars, calc.empNameArray(w) & "(" & calc.todayEmpPreSIRCount(w) & ")", Format(calc.todayEmpPreSIRArray(w), "c")) & vbCrLf
 
                 empTotalCount = empTotalCount + calc.todayEmpPreSIRCount(w)
                 totalAmtRemoved = totalAmtRemoved + calc.todayEmpPreSIRArray(w)
             End If
         Next
 
-        sl = sl & vbCrLf & FL.Value & "|N" & FL.Value & "|bC" & Me.MakePrintString(My.Settings.register_chars, "Total(" & empTotalCount & ")", Format(totalAmtRemoved, "c")) & vbCrLf & vbCrLf & vbCrLf & vbCrLf & vbCrLf & FL.Value & "|N"
+        sl = sl & vbCrLf & esc.Value & "|N" & esc.Value & "|bC" & Me.MakePrintString(My.Settings.register_chars, "Total(" & empTotalCount & ")", Format(totalAmtRemoved, "c")) & vbCrLf & vbCrLf & vbCrLf & vbCrLf & vbCrLf & esc.Value & "|N"
 
         CreateEmpPreRemovalReport = sl
 
@@ -47,7 +47,7 @@ Partial Public Class Orders
 
     Private Sub ShowReceiptItems(ByVal orderID As Integer, ByVal ticketID As Integer, ByRef receiptStr As String, ByRef cnt As Integer, ByVal chars As Integer)
 
-        Dim FL As New VB6.FixedLengthString(1)
+        Dim esc As New VB6.FixedLengthString(1)
         Dim pID As Integer
 
         Dim sql As String
@@ -61,9 +61,9 @@ Partial Public Class Orders
         'get settings
         show_options = mQuery.GetSetting("show_options", "settings_pos", False, "")
 
-        FL.Value = Chr(27)
+        esc.Value = Chr(27)
 
-        receiptStr = receiptStr & FL.Value & "|uC" & FL.Value & "|bC" & Me.MakePrintString(chars, "QTY  ITEM", "PRICE") & FL.Value & "|N" & vbCrLf
+        receiptStr = receiptStr & esc.Value & "|uC" & esc.Value & "|bC" & Me.MakePrintString(chars, "QTY  ITEM", "PRICE") & esc.Value & "|N" & vbCrLf
 
         x = 0
 
@@ -138,7 +138,7 @@ Partial Public Class Orders
                     strSpecName = mQuery.SelectString(opSql, 0)
 
                     sql = "SELECT SUM(price) FROM pending_order WHERE special_id = '" & mReader.GetValue(6) & "'"
-                    receiptStr = receiptStr & FL.Value & "|bC" & Me.MakePrintString(chars, strSpecName, Format(mQuery.SelectDecimal(sql, 0), "c")) & vbCrLf & FL.Value & "|N"
+                    receiptStr = receiptStr & esc.Value & "|bC" & Me.MakePrintString(chars, strSpecName, Format(mQuery.SelectDecimal(sql, 0), "c")) & vbCrLf & esc.Value & "|N"
 
                 End If
                 x = mReader.GetValue(6)
