@@ -11,7 +11,7 @@ Partial Public Class Orders
     ''' </summary>
     Function CreateServerReportUn(ByVal serverID As Integer)
         Dim serverName As String
-        Dim CRLF As New VB6.FixedLengthString(1)
+        Dim esc As New VB6.FixedLengthString(1)
         Dim cash As Decimal
         Dim credit As Decimal
         Dim checks As Decimal
@@ -58,7 +58,7 @@ Partial Public Class Orders
         serverName = mQuery.SelectString(str, 0)
         ' Chr(27) is ESC. Every "|xx" code after it forms a receipt printer escape sequence: |cA
         ' centres, |bC is bold, |3C is large text, |N resets to normal and |fP cuts the paper.
-        CRLF.Value = Chr(27)
+        esc.Value = Chr(27)
         Dim generated As String
 
         ' Taken before any query runs, so the footer shows when the report was started, in the
@@ -236,15 +236,15 @@ Partial Public Class Orders
         Dim report As String
 
 
-        report = CRLF.Value & "|cA" & CRLF.Value & "|bC" & CRLF.Value & "|3CServer Bank Report" & vbCrLf & serverName & vbCrLf & CRLF.Value & "|3C*** UNOFFICIAL COPY ***" & vbCrLf & vbCrLf
+        report = esc.Value & "|cA" & esc.Value & "|bC" & esc.Value & "|3CServer Bank Report" & vbCrLf & serverName & vbCrLf & esc.Value & "|3C*** UNOFFICIAL COPY ***" & vbCrLf & vbCrLf
 
         'TRAINING MODE ON
         If InStr(mConnString, "melratra_trainer") Then
-            report = report & vbCrLf & CRLF.Value & "|cA" & "*** TRAINING MODE ***" & vbCrLf & vbCrLf & CRLF.Value & "|N"
+            report = report & vbCrLf & esc.Value & "|cA" & "*** TRAINING MODE ***" & vbCrLf & vbCrLf & esc.Value & "|N"
         End If
 
         'CASH MODE OR NO CASH BOX
-        report = report & CRLF.Value & "|N" & bankStart & MakePrintString(42, "Cash Transactions (" & count_cash & ")", Format(cash, "c")) & vbCrLf & MakePrintString(42, "Credit Transactions (" & count_credit & ")", Format(credit, "c")) & vbCrLf & MakePrintString(42, "Check Transactions (" & count_check & ")", Format(checks, "c")) & vbCrLf & MakePrintString(42, "Gift Card Transactions (" & count_giftcard & ")", Format(giftcard, "c")) & vbCrLf & MakePrintString(42, "Gift Certificate Transactions (" & count_giftcert & ")", Format(giftcert, "c")) & vbCrLf & MakePrintString(42, "EBT Transactions (" & count_ebt & ")", Format(ebt, "c")) & vbCrLf & vbCrLf & MakePrintString(42, "Guests", guests) & vbCrLf & vbCrLf & MakePrintString(42, "Cash Tips", Format(cash_tips - costa, "c")) & vbCrLf & MakePrintString(42, "Cash Gratuity", Format(costa, "c")) & vbCrLf & MakePrintString(42, "Credit Tips", Format(credit_tips - costb, "c")) & vbCrLf & MakePrintString(42, "Credit Gratuity", Format(costb, "c")) & vbCrLf & MakePrintString(42, "Check Tips", Format(check_tips - costc, "c")) & vbCrLf & MakePrintString(42, "Check Gratuity", Format(costc, "c")) & vbCrLf & MakePrintString(42, "Giftcard Tips", Format(giftcard_tips - costd, "c")) & vbCrLf & MakePrintString(42, "Giftcard Gratuity", Format(costd, "c")) & vbCrLf & vbCrLf & drvr_fee_str & vbCrLf & MakePrintString(42, "Expected Cash", Format(expectedCash, "c")) & vbCrLf & MakePrintString(42, "Expected Credit", Format(expectedCredit, "c")) & vbCrLf & MakePrintString(42, "Expected Check", Format(expectedCheck, "c")) & vbCrLf & MakePrintString(42, "Expected Gift Card", Format(expectedGiftCard, "c")) & vbCrLf & MakePrintString(42, "Expected Gift Certificate", Format(expectedGiftCert, "c")) & vbCrLf & MakePrintString(42, "Expected EBT", Format(expectedEBT, "c")) & vbCrLf & vbCrLf & MakePrintString(42, "Coupons (" & coupon_count & ")", Format(coupon_amount, "c")) & vbCrLf & MakePrintString(42, "Comps (" & comps_count & ")", Format(comps_amount, "c")) & vbCrLf & MakePrintString(42, "Pre Send Removals (" & remove_count_pre & ")", Format(remove_amount_pre, "c")) & vbCrLf & MakePrintString(42, "Post Send Removals (" & remove_count_post & ")", Format(remove_amount_post, "c")) & vbCrLf & vbCrLf
+        report = report & esc.Value & "|N" & bankStart & MakePrintString(42, "Cash Transactions (" & count_cash & ")", Format(cash, "c")) & vbCrLf & MakePrintString(42, "Credit Transactions (" & count_credit & ")", Format(credit, "c")) & vbCrLf & MakePrintString(42, "Check Transactions (" & count_check & ")", Format(checks, "c")) & vbCrLf & MakePrintString(42, "Gift Card Transactions (" & count_giftcard & ")", Format(giftcard, "c")) & vbCrLf & MakePrintString(42, "Gift Certificate Transactions (" & count_giftcert & ")", Format(giftcert, "c")) & vbCrLf & MakePrintString(42, "EBT Transactions (" & count_ebt & ")", Format(ebt, "c")) & vbCrLf & vbCrLf & MakePrintString(42, "Guests", guests) & vbCrLf & vbCrLf & MakePrintString(42, "Cash Tips", Format(cash_tips - costa, "c")) & vbCrLf & MakePrintString(42, "Cash Gratuity", Format(costa, "c")) & vbCrLf & MakePrintString(42, "Credit Tips", Format(credit_tips - costb, "c")) & vbCrLf & MakePrintString(42, "Credit Gratuity", Format(costb, "c")) & vbCrLf & MakePrintString(42, "Check Tips", Format(check_tips - costc, "c")) & vbCrLf & MakePrintString(42, "Check Gratuity", Format(costc, "c")) & vbCrLf & MakePrintString(42, "Giftcard Tips", Format(giftcard_tips - costd, "c")) & vbCrLf & MakePrintString(42, "Giftcard Gratuity", Format(costd, "c")) & vbCrLf & vbCrLf & drvr_fee_str & vbCrLf & MakePrintString(42, "Expected Cash", Format(expectedCash, "c")) & vbCrLf & MakePrintString(42, "Expected Credit", Format(expectedCredit, "c")) & vbCrLf & MakePrintString(42, "Expected Check", Format(expectedCheck, "c")) & vbCrLf & MakePrintString(42, "Expected Gift Card", Format(expectedGiftCard, "c")) & vbCrLf & MakePrintString(42, "Expected Gift Certificate", Format(expectedGiftCert, "c")) & vbCrLf & MakePrintString(42, "Expected EBT", Format(expectedEBT, "c")) & vbCrLf & vbCrLf & MakePrintString(42, "Coupons (" & coupon_count & ")", Format(coupon_amount, "c")) & vbCrLf & MakePrintString(42, "Comps (" & comps_count & ")", Format(comps_amount, "c")) & vbCrLf & MakePrintString(42, "Pre Send Removals (" & remove_count_pre & ")", Format(remove_amount_pre, "c")) & vbCrLf & MakePrintString(42, "Post Send Removals (" & remove_count_post & ")", Format(remove_amount_post, "c")) & vbCrLf & vbCrLf
 
         str = "SELECT category_id, category_name FROM menu_report_category"
         Dim category As Integer
@@ -273,7 +273,7 @@ Partial Public Class Orders
 
         'POSRep - Credit
         If mQuery.GetSetting("bank_show_all_credit", "settings_pos", False, "") = "Y" Then
-            report = report & vbCrLf & CRLF.Value & "|cA" & CRLF.Value & "|bC" & "Credit Transactions" & vbCrLf & CRLF.Value & "|N"
+            report = report & vbCrLf & esc.Value & "|cA" & esc.Value & "|bC" & "Credit Transactions" & vbCrLf & esc.Value & "|N"
             str = "SELECT trans_id, date, amount, tip, approved FROM orders_credit WHERE invoice_id IN (SELECT invoice_id FROM tills_employees WHERE employee_id = '" & serverID & "' AND status = 'O' AND invoice_id <> 0)"
             Try
                 mConn = New SqlConnection(modGlobalVariables.mConnString)
@@ -307,7 +307,7 @@ Partial Public Class Orders
 
         'POSRep - Cash
         If mQuery.GetSetting("bank_show_all_cash", "settings_pos", False, "") = "Y" Then
-            report = report & vbCrLf & CRLF.Value & "|cA" & CRLF.Value & "|bC" & "Cash Transactions" & vbCrLf & CRLF.Value & "|N"
+            report = report & vbCrLf & esc.Value & "|cA" & esc.Value & "|bC" & "Cash Transactions" & vbCrLf & esc.Value & "|N"
             str = "SELECT invoice_id, trans_date, cash_paid FROM tills_employees WHERE employee_id = '" & serverID & "' AND status = 'O' AND cash_paid > 0"
             Try
                 mConn = New SqlConnection(modGlobalVariables.mConnString)
@@ -333,10 +333,10 @@ Partial Public Class Orders
             report = report & vbCrLf
         End If
 
-        report = report & vbCrLf & CRLF.Value & "|cA" & generated & vbCrLf & vbCrLf
+        report = report & vbCrLf & esc.Value & "|cA" & generated & vbCrLf & vbCrLf
 
         ' Ends with the |fP paper cut, so nothing may be appended after this line.
-        report = report & CRLF.Value & "|fP"
+        report = report & esc.Value & "|fP"
 
         Return report
     End Function
