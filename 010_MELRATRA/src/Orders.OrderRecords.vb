@@ -316,7 +316,7 @@ Partial Public Class Orders
     ''' <param name="stationName">Station Name</param>
     Public Function CreateEndSlip(ByVal terminal As String, ByVal employeeID As Integer, ByVal stationName As String)
         Dim sBuf, sBuf2, strHeader, sqlQuery, employeeName, otherString, foodItemHeader As String
-        Dim redCommand As New VB6.FixedLengthString(1)
+        Dim esc As New VB6.FixedLengthString(1)
         Dim strHeaderq As String
 
         ' The "g" format gives the short date and time in the current culture.
@@ -327,12 +327,12 @@ Partial Public Class Orders
         otherString = ""
 
         ' Every printer command in the slip is this ESC character followed by a "|" sequence.
-        redCommand.Value = Chr(&H1B)
+        esc.Value = Chr(&H1B)
 
         sqlQuery = "SELECT kitchen_red FROM settings_pos"
         If mQuery.SelectString(sqlQuery, 0) = "Y" Then
             ' red is a class field, so its value stays set after this call.
-            red = redCommand.Value & "|rC"
+            red = esc.Value & "|rC"
         Else
             red = ""
         End If
@@ -340,29 +340,29 @@ Partial Public Class Orders
         sqlQuery = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',fname)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',lname)) AS name FROM employees WHERE employee_id = '" & employeeID & "'"
         employeeName = mQuery.SelectString(sqlQuery, 0)
 
-        sBuf2 = red & redCommand.Value & "|3CDrive Thru" & redCommand.Value & "|N"
+        sBuf2 = red & esc.Value & "|3CDrive Thru" & esc.Value & "|N"
         foodItemHeader = ""
 
         strHeaderq = "END ORDER"
 
         strHeader = ""
         If strHeaderq <> "" Then
-            strHeader = strHeader & redCommand.Value & "|bC" & redCommand.Value & "|2C" & strHeaderq & vbNewLine
+            strHeader = strHeader & esc.Value & "|bC" & esc.Value & "|2C" & strHeaderq & vbNewLine
         End If
 
-        sBuf = redCommand.Value & "|cA" & redCommand.Value & "|bCStation: " & stationName & vbNewLine & vbNewLine & redCommand.Value & "|N" & strHeader & sBuf2 & vbNewLine & foodItemHeader
+        sBuf = esc.Value & "|cA" & esc.Value & "|bCStation: " & stationName & vbNewLine & vbNewLine & esc.Value & "|N" & strHeader & sBuf2 & vbNewLine & foodItemHeader
 
         ' InStr returns the match position, so any connection string that contains melratra_trainer
         ' adds the training banner.
         If InStr(mConnString, "melratra_trainer") Then
-            sBuf = sBuf & vbNewLine & redCommand.Value & "|cA*** TRAINING MODE ***" & vbNewLine & vbNewLine & redCommand.Value & "|N"
+            sBuf = sBuf & vbNewLine & esc.Value & "|cA*** TRAINING MODE ***" & vbNewLine & vbNewLine & esc.Value & "|N"
         End If
 
         sBuf = sBuf & "Term: " & terminal & vbNewLine & currentDate
         ' With kitchen_cut on, seven blank lines are followed by the cut command. Otherwise ten
         ' blank lines feed the paper past the tear bar.
         If My.Settings.kitchen_cut Then
-            sBuf = sBuf & vbNewLine & vbNewLine & vbNewLine & vbNewLine & vbNewLine & vbNewLine & vbNewLine & redCommand.Value & "|fP"
+            sBuf = sBuf & vbNewLine & vbNewLine & vbNewLine & vbNewLine & vbNewLine & vbNewLine & vbNewLine & esc.Value & "|fP"
         Else
             sBuf = sBuf & vbNewLine & vbNewLine & vbNewLine & vbNewLine & vbNewLine & vbNewLine & vbNewLine & vbNewLine & vbNewLine & vbNewLine
         End If
