@@ -15,7 +15,7 @@ Partial Public Class Orders
         'printer text codes
         Dim printFont As String = ""
 
-        Dim d As New VB6.FixedLengthString(1)
+        Dim esc As New VB6.FixedLengthString(1)
         ' The "g" format gives the short date and time in the current culture, so the ticket
         ' timestamp changes with the machine locale.
         Dim load As String = Format(Now, "g")
@@ -50,13 +50,13 @@ Partial Public Class Orders
         End If
 
         ' ESC (character 27) prefixes every printer control sequence in the ticket.
-        d.Value = Chr(27)
+        esc.Value = Chr(27)
 
         sql = "SELECT kitchen_red FROM settings_pos"
         ' red is a class member, reset on every call. Only the value "Y" turns on the |rC
         ' sequence.
         If SelectString(sql, 0) = "Y" Then
-            red = d.Value & "|rC"
+            red = esc.Value & "|rC"
         Else
             red = ""
         End If
@@ -68,7 +68,7 @@ Partial Public Class Orders
 
         Select Case method
             Case "D"
-                header = red & d.Value & printFont & "Dine In Order" & d.Value & "|N"
+                header = red & esc.Value & printFont & "Dine In Order" & esc.Value & "|N"
             Case "T"
                 sql = "SELECT customer_id, ready_date FROM orders_pending WHERE id = " & orderID
                 Dim customerID As Integer = SelectInteger(sql, 0)
@@ -79,7 +79,7 @@ Partial Public Class Orders
                 sql = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',fname)) +' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',lname)), CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',phone)) FROM customers WHERE customer_id = " & customerID
                 Dim fullname As String = SelectString(sql, 0)
                 Dim phone As String = SelectString(sql, 1)
-                header = red & d.Value & printFont & "Takeout Order" & d.Value & "|N" & vbNewLine & d.Value & "|N" & fullname & vbNewLine & phone & vbNewLine & vbNewLine & "Order should be ready at: " & readyDate
+                header = red & esc.Value & printFont & "Takeout Order" & esc.Value & "|N" & vbNewLine & esc.Value & "|N" & fullname & vbNewLine & phone & vbNewLine & vbNewLine & "Order should be ready at: " & readyDate
             Case "V"
                 sql = "SELECT customer_id, ready_date, address_id FROM orders_pending WHERE id = " & orderID
                 Dim customerID As Integer = SelectInteger(sql, 0)
@@ -92,17 +92,17 @@ Partial Public Class Orders
 
                 sql = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',address1)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',address2)), city + ', ' + state + ' ' + CONVERT(varchar(5), zipcode) FROM customers_addresses WHERE address_id = " & addressID
                 Dim address As String = SelectString(sql, 0) & vbNewLine & SelectString(sql, 1)
-                header = red & d.Value & printFont & "Delivery Order" & d.Value & "|N" & vbNewLine & d.Value & "|N" & fullname & vbNewLine & phone & vbNewLine & address & vbNewLine & "Order should be ready at: " & readyDate
+                header = red & esc.Value & printFont & "Delivery Order" & esc.Value & "|N" & vbNewLine & esc.Value & "|N" & fullname & vbNewLine & phone & vbNewLine & address & vbNewLine & "Order should be ready at: " & readyDate
             Case "L"
-                header = red & d.Value & printFont & "Table Service Order" & d.Value & "|N"
+                header = red & esc.Value & printFont & "Table Service Order" & esc.Value & "|N"
             Case "B"
-                header = red & d.Value & printFont & "Bar Order" & d.Value & "|N"
+                header = red & esc.Value & printFont & "Bar Order" & esc.Value & "|N"
             Case "F"
-                header = red & d.Value & printFont & "For Here" & d.Value & "|N"
+                header = red & esc.Value & printFont & "For Here" & esc.Value & "|N"
             Case "G"
-                header = red & d.Value & printFont & "To Go" & d.Value & "|N"
+                header = red & esc.Value & printFont & "To Go" & esc.Value & "|N"
             Case "U"
-                header = red & d.Value & printFont & "Drive Thru" & d.Value & "|N"
+                header = red & esc.Value & printFont & "Drive Thru" & esc.Value & "|N"
         End Select
 
         'Get paid section
@@ -113,7 +113,7 @@ Partial Public Class Orders
         If NumRows(sql) > 0 Then
             sql = "SELECT null FROM orders_tickets WHERE order_id = " & orderID & " AND paid = 'N'"
             If NumRows(sql) = 0 Then
-                paid = d.Value & "|cA*** PAID ***" & vbNewLine & d.Value & "|N"
+                paid = esc.Value & "|cA*** PAID ***" & vbNewLine & esc.Value & "|N"
             End If
         End If
 
@@ -142,7 +142,7 @@ Partial Public Class Orders
             ordernum = "D" & ordernum
         End If
 
-        tickets = "Order Number: " & d.Value & "|4C" & ordernum & d.Value & "|N" & vbNewLine
+        tickets = "Order Number: " & esc.Value & "|4C" & ordernum & esc.Value & "|N" & vbNewLine
 
         ' The table, guest count and server lines appear only for table service with a non-zero
         ' tableID. Every other case prints just the employee.
@@ -153,26 +153,26 @@ Partial Public Class Orders
             ' The guest count is printed only when the numGuests setting is "Y".
             If GetSetting("numGuests", "settings_pos", False, "") = "Y" Then
                 sql = "SELECT numGuests FROM tables_info WHERE table_id = '" & tableID & "'"
-                numGuests = "Number of Guests: " & d.Value & "|3C" & SelectInteger(sql, 0) & vbNewLine
+                numGuests = "Number of Guests: " & esc.Value & "|3C" & SelectInteger(sql, 0) & vbNewLine
             End If
 
 
             'retrieve the table info
             sql = "SELECT table_number FROM tables_info WHERE table_id = '" & tableID & "'"
 
-            r = d.Value & "|NTable #: " & d.Value & printFont & d.Value & "|bC" & SelectString(sql, 0) & vbNewLine & vbNewLine & d.Value & "|NServer: " & fname & vbNewLine & numGuests & vbNewLine
+            r = esc.Value & "|NTable #: " & esc.Value & printFont & esc.Value & "|bC" & SelectString(sql, 0) & vbNewLine & vbNewLine & esc.Value & "|NServer: " & fname & vbNewLine & numGuests & vbNewLine
         Else
-            r = r & d.Value & "|NEmployee: " & fname & vbNewLine & vbNewLine
+            r = r & esc.Value & "|NEmployee: " & fname & vbNewLine & vbNewLine
         End If
 
 
         ' The block order is station, order ID, PAID banner, order number, order-type header, then
         ' the table or employee lines.
-        Dim retVal As String = d.Value & "|cA" & d.Value & "|bC" & "Station: " & stationName & vbNewLine & d.Value & "|4C" & "Order ID: " & DisplayOrderID(orderID) & vbNewLine & vbNewLine & d.Value & "|N" & paid & tickets & header & vbNewLine & r
+        Dim retVal As String = esc.Value & "|cA" & esc.Value & "|bC" & "Station: " & stationName & vbNewLine & esc.Value & "|4C" & "Order ID: " & DisplayOrderID(orderID) & vbNewLine & vbNewLine & esc.Value & "|N" & paid & tickets & header & vbNewLine & r
 
         ' InStr returns a position, so any match counts as true and adds the training banner.
         If InStr(mConnString, "melratra_trainer") Then
-            retVal = retVal & vbNewLine & d.Value & "|cA*** TRAINING MODE ***" & vbNewLine & vbNewLine & d.Value & "|N"
+            retVal = retVal & vbNewLine & esc.Value & "|cA*** TRAINING MODE ***" & vbNewLine & vbNewLine & esc.Value & "|N"
         End If
 
         ' send to kitchen
@@ -187,7 +187,7 @@ Partial Public Class Orders
 
         ' A non-empty classify value is printed centered in size 4 above the items.
         If classify <> "" Then
-            retVal = retVal & d.Value & "|cA" & d.Value & "|4C" & classify
+            retVal = retVal & esc.Value & "|cA" & esc.Value & "|4C" & classify
         End If
 
 
@@ -257,19 +257,19 @@ Partial Public Class Orders
 
                 'priority level change
                 If mReader.GetValue(4) <> i And i <> 0 Then
-                    retVal = retVal & vbNewLine & d.Value & "|N" & red & d.Value & "|cA------------------------------" & vbNewLine
+                    retVal = retVal & vbNewLine & esc.Value & "|N" & red & esc.Value & "|cA------------------------------" & vbNewLine
                 End If
                 i = mReader.GetValue(4)
 
                 'edited item
                 If mReader.GetString(3) = "E" Or mReader.GetString(3) = "X" Then
-                    retVal = retVal & d.Value & "|N ***** EDITED ITEM ***** " & vbNewLine
+                    retVal = retVal & esc.Value & "|N ***** EDITED ITEM ***** " & vbNewLine
                 End If
 
 
 
                 'appends the retval with the items
-                retVal = retVal & vbNewLine & d.Value & "|N" & d.Value & printFont & d.Value & "|bC" & itemID & d.Value & "|N" & vbNewLine
+                retVal = retVal & vbNewLine & esc.Value & "|N" & esc.Value & printFont & esc.Value & "|bC" & itemID & esc.Value & "|N" & vbNewLine
 
 
                 'add to station item count
@@ -313,7 +313,7 @@ Partial Public Class Orders
 
                         Dim ModiStr As String = ""
 
-                        Dim str1 As String = red & "        " & d.Value & printFont
+                        Dim str1 As String = red & "        " & esc.Value & printFont
 
 
                         Dim optionCount As Integer = 0
@@ -501,19 +501,19 @@ Partial Public Class Orders
 
                 'priority level change
                 If mReader.GetValue(4) <> i And i <> 0 Then
-                    retVal = retVal & vbNewLine & d.Value & "|N" & red & d.Value & "|cA------------------------------" & vbNewLine
+                    retVal = retVal & vbNewLine & esc.Value & "|N" & red & esc.Value & "|cA------------------------------" & vbNewLine
                 End If
                 i = mReader.GetValue(4)
 
                 'edited item
                 If mReader.GetString(3) = "E" Or mReader.GetString(3) = "X" Then
-                    retVal = retVal & d.Value & "|N ***** EDITED ITEM ***** " & vbNewLine
+                    retVal = retVal & esc.Value & "|N ***** EDITED ITEM ***** " & vbNewLine
                 End If
 
 
 
                 'appends the retval with the items
-                retVal = retVal & vbNewLine & d.Value & "|N" & d.Value & printFont & d.Value & "|bC" & itemID & d.Value & "|N" & vbNewLine
+                retVal = retVal & vbNewLine & esc.Value & "|N" & esc.Value & printFont & esc.Value & "|bC" & itemID & esc.Value & "|N" & vbNewLine
 
 
                 'add to station item count
@@ -591,7 +591,7 @@ Partial Public Class Orders
                                 End If
 
 
-                                retVal = retVal & red & "    " & d.Value & printFont & n & sql & d.Value & printFont & option_name & " " & reader2.GetString(0) & " " & optionPrice & vbNewLine
+                                retVal = retVal & red & "    " & esc.Value & printFont & n & sql & esc.Value & printFont & option_name & " " & reader2.GetString(0) & " " & optionPrice & vbNewLine
                                 n = ""
                             End While
                             reader2.Close()
@@ -629,7 +629,7 @@ Partial Public Class Orders
         ' Get Footer
         ' -------------------------------------------------------
 
-        retVal = retVal & d.Value & "|N" & vbNewLine & vbNewLine & "Station Items: " & d.Value & "|bC" & totalItemsStation & d.Value & "|N" & vbNewLine & "Total Items: " & d.Value & "|bC" & red & totalItems & d.Value & "|N" & vbNewLine & vbNewLine & "Term: " & terminal & vbNewLine & load
+        retVal = retVal & esc.Value & "|N" & vbNewLine & vbNewLine & "Station Items: " & esc.Value & "|bC" & totalItemsStation & esc.Value & "|N" & vbNewLine & "Total Items: " & esc.Value & "|bC" & red & totalItems & esc.Value & "|N" & vbNewLine & vbNewLine & "Term: " & terminal & vbNewLine & load
 
         sql = "SELECT notes FROM orders WHERE order_id = " & orderID
         If SelectString(sql, 0) <> "" Then
@@ -639,7 +639,7 @@ Partial Public Class Orders
         ' With kitchen_cut set, the |fP sequence ends the ticket. Otherwise ten blank lines are
         ' appended instead.
         If My.Settings.kitchen_cut Then
-            retVal = retVal & vbNewLine & d.Value & "|fP"
+            retVal = retVal & vbNewLine & esc.Value & "|fP"
         Else
             retVal = retVal & vbNewLine & vbNewLine & vbNewLine & vbNewLine & vbNewLine & vbNewLine & vbNewLine & vbNewLine & vbNewLine & vbNewLine
         End If
