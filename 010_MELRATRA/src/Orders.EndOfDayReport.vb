@@ -34,8 +34,8 @@ Partial Public Class Orders
         Dim yesterday As Date
         ' This holds a single escape character. Every "|..." formatting code in the report is
         ' prefixed with it.
-        Dim line As New Microsoft.VisualBasic.Compatibility.VB6.FixedLengthString(1)
-        line.Value = Chr(27)
+        Dim esc As New Microsoft.VisualBasic.Compatibility.VB6.FixedLengthString(1)
+        esc.Value = Chr(27)
         ' Going back 364 days, which is 52 weeks, makes the comparison land on the same weekday as
         ' today.
         yesterday = Now.AddDays(-364)
@@ -306,12 +306,12 @@ Partial Public Class Orders
         todayComps = mQuery.SelectDecimal(query, 0)
         todayCompCount = mQuery.SelectInteger(query, 1)
 
-        rpt = line.Value & "|cA" & line.Value & "|3CEnd of Day Report" & vbCrLf & Format(Now, "g") & vbCrLf & vbCrLf
+        rpt = esc.Value & "|cA" & esc.Value & "|3CEnd of Day Report" & vbCrLf & Format(Now, "g") & vbCrLf & vbCrLf
 
         ' Training mode is detected only by the trainer database name appearing in the connection
         ' string.
         If InStr(mConnString, "melratra_trainer") <> 0 Then
-            rpt &= vbCrLf & line.Value & "|cA*** TRAINING MODE ***" & vbCrLf & vbCrLf & line.Value & "|N"
+            rpt &= vbCrLf & esc.Value & "|cA*** TRAINING MODE ***" & vbCrLf & vbCrLf & esc.Value & "|N"
         End If
 
         Dim payoutString As String = ""
@@ -341,7 +341,7 @@ Partial Public Class Orders
         query = "SELECT SUM(grand_total) FROM orders WHERE status = 'A' AND eod_status = 'O'"
         accountBalance = mQuery.SelectDecimal(query, 0)
 
-        rpt &= line.Value & "|N" & line.Value & "|bC" & MakePrintString(My.Settings.register_chars, "Gross Sales:", Format(todayTotalGr, "c")) & vbCrLf & line.Value & "|N" & coupons & MakePrintString(My.Settings.register_chars, "Comps:", Format(todayComps, "c")) & vbCrLf
+        rpt &= esc.Value & "|N" & esc.Value & "|bC" & MakePrintString(My.Settings.register_chars, "Gross Sales:", Format(todayTotalGr, "c")) & vbCrLf & esc.Value & "|N" & coupons & MakePrintString(My.Settings.register_chars, "Comps:", Format(todayComps, "c")) & vbCrLf
         rpt &= MakePrintString(My.Settings.register_chars, "Pay Ins:", Format(todayPayIns, "c")) & vbCrLf
         rpt &= MakePrintString(My.Settings.register_chars, "Pay Outs:", Format(todayPayOuts, "c")) & vbCrLf
 
@@ -350,8 +350,8 @@ Partial Public Class Orders
             rpt &= MakePrintString(My.Settings.register_chars, "Fees Collected:", Format(-todayFees, "c")) & vbCrLf
         End If
 
-        rpt &= line.Value & "|bC" & MakePrintString(My.Settings.register_chars, "Adjusted Gross:", Format(todayAdjGross, "c")) & vbCrLf
-        rpt &= line.Value & "|N" & MakePrintString(My.Settings.register_chars, "Tax Collected:", Format(-todayTotalTa, "c")) & vbCrLf
+        rpt &= esc.Value & "|bC" & MakePrintString(My.Settings.register_chars, "Adjusted Gross:", Format(todayAdjGross, "c")) & vbCrLf
+        rpt &= esc.Value & "|N" & MakePrintString(My.Settings.register_chars, "Tax Collected:", Format(-todayTotalTa, "c")) & vbCrLf
         rpt &= MakePrintString(My.Settings.register_chars, "Giftcards Sold (" & todayGcardSoldCount & "):", Format(-todayGcardSold, "c")) & vbCrLf
         rpt &= MakePrintString(My.Settings.register_chars, "Pay Ins:", Format(-todayPayIns, "c")) & vbCrLf
         rpt &= MakePrintString(My.Settings.register_chars, "Pay Outs:", Format(-todayPayOuts, "c")) & vbCrLf
@@ -360,12 +360,12 @@ Partial Public Class Orders
             rpt &= payoutStringMinus
         End If
 
-        rpt &= line.Value & "|bC" & MakePrintString(My.Settings.register_chars, "Net Sales:", Format(todayNetSales, "c")) & vbCrLf & vbCrLf
+        rpt &= esc.Value & "|bC" & MakePrintString(My.Settings.register_chars, "Net Sales:", Format(todayNetSales, "c")) & vbCrLf & vbCrLf
 
         'compare to last years total if $ is checked as option
         If mQuery.GetSetting("year_over_year", "settings_pos", False, "") = "Y" Then
 
-            rpt &= line.Value & "|bC" & MakePrintString(My.Settings.register_chars, "Previous Year Net:", Format(lastYearNetSales, "c")) & vbCrLf & vbCrLf
+            rpt &= esc.Value & "|bC" & MakePrintString(My.Settings.register_chars, "Previous Year Net:", Format(lastYearNetSales, "c")) & vbCrLf & vbCrLf
 
         Else
             'if no need to clear it so the notificaitons won't post
@@ -374,7 +374,7 @@ Partial Public Class Orders
 
         ' The "Deposit Summary" title is printed only when header is False.
         If Not header Then
-            rpt &= line.Value & "|N" & line.Value & "|cA" & line.Value & "|3CDeposit Summary" & vbCrLf & vbCrLf 'page break
+            rpt &= esc.Value & "|N" & esc.Value & "|cA" & esc.Value & "|3CDeposit Summary" & vbCrLf & vbCrLf 'page break
         End If
 
         'print out summary details
@@ -391,32 +391,32 @@ Partial Public Class Orders
             rpt &= MakePrintString(My.Settings.register_chars, "Fees Collected:", Format(-todayFees, "c")) & vbCrLf
         End If
 
-        rpt &= line.Value & "|bC" & MakePrintString(My.Settings.register_chars, "Cash Deposit Expected:", Format(todayTips, "c")) & vbCrLf & vbCrLf
+        rpt &= esc.Value & "|bC" & MakePrintString(My.Settings.register_chars, "Cash Deposit Expected:", Format(todayTips, "c")) & vbCrLf & vbCrLf
 
-        rpt &= line.Value & "|N" & MakePrintString(My.Settings.register_chars, "Credit Trans (" & todayCreditCount & "):", Format(todayCredit - todayRoom, "c")) & vbCrLf
+        rpt &= esc.Value & "|N" & MakePrintString(My.Settings.register_chars, "Credit Trans (" & todayCreditCount & "):", Format(todayCredit - todayRoom, "c")) & vbCrLf
         rpt &= MakePrintString(My.Settings.register_chars, "Online Credit Trans (" & todayOnlineCount & "):", Format(todayOnline, "c")) & vbCrLf
-        rpt &= MakePrintString(My.Settings.register_chars, "Credit Tips:", Format(todaySIRCCTips, "c")) & vbCrLf & line.Value & "|bC" & MakePrintString(My.Settings.register_chars, "Credit Deposit Expected:", Format(todayCreditTips - todayRoom, "c")) & vbCrLf & vbCrLf
+        rpt &= MakePrintString(My.Settings.register_chars, "Credit Tips:", Format(todaySIRCCTips, "c")) & vbCrLf & esc.Value & "|bC" & MakePrintString(My.Settings.register_chars, "Credit Deposit Expected:", Format(todayCreditTips - todayRoom, "c")) & vbCrLf & vbCrLf
 
-        rpt &= line.Value & "|N" & MakePrintString(My.Settings.register_chars, "Check Trans (" & todayCheckCount & "):", Format(todayCheck, "c")) & vbCrLf
-        rpt &= MakePrintString(My.Settings.register_chars, "Check Tips:", Format(todayChecks2, "c")) & vbCrLf & line.Value & "|bC" & MakePrintString(My.Settings.register_chars, "Check Deposit Expected:", Format(todayCheckTips, "c")) & vbCrLf & vbCrLf
+        rpt &= esc.Value & "|N" & MakePrintString(My.Settings.register_chars, "Check Trans (" & todayCheckCount & "):", Format(todayCheck, "c")) & vbCrLf
+        rpt &= MakePrintString(My.Settings.register_chars, "Check Tips:", Format(todayChecks2, "c")) & vbCrLf & esc.Value & "|bC" & MakePrintString(My.Settings.register_chars, "Check Deposit Expected:", Format(todayCheckTips, "c")) & vbCrLf & vbCrLf
 
         rpt &= MakePrintString(My.Settings.register_chars, "Gift Card Trans (" & todayGcardCount & "):", Format(todayGcard, "c")) & vbCrLf
-        rpt &= MakePrintString(My.Settings.register_chars, "Gift Card Tips:", Format(todayGcards2, "c")) & vbCrLf & line.Value & "|bC" & MakePrintString(My.Settings.register_chars, "Gift Card Deposit Expected:", Format(todayGcardTips, "c")) & vbCrLf & vbCrLf
+        rpt &= MakePrintString(My.Settings.register_chars, "Gift Card Tips:", Format(todayGcards2, "c")) & vbCrLf & esc.Value & "|bC" & MakePrintString(My.Settings.register_chars, "Gift Card Deposit Expected:", Format(todayGcardTips, "c")) & vbCrLf & vbCrLf
 
 
-        rpt &= line.Value & "|N" & MakePrintString(My.Settings.register_chars, "Gift Certificate Trans (" & todayGcertCount & "):", Format(todayGcert, "c")) & vbCrLf
-        rpt &= line.Value & "|bC" & MakePrintString(My.Settings.register_chars, "Gift Certificate Expected:", Format(todayGcert, "c")) & vbCrLf & vbCrLf
+        rpt &= esc.Value & "|N" & MakePrintString(My.Settings.register_chars, "Gift Certificate Trans (" & todayGcertCount & "):", Format(todayGcert, "c")) & vbCrLf
+        rpt &= esc.Value & "|bC" & MakePrintString(My.Settings.register_chars, "Gift Certificate Expected:", Format(todayGcert, "c")) & vbCrLf & vbCrLf
 
-        rpt &= line.Value & "|N" & MakePrintString(My.Settings.register_chars, "EBT Trans (" & todayEbtCount & "):", Format(todayEbt, "c")) & vbCrLf
-        rpt &= line.Value & "|bC" & MakePrintString(My.Settings.register_chars, "EBT Expected:", Format(todayEbt, "c")) & vbCrLf & vbCrLf
+        rpt &= esc.Value & "|N" & MakePrintString(My.Settings.register_chars, "EBT Trans (" & todayEbtCount & "):", Format(todayEbt, "c")) & vbCrLf
+        rpt &= esc.Value & "|bC" & MakePrintString(My.Settings.register_chars, "EBT Expected:", Format(todayEbt, "c")) & vbCrLf & vbCrLf
 
 
         ' This is the adjusted gross after tips, pay-ins and pay-outs were added. It can differ
         ' from the "Adjusted Gross" printed above, which was taken before those additions.
-        rpt &= line.Value & "|bC" & MakePrintString(My.Settings.register_chars, "Expected Deposit / Adj Gross:", Format(todayAdjGross, "c")) & vbCrLf
+        rpt &= esc.Value & "|bC" & MakePrintString(My.Settings.register_chars, "Expected Deposit / Adj Gross:", Format(todayAdjGross, "c")) & vbCrLf
 
         'payment summary
-        rpt &= line.Value & "|N" & couponsDetail
+        rpt &= esc.Value & "|N" & couponsDetail
         rpt &= MakePrintString(My.Settings.register_chars, "Comps:", Format(-todayComps, "c")) & vbCrLf & vbCrLf
         rpt &= MakePrintString(My.Settings.register_chars, "Pay Ins:", Format(todayPayIns, "c")) & vbCrLf
         rpt &= MakePrintString(My.Settings.register_chars, "Pay Outs:", Format(todayPayOuts, "c")) & vbCrLf
@@ -425,7 +425,7 @@ Partial Public Class Orders
             rpt &= MakePrintString(My.Settings.register_chars, "Fees Collected:", Format(todayFees, "c")) & vbCrLf
         End If
 
-        rpt &= line.Value & "|bC" & MakePrintString(My.Settings.register_chars, "Gross Sales:", Format(todayTotalGr, "c")) & vbCrLf & vbCrLf
+        rpt &= esc.Value & "|bC" & MakePrintString(My.Settings.register_chars, "Gross Sales:", Format(todayTotalGr, "c")) & vbCrLf & vbCrLf
 
         ' These averages use calc's own order count, not the local todayOrdersCount printed as
         ' "Transactions".
@@ -454,7 +454,7 @@ Partial Public Class Orders
         rpt &= MakePrintString(My.Settings.register_chars, "Average Trans:", Format(todayAvgNetTrans, "c")) & vbCrLf & vbCrLf
         rpt &= MakePrintString(My.Settings.register_chars, "Average Payment Trans:", Format(todayAvgPayTrans, "c")) & vbCrLf & vbCrLf
         rpt &= MakePrintString(My.Settings.register_chars, "Pre Send Removals (" & todayPreSIRCount & "):", Format(todayPreSIR, "c")) & vbCrLf
-        rpt &= MakePrintString(My.Settings.register_chars, "Post Send Removals (" & todayPostSIRCount & "):", Format(todayPostSIR, "c")) & vbCrLf & vbCrLf & vbCrLf & vbCrLf & vbCrLf & vbCrLf & line.Value & "|N"
+        rpt &= MakePrintString(My.Settings.register_chars, "Post Send Removals (" & todayPostSIRCount & "):", Format(todayPostSIR, "c")) & vbCrLf & vbCrLf & vbCrLf & vbCrLf & vbCrLf & vbCrLf & esc.Value & "|N"
 
         Dim rnotify As New Notifications(mConnString)
 
