@@ -12,11 +12,11 @@ Partial Public Class Orders
     ''' </summary>
     Function CreatePayOutReceipt(ByVal amount As Decimal, ByVal type As String, ByVal terminal As String, ByVal managerID As Integer, ByVal chars As Integer, ByVal notes As String)
 
-        Dim whatChar As New VB6.FixedLengthString(1)
+        Dim esc As New VB6.FixedLengthString(1)
         Dim storeName, manager, header As String
 
         ' ESC character that starts every OPOS escape sequence below.
-        whatChar.Value = Chr(&H1B)
+        esc.Value = Chr(&H1B)
         Dim query = "SELECT restName, address1 + ' ' + address2, city + ', ' + state + ' ' + CONVERT(VARCHAR(5), zipcode), show_options, receiptLine FROM settings_pos"
 
         storeName = mQuery.SelectString(query, 0)
@@ -24,12 +24,12 @@ Partial Public Class Orders
         Dim address2 As String = mQuery.SelectString(query, 2)
         Dim logoon As String = mQuery.SelectString(query, 3)
 
-        header = whatChar.Value & "|cA" & whatChar.Value & "|bC" & storeName & vbNewLine & address1 & vbNewLine & address2 & vbNewLine & vbNewLine & whatChar.Value & "|4CPay In / Pay Out" & whatChar.Value & "|N" & vbNewLine & vbNewLine
+        header = esc.Value & "|cA" & esc.Value & "|bC" & storeName & vbNewLine & address1 & vbNewLine & address2 & vbNewLine & vbNewLine & esc.Value & "|4CPay In / Pay Out" & esc.Value & "|N" & vbNewLine & vbNewLine
 
         ' Training mode is detected only by the connection string containing the trainer database
         ' name, and the banner is added to the header.
         If InStr(mConnString, "melratra_trainer") Then
-            header = header & vbNewLine & whatChar.Value & "|cA" & "*** TRAINING MODE ***" & vbNewLine & vbNewLine & whatChar.Value & "|N"
+            header = header & vbNewLine & esc.Value & "|cA" & "*** TRAINING MODE ***" & vbNewLine & vbNewLine & esc.Value & "|N"
         End If
 
         'Get Amount, Type, Notes, Managers who responsible for the transaction
@@ -39,7 +39,7 @@ Partial Public Class Orders
         manager = mQuery.SelectString(query, 0)
 
         ' The "c" format follows the current culture, so 12.5 prints as "$12.50" under en-US.
-        header = header & whatChar.Value & "|NAmount: " & String.Format("{0:c}", amount) & vbNewLine & _
+        header = header & esc.Value & "|NAmount: " & String.Format("{0:c}", amount) & vbNewLine & _
                  "Type: " & type & vbNewLine & _
                  "Authorized By: " & manager & vbNewLine & _
                  "Notes: " & notes & vbNewLine & vbNewLine
@@ -47,7 +47,7 @@ Partial Public Class Orders
         Dim term As String = "Terminal #: " & terminal
         Dim dt As String = Format(Now, "g")
 
-        header = header & MakePrintString(chars, term, dt) & vbNewLine & vbNewLine & whatChar.Value & "|fP"
+        header = header & MakePrintString(chars, term, dt) & vbNewLine & vbNewLine & esc.Value & "|fP"
 
         Return header
     End Function
@@ -59,20 +59,20 @@ Partial Public Class Orders
         Dim receiptOriginal As String
         Dim query As String
         Dim orderNumber As String
-        Dim whatChar As New VB6.FixedLengthString(1)
+        Dim esc As New VB6.FixedLengthString(1)
 
-        whatChar.Value = Chr(&H1B)
+        esc.Value = Chr(&H1B)
 
         query = "SELECT restName, address1 + ' ' + address2, city + ', ' + state + ' ' + CONVERT(VARCHAR(5), zipcode), show_options, receiptLine FROM settings_pos"
 
         Dim storeName = mQuery.SelectString(query, 0)
 
-        receiptOriginal = whatChar.Value & "|cA" & whatChar.Value & "|bC" & storeName _
+        receiptOriginal = esc.Value & "|cA" & esc.Value & "|bC" & storeName _
              & vbNewLine & "Station: " & stationName & vbNewLine & vbNewLine _
              & "******CANCELLED ORDER******" & vbNewLine & vbNewLine
 
         If InStr(mConnString, "melratra_trainer") Then
-            receiptOriginal = receiptOriginal & vbNewLine & whatChar.Value & "|cA" & "*** TRAINING MODE ***" & vbNewLine & vbNewLine & whatChar.Value & "|N"
+            receiptOriginal = receiptOriginal & vbNewLine & esc.Value & "|cA" & "*** TRAINING MODE ***" & vbNewLine & vbNewLine & esc.Value & "|N"
         End If
 
         ' Apostrophes are doubled so an invoice ID containing one stays inside the string literal.
@@ -86,17 +86,17 @@ Partial Public Class Orders
             orderNumber = Right(invoiceID, 2)
         End If
 
-        receiptOriginal = receiptOriginal & whatChar.Value & "|N" & "Invoice #: " & invoiceID & vbNewLine & "Order #: " _
-            & whatChar.Value & "|bC" & whatChar.Value & "|4C" & orderNumber & whatChar.Value & "|N" & vbNewLine & whatChar.Value _
+        receiptOriginal = receiptOriginal & esc.Value & "|N" & "Invoice #: " & invoiceID & vbNewLine & "Order #: " _
+            & esc.Value & "|bC" & esc.Value & "|4C" & orderNumber & esc.Value & "|N" & vbNewLine & esc.Value _
             & "|N" & "Order ID: " & DisplayOrderID(orderID) & vbNewLine & vbNewLine
 
         Dim dateTime As String = Format(Now, "g")
 
-        receiptOriginal &= whatChar.Value & "|N" & vbNewLine & vbNewLine & _
+        receiptOriginal &= esc.Value & "|N" & vbNewLine & vbNewLine & _
                            MakePrintString(chars, "Term: " & terminal, dateTime)
 
         ' ESC|fP cuts the paper, so it must stay the last sequence.
-        receiptOriginal = receiptOriginal & whatChar.Value & "|fP"
+        receiptOriginal = receiptOriginal & esc.Value & "|fP"
 
         Return receiptOriginal
 
