@@ -239,11 +239,11 @@ Public Class Credit
 
         ' Chr(27) is ESC. Each ESC followed by a "|" code in the text is a printer control
         ' sequence, not printed characters.
-        Dim myTerminator As New VB6.FixedLengthString(1)
+        Dim esc As New VB6.FixedLengthString(1)
         Dim myDate As String = Format(Now, "g")
-        myTerminator.Value = Chr(27)
+        esc.Value = Chr(27)
 
-        Dim mUsrMsg As String = myTerminator.Value & "|cA" & myTerminator.Value & "|4CBatch Report" & vbCrLf & vbCrLf & myTerminator.Value & "|N" & myDate & vbCrLf & vbCrLf
+        Dim mUsrMsg As String = esc.Value & "|cA" & esc.Value & "|4CBatch Report" & vbCrLf & vbCrLf & esc.Value & "|N" & myDate & vbCrLf & vbCrLf
 
         ' This is an exact, case-sensitive match. Any other text adds no banner.
         If textMsg = "TRANSACTIONS ARE READY TO BATCH IN EPAY ADMIN" Then
@@ -298,7 +298,7 @@ Public Class Credit
         'Message to the user on the screen
         mUsrMsg = mUsrMsg & myMCStr & vbCrLf & myVisaStr & vbCrLf & myDiscStr & vbCrLf & myAmexStr & vbCrLf & _
                   myOtherStr & vbCrLf & myVoidStr & vbCrLf & myRefundStr & vbCrLf & _
-                  myTerminator.Value & "|bC" & myTotalStr & myTerminator.Value & "|fP"
+                  esc.Value & "|bC" & myTotalStr & esc.Value & "|fP"
 
         ' The date uses the same yyyyMMddHHmmss form as orders_credit.date. Void and refund
         ' figures are not stored.
