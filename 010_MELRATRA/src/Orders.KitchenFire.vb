@@ -18,7 +18,7 @@ Partial Public Class Orders
     ''' </summary>
     Public Function CreateKitchenFire(ByVal orderID As Integer)
 
-        Dim ckc As New VB6.FixedLengthString(1)
+        Dim esc As New VB6.FixedLengthString(1)
         Dim PrintString, currentReceipt, sqlString, strSabre As String
         Dim nowDate As String = Format(Now, "g")
         currentReceipt = ""
@@ -45,13 +45,13 @@ Partial Public Class Orders
 
 
         ' Every formatting code below is this ESC character followed by a "|" code.
-        ckc.Value = Chr(27)
+        esc.Value = Chr(27)
 
         ' Only the header uses rsize; "|N" returns to normal text before the order ID.
-        PrintString = vbCrLf & vbCrLf & vbCrLf & vbCrLf & vbCrLf & ckc.Value & rsize & ckc.Value & "|cA" & "PICK UP TICKET" & vbCrLf & ckc.Value & "|N" & "Order ID: " & DisplayOrderID(orderID) & vbCrLf
+        PrintString = vbCrLf & vbCrLf & vbCrLf & vbCrLf & vbCrLf & esc.Value & rsize & esc.Value & "|cA" & "PICK UP TICKET" & vbCrLf & esc.Value & "|N" & "Order ID: " & DisplayOrderID(orderID) & vbCrLf
 
         If My.Settings.kitchen_cut Then
-            PrintString = PrintString & vbCrLf & vbCrLf & vbCrLf & vbCrLf & vbCrLf & vbCrLf & vbCrLf & ckc.Value & "|fP"
+            PrintString = PrintString & vbCrLf & vbCrLf & vbCrLf & vbCrLf & vbCrLf & vbCrLf & vbCrLf & esc.Value & "|fP"
         Else
             PrintString = PrintString & vbCrLf & vbCrLf & vbCrLf & vbCrLf & vbCrLf & vbCrLf & vbCrLf & vbCrLf & vbCrLf & vbCrLf
         End If
@@ -63,7 +63,7 @@ Partial Public Class Orders
     Public Function CreateKitchenReceiptEnd(ByVal orderNum As String)
 
         Dim mRemarks As String
-        Dim ckc As New VB6.FixedLengthString(1)
+        Dim esc As New VB6.FixedLengthString(1)
         Dim PrintString, currentReceipt, sqlString, strSabre As String
         Dim nowDate As String = Format(Now, "g")
         currentReceipt = ""
@@ -88,12 +88,12 @@ Partial Public Class Orders
         End If
 
 
-        ckc.Value = Chr(27)
+        esc.Value = Chr(27)
 
         sqlString = "SELECT kitchen_red FROM settings_pos"
         If mQuery.SelectString(sqlString, 0) = "Y" Then
             ' This is a class field, so the value stays on this Orders instance for later calls.
-            red = ckc.Value & "|rC"
+            red = esc.Value & "|rC"
         Else
             red = ""
         End If
@@ -102,15 +102,15 @@ Partial Public Class Orders
         mRemarks = ""
         ' The order number always prints at size 4, whatever receipt_size holds, then returns to
         ' normal.
-        Dim productSummary As String = "Order Number: " & ckc.Value & "|4C" & orderNum & ckc.Value & "|N" & vbCrLf
+        Dim productSummary As String = "Order Number: " & esc.Value & "|4C" & orderNum & esc.Value & "|N" & vbCrLf
         If mRemarks <> "" Then
-            productSummary = productSummary & ckc.Value & "|bC" & ckc.Value & "|2C" & mRemarks & vbCrLf
+            productSummary = productSummary & esc.Value & "|bC" & esc.Value & "|2C" & mRemarks & vbCrLf
         End If
 
-        PrintString = ckc.Value & "|cA" & ckc.Value & "|bC" & vbCrLf & vbCrLf & ckc.Value & "|N" & productSummary & currentReceipt & vbCrLf
+        PrintString = esc.Value & "|cA" & esc.Value & "|bC" & vbCrLf & vbCrLf & esc.Value & "|N" & productSummary & currentReceipt & vbCrLf
 
         If My.Settings.kitchen_cut Then
-            PrintString = PrintString & vbCrLf & vbCrLf & vbCrLf & vbCrLf & vbCrLf & vbCrLf & vbCrLf & ckc.Value & "|fP"
+            PrintString = PrintString & vbCrLf & vbCrLf & vbCrLf & vbCrLf & vbCrLf & vbCrLf & vbCrLf & esc.Value & "|fP"
         Else
             PrintString = PrintString & vbCrLf & vbCrLf & vbCrLf & vbCrLf & vbCrLf & vbCrLf & vbCrLf & vbCrLf & vbCrLf & vbCrLf
         End If
