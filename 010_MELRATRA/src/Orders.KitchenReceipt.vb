@@ -16,7 +16,7 @@ Partial Public Class Orders
 
         ' Holds the escape character (code 27) that begins every control sequence on the ticket,
         ' such as "|N", "|4C" and "|cA".
-        Dim CR As New Microsoft.VisualBasic.Compatibility.VB6.FixedLengthString(1)
+        Dim esc As New Microsoft.VisualBasic.Compatibility.VB6.FixedLengthString(1)
         Dim orderStr As String
         Dim employeeName As String
         Dim orderNum As String
@@ -88,14 +88,14 @@ Partial Public Class Orders
         End If
 
         '7th char is black, 8th char is text size
-        CR.Value = Chr(27)
+        esc.Value = Chr(27)
 
         'Setup red ribbon
         query = "SELECT kitchen_red FROM settings_pos"
         ' A setting of "Y" makes red a prefix on headers, priority separators, option lines and
         ' the total-items count. Any other value makes it empty everywhere.
         If mQuery.SelectString(query, 0) = "Y" Then
-            red = CR.Value & "|rC"
+            red = esc.Value & "|rC"
         Else
             red = ""
         End If
@@ -111,7 +111,7 @@ Partial Public Class Orders
         Select Case method.Trim
 
             Case "D"        'Dine-In
-                receiptStr = red & CR.Value & "|4CDine In Order" & CR.Value & "|N"
+                receiptStr = red & esc.Value & "|4CDine In Order" & esc.Value & "|N"
 
             Case "T"        'Takeout
                 query = "SELECT customer_id, ready_date FROM orders_pending WHERE id = " & orderID
@@ -123,7 +123,7 @@ Partial Public Class Orders
                 query = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',fname)) +' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',lname)), CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',phone)) FROM customers WHERE customer_id = " & dCustID
                 dCustNameStr = mQuery.SelectString(query, 0)
                 dCustPhoneStr = mQuery.SelectString(query, 1)
-                receiptStr = red & CR.Value & "|4CTakeout Order" & CR.Value & "|N" & vbNewLine & CR.Value & "|N" & dCustNameStr & vbNewLine & dCustPhoneStr & vbNewLine & vbNewLine & "Order should be ready at: " & dTimeStr
+                receiptStr = red & esc.Value & "|4CTakeout Order" & esc.Value & "|N" & vbNewLine & esc.Value & "|N" & dCustNameStr & vbNewLine & dCustPhoneStr & vbNewLine & vbNewLine & "Order should be ready at: " & dTimeStr
                 If (Mid(dTimeStr, 7, 4) & Mid(dTimeStr, 1, 2) & Mid(dTimeStr, 4, 2) & Mid(dTimeStr, 12, 2) & Mid(dTimeStr, 15, 2)) > Format(Now.AddHours(1), "yyyyMMddHHmm") Then
                     sendSchedOrder = True
                 End If
@@ -136,7 +136,7 @@ Partial Public Class Orders
                 query = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',fname)) +' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',lname)), CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',phone)) FROM customers WHERE customer_id = " & dCustIDP
                 dCustNameStrP = mQuery.SelectString(query, 0)
                 dCustPhoneStrP = mQuery.SelectString(query, 1)
-                receiptStr = red & CR.Value & "|4CTakeout Order" & CR.Value & "|N" & vbNewLine & CR.Value & "|N" & dCustNameStrP & vbNewLine & dCustPhoneStrP & vbNewLine & vbNewLine & "Order should be ready at: " & dTimeStr
+                receiptStr = red & esc.Value & "|4CTakeout Order" & esc.Value & "|N" & vbNewLine & esc.Value & "|N" & dCustNameStrP & vbNewLine & dCustPhoneStrP & vbNewLine & vbNewLine & "Order should be ready at: " & dTimeStr
                 If (Mid(dTimeStr, 7, 4) & Mid(dTimeStr, 1, 2) & Mid(dTimeStr, 4, 2) & Mid(dTimeStr, 12, 2) & Mid(dTimeStr, 15, 2)) > Format(Now.AddHours(1), "yyyyMMddHHmm") Then
                     sendSchedOrder = True
                 End If
@@ -153,7 +153,7 @@ Partial Public Class Orders
                 ' state zip", with the zip cut to 5 characters by the varchar(5) conversion.
                 query = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',address1)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',address2)), city + ', ' + state + ' ' + CONVERT(varchar(5), zipcode) FROM customers_addresses WHERE address_id = " & dAddID
                 dAddressStr = mQuery.SelectString(query, 0) & vbNewLine & mQuery.SelectString(query, 1)
-                receiptStr = red & CR.Value & "|4CDelivery Order" & CR.Value & "|N" & vbNewLine & CR.Value & "|N" & dCustNameStr & vbNewLine & dCustPhoneStr & vbNewLine & dAddressStr & vbNewLine & "Order should be ready at: " & dTimeStr
+                receiptStr = red & esc.Value & "|4CDelivery Order" & esc.Value & "|N" & vbNewLine & esc.Value & "|N" & dCustNameStr & vbNewLine & dCustPhoneStr & vbNewLine & dAddressStr & vbNewLine & "Order should be ready at: " & dTimeStr
                 If (Mid(dTimeStr, 7, 4) & Mid(dTimeStr, 1, 2) & Mid(dTimeStr, 4, 2) & Mid(dTimeStr, 12, 2) & Mid(dTimeStr, 15, 2)) > Format(Now.AddHours(1), "yyyyMMddHHmm") Then
                     sendSchedOrder = True
                 End If
@@ -169,17 +169,17 @@ Partial Public Class Orders
 
                 query = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',address1)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',address2)), city + ', ' + state + ' ' + CONVERT(varchar(5), zipcode) FROM customers_addresses WHERE address_id = " & dAddIDP
                 dAddressStrP = mQuery.SelectString(query, 0) & vbNewLine & mQuery.SelectString(query, 1)
-                receiptStr = red & CR.Value & "|4CDelivery Order" & CR.Value & "|N" & vbNewLine & CR.Value & "|N" & dCustNameStrP & vbNewLine & dCustPhoneStrP & vbNewLine & dAddressStrP & vbNewLine & "Order should be ready at: " & dTimeStr
+                receiptStr = red & esc.Value & "|4CDelivery Order" & esc.Value & "|N" & vbNewLine & esc.Value & "|N" & dCustNameStrP & vbNewLine & dCustPhoneStrP & vbNewLine & dAddressStrP & vbNewLine & "Order should be ready at: " & dTimeStr
                 If (Mid(dTimeStr, 7, 4) & Mid(dTimeStr, 1, 2) & Mid(dTimeStr, 4, 2) & Mid(dTimeStr, 12, 2) & Mid(dTimeStr, 15, 2)) > Format(Now.AddHours(1), "yyyyMMddHHmm") Then
                     sendSchedOrder = True
                 End If
 
             Case "L"        'Table Service
-                receiptStr = red & CR.Value & cSize & "Table Service" & CR.Value & "|N"
+                receiptStr = red & esc.Value & cSize & "Table Service" & esc.Value & "|N"
 
             Case "B"        'Bar Tab
                 query = "SELECT customer_fname FROM orders_tabs WHERE order_id = " & orderID
-                receiptStr = red & CR.Value & "|4CBar Order" & CR.Value & "|N" & vbNewLine & CR.Value & "|N" & mQuery.SelectString(query, 0)
+                receiptStr = red & esc.Value & "|4CBar Order" & esc.Value & "|N" & vbNewLine & esc.Value & "|N" & mQuery.SelectString(query, 0)
 
             Case "F"        'For Here
                 query = "SELECT customer_id FROM orders_pending WHERE id = " & orderID
@@ -189,7 +189,7 @@ Partial Public Class Orders
                     query = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',fname)), CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',lname)) FROM customers WHERE customer_id = " & mQuery.SelectInteger(query, 0)
                     cusName = mQuery.SelectString(query, 0) & " " & mQuery.SelectString(query, 1)
                 End If
-                receiptStr = red & CR.Value & "|4CFor Here" & CR.Value & "|N" & vbNewLine & CR.Value & "|4C" & cusName
+                receiptStr = red & esc.Value & "|4CFor Here" & esc.Value & "|N" & vbNewLine & esc.Value & "|4C" & cusName
 
             Case "G"
                 query = "SELECT customer_id FROM orders_pending WHERE id = " & orderID
@@ -197,10 +197,10 @@ Partial Public Class Orders
                     query = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',fname)), CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',lname)) FROM customers WHERE customer_id = " & mQuery.SelectInteger(query, 0)
                     cusName = mQuery.SelectString(query, 0) & " " & mQuery.SelectString(query, 1)
                 End If
-                receiptStr = red & CR.Value & "|4CTo Go" & CR.Value & "|N" & vbNewLine & CR.Value & "|4C" & cusName
+                receiptStr = red & esc.Value & "|4CTo Go" & esc.Value & "|N" & vbNewLine & esc.Value & "|4C" & cusName
 
             Case "U"        'Drive Thru
-                receiptStr = red & CR.Value & "|4CDrive Thru" & CR.Value & "|N"
+                receiptStr = red & esc.Value & "|4CDrive Thru" & esc.Value & "|N"
 
         End Select
 
@@ -215,7 +215,7 @@ Partial Public Class Orders
         If mQuery.NumRows(query) > 0 Then
             query = "SELECT null FROM orders_tickets WHERE order_id = " & orderID & " AND paid = 'N'"
             If mQuery.NumRows(query) = 0 Then
-                contText = CR.Value & "|cA*** PAID ***" & vbNewLine & CR.Value & "|N"
+                contText = esc.Value & "|cA*** PAID ***" & vbNewLine & esc.Value & "|N"
             End If
         End If
 
@@ -225,7 +225,7 @@ Partial Public Class Orders
             ' tickets say.
             query = "SELECT paid FROM orders_pending WHERE id = " & orderID
             If mQuery.SelectString(query, 0) = "Y" Then
-                contText = CR.Value & "|cA*** PAID ***" & vbNewLine & CR.Value & "|N"
+                contText = esc.Value & "|cA*** PAID ***" & vbNewLine & esc.Value & "|N"
             End If
         End If
 
@@ -300,13 +300,13 @@ Partial Public Class Orders
 
 
         If mQuery.GetSetting("show_ordernum", "settings_pos", False, "") = "Y" Then
-            oNumStr = "Order Number: " & CR.Value & "|4C" & orderNum & CR.Value & "|N" & vbNewLine
+            oNumStr = "Order Number: " & esc.Value & "|4C" & orderNum & esc.Value & "|N" & vbNewLine
         Else
             oNumStr = ""
         End If
 
         If tableNumStr <> "" Then
-            oNumStr += CR.Value & "|bC" & CR.Value & "|2C" & tableNumStr & vbNewLine
+            oNumStr += esc.Value & "|bC" & esc.Value & "|2C" & tableNumStr & vbNewLine
         End If
 
 
@@ -317,12 +317,12 @@ Partial Public Class Orders
             numGuestsStr = ""
             If mQuery.GetSetting("numGuests", "settings_pos", False, "") = "Y" Then
                 query = "SELECT numGuests FROM tables_info WHERE table_id = '" & tableID & "'"
-                numGuestsStr = "Number of Guests: " & CR.Value & "|3C" & mQuery.SelectInteger(query, 0) & vbNewLine
+                numGuestsStr = "Number of Guests: " & esc.Value & "|3C" & mQuery.SelectInteger(query, 0) & vbNewLine
             End If
             query = "SELECT table_number FROM tables_info WHERE table_id = '" & tableID & "'"
-            tableStr = CR.Value & "|NTable #: " & CR.Value & cSize & CR.Value & "|bC" & mQuery.SelectString(query, 0) & vbNewLine & vbNewLine & CR.Value & "|NServer: " & CR.Value & cSize & employeeName & vbNewLine & numGuestsStr & vbNewLine
+            tableStr = esc.Value & "|NTable #: " & esc.Value & cSize & esc.Value & "|bC" & mQuery.SelectString(query, 0) & vbNewLine & vbNewLine & esc.Value & "|NServer: " & esc.Value & cSize & employeeName & vbNewLine & numGuestsStr & vbNewLine
         Else
-            tableStr += CR.Value & "|NEmployee: " & employeeName & vbNewLine & vbNewLine
+            tableStr += esc.Value & "|NEmployee: " & employeeName & vbNewLine & vbNewLine
         End If
 
 
@@ -337,7 +337,7 @@ Partial Public Class Orders
         'Set schedule in text form if order is scheduled for later
         orderSchedule = ""
         If sendSchedOrder = True Then
-            orderSchedule = CR.Value & "|cA" & CR.Value & "|4C***** SCHEDULED ORDER *****" & vbNewLine
+            orderSchedule = esc.Value & "|cA" & esc.Value & "|4C***** SCHEDULED ORDER *****" & vbNewLine
         End If
 
         compInfo = ""
@@ -345,20 +345,20 @@ Partial Public Class Orders
         ' then leaves compInfo empty, so no origin tag is printed.
         Try
             If terminal = "Online" Then
-                compInfo = CR.Value & "|cA" & CR.Value & "|4C**ONLINE ORDER**" & vbNewLine & vbNewLine
+                compInfo = esc.Value & "|cA" & esc.Value & "|4C**ONLINE ORDER**" & vbNewLine & vbNewLine
             ElseIf terminal.Substring(0, 4) = "Mobi" Then
-                compInfo = CR.Value & "|cA" & CR.Value & "|4C**TABLET ORDER**" & vbNewLine & vbNewLine
+                compInfo = esc.Value & "|cA" & esc.Value & "|4C**TABLET ORDER**" & vbNewLine & vbNewLine
             End If
         Catch ex As Exception
         End Try
 
         'Bring all the ticket elements together to make the ticket
-        compInfo &= CR.Value & "|cA" & CR.Value & "|bC" & CR.Value & cSize & stationName & vbNewLine & CR.Value & "|4C" & "Order ID: " & DisplayOrderID(orderID) & vbNewLine & vbNewLine & orderSchedule & CR.Value & "|N" & contText & oNumStr & receiptStr & vbNewLine & tableStr
+        compInfo &= esc.Value & "|cA" & esc.Value & "|bC" & esc.Value & cSize & stationName & vbNewLine & esc.Value & "|4C" & "Order ID: " & DisplayOrderID(orderID) & vbNewLine & vbNewLine & orderSchedule & esc.Value & "|N" & contText & oNumStr & receiptStr & vbNewLine & tableStr
 
         ' Training mode is detected from the connection string containing "melratra_trainer". A
         ' nonzero InStr position counts as True.
         If InStr(mConnString, "melratra_trainer") Then
-            compInfo = compInfo & vbNewLine & CR.Value & "|cA*** TRAINING MODE ***" & vbNewLine & vbNewLine & CR.Value & "|N"
+            compInfo = compInfo & vbNewLine & esc.Value & "|cA*** TRAINING MODE ***" & vbNewLine & vbNewLine & esc.Value & "|N"
         End If
 
         Dim pPrinted As String
@@ -371,7 +371,7 @@ Partial Public Class Orders
         End If
 
         If classify <> "" Then
-            compInfo = compInfo & CR.Value & "|cA" & CR.Value & "|4C" & classify
+            compInfo = compInfo & esc.Value & "|cA" & esc.Value & "|4C" & classify
         End If
         'Select the items from the order to be added to the ticket
         priReference = 0
@@ -440,7 +440,7 @@ Partial Public Class Orders
                 ' item. A row with priority 0 resets priReference, so the next row gets no
                 ' separator.
                 If mReader.GetValue(6) <> priReference And priReference <> 0 Then
-                    compInfo = compInfo & vbNewLine & CR.Value & "|N" & red & CR.Value & "|cA------------------------------" & vbNewLine
+                    compInfo = compInfo & vbNewLine & esc.Value & "|N" & red & esc.Value & "|cA------------------------------" & vbNewLine
                 End If
 
                 priReference = mReader.GetValue(6)
@@ -461,7 +461,7 @@ Partial Public Class Orders
                     'Get the sum total of the price of the set item
                     query = "SELECT SUM(price) FROM pending_order WHERE special_id = '" & mReader.GetValue(6) & "'"
                     '*** Actually, we are not printing the price for set items on the item-receipt ***
-                    compInfo = compInfo & CR.Value & "|bC" & itemName & vbNewLine & CR.Value & "|N"
+                    compInfo = compInfo & esc.Value & "|bC" & itemName & vbNewLine & esc.Value & "|N"
 
                 End If
                 sidProtect = mReader.GetValue(9)
@@ -469,9 +469,9 @@ Partial Public Class Orders
 
                 ' Status 'E' or 'X' adds the edited-item banner above the item.
                 If mReader.GetString(5) = "E" Or mReader.GetString(5) = "X" Then
-                    compInfo = compInfo & CR.Value & "|N ***** EDITED ITEM ***** " & vbNewLine
+                    compInfo = compInfo & esc.Value & "|N ***** EDITED ITEM ***** " & vbNewLine
                 End If
-                compInfo = compInfo & vbNewLine & CR.Value & "|N" & CR.Value & cSize & CR.Value & "|bC" & itemStr & CR.Value & "|N" & vbNewLine
+                compInfo = compInfo & vbNewLine & esc.Value & "|N" & esc.Value & cSize & esc.Value & "|bC" & itemStr & esc.Value & "|N" & vbNewLine
                 ' CInt rounds the running sum with banker's rounding at each step, e.g. 0 + 0.5
                 ' gives 0 and 0 + 1.5 gives 2.
                 sItems = CInt(sItems + iQuantity)
@@ -489,7 +489,7 @@ Partial Public Class Orders
 
                 'Option loop appended to current item
                 optStr = ""
-                optModifyStr = red & "        " & CR.Value & cSize
+                optModifyStr = red & "        " & esc.Value & cSize
                 priProtect = 0 'variable to verify whether it is the first line item or not
                 optionsStr = ""
                 Dim conn As New SqlConnection(mConnString)
@@ -606,7 +606,7 @@ Partial Public Class Orders
         If mQuery.GetSetting("show_footer", "settings_pos", False, "") = "Y" Then
             ' Station Items is the rounded sum of this ticket's quantities. Total Items is taken
             ' as passed in.
-            compInfo = compInfo & CR.Value & "|N" & vbNewLine & vbNewLine & "Station Items: " & CR.Value & "|bC" & sItems & CR.Value & "|N" & vbNewLine & "Total Items: " & CR.Value & "|bC" & red & totalItems & CR.Value & "|N" & vbNewLine & vbNewLine
+            compInfo = compInfo & esc.Value & "|N" & vbNewLine & vbNewLine & "Station Items: " & esc.Value & "|bC" & sItems & esc.Value & "|N" & vbNewLine & "Total Items: " & esc.Value & "|bC" & red & totalItems & esc.Value & "|N" & vbNewLine & vbNewLine
 
         End If
 
@@ -618,12 +618,12 @@ Partial Public Class Orders
 
         query = "SELECT notes FROM orders WHERE order_id = " & orderID
         If mQuery.SelectString(query, 0) <> "" Then
-            compInfo = compInfo & vbNewLine & vbNewLine & CR.Value & "|cA" & CR.Value & "|4C**** ORDER NOTES ****" & vbNewLine & CR.Value & "|N" & mQuery.SelectString(query, 0)
+            compInfo = compInfo & vbNewLine & vbNewLine & esc.Value & "|cA" & esc.Value & "|4C**** ORDER NOTES ****" & vbNewLine & esc.Value & "|N" & mQuery.SelectString(query, 0)
         End If
         ' kitchen_cut feeds seven lines and then sends the cut sequence. Otherwise it feeds ten
         ' lines with no cut.
         If My.Settings.kitchen_cut Then
-            compInfo = compInfo & vbNewLine & vbNewLine & vbNewLine & vbNewLine & vbNewLine & vbNewLine & vbNewLine & CR.Value & "|fP"
+            compInfo = compInfo & vbNewLine & vbNewLine & vbNewLine & vbNewLine & vbNewLine & vbNewLine & vbNewLine & esc.Value & "|fP"
         Else
             compInfo = compInfo & vbNewLine & vbNewLine & vbNewLine & vbNewLine & vbNewLine & vbNewLine & vbNewLine & vbNewLine & vbNewLine & vbNewLine
         End If
