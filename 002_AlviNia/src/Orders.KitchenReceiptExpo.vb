@@ -14,7 +14,7 @@ Partial Public Class Orders
         Dim employee_name As String
         ' Holds ESC (Chr(27)), which is set below. Every "|..." printer code in this method must
         ' follow it, or the code prints as literal text.
-        Dim RESET As New VB6.FixedLengthString(1) ' Used to set printer control characters
+        Dim esc As New VB6.FixedLengthString(1) ' Used to set printer control characters
 
         Dim table_string As String
         Dim time_string As String
@@ -49,13 +49,13 @@ Partial Public Class Orders
             size = "|4C"
         End If
 
-        RESET.Value = Chr(27)
+        esc.Value = Chr(27)
 
         mSQL = "SELECT kitchen_red FROM settings_pos"
         If mQuery.SelectString(mSQL, 0) = "Y" Then
             ' red is a class field and is reset on every call, so the previous ticket's colour
             ' setting never carries over.
-            red = RESET.Value & "|rC"
+            red = esc.Value & "|rC"
         Else
             red = ""
         End If
@@ -66,7 +66,7 @@ Partial Public Class Orders
 
         'Start of order string
         If method = "D" Then
-            table_string = red & RESET.Value & size & "Dine In Order" & RESET.Value & "|N"
+            table_string = red & esc.Value & size & "Dine In Order" & esc.Value & "|N"
         ElseIf method = "T" Then
             Dim rCustomer As Integer
             Dim rPaid As String
@@ -81,7 +81,7 @@ Partial Public Class Orders
             mSQL = "SELECT CONCAT(AES_DECRYPT(fname,'" & My.Settings.aesKey & "'),' ',AES_DECRYPT(lname,'" & My.Settings.aesKey & "')), AES_DECRYPT(phone,'" & My.Settings.aesKey & "') FROM customers WHERE customer_id = " & rCustomer
             rName = mQuery.SelectString(mSQL, 0)
             rPhone = mQuery.SelectString(mSQL, 1)
-            table_string = red & RESET.Value & size & "Takeout Order" & RESET.Value & "|N" & vbCrLf & RESET.Value & "|N" & rName & vbCrLf & rPhone & vbCrLf & vbCrLf & "Order should be ready at: " & rPaid
+            table_string = red & esc.Value & size & "Takeout Order" & esc.Value & "|N" & vbCrLf & esc.Value & "|N" & rName & vbCrLf & rPhone & vbCrLf & vbCrLf & "Order should be ready at: " & rPaid
         ElseIf method = "V" Then
             Dim rCustomer As Integer
             Dim rAddress As Integer
@@ -99,17 +99,17 @@ Partial Public Class Orders
             mSQL = "SELECT CONCAT(AES_DECRYPT(address1,'" & My.Settings.aesKey & "'),' ',AES_DECRYPT(address2,'" & My.Settings.aesKey & "')), CONCAT(city,', ',state,' ',zipcode) FROM customers_addresses WHERE address_id = " & rAddress
             ' Holds the street line and the city/state/zip line, separated by CRLF.
             ignore_string = mQuery.SelectString(mSQL, 0) + vbCrLf + mQuery.SelectString(mSQL, 1)
-            table_string = red & RESET.Value & size & "Delivery Order" & RESET.Value & "|N" & vbCrLf & RESET.Value & "|N" & rName & vbCrLf & rPhone & vbCrLf & ignore_string & vbCrLf & "Order should be ready at: " & rPaid
+            table_string = red & esc.Value & size & "Delivery Order" & esc.Value & "|N" & vbCrLf & esc.Value & "|N" & rName & vbCrLf & rPhone & vbCrLf & ignore_string & vbCrLf & "Order should be ready at: " & rPaid
         ElseIf method = "L" Then
-            table_string = red & RESET.Value & size & "Table Service Order" & RESET.Value & "|N"
+            table_string = red & esc.Value & size & "Table Service Order" & esc.Value & "|N"
         ElseIf method = "B" Then
-            table_string = red & RESET.Value & size & "Bar Order" & RESET.Value & "|N"
+            table_string = red & esc.Value & size & "Bar Order" & esc.Value & "|N"
         ElseIf method = "F" Then
-            table_string = red & RESET.Value & size & "For Here" & RESET.Value & "|N"
+            table_string = red & esc.Value & size & "For Here" & esc.Value & "|N"
         ElseIf method = "G" Then
-            table_string = red & RESET.Value & size & "To Go" & RESET.Value & "|N"
+            table_string = red & esc.Value & size & "To Go" & esc.Value & "|N"
         ElseIf method = "U" Then
-            table_string = red & RESET.Value & size & "Drive Thru" & RESET.Value & "|N"
+            table_string = red & esc.Value & size & "Drive Thru" & esc.Value & "|N"
         End If
 
         'Were all tickets paid?
@@ -120,7 +120,7 @@ Partial Public Class Orders
         If mQuery.NumRows(mSQL) > 0 Then
             mSQL = "SELECT null FROM orders_tickets WHERE order_id = " & orderID & " AND paid = 'N'"
             If mQuery.NumRows(mSQL) = 0 Then
-                wasPaid = RESET.Value & "|cA*** PAID ***" & vbCrLf & RESET.Value & "|N"
+                wasPaid = esc.Value & "|cA*** PAID ***" & vbCrLf & esc.Value & "|N"
             End If
         End If
 
@@ -130,7 +130,7 @@ Partial Public Class Orders
         order_num = ""
         mSQL = "SELECT order_num FROM orders_pending WHERE id = " & orderID
         If mQuery.SelectString(mSQL, 0) <> "" Then
-            order_num = "Order Number: " & RESET.Value & "|4C" & mQuery.SelectString(mSQL, 0) & RESET.Value & "|N" & vbCrLf
+            order_num = "Order Number: " & esc.Value & "|4C" & mQuery.SelectString(mSQL, 0) & esc.Value & "|N" & vbCrLf
         End If
 
         'Print server and table for table service orders
@@ -140,10 +140,10 @@ Partial Public Class Orders
             If mQuery.GetSetting("numGuests") = "Y" Then
                 mSQL = "SELECT numGuests FROM tables_info WHERE table_id = '" & tableID & "'"
                 ' The guest count line appears only when the numGuests setting is "Y".
-                nGuests = "Number of Guests: " & RESET.Value & "|3C" & mQuery.SelectInteger(mSQL, 0) & vbCrLf
+                nGuests = "Number of Guests: " & esc.Value & "|3C" & mQuery.SelectInteger(mSQL, 0) & vbCrLf
             End If
             mSQL = "SELECT table_number FROM tables_info WHERE table_id = '" & tableID & "'"
-            order_string = RESET.Value & "|NTable #: " & RESET.Value & size & RESET.Value & "|bC" & mQuery.SelectString(mSQL, 0) & vbCrLf & vbCrLf & RESET.Value & "|NServer: " & employee_name & vbCrLf & nGuests & vbCrLf
+            order_string = esc.Value & "|NTable #: " & esc.Value & size & esc.Value & "|bC" & mQuery.SelectString(mSQL, 0) & vbCrLf & vbCrLf & esc.Value & "|NServer: " & employee_name & vbCrLf & nGuests & vbCrLf
 
         Else
             'Standard Print (Non Table Service)
@@ -158,16 +158,16 @@ Partial Public Class Orders
                     ' "57".
                     rOrderNum = Right(invoiceID, 2)
                 End If
-                order_string = RESET.Value & "|NInvoice #: " & invoiceID & vbCrLf & RESET.Value & "|NOrder #: " & RESET.Value & "|bC" & RESET.Value & "|4C" & rOrderNum & RESET.Value & "|N" & vbCrLf & vbCrLf
+                order_string = esc.Value & "|NInvoice #: " & invoiceID & vbCrLf & esc.Value & "|NOrder #: " & esc.Value & "|bC" & esc.Value & "|4C" & rOrderNum & esc.Value & "|N" & vbCrLf & vbCrLf
             End If
-            order_string = order_string & RESET.Value & "|NEmployee: " & employee_name & vbCrLf & vbCrLf
+            order_string = order_string & esc.Value & "|NEmployee: " & employee_name & vbCrLf & vbCrLf
         End If
 
         'Header and terminal / employee
-        receipt_string = RESET.Value & "|cA" & RESET.Value & "|bC" & "Station: " & stationName & vbCrLf & RESET.Value & "|4C" & "#" & kitchenID & vbCrLf & vbCrLf & RESET.Value & "|N" & wasPaid & rInvoice & vbCrLf & order_num & table_string & vbCrLf & order_string
+        receipt_string = esc.Value & "|cA" & esc.Value & "|bC" & "Station: " & stationName & vbCrLf & esc.Value & "|4C" & "#" & kitchenID & vbCrLf & vbCrLf & esc.Value & "|N" & wasPaid & rInvoice & vbCrLf & order_num & table_string & vbCrLf & order_string
 
         'Catch for Training Database Orders
-        If InStr(mConnString, "melratra_trainer") Then receipt_string = receipt_string & vbCrLf & RESET.Value & "|cA*** TRAINING MODE ***" & vbCrLf & vbCrLf & RESET.Value & "|N"
+        If InStr(mConnString, "melratra_trainer") Then receipt_string = receipt_string & vbCrLf & esc.Value & "|cA*** TRAINING MODE ***" & vbCrLf & vbCrLf & esc.Value & "|N"
 
         'Print all items that are either published for kitchen, or wait for edits if 
         'modifing a table. We then have to wait for a publsh to show the final order.
@@ -179,7 +179,7 @@ Partial Public Class Orders
         End If
 
         'If a classification is passed in for print, then prepend it to output
-        If classify <> "" Then receipt_string = receipt_string & RESET.Value & "|cA" & RESET.Value & "|4C" & classify
+        If classify <> "" Then receipt_string = receipt_string & esc.Value & "|cA" & esc.Value & "|4C" & classify
 
         'Check multiple printer exemptions
         Dim exPrinters As String
@@ -252,15 +252,15 @@ Partial Public Class Orders
 
                 'Seat Layout
                 If mReader.GetValue(6) <> current_seat Then
-                    receipt_string &= vbCrLf & RESET.Value & "|N" & red & RESET.Value & "|cA" & "------------" & "SEAT #" & mReader.GetValue(6) & "----------" & vbCrLf
+                    receipt_string &= vbCrLf & esc.Value & "|N" & red & esc.Value & "|cA" & "------------" & "SEAT #" & mReader.GetValue(6) & "----------" & vbCrLf
                 End If
                 current_seat = mReader.GetValue(6)
 
                 'Mark edited items
                 If mReader.GetString(5) = "E" Or mReader.GetString(5) = "X" Then
-                    receipt_string = receipt_string & RESET.Value & "|N ***** EDITED ITEM ***** " & vbCrLf
+                    receipt_string = receipt_string & esc.Value & "|N ***** EDITED ITEM ***** " & vbCrLf
                 End If
-                receipt_string = receipt_string & vbCrLf & RESET.Value & "|N" & RESET.Value & size & RESET.Value & "|bC" & item_string & RESET.Value & "|N" & vbCrLf
+                receipt_string = receipt_string & vbCrLf & esc.Value & "|N" & esc.Value & size & esc.Value & "|bC" & item_string & esc.Value & "|N" & vbCrLf
 
                 'Increment line cout
                 line_count = line_count + item_qty
@@ -282,7 +282,7 @@ Partial Public Class Orders
                         If mReader2.GetValue(2) <> 0 Then
                             my_string2 &= mReader2.GetValue(2) & " "
                         End If
-                        receipt_string = receipt_string & red & "        " & RESET.Value & size & my_string2 & " " & mReader2.GetString(0) & vbCrLf
+                        receipt_string = receipt_string & red & "        " & esc.Value & size & my_string2 & " " & mReader2.GetString(0) & vbCrLf
                     Loop
                     mReader2.Close()
                     conn2.Close()
@@ -304,7 +304,7 @@ Partial Public Class Orders
         End Try
 
         'Print out item totals
-        receipt_string = receipt_string & RESET.Value & "|N" & vbCrLf & vbCrLf & "Station Items: " & RESET.Value & "|bC" & line_count & RESET.Value & "|N" & vbCrLf & "Total Items: " & RESET.Value & "|bC" & red & totalItems & RESET.Value & "|N" & vbCrLf & vbCrLf & "Term: " & terminal & vbCrLf & time_string
+        receipt_string = receipt_string & esc.Value & "|N" & vbCrLf & vbCrLf & "Station Items: " & esc.Value & "|bC" & line_count & esc.Value & "|N" & vbCrLf & "Total Items: " & esc.Value & "|bC" & red & totalItems & esc.Value & "|N" & vbCrLf & vbCrLf & "Term: " & terminal & vbCrLf & time_string
 
         'Print order notes
         mSQL = "SELECT notes FROM orders WHERE order_id = " & orderID
@@ -314,7 +314,7 @@ Partial Public Class Orders
 
         'Determine printer cut settings
         If My.Settings.kitchen_cut = True Then
-            receipt_string = receipt_string & vbCrLf & RESET.Value & "|fP"
+            receipt_string = receipt_string & vbCrLf & esc.Value & "|fP"
         Else
             receipt_string = receipt_string & vbCrLf & vbCrLf & vbCrLf & vbCrLf & vbCrLf & vbCrLf & vbCrLf & vbCrLf & vbCrLf & vbCrLf
         End If
