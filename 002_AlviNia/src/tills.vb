@@ -357,10 +357,10 @@ Public Class Tills
 
         Dim counted As Integer
 
-        Dim eBar As New FixedLengthString(1)
+        Dim esc As New FixedLengthString(1)
         Dim windowsDate As String = Microsoft.VisualBasic.Format(Microsoft.VisualBasic.Now, "g")
         Dim receipt As String
-        eBar.Value = Chr(27)
+        esc.Value = Chr(27)
 
         ' Names are decrypted in SQL with the configured key. MySQL's AES_DECRYPT yields NULL on a
         ' key mismatch, and CONCAT with any NULL is NULL.
@@ -483,13 +483,13 @@ Public Class Tills
 
         ' Chr(27) starts each printer control code: |cA centers, |bC sets bold, |N restores normal
         ' print, and |fP feeds and cuts the paper.
-        receipt = eBar.Value & "|cA" & eBar.Value & "|bC" & eBar.Value & "|3CTill Report" & vbCrLf & _
+        receipt = esc.Value & "|cA" & esc.Value & "|bC" & esc.Value & "|3CTill Report" & vbCrLf & _
             "Terminal " & terminal & vbCrLf & _
             "Drawer #" & registerID & vbCrLf & "Till Reference # " & tillID & vbCrLf & vbCrLf
 
         ' The same 42 is passed for every line of the slip, so all lines change together if it
         ' changes.
-        receipt = receipt & eBar.Value & "|N" & mOrder.MakePrintString(42, "Starting Funds", Microsoft.VisualBasic.Format(startingFunds, "c")) & vbCrLf
+        receipt = receipt & esc.Value & "|N" & mOrder.MakePrintString(42, "Starting Funds", Microsoft.VisualBasic.Format(startingFunds, "c")) & vbCrLf
         receipt = receipt & mOrder.MakePrintString(42, "Cash Transactions (" & counted & ")", Microsoft.VisualBasic.Format(cash, "c")) & vbCrLf
         receipt = receipt & mOrder.MakePrintString(42, "Credit Transactions (" & ctCred & ")", Microsoft.VisualBasic.Format(credit, "c")) & vbCrLf
         receipt = receipt & mOrder.MakePrintString(42, "Check Transactions (" & ctCheck & ")", Microsoft.VisualBasic.Format([check], "c")) & vbCrLf
@@ -515,7 +515,7 @@ Public Class Tills
         voids = mQuery.SelectInteger(mSQL, 0)
         voidTotal = mQuery.SelectDecimal(mSQL, 1)
 
-        receipt = receipt & eBar.Value & "|N" & mOrder.MakePrintString(42, "Voids (" & voids & ")", Microsoft.VisualBasic.Format(voidTotal, "c")) & vbCrLf & vbCrLf
+        receipt = receipt & esc.Value & "|N" & mOrder.MakePrintString(42, "Voids (" & voids & ")", Microsoft.VisualBasic.Format(voidTotal, "c")) & vbCrLf & vbCrLf
 
         'enter fee groups section
         If fee_group <> 0 Then
@@ -526,8 +526,8 @@ Public Class Tills
             mSQL = "SELECT group_name FROM fee_groups WHERE group_id = " & fee_group
             feeGroupName = mQuery.SelectString(mSQL, 0)
 
-            receipt = receipt & eBar.Value & "|cA" & eBar.Value & "|bCFee Group" & vbCrLf & eBar.Value & "|cA" & _
-                eBar.Value & "|bC" & feeGroupName & vbCrLf & eBar.Value & "|N"
+            receipt = receipt & esc.Value & "|cA" & esc.Value & "|bCFee Group" & vbCrLf & esc.Value & "|cA" & _
+                esc.Value & "|bC" & feeGroupName & vbCrLf & esc.Value & "|N"
 
             Dim takeoutFees As Decimal 'total takeout to be divided into categories and added to totalDue and fee groups
             Dim deliveryFees As Decimal 'total delivery to be divided into categories and added to totalDue and fee groups
@@ -721,12 +721,12 @@ Public Class Tills
 
             ' Example: expected cash 700 with category dues 310 and 40 prints Total Cash Due as
             ' 1050.
-            receipt = receipt & vbCrLf & eBar.Value & "|cATotal Cash Due: " & Microsoft.VisualBasic.Format(totalDue, "c") & vbCrLf
+            receipt = receipt & vbCrLf & esc.Value & "|cATotal Cash Due: " & Microsoft.VisualBasic.Format(totalDue, "c") & vbCrLf
 
         End If
 
 
-        receipt = receipt & vbCrLf & eBar.Value & "|cA" & windowsDate & vbCrLf & vbCrLf
+        receipt = receipt & vbCrLf & esc.Value & "|cA" & windowsDate & vbCrLf & vbCrLf
         receipt = receipt & "EMP SIGN: _______________________________" & vbCrLf & vbCrLf
         receipt = receipt & "MGR SIGN: _______________________________" & vbCrLf & vbCrLf
         ' The extra line for attaching the counted total prints only when the till_total_line
@@ -735,7 +735,7 @@ Public Class Tills
             receipt = receipt & "Total Attached: __________________" & vbCrLf & vbCrLf
         End If
 
-        receipt = receipt & eBar.Value & "|fP"
+        receipt = receipt & esc.Value & "|fP"
 
         Return receipt
     End Function
@@ -757,11 +757,11 @@ Public Class Tills
 
         Dim counted As Integer
 
-        Dim eBar As New FixedLengthString(1)
+        Dim esc As New FixedLengthString(1)
         Dim windowsDate As String = Microsoft.VisualBasic.Format(Microsoft.VisualBasic.Now, "g")
 
         Dim receipt As String
-        eBar.Value = Chr(27)
+        esc.Value = Chr(27)
 
         mSQL = "SELECT CONCAT(AES_DECRYPT(fname,'" & My.Settings.aesKey & "'), ' ', AES_DECRYPT(lname,'" & My.Settings.aesKey & "')) AS name FROM employees WHERE employee_id = '" & employeeID & "'"
         Dim userName As String = mQuery.SelectString(mSQL, 0)
@@ -855,11 +855,11 @@ Public Class Tills
         Dim expectedCheck As Decimal = [check] + tipsCheck
         Dim expectedGiftcard As Decimal = giftcard + tipsGiftcard
 
-        receipt = eBar.Value & "|cA" & eBar.Value & "|bC" & eBar.Value & "|3CTill Report" & vbCrLf & eBar.Value & _
+        receipt = esc.Value & "|cA" & esc.Value & "|bC" & esc.Value & "|3CTill Report" & vbCrLf & esc.Value & _
             "|3C*** UNOFFICIAL COPY ***" & vbCrLf & "Terminal " & terminal & vbCrLf & _
             "Register " & registerID & vbCrLf & "Till Reference # " & tillID & vbCrLf & vbCrLf
 
-        receipt = receipt & eBar.Value & "|N" & mOrder.MakePrintString(42, "Starting Funds", Microsoft.VisualBasic.Format(startingFunds, "c")) & vbCrLf
+        receipt = receipt & esc.Value & "|N" & mOrder.MakePrintString(42, "Starting Funds", Microsoft.VisualBasic.Format(startingFunds, "c")) & vbCrLf
         receipt = receipt & mOrder.MakePrintString(42, "Cash Transactions (" & counted & ")", Microsoft.VisualBasic.Format(cash, "c")) & vbCrLf
         receipt = receipt & mOrder.MakePrintString(42, "Credit Transactions (" & ctCred & ")", Microsoft.VisualBasic.Format(credit, "c")) & vbCrLf
         receipt = receipt & mOrder.MakePrintString(42, "Check Transactions (" & ctCheck & ")", Microsoft.VisualBasic.Format([check], "c")) & vbCrLf
@@ -873,8 +873,8 @@ Public Class Tills
         receipt = receipt & mOrder.MakePrintString(42, "Expected Check", Microsoft.VisualBasic.Format(expectedCheck, "c")) & vbCrLf
         receipt = receipt & mOrder.MakePrintString(42, "Expected Giftcard", Microsoft.VisualBasic.Format(expectedGiftcard, "c")) & vbCrLf & vbCrLf
 
-        receipt = receipt & vbCrLf & eBar.Value & "|cA" & windowsDate & vbCrLf & vbCrLf
-        receipt = receipt & eBar.Value & "|fP"
+        receipt = receipt & vbCrLf & esc.Value & "|cA" & windowsDate & vbCrLf & vbCrLf
+        receipt = receipt & esc.Value & "|fP"
 
         Return receipt
     End Function
@@ -886,10 +886,10 @@ Public Class Tills
     Public Function TransferReport(ByVal terminal As String, ByVal transferType As String, ByVal transferFrom As Integer, ByVal transferTo As Integer, _
                 ByVal cash As Decimal, ByVal credit As Decimal, ByVal [check] As Decimal, ByVal giftcard As Decimal, ByVal tillID As Integer)
 
-        Dim eBar As New FixedLengthString(1)
+        Dim esc As New FixedLengthString(1)
         Dim windowsDate As String = Microsoft.VisualBasic.Format(Microsoft.VisualBasic.Now, "g")
         Dim receipt As String
-        eBar.Value = Chr(27)
+        esc.Value = Chr(27)
 
         mSQL = "SELECT CONCAT(AES_DECRYPT(fname,'" & My.Settings.aesKey & "'), ' ', AES_DECRYPT(lname,'" & My.Settings.aesKey & "')) AS name FROM employees WHERE employee_id = '" & transferFrom & "'"
         Dim userFrom As String = mQuery.SelectString(mSQL, 0)
@@ -911,10 +911,10 @@ Public Class Tills
         End If
 
 
-        receipt = eBar.Value & "|cA" & eBar.Value & "|bCFunds Transfer" & vbCrLf & _
+        receipt = esc.Value & "|cA" & esc.Value & "|bCFunds Transfer" & vbCrLf & _
             "Terminal " & terminal & vbCrLf & vbCrLf
 
-        receipt = receipt & eBar.Value & "|N" & mOrder.MakePrintString(42, "From", userFrom) & vbCrLf
+        receipt = receipt & esc.Value & "|N" & mOrder.MakePrintString(42, "From", userFrom) & vbCrLf
         receipt = receipt & mOrder.MakePrintString(42, "To", userTo) & vbCrLf & vbCrLf
 
         receipt = receipt & mOrder.MakePrintString(42, "Cash", Microsoft.VisualBasic.Format(cash, "c")) & vbCrLf
@@ -923,7 +923,7 @@ Public Class Tills
         receipt = receipt & mOrder.MakePrintString(42, "Giftcard", Microsoft.VisualBasic.Format(giftcard, "c")) & vbCrLf & vbCrLf
 
         ' The date is followed directly by the feed-and-cut code, with no line break in between.
-        receipt = receipt & eBar.Value & "|cA" & windowsDate & eBar.Value & "|fP"
+        receipt = receipt & esc.Value & "|cA" & windowsDate & esc.Value & "|fP"
 
         Return receipt
     End Function
