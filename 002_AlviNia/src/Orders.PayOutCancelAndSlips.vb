@@ -26,8 +26,8 @@ Partial Public Class Orders
     Public Function CreatePayOutReceipt(ByVal amount As Decimal, ByVal type As String, ByVal terminal As String, ByVal managerID As Integer, ByVal chars As Integer, ByVal notes As String)
         ' Every printer control code here is ESC (Chr(27)) followed by a pipe sequence such as
         ' "|N" or "|cA". This one-character string supplies that ESC.
-        Dim fIn1 As New Microsoft.VisualBasic.Compatibility.VB6.FixedLengthString(1)
-        fIn1.Value = Chr(27)
+        Dim esc As New Microsoft.VisualBasic.Compatibility.VB6.FixedLengthString(1)
+        esc.Value = Chr(27)
 
         Dim restaurant_name, restaurant_address, restaurant_address2, show_options, receiptLine As String
         Dim formatted_date As String
@@ -47,20 +47,20 @@ Partial Public Class Orders
 
         'Create string to hold receipt text and add the restaurant's address information to the top
 
-        myText = fIn1.Value + "|cA" + fIn1.Value + "|bC" & restaurant_name & vbCrLf &
-                 restaurant_address & vbCrLf & restaurant_address2 & vbCrLf & vbCrLf & fIn1.Value + "|4CPay In / Pay Out" & fIn1.Value & "|N" & vbCrLf & vbCrLf
+        myText = esc.Value + "|cA" + esc.Value + "|bC" & restaurant_name & vbCrLf &
+                 restaurant_address & vbCrLf & restaurant_address2 & vbCrLf & vbCrLf & esc.Value + "|4CPay In / Pay Out" & esc.Value & "|N" & vbCrLf & vbCrLf
 
         ' InStr returns 0 when the text is absent, which converts to False. The banner is added
         ' only when the connection string names the trainer database. The match is case-sensitive.
         If InStr(mConnString, "melratra_trainer") Then
-            myText = myText & vbCrLf & fIn1.Value & "|cA*** TRAINING MODE ***" & vbCrLf & vbCrLf & fIn1.Value & "|N"
+            myText = myText & vbCrLf & esc.Value & "|cA*** TRAINING MODE ***" & vbCrLf & vbCrLf & esc.Value & "|N"
         End If
 
         mSQL = "SELECT AES_DECRYPT(fname,'" & My.Settings.aesKey & "') AS name FROM employees WHERE employee_id = '" & managerID & "'"
         managerName = mQuery.SelectString(mSQL, 0)
 
         ' "|N" resets the centred, bold heading style before the body lines.
-        myText = myText & fIn1.Value + "|N" & "Amount: " & String.Format("{0:c}", amount) & vbCrLf & "Type: " & type & vbCrLf & "Authorized By: " & managerName & vbCrLf & "Notes: " & notes & vbCrLf & vbCrLf
+        myText = myText & esc.Value + "|N" & "Amount: " & String.Format("{0:c}", amount) & vbCrLf & "Type: " & type & vbCrLf & "Authorized By: " & managerName & vbCrLf & "Notes: " & notes & vbCrLf & vbCrLf
 
 
         'print the terminal and the date
@@ -71,7 +71,7 @@ Partial Public Class Orders
         formatted_date = Format(Now, "g")
         ' chars is the printer's line width. MakePrintString uses it to place the terminal text
         ' and the date on one line.
-        myText &= MakePrintString(chars, terminalString, formatted_date) & vbCrLf & vbCrLf & fIn1.Value & "|fP"
+        myText &= MakePrintString(chars, terminalString, formatted_date) & vbCrLf & vbCrLf & esc.Value & "|fP"
 
         Return myText
 
@@ -90,8 +90,8 @@ Partial Public Class Orders
     'Create a receipt for the credit card slips
     'Input: Payment Information from Heartland System. All cc transaction information, order information, ticket number, restaurant's address
     Public Function CreateSlip(ByVal auth As String, ByVal transID As Integer, ByVal trackData As String, ByVal orderID As Integer, ByVal ticketID As Integer, ByVal total As Integer, ByVal copy As String)
-        Dim fIn1 As New Microsoft.VisualBasic.Compatibility.VB6.FixedLengthString(1)
-        fIn1.Value = Chr(27)
+        Dim esc As New Microsoft.VisualBasic.Compatibility.VB6.FixedLengthString(1)
+        esc.Value = Chr(27)
         Dim restaurant_name, restaurant_address, restaurant_address2, formatted_date As String
         Dim show_options, receiptLine As String
         Dim myText As String
@@ -105,10 +105,10 @@ Partial Public Class Orders
         receiptLine = mQuery.SelectString(mSQL, 4)
 
         'Create string to hold receipt text and add the restaurant's address information to the top
-        myText = fIn1.Value + "|cA" & fIn1.Value + "|bC" & restaurant_name & vbCrLf & restaurant_address & vbCrLf & restaurant_address2 & vbCrLf & mQuery.GetSetting("restPhone") & vbCrLf & vbCrLf
+        myText = esc.Value + "|cA" & esc.Value + "|bC" & restaurant_name & vbCrLf & restaurant_address & vbCrLf & restaurant_address2 & vbCrLf & mQuery.GetSetting("restPhone") & vbCrLf & vbCrLf
 
         If InStr(mConnString, "melratra_trainer") Then
-            myText = myText & vbCrLf & fIn1.Value & "|cA*** TRAINING MODE ***" & vbCrLf & vbCrLf & fIn1.Value & "|N"
+            myText = myText & vbCrLf & esc.Value & "|cA*** TRAINING MODE ***" & vbCrLf & vbCrLf & esc.Value & "|N"
         End If
 
         ' Track data is split on "^": the text between the first and second "^" is the cardholder
@@ -130,12 +130,12 @@ Partial Public Class Orders
         ' total is in cents: 1250 / 100 gives 12.5, and {0:c} prints it in the current culture's
         ' currency, such as $12.50. TIP and TOTAL are left blank for the cardholder to fill in by
         ' hand.
-        myText = myText & fIn1.Value + "|N" & "Order Number: " & orderID & vbCrLf & "Ticket Number: " & ticketID & vbCrLf & "Cardholder: " & cardholder.ToUpper() & vbCrLf & "Card Number: XXXXXXXXXXX" & cardnumEnd _
-                   & vbCrLf & "Trans ID: " & transID & vbCrLf & "Auth Code: " & auth & vbCrLf & vbCrLf & fIn1.Value + "|rA" & "SUBTOTAL: " & String.Format("{0:c}", CDec(total / 100)) & vbCrLf & vbCrLf + "TIP: ______________" & vbCrLf & vbCrLf + "TOTAL: ______________" & vbCrLf & vbCrLf _
-                    + fIn1.Value + "|N" & "SIGNATURE: ______________________________" & vbCrLf & vbCrLf + fIn1.Value + "|cA" & copy & " COPY"
+        myText = myText & esc.Value + "|N" & "Order Number: " & orderID & vbCrLf & "Ticket Number: " & ticketID & vbCrLf & "Cardholder: " & cardholder.ToUpper() & vbCrLf & "Card Number: XXXXXXXXXXX" & cardnumEnd _
+                   & vbCrLf & "Trans ID: " & transID & vbCrLf & "Auth Code: " & auth & vbCrLf & vbCrLf & esc.Value + "|rA" & "SUBTOTAL: " & String.Format("{0:c}", CDec(total / 100)) & vbCrLf & vbCrLf + "TIP: ______________" & vbCrLf & vbCrLf + "TOTAL: ______________" & vbCrLf & vbCrLf _
+                    + esc.Value + "|N" & "SIGNATURE: ______________________________" & vbCrLf & vbCrLf + esc.Value + "|cA" & copy & " COPY"
         ' Every slip in this class ends with the same "|fP" control code, which is sent after the
         ' copy label.
-        myText = myText + fIn1.Value & "|fP"
+        myText = myText + esc.Value & "|fP"
         Return myText
 
     End Function
@@ -145,8 +145,8 @@ Partial Public Class Orders
     ''' there is no track data to read them from.
     ''' </summary>
     Public Function CreateSlipManual(ByVal auth As String, ByVal transID As Integer, ByVal account As String, ByVal orderID As Integer, ByVal ticketID As Integer, ByVal total As Integer, ByVal copy As String, ByVal name As String)
-        Dim fIn1 As New Microsoft.VisualBasic.Compatibility.VB6.FixedLengthString(1)
-        fIn1.Value = Chr(27)
+        Dim esc As New Microsoft.VisualBasic.Compatibility.VB6.FixedLengthString(1)
+        esc.Value = Chr(27)
         Dim restaurant_name, restaurant_address, restaurant_address2, formatted_date As String
         Dim show_options, receiptLine As String
         Dim myText As String
@@ -160,20 +160,20 @@ Partial Public Class Orders
         receiptLine = mQuery.SelectString(mSQL, 4)
 
         'Create string to hold receipt text and add the restaurant's address information to the top
-        myText = fIn1.Value + "|cA" & fIn1.Value + "|bC" & restaurant_name & vbCrLf & restaurant_address & vbCrLf & restaurant_address2 & vbCrLf & mQuery.GetSetting("restPhone") & vbCrLf & vbCrLf
+        myText = esc.Value + "|cA" & esc.Value + "|bC" & restaurant_name & vbCrLf & restaurant_address & vbCrLf & restaurant_address2 & vbCrLf & mQuery.GetSetting("restPhone") & vbCrLf & vbCrLf
 
         If InStr(mConnString, "melratra_trainer") Then
-            myText = myText & vbCrLf & fIn1.Value & "|cA*** TRAINING MODE ***" & vbCrLf & vbCrLf & fIn1.Value & "|N"
+            myText = myText & vbCrLf & esc.Value & "|cA*** TRAINING MODE ***" & vbCrLf & vbCrLf & esc.Value & "|N"
         End If
 
         ' This takes the five characters at index 10 through 14, so account must be at least 15
         ' characters long. Printed after the eleven X's, the card number shows 16 characters.
         Dim cardnumEnd As String = account.Substring(10, 5)
 
-        myText = myText & fIn1.Value + "|N" & "Order Number: " & orderID & vbCrLf & "Ticket Number: " & ticketID & vbCrLf & "Cardholder: " & name.ToUpper() & vbCrLf & "Card Number: XXXXXXXXXXX" & cardnumEnd _
-                   & vbCrLf & "Trans ID: " & transID & vbCrLf & "Auth Code: " & auth & vbCrLf & vbCrLf & fIn1.Value + "|rA" & "SUBTOTAL: " & String.Format("{0:c}", CDec(total / 100)) & vbCrLf & vbCrLf + "TIP: ______________" & vbCrLf & vbCrLf + "TOTAL: ______________" & vbCrLf & vbCrLf _
-                    + fIn1.Value + "|N" & "SIGNATURE: ______________________________" & vbCrLf & vbCrLf + fIn1.Value + "|cA" & copy & " COPY"
-        myText = myText + fIn1.Value & "|fP"
+        myText = myText & esc.Value + "|N" & "Order Number: " & orderID & vbCrLf & "Ticket Number: " & ticketID & vbCrLf & "Cardholder: " & name.ToUpper() & vbCrLf & "Card Number: XXXXXXXXXXX" & cardnumEnd _
+                   & vbCrLf & "Trans ID: " & transID & vbCrLf & "Auth Code: " & auth & vbCrLf & vbCrLf & esc.Value + "|rA" & "SUBTOTAL: " & String.Format("{0:c}", CDec(total / 100)) & vbCrLf & vbCrLf + "TIP: ______________" & vbCrLf & vbCrLf + "TOTAL: ______________" & vbCrLf & vbCrLf _
+                    + esc.Value + "|N" & "SIGNATURE: ______________________________" & vbCrLf & vbCrLf + esc.Value + "|cA" & copy & " COPY"
+        myText = myText + esc.Value & "|fP"
         Return myText
 
 
@@ -192,8 +192,8 @@ Partial Public Class Orders
     'Format a receipt for a cancelled order. 
     'Input: The maximum number of characters per line for the receipt printer (int)
     Public Function CreateCancelReceipt(ByVal chars As Integer, ByVal orderID As Integer, ByVal invoiceID As String, ByVal stationID As Integer, ByVal stationName As String, ByVal terminal As String)
-        Dim fIn1 As New Microsoft.VisualBasic.Compatibility.VB6.FixedLengthString(1)
-        fIn1.Value = Chr(27)
+        Dim esc As New Microsoft.VisualBasic.Compatibility.VB6.FixedLengthString(1)
+        esc.Value = Chr(27)
         Dim restaurant_name, formatted_date As String
         Dim myText As String
         Dim dailyOrderNum As String
@@ -203,10 +203,10 @@ Partial Public Class Orders
 
 
         'Create string to hold receipt text and add the restaurant's name to the top
-        myText = fIn1.Value & "|cA" & fIn1.Value & "|bC" & restaurant_name & vbCrLf & "Station: " & stationName & vbCrLf & vbCrLf & "******CANCELLED ORDER******" & vbCrLf & vbCrLf
+        myText = esc.Value & "|cA" & esc.Value & "|bC" & restaurant_name & vbCrLf & "Station: " & stationName & vbCrLf & vbCrLf & "******CANCELLED ORDER******" & vbCrLf & vbCrLf
 
         If InStr(mConnString, "melratra_trainer") Then
-            myText = myText & vbCrLf & fIn1.Value & "|cA*** TRAINING MODE ***" & vbCrLf & vbCrLf & fIn1.Value & "|N"
+            myText = myText & vbCrLf & esc.Value & "|cA*** TRAINING MODE ***" & vbCrLf & vbCrLf & esc.Value & "|N"
         End If
 
         ' If(invoiceID, "") turns Nothing into an empty string before escaping, so a missing
@@ -220,15 +220,15 @@ Partial Public Class Orders
         Else
             dailyOrderNum = Right(invoiceID, 2)
         End If
-        myText = myText + fIn1.Value & "|N" & "Invoice #: " & invoiceID & vbCrLf & _
-                 "Order #: " & fIn1.Value & "|bC" & fIn1.Value & "|4C" & dailyOrderNum & fIn1.Value & "|N" & vbCrLf & vbCrLf
+        myText = myText + esc.Value & "|N" & "Invoice #: " & invoiceID & vbCrLf & _
+                 "Order #: " & esc.Value & "|bC" & esc.Value & "|4C" & dailyOrderNum & esc.Value & "|N" & vbCrLf & vbCrLf
 
         'print the terminal and the date
         Dim terminalString As String
         formatted_date = Format(Now, "g")
-        myText &= fIn1.Value + "|N" & vbCrLf & vbCrLf & MakePrintString(chars, "Term: " & terminal, formatted_date)
+        myText &= esc.Value + "|N" & vbCrLf & vbCrLf & MakePrintString(chars, "Term: " & terminal, formatted_date)
 
-        myText = myText & fIn1.Value + "|fP"
+        myText = myText & esc.Value + "|fP"
 
         Return myText
 
@@ -251,8 +251,8 @@ Partial Public Class Orders
         Dim employeeName As String
         Dim orderNum As String
 
-        Dim fIn1 As New Microsoft.VisualBasic.Compatibility.VB6.FixedLengthString(1)
-        fIn1.Value = Chr(27)
+        Dim esc As New Microsoft.VisualBasic.Compatibility.VB6.FixedLengthString(1)
+        esc.Value = Chr(27)
 
         ' If either name fails to decrypt, CONCAT returns NULL and the server name is blank.
         mSQL = "SELECT CONCAT(AES_DECRYPT(fname,'" & My.Settings.aesKey & "'), ' ',AES_DECRYPT(lname,'" & My.Settings.aesKey & "')) AS name FROM employees WHERE employee_id = '" & employeeID & "'"
@@ -262,10 +262,10 @@ Partial Public Class Orders
         Dim myText As String
 
         If InStr(mConnString, "melratra_trainer") Then
-            myText = myText & vbCrLf & fIn1.Value & "|cA*** TRAINING MODE ***" & vbCrLf & vbCrLf & fIn1.Value & "|N"
+            myText = myText & vbCrLf & esc.Value & "|cA*** TRAINING MODE ***" & vbCrLf & vbCrLf & esc.Value & "|N"
         End If
 
-        myText = myText & fIn1.Value & "|cA" & fIn1.Value & "|4C" & "!!! DELETED ITEM !!!" & vbCrLf & vbCrLf
+        myText = myText & esc.Value & "|cA" & esc.Value & "|4C" & "!!! DELETED ITEM !!!" & vbCrLf & vbCrLf
 
             If tableID Then
                 mSQL = "SELECT table_number FROM tables_info WHERE table_id = '" & tableID & "'"
@@ -277,7 +277,7 @@ Partial Public Class Orders
                 Else
                     orderNum = Right(invoiceID, 2)
                 End If
-                tableNum = "Invoice ID: " & invoiceID & vbCrLf & "Order #: " & fIn1.Value + "|bC" & fIn1.Value + "|4C" & orderNum & fIn1.Value + "|N" & vbCrLf & vbCrLf & "Employee: " & employeeName & vbCrLf & vbCrLf
+                tableNum = "Invoice ID: " & invoiceID & vbCrLf & "Order #: " & esc.Value + "|bC" & esc.Value + "|4C" & orderNum & esc.Value + "|N" & vbCrLf & vbCrLf & "Employee: " & employeeName & vbCrLf & vbCrLf
             Else
                 tableNum = "Employee: " & employeeName & vbCrLf & vbCrLf
             End If
