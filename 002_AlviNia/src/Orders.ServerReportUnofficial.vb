@@ -57,11 +57,11 @@ Partial Public Class Orders
 
         Dim curDate As String
 
-        Dim tmpString As FixedLengthString
-        tmpString = New FixedLengthString(1)
+        Dim esc As FixedLengthString
+        esc = New FixedLengthString(1)
         ' This one-character ESC string prefixes each printer control sequence ("|cA", "|N", "|fP"
         ' and so on). Text sent without it prints literally.
-        tmpString.Value = Chr(27)
+        esc.Value = Chr(27)
 
         Dim printString As String
 
@@ -290,19 +290,19 @@ Partial Public Class Orders
 
         ' check for header
 
-        topString = tmpString.Value & "|cA" & tmpString.Value & "|bC" & tmpString.Value & "|3C" & "Server Bank Report" & vbCrLf & employeeName & vbCrLf & tmpString.Value & "|3C*** UNOFFICIAL COPY ***" & vbCrLf & vbCrLf
+        topString = esc.Value & "|cA" & esc.Value & "|bC" & esc.Value & "|3C" & "Server Bank Report" & vbCrLf & employeeName & vbCrLf & esc.Value & "|3C*** UNOFFICIAL COPY ***" & vbCrLf & vbCrLf
 
         ' Training mode is detected only by the connection string containing "melratra_trainer".
         ' InStr's nonzero position counts as true.
         If InStr(mConnString, "melratra_trainer") Then
             topString = topString & vbCrLf
-            topString = topString & tmpString.Value & "|cA" & "*** TRAINING MODE ***" & vbCrLf & vbCrLf
-            topString = topString & tmpString.Value & "|N"
+            topString = topString & esc.Value & "|cA" & "*** TRAINING MODE ***" & vbCrLf & vbCrLf
+            topString = topString & esc.Value & "|N"
         End If
 
         ' The starting-bank line, if any, comes right after the header and before the sales
         ' totals.
-        CreateServerReportUn = topString & tmpString.Value & "|N" & printString
+        CreateServerReportUn = topString & esc.Value & "|N" & printString
 
         ' print sales totals
 
@@ -366,9 +366,9 @@ Partial Public Class Orders
 
         End Try
 
-        CreateServerReportUn = CreateServerReportUn & vbCrLf & tmpString.Value & "|cA" & curDate & vbCrLf & vbCrLf
+        CreateServerReportUn = CreateServerReportUn & vbCrLf & esc.Value & "|cA" & curDate & vbCrLf & vbCrLf
         ' This sequence is always the last thing in the returned string, after the date line.
-        CreateServerReportUn = CreateServerReportUn & tmpString.Value & "|fP"
+        CreateServerReportUn = CreateServerReportUn & esc.Value & "|fP"
 
     End Function
 
