@@ -14,10 +14,10 @@ Partial Public Class Orders
         ' This is the receipt width in characters. It is passed to every MakePrintString call so
         ' the lines line up.
         Dim printWidth As Integer = 42
-        Dim UnitSeps As New VB6.FixedLengthString(1)
+        Dim esc As New VB6.FixedLengthString(1)
         ' Chr(27) is ESC. Every printer code below is ESC followed by a "|" sequence, so this
         ' prefix must come before each one.
-        UnitSeps.Value = Chr(27)
+        esc.Value = Chr(27)
 
         '*********************************
         '   GETS RESTAURANT SETTINGS INFO
@@ -36,7 +36,7 @@ Partial Public Class Orders
 
         miscLine = ""
         If mQuery.GetSetting("print_address") = "Y" Then
-            miscLine = UnitSeps.Value & "|cA" + UnitSeps.Value & "|bC" + restName + vbNewLine + addr1 + vbNewLine + addr2 + vbNewLine & _
+            miscLine = esc.Value & "|cA" + esc.Value & "|bC" + restName + vbNewLine + addr1 + vbNewLine + addr2 + vbNewLine & _
                                     mQuery.GetSetting("restPhone") & vbNewLine & vbNewLine
         End If
 
@@ -47,7 +47,7 @@ Partial Public Class Orders
         scheduled = mQuery.SelectString(mSQL, 0)
 
         If scheduled = "Y" Then
-            cNum = UnitSeps.Value + "|4C" + UnitSeps.Value + "|cA***** SCHEDULED ORDER *****" + vbNewLine
+            cNum = esc.Value + "|4C" + esc.Value + "|cA***** SCHEDULED ORDER *****" + vbNewLine
             mSQL = "SELECT ready_date FROM orders_pending WHERE id = " & orderID
             ' ready_date is read as a yyyyMMddHHmm string and laid out as MM/dd/yyyy HH:mm; other
             ' layouts print misplaced digits.
@@ -56,7 +56,7 @@ Partial Public Class Orders
             Mid(mQuery.SelectString(mSQL, 0), 1, 4) & " " & _
             Mid(mQuery.SelectString(mSQL, 0), 9, 2) & ":" & _
             Mid(mQuery.SelectString(mSQL, 0), 11, 2)
-            cNum += UnitSeps.Value + "|NReady Date/Time: " & readyDate & vbNewLine & vbNewLine
+            cNum += esc.Value + "|NReady Date/Time: " & readyDate & vbNewLine & vbNewLine
         Else
             ' cNum holds the scheduled and paid banners and is printed twice, at the top and at
             ' the end, so it must start empty here.
@@ -66,14 +66,14 @@ Partial Public Class Orders
         ' This is the same query as before; column 1 is the paid flag.
         mSQL = "SELECT scheduled, paid FROM orders_pending WHERE id = " & orderID
         If mQuery.SelectString(mSQL, 1) = "Y" Then
-            cNum = cNum + UnitSeps.Value & "|cA*** PAID ***" & vbNewLine & vbNewLine
+            cNum = cNum + esc.Value & "|cA*** PAID ***" & vbNewLine & vbNewLine
         End If
 
         If terminal = "Online" Then
-            miscLine = miscLine & UnitSeps.Value & "|cA" + UnitSeps.Value & "|4C**** ONLINE ORDER ****" & vbNewLine & vbNewLine
+            miscLine = miscLine & esc.Value & "|cA" + esc.Value & "|4C**** ONLINE ORDER ****" & vbNewLine & vbNewLine
         End If
         ' The trailing ESC|N sets formatting back to normal before the order type text.
-        miscLine = miscLine & cNum & UnitSeps.Value & "|N"
+        miscLine = miscLine & cNum & esc.Value & "|N"
         '*********************************
         '   DETERMINES ORDER TYPE
         '*********************************
@@ -83,7 +83,7 @@ Partial Public Class Orders
                 "AES_DECRYPT(phone,'" & My.Settings.aesKey & "') AS phone FROM customers WHERE customer_id = '" & customerID & "'"
                 cName = mQuery.SelectString(mSQL, 0)
                 phone = mQuery.SelectString(mSQL, 1)
-                orderType = UnitSeps.Value & "|NTakeout Order" & vbNewLine & cName & vbNewLine & phone & vbNewLine & vbNewLine
+                orderType = esc.Value & "|NTakeout Order" & vbNewLine & cName & vbNewLine & phone & vbNewLine & vbNewLine
             Case "V"
                 mSQL = "SELECT CONCAT(AES_DECRYPT(fname,'" & My.Settings.aesKey & "'), ' ', AES_DECRYPT(lname,'" & My.Settings.aesKey & "')) AS name, " & _
                 "AES_DECRYPT(phone,'" & My.Settings.aesKey & "') AS phone FROM customers WHERE customer_id = '" & customerID & "'"
@@ -103,11 +103,11 @@ Partial Public Class Orders
                 '   BELOW CUSTOMER ADDRESS WHEN
                 '   PRINTING.
                 '*********************************
-                orderType = UnitSeps.Value & "|NDelivery Order" & vbNewLine & cName & vbNewLine & _
+                orderType = esc.Value & "|NDelivery Order" & vbNewLine & cName & vbNewLine & _
                 phone & vbNewLine & cAddress & vbNewLine & varStr & vbNewLine & vbNewLine
 
             Case "D"
-                orderType = UnitSeps.Value & "|NDine In Order" & vbNewLine & vbNewLine
+                orderType = esc.Value & "|NDine In Order" & vbNewLine & vbNewLine
             Case "F"
                 orderType = "For Here"
             Case "G"
@@ -143,7 +143,7 @@ Partial Public Class Orders
             Case "V"
                 tNumber = "D" & tNumber
         End Select
-        receiptHead = MakePrintString(printWidth, "Order #:", UnitSeps.Value & "|bC" & UnitSeps.Value & "|4C" & tNumber) & UnitSeps.Value & "|N" & vbNewLine & vbNewLine
+        receiptHead = MakePrintString(printWidth, "Order #:", esc.Value & "|bC" & esc.Value & "|4C" & tNumber) & esc.Value & "|N" & vbNewLine & vbNewLine
 
 
         '*********************************
@@ -155,7 +155,7 @@ Partial Public Class Orders
         ' Training mode is detected only by the connection string naming the melratra_trainer
         ' database.
         If InStr(mConnString, "melratra_trainer") <> 0 Then
-            receiptItems = receiptItems + vbNewLine + UnitSeps.Value & "|cA*** TRAINING MODE ***" & vbNewLine & vbNewLine & UnitSeps.Value & "|N"
+            receiptItems = receiptItems + vbNewLine + esc.Value & "|cA*** TRAINING MODE ***" & vbNewLine & vbNewLine & esc.Value & "|N"
         End If
 
         ' totalItems is printed below. Nothing else in this method assigns it, so it stays 0
@@ -172,7 +172,7 @@ Partial Public Class Orders
         receiptItems = receiptItems & vbNewLine & subTotalStr & vbNewLine & taxTotalStr & vbNewLine & grandTotalStr & _
                        vbNewLine & vbNewLine
 
-        receiptItems = receiptItems + UnitSeps.Value & "|cA" & "Total Items: " & totalItems & vbNewLine & vbNewLine
+        receiptItems = receiptItems + esc.Value & "|cA" & "Total Items: " & totalItems & vbNewLine & vbNewLine
 
         '*********************************
         '   GETS TERMINAL 
@@ -202,8 +202,8 @@ Partial Public Class Orders
         mSQL = "SELECT notes FROM orders WHERE order_id = " & orderID
         ' The notes query runs twice; the section is added only when the notes are not empty.
         If mQuery.SelectString(mSQL, 0) <> "" Then
-            receiptItems = receiptItems & vbNewLine + vbNewLine + UnitSeps.Value & "|cA" & UnitSeps.Value & "|4C**** ORDER NOTES ****" _
-                                    & vbNewLine & UnitSeps.Value & "|N" & mQuery.SelectString(mSQL, 0)
+            receiptItems = receiptItems & vbNewLine + vbNewLine + esc.Value & "|cA" & esc.Value & "|4C**** ORDER NOTES ****" _
+                                    & vbNewLine & esc.Value & "|N" & mQuery.SelectString(mSQL, 0)
         End If
 
         '*********************************
@@ -215,7 +215,7 @@ Partial Public Class Orders
         '*********************************
 
 
-        receiptItems = receiptItems + vbNewLine + vbNewLine + vbNewLine + cNum & vbNewLine & UnitSeps.Value & "|fP"
+        receiptItems = receiptItems + vbNewLine + vbNewLine + vbNewLine + cNum & vbNewLine & esc.Value & "|fP"
 
 
         Return receiptItems
