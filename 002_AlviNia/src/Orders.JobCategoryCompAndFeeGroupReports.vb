@@ -10,14 +10,14 @@ Partial Public Class Orders
     Public Function CreateJobCategoryReport()
         ' Chr(27) is the ASCII escape character, and it prefixes every printer command in the
         ' report string.
-        Dim c As New VB6.FixedLengthString(1)
-        c.Value = Chr(27)
+        Dim esc As New VB6.FixedLengthString(1)
+        esc.Value = Chr(27)
         '// START PRINTER REPORT
-        Dim str As String = c.Value & "|cA" & c.Value & "|3C" & "Job Category Labor Report" & vbCrLf & Format(Now, "g") & vbCrLf & vbCrLf
+        Dim str As String = esc.Value & "|cA" & esc.Value & "|3C" & "Job Category Labor Report" & vbCrLf & Format(Now, "g") & vbCrLf & vbCrLf
 
         ' A connection string containing "melratra_trainer" marks the training database, and a
         ' banner is added to the printout.
-        If InStr(mConnString, "melratra_trainer") Then str &= vbCrLf & c.Value & "|cA" & "*** TRAINING MODE ***" & vbCrLf & vbCrLf & c.Value & "|N"
+        If InStr(mConnString, "melratra_trainer") Then str &= vbCrLf & esc.Value & "|cA" & "*** TRAINING MODE ***" & vbCrLf & vbCrLf & esc.Value & "|N"
 
         mSQL = "SELECT MAX(id) FROM end_of_day"
         ' Labour records are saved against the most recent end_of_day row, and its gross sales
@@ -102,7 +102,7 @@ Partial Public Class Orders
                     percentage = 0
                 End If
                 '// PRINT LABOR LINE
-                str &= c.Value & "|N" & MakePrintString(My.Settings.register_chars, cat_name & " Hours:", CDec(Format(total_hours, "c"))) & vbCrLf & c.Value & "|N" & MakePrintString(My.Settings.register_chars, cat_name & " Labor:", Format(total_labor, "c")) & vbCrLf & c.Value & "|N" & MakePrintString(My.Settings.register_chars, cat_name & " Percentage:", CDec(Format(percentage, "c"))) & vbCrLf & vbCrLf
+                str &= esc.Value & "|N" & MakePrintString(My.Settings.register_chars, cat_name & " Hours:", CDec(Format(total_hours, "c"))) & vbCrLf & esc.Value & "|N" & MakePrintString(My.Settings.register_chars, cat_name & " Labor:", Format(total_labor, "c")) & vbCrLf & esc.Value & "|N" & MakePrintString(My.Settings.register_chars, cat_name & " Percentage:", CDec(Format(percentage, "c"))) & vbCrLf & vbCrLf
 
                 '// SAVE LABOR RECORD
                 mSQL = "INSERT INTO end_of_day_labor (eod_id, cat_id, labor, hours) VALUES ('" & last_eod & "','" & mReader.GetValue(0) & "','" & total_labor & "','" & total_hours & "')"
@@ -127,14 +127,14 @@ Partial Public Class Orders
     ''' Lists open comps totalled per manager, with a grand total.
     ''' </summary>
     Public Function CreateManagerCompReport()
-        Dim c As New VB6.FixedLengthString(1)
-        c.Value = Chr(27)
+        Dim esc As New VB6.FixedLengthString(1)
+        esc.Value = Chr(27)
         '// START PRINTER REPORT
-        Dim str As String = c.Value & "|cA" & c.Value & "|3C" & "Manager Comp Report" & vbCrLf & Format(Now, "g") & vbCrLf & vbCrLf
-        If InStr(mConnString, "melratra_trainer") Then str &= vbCrLf & c.Value & "|cA" & "*** TRAINING MODE ***" & vbCrLf & vbCrLf & c.Value & "|N"
+        Dim str As String = esc.Value & "|cA" & esc.Value & "|3C" & "Manager Comp Report" & vbCrLf & Format(Now, "g") & vbCrLf & vbCrLf
+        If InStr(mConnString, "melratra_trainer") Then str &= vbCrLf & esc.Value & "|cA" & "*** TRAINING MODE ***" & vbCrLf & vbCrLf & esc.Value & "|N"
 
         '// PRINT HEADER
-        str &= c.Value & "|N" & c.Value & "|bC" & c.Value & "|uC" & MakePrintString(My.Settings.register_chars, "Manager (#)", "Amount") & vbCrLf
+        str &= esc.Value & "|N" & esc.Value & "|bC" & esc.Value & "|uC" & MakePrintString(My.Settings.register_chars, "Manager (#)", "Amount") & vbCrLf
         ' Starts at zero, so the Total line prints 0 if the query fails or no group qualifies.
         Dim total As Decimal
         mSQL = "SELECT SUM(comp) AS comp, manager_id, COUNT(*) AS number FROM orders_comps WHERE eod_status = 'O' GROUP BY manager_id"
@@ -152,7 +152,7 @@ Partial Public Class Orders
                     ' "Name(3)".
                     Dim empName As String = mQuery.SelectString(mSQL, 0) & "(" & mReader.GetValue(2) & ")"
 
-                    str &= c.Value & "|N" & MakePrintString(My.Settings.register_chars, empName, Format(mReader.GetDecimal(0), "c")) & vbCrLf
+                    str &= esc.Value & "|N" & MakePrintString(My.Settings.register_chars, empName, Format(mReader.GetDecimal(0), "c")) & vbCrLf
 
                     total += mReader.GetDecimal(0)
                 End If
@@ -167,7 +167,7 @@ Partial Public Class Orders
             ErrorLog.AppEventLog(myerror, "")
         End Try
         '// PRINT TOTAL LINE
-        str &= vbCrLf & c.Value & "|N" & c.Value & "|bC" & MakePrintString(My.Settings.register_chars, "Total", Format(total, "c")) & vbCrLf & vbCrLf & vbCrLf & vbCrLf & vbCrLf & c.Value & "|N"
+        str &= vbCrLf & esc.Value & "|N" & esc.Value & "|bC" & MakePrintString(My.Settings.register_chars, "Total", Format(total, "c")) & vbCrLf & vbCrLf & vbCrLf & vbCrLf & vbCrLf & esc.Value & "|N"
         '// END PRINTER REPORT
         Return str
     End Function
@@ -176,15 +176,15 @@ Partial Public Class Orders
     ''' Lists open fee totals for every fee group, including groups with no data.
     ''' </summary>
     Public Function CreateFeeGroupReport()
-        Dim c As New VB6.FixedLengthString(1)
-        c.Value = Chr(27)
+        Dim esc As New VB6.FixedLengthString(1)
+        esc.Value = Chr(27)
 
         '// START PRINTER REPORT
-        Dim str As String = c.Value & "|cA" & c.Value & "|3C" & "Fee Group Report" & vbCrLf & Format(Now, "g") & vbCrLf & vbCrLf
-        If InStr(mConnString, "melratra_trainer") Then str &= vbCrLf & c.Value & "|cA" & "*** TRAINING MODE ***" & vbCrLf & vbCrLf & c.Value & "|N"
+        Dim str As String = esc.Value & "|cA" & esc.Value & "|3C" & "Fee Group Report" & vbCrLf & Format(Now, "g") & vbCrLf & vbCrLf
+        If InStr(mConnString, "melratra_trainer") Then str &= vbCrLf & esc.Value & "|cA" & "*** TRAINING MODE ***" & vbCrLf & vbCrLf & esc.Value & "|N"
 
         '// PRINT HEADER
-        str &= c.Value & "|N" & c.Value & "|bC" & c.Value & "|uC" & MakePrintString(My.Settings.register_chars, "Group", "Amount") & vbCrLf
+        str &= esc.Value & "|N" & esc.Value & "|bC" & esc.Value & "|uC" & MakePrintString(My.Settings.register_chars, "Group", "Amount") & vbCrLf
 
         ' Ordering by name keeps the printed groups alphabetical.
         mSQL = "SELECT cat_id, cat_name FROM fee_groups_cats ORDER BY cat_name"
@@ -195,7 +195,7 @@ Partial Public Class Orders
             mReader = mCommand.ExecuteReader()
             While mReader.Read()
                 mSQL = "SELECT SUM(total) FROM fee_groups_data WHERE cat_id = " & mReader.GetValue(0) & " AND eod_status = 'O'"
-                str &= c.Value & "|N" & MakePrintString(My.Settings.register_chars, mReader.GetString(1), Format(mQuery.SelectDecimal(mSQL, 0), "c")) & vbCrLf
+                str &= esc.Value & "|N" & MakePrintString(My.Settings.register_chars, mReader.GetString(1), Format(mQuery.SelectDecimal(mSQL, 0), "c")) & vbCrLf
             End While
             mReader.Close()
             mConn.Close()
@@ -207,7 +207,7 @@ Partial Public Class Orders
             ErrorLog.AppEventLog(myerror, "")
         End Try
 
-        str &= vbCrLf & vbCrLf & vbCrLf & vbCrLf & vbCrLf & vbCrLf & c.Value & "|N"
+        str &= vbCrLf & vbCrLf & vbCrLf & vbCrLf & vbCrLf & vbCrLf & esc.Value & "|N"
         '// END PRINTER REPORT
         Return str
     End Function
@@ -216,17 +216,17 @@ Partial Public Class Orders
     ''' Lists open comps totalled per employee, with a grand total.
     ''' </summary>
     Public Function CreateEmployeeCompReport()
-        Dim c As New VB6.FixedLengthString(1)
-        c.Value = Chr(27)
+        Dim esc As New VB6.FixedLengthString(1)
+        esc.Value = Chr(27)
 
         '// START PRINTER REPORT
-        Dim str As String = c.Value & "|cA" & c.Value & "|3C" & "Employee Comp Report" & vbCrLf & Format(Now, "g") & vbCrLf & vbCrLf
+        Dim str As String = esc.Value & "|cA" & esc.Value & "|3C" & "Employee Comp Report" & vbCrLf & Format(Now, "g") & vbCrLf & vbCrLf
         '// PRINT HEADER
-        str &= c.Value & "|N" & c.Value & "|bC" & c.Value & "|uC" & MakePrintString(My.Settings.register_chars, "Employee (#)", "Amount") & vbCrLf
+        str &= esc.Value & "|N" & esc.Value & "|bC" & esc.Value & "|uC" & MakePrintString(My.Settings.register_chars, "Employee (#)", "Amount") & vbCrLf
 
         ' In this report the training banner follows the column header rather than preceding
         ' it.
-        If InStr(mConnString, "melratra_trainer") Then str &= vbCrLf & c.Value & "|cA" & "*** TRAINING MODE ***" & vbCrLf & vbCrLf & c.Value & "|N"
+        If InStr(mConnString, "melratra_trainer") Then str &= vbCrLf & esc.Value & "|cA" & "*** TRAINING MODE ***" & vbCrLf & vbCrLf & esc.Value & "|N"
 
         Dim total As Decimal
         mSQL = "SELECT SUM(comp) AS comp, employee_id, COUNT(*) AS number FROM orders_comps WHERE eod_status = 'O' GROUP BY employee_id"
@@ -242,7 +242,7 @@ Partial Public Class Orders
                     mSQL = "SELECT CONCAT(AES_DECRYPT(fname,'" & My.Settings.aesKey & "'), ' ', AES_DECRYPT(lname,'" & My.Settings.aesKey & "')) AS name FROM employees WHERE employee_id = '" & mReader.GetValue(1) & "'"
                     Dim empName As String = mQuery.SelectString(mSQL, 0) & "(" & mReader.GetValue(2) & ")"
 
-                    str &= c.Value & "|N" & MakePrintString(My.Settings.register_chars, empName, Format(mReader.GetDecimal(0), "c")) & vbCrLf
+                    str &= esc.Value & "|N" & MakePrintString(My.Settings.register_chars, empName, Format(mReader.GetDecimal(0), "c")) & vbCrLf
 
                     total += mReader.GetDecimal(0)
                 End If
@@ -257,7 +257,7 @@ Partial Public Class Orders
             ErrorLog.AppEventLog(myerror, "")
         End Try
         '// PRINT TOTAL LINE
-        str &= vbCrLf & c.Value & "|N" & c.Value & "|bC" & MakePrintString(My.Settings.register_chars, "Total", Format(total, "c")) & vbCrLf & vbCrLf & vbCrLf & vbCrLf & vbCrLf & c.Value & "|N"
+        str &= vbCrLf & esc.Value & "|N" & esc.Value & "|bC" & MakePrintString(My.Settings.register_chars, "Total", Format(total, "c")) & vbCrLf & vbCrLf & vbCrLf & vbCrLf & vbCrLf & esc.Value & "|N"
         '// END PRINTER REPORT
         Return str
     End Function
