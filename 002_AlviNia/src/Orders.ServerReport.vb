@@ -18,10 +18,10 @@ Partial Public Class Orders
     ''' same for every fee group found on the server's rows.
     ''' </summary>
     Function CreateServerReport(ByVal serverID As Integer, ByVal fee_group As Integer)
-        Dim FSTR As New VB6.FixedLengthString(1)
+        Dim esc As New VB6.FixedLengthString(1)
 
         ' Every control sequence in the report is this escape character followed by a pipe code.
-        FSTR.Value = Chr(27)
+        esc.Value = Chr(27)
 
         'get servers name
         mSQL = "SELECT CONCAT(AES_DECRYPT(fname,'" & My.Settings.aesKey & "'), ' ', AES_DECRYPT(lname,'" & My.Settings.aesKey & "')) AS name FROM employees WHERE employee_id = '" & serverID & "'"
@@ -171,16 +171,16 @@ Partial Public Class Orders
         End If
 
         'create new print string
-        Dim printString As String = FSTR.Value & "|cA" & FSTR.Value & "|bC" & FSTR.Value & "|3CServer Bank Report" & vbCrLf & _
+        Dim printString As String = esc.Value & "|cA" & esc.Value & "|bC" & esc.Value & "|3CServer Bank Report" & vbCrLf & _
         serverName & vbCrLf & vbCrLf
 
         'if training mode is on then add here
         If InStr(mConnString, "melratra_trainer") Then
-            printString &= vbCrLf & FSTR.Value & "|cA*** TRAINING MODE ***" & vbCrLf & vbCrLf & FSTR.Value & "|N"
+            printString &= vbCrLf & esc.Value & "|cA*** TRAINING MODE ***" & vbCrLf & vbCrLf & esc.Value & "|N"
         End If
 
         ' The header keeps its centered, bold style until this reset to normal.
-        Dim printString2 As String = printString & FSTR.Value & "|N" & cashStart & _
+        Dim printString2 As String = printString & esc.Value & "|N" & cashStart & _
         MakePrintString(42, "Cash Transactions (" & cash_trans & ")", Format(cash_paid, "c")) & vbCrLf & _
         MakePrintString(42, "Credit Transactions (" & credit_trans & ")", Format(credit_paid, "c")) & vbCrLf & _
         MakePrintString(42, "Check Transactions (" & check_trans & ")", Format(check_paid, "c")) & vbCrLf & _
@@ -269,9 +269,9 @@ Partial Public Class Orders
             'get name of fee group
             mSQL = "SELECT group_name FROM fee_groups WHERE group_id = " & fee_group
             Dim groupName As String = mQuery.SelectString(mSQL, 0)
-            printString2 &= vbCrLf & FSTR.Value & "|cA" & _
-            FSTR.Value & "|bCFee Group" & vbCrLf & _
-            FSTR.Value & "|cA" & FSTR.Value & "|bC" & groupName & vbCrLf & FSTR.Value & "|N"
+            printString2 &= vbCrLf & esc.Value & "|cA" & _
+            esc.Value & "|bCFee Group" & vbCrLf & _
+            esc.Value & "|cA" & esc.Value & "|bC" & groupName & vbCrLf & esc.Value & "|N"
 
             ' Fee items are found through pending_order rows linked by order to the invoices in
             ' this log.
@@ -408,7 +408,7 @@ Partial Public Class Orders
                 mConn.Dispose()
             End Try
 
-            printString2 &= vbCrLf & FSTR.Value & "|cATotal Cash Due: " & _
+            printString2 &= vbCrLf & esc.Value & "|cATotal Cash Due: " & _
             Format(totalCash, "c") & vbCrLf
 
         End If
@@ -576,9 +576,9 @@ Partial Public Class Orders
                 connection.Dispose()
             End Try
 
-            printString2 &= vbCrLf & FSTR.Value & "|cA" & _
-            FSTR.Value & "|bCFee Group" & vbCrLf & _
-            FSTR.Value & "|N"
+            printString2 &= vbCrLf & esc.Value & "|cA" & _
+            esc.Value & "|bCFee Group" & vbCrLf & _
+            esc.Value & "|N"
 
             ' Sums per category across all fee groups in this log. Rows written by the
             ' single-group section above share this log_id and are included too.
@@ -609,18 +609,18 @@ Partial Public Class Orders
             End Try
 
 
-            printString2 &= vbCrLf & FSTR.Value & "|cATotal Cash Due: " & _
+            printString2 &= vbCrLf & esc.Value & "|cATotal Cash Due: " & _
             Format(totalCash, "c") & vbCrLf
 
         End If
 
-        printString2 &= vbCrLf & FSTR.Value & "|cA" & todaysDate & vbCrLf & vbCrLf
+        printString2 &= vbCrLf & esc.Value & "|cA" & todaysDate & vbCrLf & vbCrLf
 
         printString2 &= "EMP SIGN: _______________________________" & vbCrLf & vbCrLf
         printString2 &= "MGR SIGN: _______________________________" & vbCrLf & vbCrLf
 
         ' Ends the report with the final printer control sequence.
-        printString2 &= FSTR.Value & "|fP"
+        printString2 &= esc.Value & "|fP"
 
         Return printString2
     End Function
