@@ -7,18 +7,18 @@ Partial Public Class Orders
     Public Function CreateGiftcardHistory(ByVal giftcardID As Integer,
                                           ByVal startDate As String)
         ' Every printer control code in the receipt starts with ESC (Chr(27)).
-        Dim sep As New VB6.FixedLengthString(1) : sep.Value = Chr(27)
+        Dim esc As New VB6.FixedLengthString(1) : esc.Value = Chr(27)
         Dim date_condition As String = ""
 
         '----- Receipt header & giftcard number --------------------------------
-        Dim receiptString As String = sep.Value & "|cA" & sep.Value &
+        Dim receiptString As String = esc.Value & "|cA" & esc.Value &
                 "|3CGiftcard History" & vbCrLf & Format(Now(), "g") &
                 vbCrLf & vbCrLf
         Dim giftcardNumber As String
         mSQL = "SELECT AES_DECRYPT(giftcard_num,'" & My.Settings.aesKey & "') FROM giftcards WHERE giftcard_id = " & giftcardID
         ' Only the last four digits are printed; the rest is replaced with X.
         giftcardNumber = "XXXXXXXXXXXX" & Right(mQuery.SelectString(mSQL, 0), 4)
-        receiptString &= sep.Value & "|NGiftcard Number: " & giftcardNumber & vbCrLf & vbCrLf
+        receiptString &= esc.Value & "|NGiftcard Number: " & giftcardNumber & vbCrLf & vbCrLf
 
         '----- Add transactions -----------------------------------------------
         Dim transLine As String
@@ -61,20 +61,20 @@ Partial Public Class Orders
         End Try
 
         receiptString &= vbCrLf
-        receiptString &= sep.Value & "|fP"
+        receiptString &= esc.Value & "|fP"
         Return receiptString
     End Function
 
     Public Function CreateEndOfDayReportHourly(ByVal managerID As Integer)
-        Dim sep As New VB6.FixedLengthString(1) : sep.Value = Chr(27)
+        Dim esc As New VB6.FixedLengthString(1) : esc.Value = Chr(27)
 
         '----- Receipt header -------------------------------------------------
-        Dim receiptString As String = sep.Value & "|cA" & sep.Value & "|3CEnd of Day Hourly Report" & vbCrLf &
+        Dim receiptString As String = esc.Value & "|cA" & esc.Value & "|3CEnd of Day Hourly Report" & vbCrLf &
                                       Format(Now(), "g") & vbCrLf & vbCrLf
 
         ' Training mode is detected only by the database name appearing in the connection string.
         If InStr(mConnString, "melratra_trainer") Then
-            receiptString = String.Concat(receiptString, vbCrLf, sep.Value, "|cA", "*** TRAINING MODE ***", vbCrLf, vbCrLf, sep.Value, "|N")
+            receiptString = String.Concat(receiptString, vbCrLf, esc.Value, "|cA", "*** TRAINING MODE ***", vbCrLf, vbCrLf, esc.Value, "|N")
         End If
 
         '----- Starting Timestamp ---------------------------------------------
@@ -85,7 +85,7 @@ Partial Public Class Orders
         ' Keeps only yyyyMMddHH and zeroes the minutes and seconds, so the report starts on the
         ' hour. For example, yyyyMMdd143012 becomes yyyyMMdd140000. With no order of
         ' eod_status 'O' there is no hour to report, and the empty report is returned.
-        If String.IsNullOrEmpty(start_date) Then Return receiptString & vbCrLf & vbCrLf & vbCrLf & vbCrLf & vbCrLf & sep.Value & "|N"
+        If String.IsNullOrEmpty(start_date) Then Return receiptString & vbCrLf & vbCrLf & vbCrLf & vbCrLf & vbCrLf & esc.Value & "|N"
         start_date = start_date.Substring(0, 10) & "0000"
         startDate = start_date
 
@@ -106,7 +106,7 @@ Partial Public Class Orders
             Dim stopHour As String = stopDate.ToString.Substring(8, 4)
             ' Hours with no sales get no line, so the report can skip hours.
             If grandTotal <> 0 Then
-                receiptString = String.Concat(receiptString, sep.Value,
+                receiptString = String.Concat(receiptString, esc.Value,
                          "|N", MakePrintString(My.Settings.register_chars, startHour & "-" & stopHour & " (" & orderCount & ")", Format(grandTotal, "c")), vbCrLf)
             End If
 
@@ -123,18 +123,18 @@ Partial Public Class Orders
             startDate = Format(tempDate.AddHours(1), "yyyyMMddHHmmss")
         End While
 
-        receiptString &= vbCrLf & vbCrLf & vbCrLf & vbCrLf & vbCrLf & sep.Value & "|N"
+        receiptString &= vbCrLf & vbCrLf & vbCrLf & vbCrLf & vbCrLf & esc.Value & "|N"
         Return receiptString
     End Function
 
     Public Function CreateTransReport()
         ' This function creates the transaction portion of the End of Day receipt
-        Dim sep As New VB6.FixedLengthString(1) : sep.Value = Chr(27)
+        Dim esc As New VB6.FixedLengthString(1) : esc.Value = Chr(27)
         '----- Receipt header ------------------------------------------------------------------
-        Dim printString As String = sep.Value & "|cA" & sep.Value & "|3CTransaction Detail Report" & vbCrLf &
+        Dim printString As String = esc.Value & "|cA" & esc.Value & "|3CTransaction Detail Report" & vbCrLf &
                                 Format(Now(), "g") & vbCrLf & vbCrLf
         If InStr(mConnString, "melratra_trainer") Then
-            printString = String.Concat(printString, vbCrLf, sep.Value, "|cA", "*** TRAINING MODE ***", vbCrLf, vbCrLf, sep.Value, "|N")
+            printString = String.Concat(printString, vbCrLf, esc.Value, "|cA", "*** TRAINING MODE ***", vbCrLf, vbCrLf, esc.Value, "|N")
         End If
         Dim connection2 As MySqlConnection
         Dim command2 As MySqlCommand
@@ -159,7 +159,7 @@ Partial Public Class Orders
                                             Mid(mReader.GetString(1), 13, 2)
 
 
-                printString = String.Concat(printString, sep.Value, "|N", sep.Value, "|bC", MakePrintString(My.Settings.register_chars, mReader.GetString(0), dateString), vbCrLf)
+                printString = String.Concat(printString, esc.Value, "|N", esc.Value, "|bC", MakePrintString(My.Settings.register_chars, mReader.GetString(0), dateString), vbCrLf)
 
                 qStr = "SELECT amount, trans_id, tip FROM orders_credit WHERE invoice_id = @invoiceID AND approved = 'A'"
                 ' A second connection is needed because mReader still holds mConn open, and
@@ -173,7 +173,7 @@ Partial Public Class Orders
 
                     While reader2.Read
                         ' Each approved card payment is printed as its amount plus its tip.
-                        printString = String.Concat(printString, sep.Value, "|N", MakePrintString(My.Settings.register_chars, "Credit (" & reader2.GetValue(1) & ")", Format(reader2.GetDecimal(0) + reader2.GetDecimal(2), "c")), vbCrLf)
+                        printString = String.Concat(printString, esc.Value, "|N", MakePrintString(My.Settings.register_chars, "Credit (" & reader2.GetValue(1) & ")", Format(reader2.GetDecimal(0) + reader2.GetDecimal(2), "c")), vbCrLf)
                     End While
                     reader2.Close()
                     connection2.Close()
@@ -199,9 +199,9 @@ Partial Public Class Orders
                 ' included.
                 grandTotal += mReader.GetDecimal(2)
 
-                printString = String.Concat(printString, sep.Value, "|N", MakePrintString(My.Settings.register_chars, checkoutString, serverString), vbCrLf)
+                printString = String.Concat(printString, esc.Value, "|N", MakePrintString(My.Settings.register_chars, checkoutString, serverString), vbCrLf)
 
-                printString = String.Concat(printString, sep.Value, "|N", MakePrintString(My.Settings.register_chars, "Total", Format(mReader.GetDecimal(2), "c")), vbCrLf)
+                printString = String.Concat(printString, esc.Value, "|N", MakePrintString(My.Settings.register_chars, "Total", Format(mReader.GetDecimal(2), "c")), vbCrLf)
             End While
             mReader.Close()
             mConn.Close()
@@ -212,20 +212,20 @@ Partial Public Class Orders
             Throw
         End Try
         '----- Receipt footer ------------------------------------------------------------------
-        printString = String.Concat(printString, sep.Value, "|bC", MakePrintString(My.Settings.register_chars, "Transaction Total", Format(grandTotal, "c")), vbCrLf, sep.Value, "|fP")
+        printString = String.Concat(printString, esc.Value, "|bC", MakePrintString(My.Settings.register_chars, "Transaction Total", Format(grandTotal, "c")), vbCrLf, esc.Value, "|fP")
         Return printString
     End Function
 
     Public Function CreateCategoryReport()
         Dim printString As String = ""
 
-        Dim sep As New VB6.FixedLengthString(1) : sep.Value = Chr(27)
+        Dim esc As New VB6.FixedLengthString(1) : esc.Value = Chr(27)
 
         '----- Receipt header ---------------------------------------------------------------------
-        printString = sep.Value & "|cA" & sep.Value & "|3CCategory Sales Report" & vbCrLf &
+        printString = esc.Value & "|cA" & esc.Value & "|3CCategory Sales Report" & vbCrLf &
                       Format(Now(), "g") & vbCrLf & vbCrLf
         '----- Column headers ---------------------------------------------------------------------
-        printString &= sep.Value & "|N" & sep.Value & "|bC" & sep.Value & "|uC" &
+        printString &= esc.Value & "|N" & esc.Value & "|bC" & esc.Value & "|uC" &
             MakePrintString(My.Settings.register_chars, "Category (#)", "Amount") & vbCrLf
 
         mSQL = "SELECT * FROM menu_report_category"
@@ -267,7 +267,7 @@ Partial Public Class Orders
                 mSQL = "INSERT INTO end_of_day_sales (eod_id, cat_id, sales) " &
                        "VALUES ('" & eodID & "','" & mReader.GetValue(0) & "','" & cost & "')"
                 mQuery.NonQuery(mSQL)
-                printString = String.Concat(printString, sep.Value, "|N", MakePrintString(My.Settings.register_chars, cat & " (" & qty & ")", Format(cost, "c")), vbCrLf)
+                printString = String.Concat(printString, esc.Value, "|N", MakePrintString(My.Settings.register_chars, cat & " (" & qty & ")", Format(cost, "c")), vbCrLf)
                 allCatsQty += qty
                 allCatsCost += cost
             Loop
