@@ -8,7 +8,7 @@ Partial Public Class Orders
     ''' </summary>
     Public Function CreateKitchenCancel(ByVal orderID As Integer, ByVal stationID As Integer)
         Dim mst As String
-        Dim tst As Microsoft.VisualBasic.Compatibility.VB6.FixedLengthString = New Microsoft.VisualBasic.Compatibility.VB6.FixedLengthString(1)
+        Dim esc As Microsoft.VisualBasic.Compatibility.VB6.FixedLengthString = New Microsoft.VisualBasic.Compatibility.VB6.FixedLengthString(1)
 
         mSQL = "SELECT receipt_size FROM settings_pos"
         ' Receipt sizes 1 to 4 map to the size codes |1C to |4C. Any other value adds no size
@@ -23,8 +23,8 @@ Partial Public Class Orders
             mst = "|4C"
         End If
 
-        ' tst holds the single ESC character that starts every printer code.
-        tst.Value = Chr(27)
+        ' esc holds the single ESC character that starts every printer code.
+        esc.Value = Chr(27)
         Dim details As String = ""
 
         ' GROUP BY gives one row per kitchen ticket even when several items share it. A kitchen_id
@@ -53,7 +53,7 @@ Partial Public Class Orders
                     ' Each ticket gets one line: center, bold, then the size code. For example,
                     ' kitchen_id 12 with size 2 gives ESC|cA ESC|bC ESC|2C, then "VOID TICKET #12"
                     ' and CRLF.
-                    details &= tst.Value & "|cA" & tst.Value & "|bC" & tst.Value & mst & _
+                    details &= esc.Value & "|cA" & esc.Value & "|bC" & esc.Value & mst & _
                     "VOID TICKET #" & mReader.GetValue(0) & vbCrLf
                 Loop
                 mReader.Close()
@@ -70,7 +70,7 @@ Partial Public Class Orders
         ' With cutting on, seven line feeds come before the ESC|fP cut. With it off, ten blank
         ' lines feed the ticket out instead.
         If My.Settings.kitchen_cut = True Then
-            details &= vbCrLf & vbCrLf & vbCrLf & vbCrLf & vbCrLf & vbCrLf & vbCrLf & tst.Value & "|fP"
+            details &= vbCrLf & vbCrLf & vbCrLf & vbCrLf & vbCrLf & vbCrLf & vbCrLf & esc.Value & "|fP"
         Else
             details &= vbCrLf & vbCrLf & vbCrLf & vbCrLf & vbCrLf & vbCrLf & vbCrLf & vbCrLf & vbCrLf & vbCrLf
         End If
@@ -84,7 +84,7 @@ Partial Public Class Orders
     ''' </summary>
     Public Function CreateKitchenCancelByTicket(ByVal orderID As Integer, ByVal stationID As Integer, ByVal kitchenID As Integer)
         Dim mst As String
-        Dim tst As Microsoft.VisualBasic.Compatibility.VB6.FixedLengthString = New Microsoft.VisualBasic.Compatibility.VB6.FixedLengthString(1)
+        Dim esc As Microsoft.VisualBasic.Compatibility.VB6.FixedLengthString = New Microsoft.VisualBasic.Compatibility.VB6.FixedLengthString(1)
 
         mSQL = "SELECT receipt_size FROM settings_pos"
         If mQuery.SelectInteger(mSQL, 0) = 1 Then
@@ -97,7 +97,7 @@ Partial Public Class Orders
             mst = "|4C"
         End If
 
-        tst.Value = Chr(27)
+        esc.Value = Chr(27)
         Dim details As String = ""
 
         mSQL = "SELECT kitchen_id FROM pending_order WHERE id = @orderID AND kitchen_id = @kitchenID AND (printer1 = " & _
@@ -119,7 +119,7 @@ Partial Public Class Orders
                 Return details
             Else
                 Do While mReader.Read
-                    details &= tst.Value & "|cA" & tst.Value & "|bC" & tst.Value & mst & _
+                    details &= esc.Value & "|cA" & esc.Value & "|bC" & esc.Value & mst & _
                     "VOID TICKET #" & mReader.GetValue(0) & vbCrLf
                 Loop
                 mReader.Close()
@@ -133,7 +133,7 @@ Partial Public Class Orders
         End Try
 
         If My.Settings.kitchen_cut = True Then
-            details &= vbCrLf & vbCrLf & vbCrLf & vbCrLf & vbCrLf & vbCrLf & vbCrLf & tst.Value & "|fP"
+            details &= vbCrLf & vbCrLf & vbCrLf & vbCrLf & vbCrLf & vbCrLf & vbCrLf & esc.Value & "|fP"
         Else
             details &= vbCrLf & vbCrLf & vbCrLf & vbCrLf & vbCrLf & vbCrLf & vbCrLf & vbCrLf & vbCrLf & vbCrLf
         End If
@@ -146,7 +146,7 @@ Partial Public Class Orders
     ''' </summary>
     Public Function CreateKitchenEditByTicket(ByVal orderID As Integer, ByVal stationID As Integer, ByVal kitchenID As Integer)
         Dim mst As String
-        Dim tst As Microsoft.VisualBasic.Compatibility.VB6.FixedLengthString = New Microsoft.VisualBasic.Compatibility.VB6.FixedLengthString(1)
+        Dim esc As Microsoft.VisualBasic.Compatibility.VB6.FixedLengthString = New Microsoft.VisualBasic.Compatibility.VB6.FixedLengthString(1)
 
         mSQL = "SELECT receipt_size FROM settings_pos"
         If mQuery.SelectInteger(mSQL, 0) = 1 Then
@@ -159,7 +159,7 @@ Partial Public Class Orders
             mst = "|4C"
         End If
 
-        tst.Value = Chr(27)
+        esc.Value = Chr(27)
         Dim details As String = ""
 
         mSQL = "SELECT kitchen_id FROM pending_order WHERE id = @orderID AND kitchen_id = @kitchenID AND (printer1 = " & _
@@ -181,7 +181,7 @@ Partial Public Class Orders
                 Return details
             Else
                 Do While mReader.Read
-                    details &= tst.Value & "|cA" & tst.Value & "|bC" & tst.Value & mst & _
+                    details &= esc.Value & "|cA" & esc.Value & "|bC" & esc.Value & mst & _
                     "EDITED TICKET #" & mReader.GetValue(0) & vbCrLf
                 Loop
                 mReader.Close()
@@ -195,7 +195,7 @@ Partial Public Class Orders
         End Try
 
         If My.Settings.kitchen_cut = True Then
-            details &= vbCrLf & vbCrLf & vbCrLf & vbCrLf & vbCrLf & vbCrLf & vbCrLf & tst.Value & "|fP"
+            details &= vbCrLf & vbCrLf & vbCrLf & vbCrLf & vbCrLf & vbCrLf & vbCrLf & esc.Value & "|fP"
         Else
             details &= vbCrLf & vbCrLf & vbCrLf & vbCrLf & vbCrLf & vbCrLf & vbCrLf & vbCrLf & vbCrLf & vbCrLf
         End If
