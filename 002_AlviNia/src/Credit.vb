@@ -314,8 +314,8 @@ Public Class Credit
               " AND batched = 'N'"
         Dim refundCount As Integer = mQuery.SelectInteger(mSQL, 0)
 
-        Dim qTemp As FixedLengthString
-        qTemp = New FixedLengthString(1)
+        Dim esc As FixedLengthString
+        esc = New FixedLengthString(1)
         Dim cur_datetime As String
         ' "g" gives the short date and time of the current culture.
         cur_datetime = Format(Now(), "g")
@@ -323,8 +323,8 @@ Public Class Credit
         Dim uni As String
         ' UnifiedPOS escape sequences start with ESC: |cA centers, |4C prints double size, |N
         ' resets, |bC bolds and |fP feeds and cuts the paper.
-        qTemp.Value = Chr(27)
-        uni = qTemp.Value & "|cA" & qTemp.Value & "|4CBatch Report" & vbNewLine & vbNewLine & qTemp.Value & "|N" & cur_datetime & vbNewLine & vbNewLine
+        esc.Value = Chr(27)
+        uni = esc.Value & "|cA" & esc.Value & "|4CBatch Report" & vbNewLine & vbNewLine & esc.Value & "|N" & cur_datetime & vbNewLine & vbNewLine
 
         Dim ret As String
 
@@ -374,7 +374,7 @@ Public Class Credit
 
         Dim returnValue As String = uni & mcPrint & vbNewLine & visaPrint & vbNewLine & discPrint & vbNewLine & _
             amexPrint & vbNewLine & otherPrint & vbNewLine & voidPrint & vbNewLine & refundPrint & vbNewLine & _
-            qTemp.Value & "|bC" & ret & qTemp.Value & "|fP"
+            esc.Value & "|bC" & ret & esc.Value & "|fP"
         ' The saved transtotal is net of voids and refunds. Void and refund amounts and counts are
         ' not stored.
         mSQL = "INSERT INTO batch_report (mctrans, mctips, mctotal, mccount, visatrans, visatips, visatotal, visacount, disctrans, disctips, disctotal, disccount, amextrans, amextips, amextotal, amexcount, othertrans, othertips, othertotal, othercount, transtotal, tiptotal, total, count)" & _
