@@ -20,7 +20,7 @@ Partial Public Class Orders
         Dim strCartItems, strSubTotal, strTaxTotal, strCartCouponsUsed, gratuity, strCartDiscounts, strEOD, strTotal, strFiscal, selServerName, strCartTaxes, strTerm, strDate As String
         Dim strCartReverseItems As Object
         ' Chr(27) is ESC, which starts each printer control sequence built below.
-        Dim fsLine As New VB6.FixedLengthString(1) : fsLine.Value = Chr(27)
+        Dim esc As New VB6.FixedLengthString(1) : esc.Value = Chr(27)
         Dim table As String
         Dim lookupID As Integer
         Dim methodCode As String
@@ -51,10 +51,10 @@ Partial Public Class Orders
         selTerminal = mQuery.SelectString(mSQL, 3)
         selNewLine = mQuery.SelectString(mSQL, 4)
 
-        strFiscal = fsLine.Value & "|rA" & fsLine.Value & "|4C" & fsLine.Value & "|bC" & ticketID & vbCrLf
+        strFiscal = esc.Value & "|rA" & esc.Value & "|4C" & esc.Value & "|bC" & ticketID & vbCrLf
         ' The ticket number is printed with its own formatting first, so printing must be reset
         ' before the header text.
-        strFiscal = strFiscal & fsLine.Value & "|N" & fsLine.Value & "|cA" & fsLine.Value & "|bC" 'reset back to normal printing
+        strFiscal = strFiscal & esc.Value & "|N" & esc.Value & "|cA" & esc.Value & "|bC" 'reset back to normal printing
 
         If mQuery.GetSetting("print_address") = "Y" Then
             strFiscal &= selRestaurant & vbCrLf & selAddress1 & vbCrLf & selAddress2 & vbCrLf & mQuery.GetSetting("restPhone") & vbCrLf & vbCrLf
@@ -69,7 +69,7 @@ Partial Public Class Orders
         selServerName = mQuery.SelectString(mSQL, 0)
 
         If tableID <> 0 Then
-            strFiscal &= fsLine.Value & "|N" & MakePrintString(chars, "Table #: " & table, "Server: " & selServerName)
+            strFiscal &= esc.Value & "|N" & MakePrintString(chars, "Table #: " & table, "Server: " & selServerName)
         End If
         strFiscal = strFiscal & vbCrLf & vbCrLf
 
@@ -77,13 +77,13 @@ Partial Public Class Orders
             mSQL = "SELECT CONCAT(AES_DECRYPT(fname,'" & My.Settings.aesKey & "'),' ',AES_DECRYPT(lname,'" & My.Settings.aesKey & "')) AS name FROM customers WHERE customer_id = '" & customerID & "'"
             custName = mQuery.SelectString(mSQL, 0)
 
-            strFiscal = strFiscal & fsLine.Value & "|NCustomer: " & custName & vbCrLf & vbCrLf
+            strFiscal = strFiscal & esc.Value & "|NCustomer: " & custName & vbCrLf & vbCrLf
         End If
 
         ' Training mode is detected only by the connection string containing "melratra_trainer"; a
         ' nonzero InStr position counts as True.
         If InStr(mConnString, "melratra_trainer") Then
-            strFiscal = strFiscal & vbCrLf & fsLine.Value & "|cA*** TRAINING MODE ***" & vbCrLf & vbCrLf & fsLine.Value & "|N" 'reset back to normal printing
+            strFiscal = strFiscal & vbCrLf & esc.Value & "|cA*** TRAINING MODE ***" & vbCrLf & vbCrLf & esc.Value & "|N" 'reset back to normal printing
         End If
 
         ShowReceiptItems(orderID, ticketID, strFiscal, amount, chars)
@@ -157,11 +157,11 @@ Partial Public Class Orders
         ' then total.
         strFiscal &= strCartReverseItems & vbCrLf & strSubTotal & vbCrLf & strCartDiscounts & strCartTaxes & gratuity & strTotal & vbCrLf & vbCrLf
 
-        strFiscal = strFiscal & fsLine.Value & "|cA" & "Total Items: " & amount & vbCrLf & vbCrLf
+        strFiscal = strFiscal & esc.Value & "|cA" & "Total Items: " & amount & vbCrLf & vbCrLf
 
         ' Coupon titles are listed, one per line, only when a discount applied.
         If totDiscount > 0 Then
-            strCartCouponsUsed = fsLine.Value & "|bC" & fsLine.Value & "|uC" & "Coupons Used" & vbCrLf
+            strCartCouponsUsed = esc.Value & "|bC" & esc.Value & "|uC" & "Coupons Used" & vbCrLf
 
             mSQL = "SELECT title FROM coupons_advanced WHERE coupon_id IN (SELECT coupon_id FROM orders_coupons WHERE order_id = " & orderID & " AND ticket_id = " & ticketID & ")"
 
@@ -171,7 +171,7 @@ Partial Public Class Orders
                 mCommand = New MySql.Data.MySqlClient.MySqlCommand(mSQL, mConn)
                 mReader = mCommand.ExecuteReader
                 Do While mReader.Read
-                    strCartCouponsUsed = strCartCouponsUsed & fsLine.Value & "|N" & mReader.GetString(0) & vbCrLf
+                    strCartCouponsUsed = strCartCouponsUsed & esc.Value & "|N" & mReader.GetString(0) & vbCrLf
                 Loop
                 mReader.Close()
                 mCommand.Dispose()
