@@ -14,7 +14,7 @@ Partial Public Class Orders
         Dim name As String
         ' Holds the ESC character that starts every printer sequence in the ticket, such as |N,
         ' |bC, |cA and |fP.
-        Dim str As New VB6.FixedLengthString(1)
+        Dim esc As New VB6.FixedLengthString(1)
         Dim kitchenTitle As String
         Dim vOrderNum As String
         Dim seatNum As String
@@ -50,12 +50,12 @@ Partial Public Class Orders
             columnWidth = "|4C"
         End If
 
-        str.Value = Chr(27)
+        esc.Value = Chr(27)
         mSQL = "SELECT kitchen_red FROM settings_pos"
         ' When kitchen_red is 'Y', the red sequence is put before the title, the options and the
         ' total item count.
         If mQuery.SelectString(mSQL, 0) = "Y" Then
-            red = str.Value & "|rC"
+            red = esc.Value & "|rC"
         Else
             red = ""
         End If
@@ -68,7 +68,7 @@ Partial Public Class Orders
         'setup order tag per type
         Select Case method
             Case "D"
-                kitchenTitle = red & str.Value & columnWidth & "Dine In Order" & str.Value & "|N"
+                kitchenTitle = red & esc.Value & columnWidth & "Dine In Order" & esc.Value & "|N"
             Case "T"
                 mSQL = "SELECT customer_id, ready_date FROM orders_pending WHERE id = " & orderID
                 Dim custID As Integer = mQuery.SelectInteger(mSQL, 0)
@@ -82,7 +82,7 @@ Partial Public Class Orders
                 Dim custName As String = mQuery.SelectString(mSQL, 0)
                 Dim phone As String = mQuery.SelectString(mSQL, 1)
 
-                kitchenTitle = red & str.Value & columnWidth & "Takeout Order" & str.Value & "|N" & vbNewLine & str.Value & "|N" & custName & vbNewLine & phone & vbNewLine & vbNewLine & _
+                kitchenTitle = red & esc.Value & columnWidth & "Takeout Order" & esc.Value & "|N" & vbNewLine & esc.Value & "|N" & custName & vbNewLine & phone & vbNewLine & vbNewLine & _
                                "Order should be ready at: " & strreadyDate
             Case "V"
                 mSQL = "SELECT customer_id, ready_date, address_id FROM orders_pending WHERE id = " & orderID
@@ -98,18 +98,18 @@ Partial Public Class Orders
                                 "')), CONCAT(city,', ',state,' ',zipcode) FROM customers_addresses WHERE address_id = " & addressID
                 Dim address As String = mQuery.SelectString(mSQL, 0) & vbNewLine & mQuery.SelectString(mSQL, 1)
 
-                kitchenTitle = red & str.Value & columnWidth & "Delivery Order" & str.Value & "|N" & vbNewLine & str.Value & "|N" & custName & vbNewLine & phone & vbNewLine & address & _
+                kitchenTitle = red & esc.Value & columnWidth & "Delivery Order" & esc.Value & "|N" & vbNewLine & esc.Value & "|N" & custName & vbNewLine & phone & vbNewLine & address & _
                                 vbNewLine & "Order should be ready at: " & strreadyDate
             Case "L"
-                kitchenTitle = red & str.Value & columnWidth & "Table Service Order" & str.Value & "|N"
+                kitchenTitle = red & esc.Value & columnWidth & "Table Service Order" & esc.Value & "|N"
             Case "B"
-                kitchenTitle = red & str.Value & columnWidth & "Bar Order" & str.Value & "|N"
+                kitchenTitle = red & esc.Value & columnWidth & "Bar Order" & esc.Value & "|N"
             Case "F"
-                kitchenTitle = red & str.Value & columnWidth & "For Here" & str.Value & "|N"
+                kitchenTitle = red & esc.Value & columnWidth & "For Here" & esc.Value & "|N"
             Case "G"
-                kitchenTitle = red & str.Value & columnWidth & "To Go" & str.Value & "|N"
+                kitchenTitle = red & esc.Value & columnWidth & "To Go" & esc.Value & "|N"
             Case "U"
-                kitchenTitle = red & str.Value & columnWidth & "Drive Thru" & str.Value & "|N"
+                kitchenTitle = red & esc.Value & columnWidth & "Drive Thru" & esc.Value & "|N"
         End Select
 
         'check if order paid
@@ -120,7 +120,7 @@ Partial Public Class Orders
         If mQuery.NumRows(mSQL) > 0 Then
             mSQL = "SELECT null FROM orders_tickets WHERE order_id = " & orderID & " AND paid = 'N'"
             If mQuery.NumRows(mSQL) = 0 Then
-                printChk = str.Value & "|cA*** PAID ***" & vbNewLine & str.Value & "|N"
+                printChk = esc.Value & "|cA*** PAID ***" & vbNewLine & esc.Value & "|N"
             End If
         End If
 
@@ -151,32 +151,32 @@ Partial Public Class Orders
             Case "V"
                 vOrderNum = "D" & vOrderNum
         End Select
-        seatNum = "Order Number: " & str.Value & "|4C" & vOrderNum & str.Value & "|N" & vbNewLine
+        seatNum = "Order Number: " & esc.Value & "|4C" & vOrderNum & esc.Value & "|N" & vbNewLine
 
         'table service
         If tableID <> 0 And method = "L" Then
             Dim seatertxt As String = ""
             If mQuery.GetSetting("numGuests") = "Y" Then
                 mSQL = "SELECT numGuests FROM tables_info WHERE table_id = '" & tableID & "'"
-                seatertxt = "Number of Guests: " & str.Value & "|3C" & CStr(mQuery.SelectInteger(mSQL, 0)) & vbNewLine
+                seatertxt = "Number of Guests: " & esc.Value & "|3C" & CStr(mQuery.SelectInteger(mSQL, 0)) & vbNewLine
             End If
             mSQL = "SELECT table_number FROM tables_info WHERE table_id = '" & tableID & "'"
-            strCreated = str.Value & "|NTable #: " & str.Value & columnWidth & str.Value & "|bC" & mQuery.SelectString(mSQL, 0) & vbNewLine & vbNewLine & _
-                   str.Value & "|NServer: " & name & vbNewLine & seatertxt & vbNewLine
+            strCreated = esc.Value & "|NTable #: " & esc.Value & columnWidth & esc.Value & "|bC" & mQuery.SelectString(mSQL, 0) & vbNewLine & vbNewLine & _
+                   esc.Value & "|NServer: " & name & vbNewLine & seatertxt & vbNewLine
         Else
-            strCreated &= str.Value & "|NEmployee: " & name & vbNewLine & vbNewLine
+            strCreated &= esc.Value & "|NEmployee: " & name & vbNewLine & vbNewLine
         End If
 
         ' The header order is fixed: station, kitchen number, PAID mark, order number, order type
         ' block, then the table or employee lines.
-        finalString = str.Value & "|cA" & str.Value & "|bCStation: " & stationName & vbNewLine & _
-                 str.Value & "|4C#" & CStr(kitchenID) & vbNewLine & vbNewLine & _
-                 str.Value & "|N" & printChk & seatNum & kitchenTitle & vbNewLine & strCreated
+        finalString = esc.Value & "|cA" & esc.Value & "|bCStation: " & stationName & vbNewLine & _
+                 esc.Value & "|4C#" & CStr(kitchenID) & vbNewLine & vbNewLine & _
+                 esc.Value & "|N" & printChk & seatNum & kitchenTitle & vbNewLine & strCreated
 
         'check if in training mode
         If InStr(mConnString, "melratra_trainer") <> 0 Then
-            Dim train As String = vbNewLine & str.Value & "|cA*** TRAINING MODE ***" & vbNewLine & vbNewLine & _
-                                  str.Value & "|N"
+            Dim train As String = vbNewLine & esc.Value & "|cA*** TRAINING MODE ***" & vbNewLine & vbNewLine & _
+                                  esc.Value & "|N"
             finalString = finalString & train
         End If
 
@@ -192,7 +192,7 @@ Partial Public Class Orders
 
         'prints classification
         If Not classify = "" Then
-            finalString = finalString & str.Value & "|cA" & str.Value & "|4C" & classify
+            finalString = finalString & esc.Value & "|cA" & esc.Value & "|4C" & classify
         End If
 
         itemCount = 0
@@ -298,7 +298,7 @@ Partial Public Class Orders
 
                             'print items
                             finalString &= vbNewLine & _
-                              str.Value & "|N" & str.Value & columnWidth & str.Value & "|bC" & iteminfo & str.Value & "|N" & vbNewLine
+                              esc.Value & "|N" & esc.Value & columnWidth & esc.Value & "|bC" & iteminfo & esc.Value & "|N" & vbNewLine
 
                             ' The station count adds quantities, not rows, so a line of 3 burgers
                             ' counts 3.
@@ -462,11 +462,11 @@ Partial Public Class Orders
 
                     'print classification
                     If mReader.GetString(11) = "Y" And lastType = "Q" Then
-                        finalString = finalString & str.Value & "|bC" & "----------APPETISERS-----------" & vbNewLine
+                        finalString = finalString & esc.Value & "|bC" & "----------APPETISERS-----------" & vbNewLine
                     End If
 
                     If (mReader.GetString(11) = "" Or mReader.GetString(11) = "N") And lastType = "Y" Then
-                        finalString = finalString & str.Value & "|bC" & "-----------ENTREES-------------" & vbNewLine
+                        finalString = finalString & esc.Value & "|bC" & "-----------ENTREES-------------" & vbNewLine
                     End If
 
                     lastType = mReader.GetString(11)
@@ -483,7 +483,7 @@ Partial Public Class Orders
 
                     'print items
                     finalString &= vbNewLine & _
-                      str.Value & "|N" & str.Value & columnWidth & str.Value & "|bC" & iteminfo & str.Value & "|N" & vbNewLine
+                      esc.Value & "|N" & esc.Value & columnWidth & esc.Value & "|bC" & iteminfo & esc.Value & "|N" & vbNewLine
 
                     itemCount = itemCount + qtyText
 
@@ -548,9 +548,9 @@ Partial Public Class Orders
 
         ' Station Items counts only what printed here, while Total Items is the caller's total for
         ' the whole order.
-        finalString = finalString & str.Value & "|N" & vbNewLine & vbNewLine &
-                      "Station Items: " & str.Value & "|bC" & itemCount & str.Value & "|N" & vbNewLine &
-                      "Total Items: " & str.Value & "|bC" & red & totalItems & str.Value & "|N" & vbNewLine &
+        finalString = finalString & esc.Value & "|N" & vbNewLine & vbNewLine &
+                      "Station Items: " & esc.Value & "|bC" & itemCount & esc.Value & "|N" & vbNewLine &
+                      "Total Items: " & esc.Value & "|bC" & red & totalItems & esc.Value & "|N" & vbNewLine &
                       vbNewLine & "Term: " & terminal & vbNewLine & kitchenClass
 
         ' Order notes go after the footer, so they print below the terminal and time.
@@ -561,7 +561,7 @@ Partial Public Class Orders
 
         'cut receipt
         If My.Settings.kitchen_cut Then
-            finalString = finalString & vbNewLine & str.Value & "|fP"
+            finalString = finalString & vbNewLine & esc.Value & "|fP"
         Else
             finalString = finalString & vbNewLine & vbNewLine & vbNewLine & vbNewLine & vbNewLine & vbNewLine & vbNewLine & vbNewLine & vbNewLine & vbNewLine
         End If
