@@ -18,7 +18,7 @@ Partial Public Class Orders
         Dim esc As New VB6.FixedLengthString(1)
         ' The "g" format gives the short date and time in the current culture, so the ticket
         ' timestamp changes with the machine locale.
-        Dim load As String = Format(Now, "g")
+        Dim printTime As String = Format(Now, "g")
 
         Dim header As String = ""
         Dim sql As String
@@ -216,7 +216,7 @@ Partial Public Class Orders
             End If
             While mReader.Read()
                 Dim qty As Integer
-                Dim htmlCmd As String
+                Dim abbrSql As String
 
                 'quantity
                 qty = mReader.GetValue(0)
@@ -228,9 +228,9 @@ Partial Public Class Orders
                     sql = "    "
                 End If
 
-                Dim itemID As String = ""
+                Dim itemLine As String = ""
                 If mReader.GetValue(2) = 0 Then
-                    itemID = "CI - "
+                    itemLine = "CI - "
                 End If
 
 
@@ -242,16 +242,16 @@ Partial Public Class Orders
 
                 ' item_abb is looked up by itemID, with single quotes doubled. A non-empty
                 ' abbreviation replaces the full name on the ticket.
-                htmlCmd = "SELECT item_abb FROM menu_items WHERE item_id = '" & Replace(mReader.GetValue(2).ToString(), "'", "''") & "'"
-                If SelectString(htmlCmd, 0) <> "" Then
-                    itemID = itemID & qty & sql & SelectString(htmlCmd, 0) & " " & itemPrice
+                abbrSql = "SELECT item_abb FROM menu_items WHERE item_id = '" & Replace(mReader.GetValue(2).ToString(), "'", "''") & "'"
+                If SelectString(abbrSql, 0) <> "" Then
+                    itemLine = itemLine & qty & sql & SelectString(abbrSql, 0) & " " & itemPrice
                 Else
-                    itemID = itemID & qty & sql & mReader.GetString(1) & " " & itemPrice
+                    itemLine = itemLine & qty & sql & mReader.GetString(1) & " " & itemPrice
                 End If
 
                 ' Text longer than 32 characters is cut to 31. A line of exactly 32 is kept whole.
-                If itemID.Length > 32 Then
-                    itemID = itemID.Substring(0, 31)
+                If itemLine.Length > 32 Then
+                    itemLine = itemLine.Substring(0, 31)
                 End If
 
 
@@ -269,7 +269,7 @@ Partial Public Class Orders
 
 
                 'appends the retval with the items
-                retVal = retVal & vbNewLine & esc.Value & "|N" & esc.Value & printFont & esc.Value & "|bC" & itemID & esc.Value & "|N" & vbNewLine
+                retVal = retVal & vbNewLine & esc.Value & "|N" & esc.Value & printFont & esc.Value & "|bC" & itemLine & esc.Value & "|N" & vbNewLine
 
 
                 'add to station item count
@@ -465,7 +465,7 @@ Partial Public Class Orders
             End If
             While mReader.Read()
                 Dim qty As Integer
-                Dim htmlCmd As String
+                Dim abbrSql As String
 
                 'quantity
                 qty = mReader.GetValue(0)
@@ -475,9 +475,9 @@ Partial Public Class Orders
                     sql = "    "
                 End If
 
-                Dim itemID As String = ""
+                Dim itemLine As String = ""
                 If mReader.GetValue(2) = 0 Then
-                    itemID = "CI - "
+                    itemLine = "CI - "
                 End If
 
 
@@ -487,15 +487,15 @@ Partial Public Class Orders
                 End If
 
 
-                htmlCmd = "SELECT item_abb FROM menu_items WHERE item_id = '" & Replace(mReader.GetValue(2).ToString(), "'", "''") & "'"
-                If SelectString(htmlCmd, 0) <> "" Then
-                    itemID = itemID & qty & sql & SelectString(htmlCmd, 0) & " " & itemPrice
+                abbrSql = "SELECT item_abb FROM menu_items WHERE item_id = '" & Replace(mReader.GetValue(2).ToString(), "'", "''") & "'"
+                If SelectString(abbrSql, 0) <> "" Then
+                    itemLine = itemLine & qty & sql & SelectString(abbrSql, 0) & " " & itemPrice
                 Else
-                    itemID = itemID & qty & sql & mReader.GetString(1) & " " & itemPrice
+                    itemLine = itemLine & qty & sql & mReader.GetString(1) & " " & itemPrice
                 End If
 
-                If itemID.Length > 32 Then
-                    itemID = itemID.Substring(0, 31)
+                If itemLine.Length > 32 Then
+                    itemLine = itemLine.Substring(0, 31)
                 End If
 
 
@@ -513,7 +513,7 @@ Partial Public Class Orders
 
 
                 'appends the retval with the items
-                retVal = retVal & vbNewLine & esc.Value & "|N" & esc.Value & printFont & esc.Value & "|bC" & itemID & esc.Value & "|N" & vbNewLine
+                retVal = retVal & vbNewLine & esc.Value & "|N" & esc.Value & printFont & esc.Value & "|bC" & itemLine & esc.Value & "|N" & vbNewLine
 
 
                 'add to station item count
@@ -629,7 +629,7 @@ Partial Public Class Orders
         ' Get Footer
         ' -------------------------------------------------------
 
-        retVal = retVal & esc.Value & "|N" & vbNewLine & vbNewLine & "Station Items: " & esc.Value & "|bC" & totalItemsStation & esc.Value & "|N" & vbNewLine & "Total Items: " & esc.Value & "|bC" & red & totalItems & esc.Value & "|N" & vbNewLine & vbNewLine & "Term: " & terminal & vbNewLine & load
+        retVal = retVal & esc.Value & "|N" & vbNewLine & vbNewLine & "Station Items: " & esc.Value & "|bC" & totalItemsStation & esc.Value & "|N" & vbNewLine & "Total Items: " & esc.Value & "|bC" & red & totalItems & esc.Value & "|N" & vbNewLine & vbNewLine & "Term: " & terminal & vbNewLine & printTime
 
         sql = "SELECT notes FROM orders WHERE order_id = " & orderID
         If SelectString(sql, 0) <> "" Then
