@@ -24,15 +24,15 @@ Partial Public Class Orders
         Dim DateMade As String = Format(Now, "g")
 
         Dim OrderType As String = ""
-        Dim Receipt As String = ""
-        Dim Cashier As String
-        Dim Print As String
+        Dim tableLines As String = ""
+        Dim qtySpace As String
+        Dim ticketRtf As String
         Dim OrderNumber As String = ""
-        Dim Bag As String
-        Dim Drink As String
+        Dim itemLine As String
+        Dim itemPrefix As String
         Dim StationItems As Integer = 0
         Dim holdSpecialID As Integer = Nothing
-        Dim togName As String
+        Dim optionPrefix As String
 
 
         Dim userName As String
@@ -169,35 +169,35 @@ Partial Public Class Orders
             End If
 
             sql = "SELECT table_number FROM tables_info WHERE table_id = '" & tableID & "'"
-            Receipt = "Table #: \b\fs40 " & mQuery.SelectString(sql, 0) & "\b0\fs20\par" & vbNewLine & _
+            tableLines = "Table #: \b\fs40 " & mQuery.SelectString(sql, 0) & "\b0\fs20\par" & vbNewLine & _
                         "\par" & vbNewLine & _
                         "Server: \b " & userName & "\b0\par" & vbNewLine & _
                         numGuests & _
                         "\par" & vbNewLine
         Else
-            Receipt = Receipt & "Employee: " & userName & "\par" & vbNewLine & _
+            tableLines = tableLines & "Employee: " & userName & "\par" & vbNewLine & _
                         "\par" & vbNewLine
         End If
 
         ' Code page 936 and font f1 (SimSun, charset 134) let the \'hh escapes from AsciiEncode
         ' print as Chinese. Font f0 is the default text font.
-        Print = "{\rtf1\ansi\ansicpg936\deff0\deflang1033{\fonttbl{\f0\fmodern\fprq1\fcharset0 Courier New;}" & _
+        ticketRtf = "{\rtf1\ansi\ansicpg936\deff0\deflang1033{\fonttbl{\f0\fmodern\fprq1\fcharset0 Courier New;}" & _
                              "{\f1\fmodern\fprq6\fcharset134 SimSun;}{\f2\fswiss\fcharset0 Cordia New;}}" & _
                              "{\*\generator Msftedit 5.41.21.2508;}\viewkind4\uc1\pard\f0\fs20 "
 
-        Print = Print & "Station: \b " & stationName & "\b0\par" & vbNewLine & _
+        ticketRtf = ticketRtf & "Station: \b " & stationName & "\b0\par" & vbNewLine & _
                     "\pard\qc\b\fs48 Order ID:" & DisplayOrderID(orderID) & "\b0\fs20\par" & vbNewLine & _
                     "\pard\par" & vbNewLine & _
                     takeoutPaid & _
                     callTitle & _
                     "\b\fs30 " & OrderType & "\fs20\b0\par" & vbNewLine & _
-                    Receipt
+                    tableLines
 
 
         ' Training mode is detected from the connection string itself, so the banner follows
         ' whichever database is configured.
         If InStr(mConnString, "melratra_trainer") <> 0 Then
-            Print = Print & "\par" & vbNewLine & _
+            ticketRtf = ticketRtf & "\par" & vbNewLine & _
                     "*** TRAINING MODE ***\par" & vbNewLine & _
                     "\par" & vbNewLine
         End If
@@ -213,7 +213,7 @@ Partial Public Class Orders
         End If
 
         If classify <> "" Then
-            Print = Print & classify
+            ticketRtf = ticketRtf & classify
         End If
 
         Dim engOnly As String
@@ -255,11 +255,11 @@ Partial Public Class Orders
             ' No rows means nothing to print, so the empty string returns before the footer and
             ' the notes are added.
             If Not mReader.HasRows Then
-                Print = ""
+                ticketRtf = ""
                 mReader.Close()
                 mConn.Close()
                 mConn.Dispose()
-                Return Print
+                Return ticketRtf
 
             End If
 
@@ -272,20 +272,20 @@ Partial Public Class Orders
                 ' The quantity is followed by one space when it has two digits and two spaces
                 ' otherwise, so names line up: "9  Rice" and "12 Rice".
                 If printQty > 9 Then
-                    Cashier = " "
+                    qtySpace = " "
                 Else
-                    Cashier = "  "
+                    qtySpace = "  "
                 End If
 
-                Drink = ""
+                itemPrefix = ""
                 ' An itemid of 0 gets the "CI - " prefix and its price, because there is no menu
                 ' item to describe it.
-                If mReader.GetValue(4) = 0 Then Drink = "CI - "
+                If mReader.GetValue(4) = 0 Then itemPrefix = "CI - "
 
-                Dim addYY As String = ""
+                Dim itemPrice As String = ""
 
                 If mReader.GetValue(4) = 0 Then
-                    addYY = Format(mReader.GetDecimal(3), "c")
+                    itemPrice = Format(mReader.GetDecimal(3), "c")
                 End If
 
                 'get short desc from menu_items by itemid
@@ -293,17 +293,17 @@ Partial Public Class Orders
                 ' The short name from menu_items is preferred, and the stored item_name is used
                 ' when it is blank.
                 If Not mQuery.SelectString(sql, 0) = "" Then
-                    Bag = Drink & printQty & Cashier & mQuery.SelectString(sql, 0) & " " & addYY
+                    itemLine = itemPrefix & printQty & qtySpace & mQuery.SelectString(sql, 0) & " " & itemPrice
                 Else
-                    Bag = Drink & printQty & Cashier & mReader.GetString(2) & " " & addYY
+                    itemLine = itemPrefix & printQty & qtySpace & mReader.GetString(2) & " " & itemPrice
                 End If
 
                 If mReader.GetString(10) = "Y" And entFlag = "Q" Then
-                    Print = Print & "\b ----------APPETISERS-----------\b0\par" & vbNewLine
+                    ticketRtf = ticketRtf & "\b ----------APPETISERS-----------\b0\par" & vbNewLine
                 End If
 
                 If (mReader.GetString(10) = "" Or mReader.GetString(10) = "N") And entFlag = "Y" Then
-                    Print = Print & "\b -----------ENTREES-------------\b0\par" & vbNewLine
+                    ticketRtf = ticketRtf & "\b -----------ENTREES-------------\b0\par" & vbNewLine
                 End If
 
                 entFlag = (mReader.GetString(10))
@@ -320,7 +320,7 @@ Partial Public Class Orders
 
                         ' The translation goes on its own line in SimSun at a larger size, then
                         ' switches back to f0 at size 20.
-                        Bag = Bag & "\par" & vbNewLine & "\f1\fs40 " & " " & Cashier & encodedChinese & " \f0\fs20"
+                        itemLine = itemLine & "\par" & vbNewLine & "\f1\fs40 " & " " & qtySpace & encodedChinese & " \f0\fs20"
 
                     End If
                 End If
@@ -328,7 +328,7 @@ Partial Public Class Orders
                 'print separator line if not last line and not on first run
 
                 If mReader.GetValue(6) <> printKey And printKey <> 0 Then
-                    Print = Print & "\par" & vbNewLine & "------------------------------\par" & vbNewLine
+                    ticketRtf = ticketRtf & "\par" & vbNewLine & "------------------------------\par" & vbNewLine
 
                 End If
 
@@ -337,7 +337,7 @@ Partial Public Class Orders
                 'print special title if first of special
                 If mReader.GetValue(9) <> 0 And mReader.GetValue(9) <> holdSpecialID Then ' new setup, holdspecialid needs to be reset at endparty
                     If holdSpecialID <> 0 Then
-                        Print = Print & "\par" & vbNewLine
+                        ticketRtf = ticketRtf & "\par" & vbNewLine
 
                     End If
 
@@ -352,14 +352,14 @@ Partial Public Class Orders
                     sql = "SELECT SUM(price) FROM pending_order WHERE special_id = '" & mReader.GetValue(6) & "'"
 
 
-                    Print = Print & sName & "\par" & vbNewLine
+                    ticketRtf = ticketRtf & sName & "\par" & vbNewLine
                 End If
 
                 holdSpecialID = mReader.GetValue(9)
 
-                If mReader.GetString(5) = "E" Or mReader.GetString(5) = "X" Then Print = Print & " ***** EDITED ITEM ***** \par" & vbNewLine
+                If mReader.GetString(5) = "E" Or mReader.GetString(5) = "X" Then ticketRtf = ticketRtf & " ***** EDITED ITEM ***** \par" & vbNewLine
 
-                Print = Print & "\fs30 " & Bag & "\par" & vbNewLine & "\fs20 "
+                ticketRtf = ticketRtf & "\fs30 " & itemLine & "\par" & vbNewLine & "\fs20 "
 
                 ' StationItems sums quantities, not rows. For example, two rows with quantities 2
                 ' and 3 give 5.
@@ -394,13 +394,13 @@ Partial Public Class Orders
 
                         ' An optionID of 0 gets the "CO " prefix and its price, like a custom
                         ' item.
-                        If readerMod.GetValue(2) = 0 Then togName = "CO " Else togName = ""
+                        If readerMod.GetValue(2) = 0 Then optionPrefix = "CO " Else optionPrefix = ""
 
 
-                        Dim addX As String = ""
+                        Dim optionPrice As String = ""
 
                         If readerMod.GetValue(4) = 0 Then
-                            addX = Format(readerMod.GetDecimal(5), "c")
+                            optionPrice = Format(readerMod.GetDecimal(5), "c")
                         End If
 
                         'need to check for optionID = 0 is to go item name will show price change as blank.
@@ -413,11 +413,11 @@ Partial Public Class Orders
                             encodedChinese = AsciiEncode(printChinese)
 
 
-                            addX = addX & "\par" & vbNewLine & "\f1\fs40 " & " " & Cashier & encodedChinese & " \f0\fs20"
+                            optionPrice = optionPrice & "\par" & vbNewLine & "\f1\fs40 " & " " & qtySpace & encodedChinese & " \f0\fs20"
                         End If
 
 
-                        Print = Print & "\fs24 " & togName & mod_string & " " & readerMod.GetString(0) & " " & addX & "\fs20\par" & vbNewLine 'pending_options.option_name
+                        ticketRtf = ticketRtf & "\fs24 " & optionPrefix & mod_string & " " & readerMod.GetString(0) & " " & optionPrice & "\fs20\par" & vbNewLine 'pending_options.option_name
 
                     End While
 
@@ -427,7 +427,7 @@ Partial Public Class Orders
 
                 Catch ex As SqlException
                     ErrorLog.AppEventLog(ex, "")
-                    Print = Print & "\fs24 *** MODIFIERS NOT AVAILABLE ***\fs20\par" & vbNewLine
+                    ticketRtf = ticketRtf & "\fs24 *** MODIFIERS NOT AVAILABLE ***\fs20\par" & vbNewLine
                 Finally
                     connectionMod.Dispose()
                 End Try
@@ -447,20 +447,20 @@ Partial Public Class Orders
 
         ' Station Items counts only what this ticket lists. Total Items is the caller's figure for
         ' the whole order.
-        Print = Print & "\par" & vbNewLine & "\par" & vbNewLine & "Station Items: " & StationItems & "\par" & vbNewLine & "Total Items: " & totalItems & "\par" & vbNewLine & _
+        ticketRtf = ticketRtf & "\par" & vbNewLine & "\par" & vbNewLine & "Station Items: " & StationItems & "\par" & vbNewLine & "Total Items: " & totalItems & "\par" & vbNewLine & _
                     "\par" & vbNewLine & "Term: " & terminal & "\par" & vbNewLine & DateMade
 
         sql = "SELECT notes FROM orders WHERE order_id = " & orderID
 
         If Not mQuery.SelectString(sql, 0) = "" Then
-            Print = Print & "\par" & vbNewLine & "\par" & vbNewLine & "Order Notes: \par" & vbNewLine & Replace(Replace(Replace(mQuery.SelectString(sql, 0), "\", "\\"), "{", "\{"), "}", "\}")
+            ticketRtf = ticketRtf & "\par" & vbNewLine & "\par" & vbNewLine & "Order Notes: \par" & vbNewLine & Replace(Replace(Replace(mQuery.SelectString(sql, 0), "\", "\\"), "{", "\{"), "}", "\}")
         End If
 
         If Not StationActive(stationID) Then
             Return ""
         End If
 
-        Return Print
+        Return ticketRtf
 
     End Function
 
