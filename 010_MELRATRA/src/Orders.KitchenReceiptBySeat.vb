@@ -22,8 +22,8 @@ Partial Public Class Orders
         Dim itemPrice As String
         Dim itemBarcode As String
         Dim tQuery As String
-        Dim fname As String
-        Dim lname As String
+        Dim custName As String
+        Dim custPhone As String
         Dim padding As String = ""
         Dim orderTicket As String = ""
         Dim temp As String
@@ -79,13 +79,12 @@ Partial Public Class Orders
 
                 temp = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',fname)) +' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',lname)), CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',phone)) FROM customers WHERE customer_id = " & customer_id
 
-                fname = SelectString(temp, 0)
-                lname = SelectString(temp, 1)
+                custName = SelectString(temp, 0)
+                custPhone = SelectString(temp, 1)
 
-                ' The customer query returns the full name in column 0 and the phone in column 1.
-                ' So fname carries the full name, lname carries the phone, and both are printed on
-                ' separate lines.
-                orderTitle = red & chr27.Value & "|4CTakeout Order" & chr27.Value & "|N" & vbCrLf & chr27.Value & "|N" & fname & vbCrLf & lname & vbCrLf & vbCrLf & "Order should be ready at: " & padding
+                ' The customer query returns the full name in column 0 and the phone in column 1,
+                ' and both are printed on separate lines.
+                orderTitle = red & chr27.Value & "|4CTakeout Order" & chr27.Value & "|N" & vbCrLf & chr27.Value & "|N" & custName & vbCrLf & custPhone & vbCrLf & vbCrLf & "Order should be ready at: " & padding
 
                 If (Mid(padding, 7, 4) & Mid(padding, 1, 2) & Mid(padding, 4, 2) & Mid(padding, 12, 2) & Mid(padding, 15, 2)) > Format(Now.AddHours(1), "yyyyMMddHHmm") Then
                     scheduled = True
@@ -98,10 +97,10 @@ Partial Public Class Orders
 
                 temp = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',fname)) +' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',lname)), CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',phone)) FROM customers WHERE customer_id = " & customer_id
 
-                fname = SelectString(temp, 0)
-                lname = SelectString(temp, 1)
+                custName = SelectString(temp, 0)
+                custPhone = SelectString(temp, 1)
 
-                orderTitle = red & chr27.Value & "|4CTakeout Order" & chr27.Value & "|N" & vbCrLf & chr27.Value & "|N" & fname & vbCrLf & lname & vbCrLf & vbCrLf & "Order should be ready at: " & padding
+                orderTitle = red & chr27.Value & "|4CTakeout Order" & chr27.Value & "|N" & vbCrLf & chr27.Value & "|N" & custName & vbCrLf & custPhone & vbCrLf & vbCrLf & "Order should be ready at: " & padding
 
                 If (Mid(padding, 7, 4) & Mid(padding, 1, 2) & Mid(padding, 4, 2) & Mid(padding, 12, 2) & Mid(padding, 15, 2)) > Format(Now.AddHours(1), "yyyyMMddHHmm") Then
                     scheduled = True
@@ -114,8 +113,8 @@ Partial Public Class Orders
                 padding = Mid(SelectString(temp, 1), 5, 2) & "/" & Mid(SelectString(temp, 1), 7, 2) & "/" & Mid(SelectString(temp, 1), 1, 4) & " " & Mid(SelectString(temp, 1), 9, 2) & ":" & Mid(SelectString(temp, 1), 11, 2)
 
                 temp = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',fname)) +' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',lname)), CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',phone)) FROM customers WHERE customer_id = " & customer_id
-                fname = SelectString(temp, 0)
-                lname = SelectString(temp, 1)
+                custName = SelectString(temp, 0)
+                custPhone = SelectString(temp, 1)
 
                 ' Column 0 joins both street lines. Column 1 is "city, state zip", with the zip
                 ' cut to five characters.
@@ -123,7 +122,7 @@ Partial Public Class Orders
 
                 Dim address As String = SelectString(temp, 0) & vbCrLf & SelectString(temp, 1)
 
-                orderTitle = red & chr27.Value & "|4CDelivery Order" & chr27.Value & "|N" & vbCrLf & chr27.Value & "|N" & fname & vbCrLf & lname & vbCrLf & address & vbCrLf & "Order should be ready at: " & padding
+                orderTitle = red & chr27.Value & "|4CDelivery Order" & chr27.Value & "|N" & vbCrLf & chr27.Value & "|N" & custName & vbCrLf & custPhone & vbCrLf & address & vbCrLf & "Order should be ready at: " & padding
 
                 If (Mid(padding, 7, 4) & Mid(padding, 1, 2) & Mid(padding, 4, 2) & Mid(padding, 12, 2) & Mid(padding, 15, 2)) > Format(Now.AddHours(1), "yyyyMMddHHmm") Then
                     scheduled = True
@@ -136,14 +135,14 @@ Partial Public Class Orders
                 padding = Mid(SelectString(temp, 1), 5, 2) & "/" & Mid(SelectString(temp, 1), 7, 2) & "/" & Mid(SelectString(temp, 1), 1, 4) & " " & Mid(SelectString(temp, 1), 9, 2) & ":" & Mid(SelectString(temp, 1), 11, 2)
 
                 temp = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',fname)) +' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',lname)), CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',phone)) FROM customers WHERE customer_id = " & customer_id
-                fname = SelectString(temp, 0)
-                lname = SelectString(temp, 1)
+                custName = SelectString(temp, 0)
+                custPhone = SelectString(temp, 1)
 
                 temp = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',address1)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',address2)), city + ', ' + state + ' ' + CONVERT(varchar(5), zipcode) FROM customers_addresses WHERE address_id = " & address_id
 
                 Dim address As String = SelectString(temp, 0) & vbCrLf & SelectString(temp, 1)
 
-                orderTitle = red & chr27.Value & "|4CDelivery Order" & chr27.Value & "|N" & vbCrLf & chr27.Value & "|N" & fname & vbCrLf & lname & vbCrLf & address & vbCrLf & "Order should be ready at: " & padding
+                orderTitle = red & chr27.Value & "|4CDelivery Order" & chr27.Value & "|N" & vbCrLf & chr27.Value & "|N" & custName & vbCrLf & custPhone & vbCrLf & address & vbCrLf & "Order should be ready at: " & padding
 
                 If (Mid(padding, 7, 4) & Mid(padding, 1, 2) & Mid(padding, 4, 2) & Mid(padding, 12, 2) & Mid(padding, 15, 2)) > Format(Now.AddHours(1), "yyyyMMddHHmm") Then
                     scheduled = True
@@ -163,14 +162,14 @@ Partial Public Class Orders
                 'FOR HERE
                 temp = "SELECT customer_id FROM orders_pending WHERE id = " & orderID
 
-                ' Only customer_id values above 3 get a name lookup. For 3 and below fname stays
+                ' Only customer_id values above 3 get a name lookup. For 3 and below custName stays
                 ' unset and the title line ends after the size code.
                 If SelectInteger(temp, 0) > 3 Then
                     temp = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',fname)), CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',lname)) FROM customers WHERE customer_id = " & SelectInteger(temp, 0)
-                    fname = SelectString(temp, 0) & " " & SelectString(temp, 1)
+                    custName = SelectString(temp, 0) & " " & SelectString(temp, 1)
                 End If
 
-                orderTitle = red & chr27.Value & "|4CFor Here" & chr27.Value & "|N" & vbCrLf & chr27.Value & "|4C" & fname
+                orderTitle = red & chr27.Value & "|4CFor Here" & chr27.Value & "|N" & vbCrLf & chr27.Value & "|4C" & custName
 
 
             Case "G"
@@ -180,10 +179,10 @@ Partial Public Class Orders
 
                 If SelectInteger(temp, 0) > 3 Then
                     temp = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',fname)), CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',lname)) FROM customers WHERE customer_id = " & SelectInteger(temp, 0)
-                    fname = SelectString(temp, 0) & " " & SelectString(temp, 1)
+                    custName = SelectString(temp, 0) & " " & SelectString(temp, 1)
                 End If
 
-                orderTitle = red & chr27.Value & "|4CTo Go" & chr27.Value & "|N" & vbCrLf & chr27.Value & "|4C" & fname
+                orderTitle = red & chr27.Value & "|4CTo Go" & chr27.Value & "|N" & vbCrLf & chr27.Value & "|4C" & custName
 
             Case "U"
                 orderTitle = red & chr27.Value & "|4CDrive Thru" & chr27.Value & "|N"
