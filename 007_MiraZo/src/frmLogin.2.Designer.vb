@@ -1,4 +1,0 @@
-Partial Class frmLogin
-    Inherits System.Windows.Forms.Form
-
-End Class
