@@ -338,10 +338,10 @@ L0:
     Function CreateSlip(ByVal custName As String, ByVal cardNum As String, _
     ByVal authCode As String, ByVal transID As Integer, ByVal orderID As Integer, _
     ByVal ticketID As Integer, ByVal total As Decimal, ByVal result As String, ByVal copy As String)
-        Dim FixedLen As New VB6.FixedLengthString(1)
+        Dim esc As New VB6.FixedLengthString(1)
         Dim adjust, timeZone, slipString As String
         Dim userid As Integer
-        FixedLen.Value = Chr(27)
+        esc.Value = Chr(27)
         userid = formMain._UserID
         mSQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',fname)) AS fname FROM employees WHERE employee_id = '" & userid & "'"
         Dim userName As String = mQuery.SelectString(mSQL, 0)
@@ -353,7 +353,7 @@ L0:
         Dim options, receiptLine As String
         options = mQuery.SelectString(mSQL, 3)
         receiptLine = mQuery.SelectString(mSQL, 4)
-        slipString = FixedLen.Value + "|cA" + FixedLen.Value + "|bC" + restName + vbCrLf + address1 + vbCrLf + address2 + vbCrLf + vbCrLf
+        slipString = esc.Value + "|cA" + esc.Value + "|bC" + restName + vbCrLf + address1 + vbCrLf + address2 + vbCrLf + vbCrLf
         Try
             ' Keeps only the last 4 digits. The slip shows 11 X's in front of them.
             cardNum = cardNum.Substring(cardNum.Length - 4)
@@ -361,10 +361,10 @@ L0:
         End Try
         formMain.cardholder_name = custName
         formMain.last4 = cardNum
-        slipString = slipString & FixedLen.Value & "|NOrder Number: " & orderID & vbCrLf & "Ticket Number: " & ticketID & vbCrLf & vbCrLf & "Status: " & result & vbCrLf & "Card Member: " & custName & vbCrLf & "Card Number: XXXXXXXXXXX" & cardNum & vbCrLf & "Trans ID: " & transID & vbCrLf & "Auth Code: " & authCode & vbCrLf & "Date/Time: " & Format(Now, "g") & vbCrLf & "Server: " & userName & vbCrLf & vbCrLf
-        slipString = slipString + FixedLen.Value + "|rAAUTHORIZED TOTAL: " + String.Format("{0:c}", total) + vbCrLf + vbCrLf
-        slipString = slipString + FixedLen.Value + "|NSIGNATURE: ______________________________" + vbCrLf + vbCrLf + FixedLen.Value + "|cA" + copy + " COPY"
-        slipString = slipString + FixedLen.Value + "|fP"
+        slipString = slipString & esc.Value & "|NOrder Number: " & orderID & vbCrLf & "Ticket Number: " & ticketID & vbCrLf & vbCrLf & "Status: " & result & vbCrLf & "Card Member: " & custName & vbCrLf & "Card Number: XXXXXXXXXXX" & cardNum & vbCrLf & "Trans ID: " & transID & vbCrLf & "Auth Code: " & authCode & vbCrLf & "Date/Time: " & Format(Now, "g") & vbCrLf & "Server: " & userName & vbCrLf & vbCrLf
+        slipString = slipString + esc.Value + "|rAAUTHORIZED TOTAL: " + String.Format("{0:c}", total) + vbCrLf + vbCrLf
+        slipString = slipString + esc.Value + "|NSIGNATURE: ______________________________" + vbCrLf + vbCrLf + esc.Value + "|cA" + copy + " COPY"
+        slipString = slipString + esc.Value + "|fP"
         Return slipString
     End Function
 
