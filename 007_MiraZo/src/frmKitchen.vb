@@ -253,8 +253,8 @@ Public Class frmKitchen
         If Query.GetSetting("printer_expo", "settings_pos", False, "") <> "" And Query.GetSetting("expo_immediate", "settings_pos", False, "") = "Y" Then
             Dim mReceiptExpo As String = orders.CreateKitchenReceiptExpo(Query.GetSetting("restName", "settings_pos", False, ""), 30, orderID, formMain._Method, "Expediter", formMain._UserID, My.Settings.terminal, kitchen_id, rePrint, "0", formMain.tableID, True, "", "")
             Dim tempPrinter As String = Query.GetSetting("printer_expo", "settings_pos", False, "")
-            Dim mStartFile = New VB6.FixedLengthString(1)
-            mStartFile.Value = Chr(27)
+            Dim esc = New VB6.FixedLengthString(1)
+            esc.Value = Chr(27)
             If mReceiptExpo <> "" Then
                 mSQL = "SELECT MAX(seq_num) FROM orders_kitchen_sequence WHERE printer_name = '" & Replace(tempPrinter, "'", "''") & "'"
                 ' Expo tickets are numbered per printer: the next number is the highest stored
@@ -264,7 +264,7 @@ Public Class frmKitchen
                 mSQL = "INSERT INTO orders_kitchen_sequence (printer_name, seq_num) VALUES ('" & Replace(tempPrinter, "'", "''") & "'," & nextPrt & ")"
                 Query.NonQuery(mSQL)
                 ' The header line with the sequence number goes in front of the receipt body.
-                mReceiptExpo = mStartFile.Value & "|cA" & mStartFile.Value & "|bC" & mStartFile.Value & "|4C #" & nextPrt & vbCrLf & mReceiptExpo
+                mReceiptExpo = esc.Value & "|cA" & esc.Value & "|bC" & esc.Value & "|4C #" & nextPrt & vbCrLf & mReceiptExpo
                 printer.Print(Query.GetSetting("printer_expo", "settings_pos", False, ""), mReceiptExpo, My.Settings.terminal, "", "N", kitchen_id)
             End If
         End If
