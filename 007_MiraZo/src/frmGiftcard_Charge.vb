@@ -286,11 +286,11 @@ L0:
 
     Function CreateSlip(ByVal custName As String, ByVal cardNum As String, ByVal authCode As String, ByVal transID As Integer, ByVal orderID As Integer, ByVal ticketID As Integer, ByVal total As Decimal, ByVal result As String, ByVal copy As String, ByVal balance As Decimal)
 
-        Dim r As New Compatibility.VB6.FixedLengthString(1)
+        Dim esc As New Compatibility.VB6.FixedLengthString(1)
         Dim slip As String
         Dim address1 As String
         Dim address2 As String
-        r.Value = Chr(27)
+        esc.Value = Chr(27)
         Dim _server As Integer
         If mServerID <> 0 Then
             _server = mServerID
@@ -304,7 +304,7 @@ L0:
         address1 = mQuery.SelectString(mSQL, 1)
         address2 = mQuery.SelectString(mSQL, 2)
 
-        slip = r.Value & "|cA" & r.Value & "|bC" & restName & vbNewLine _
+        slip = esc.Value & "|cA" & esc.Value & "|bC" & restName & vbNewLine _
                            & address1 & vbNewLine _
                            & address2 & vbNewLine _
                 & vbNewLine
@@ -314,9 +314,9 @@ L0:
         Catch
         End Try
         If formMain._Method = "V" Then
-            slip = slip & r.Value & "|cA" & r.Value & "|4CDELIVERY ORDER" & vbNewLine & vbNewLine
+            slip = slip & esc.Value & "|cA" & esc.Value & "|4CDELIVERY ORDER" & vbNewLine & vbNewLine
         End If
-        slip = slip & r.Value & "|cA" & r.Value & "|4C*** GIFTCARD ***" & vbNewLine & vbNewLine & r.Value & "|NOrder Number: " & orderID & vbNewLine & _
+        slip = slip & esc.Value & "|cA" & esc.Value & "|4C*** GIFTCARD ***" & vbNewLine & vbNewLine & esc.Value & "|NOrder Number: " & orderID & vbNewLine & _
                    "Ticket Number: " & ticketID & vbNewLine & vbNewLine & _
                   "Status: " & result & vbNewLine & _
                   "Card Number: XXXXXXXXXXXX" & cardNum & vbNewLine & _
@@ -333,29 +333,29 @@ L0:
                 slip = slip & mQuery.GetSettingNum("gratuity_amt", "settings_pos") * 100 & "% Gratuity was added to this ticket." & vbNewLine & vbNewLine
             End If
         End If
-        slip = slip & r.Value & "|rASUBTOTAL: " & String.Format("{0:c}", total) & vbNewLine & vbNewLine
+        slip = slip & esc.Value & "|rASUBTOTAL: " & String.Format("{0:c}", total) & vbNewLine & vbNewLine
         mSQL = "SELECT credit_tip_show FROM settings_pos"
         If mQuery.SelectString(mSQL, 0) <> "N" Then
             slip = slip & "TIP: ______________" & vbNewLine & vbNewLine & "TOTAL: ______________" & vbNewLine & vbNewLine
         End If
-        slip = slip & r.Value & "|NSIGNATURE: ______________________________" & vbNewLine & vbNewLine & _
-                   r.Value & "|cA" & copy & " COPY"
-        slip = slip & r.Value & "|fP"
+        slip = slip & esc.Value & "|NSIGNATURE: ______________________________" & vbNewLine & vbNewLine & _
+                   esc.Value & "|cA" & copy & " COPY"
+        slip = slip & esc.Value & "|fP"
         Return slip
     End Function
 
     Function CreateDeclinedSlip(ByVal custName As String, ByVal cardNum As String, ByVal authCode As String, ByVal transID As Integer, ByVal orderID As Integer, ByVal ticketID As Integer, ByVal result As String, ByVal copy As String)
 
-        Dim r As New Compatibility.VB6.FixedLengthString(1)
+        Dim esc As New Compatibility.VB6.FixedLengthString(1)
         Dim slip As String
-        r.Value = Chr(27)
+        esc.Value = Chr(27)
         Dim reason As String
         mSQL = "SELECT restName, address1 + ' ' + address2 AS address1, city + ', ' + state + ' ' + CONVERT(varchar(5), zipcode) AS address2 FROM settings_pos"
         Dim restName = mQuery.SelectString(mSQL, 0)
         Dim address1 = mQuery.SelectString(mSQL, 1)
         Dim address2 = mQuery.SelectString(mSQL, 2)
 
-        slip = r.Value & "|cA" & r.Value & "|bC" & restName & vbNewLine _
+        slip = esc.Value & "|cA" & esc.Value & "|bC" & restName & vbNewLine _
                          & address1 & vbNewLine _
                          & address2 & vbNewLine & vbNewLine
 
@@ -369,15 +369,15 @@ L0:
         Else
             reason = authCode
         End If
-        slip = slip & r.Value & "|cA" & r.Value & "|4CUNSUCCESSFUL" & vbNewLine & "TRANSACTION" & vbNewLine & vbNewLine & _
-               r.Value & "|N" & r.Value & "|bCStatus: " & result & vbNewLine & "Reason: " & reason & vbNewLine & vbNewLine & _
-               r.Value & "|NOrder Number: " & orderID & vbNewLine & _
+        slip = slip & esc.Value & "|cA" & esc.Value & "|4CUNSUCCESSFUL" & vbNewLine & "TRANSACTION" & vbNewLine & vbNewLine & _
+               esc.Value & "|N" & esc.Value & "|bCStatus: " & result & vbNewLine & "Reason: " & reason & vbNewLine & vbNewLine & _
+               esc.Value & "|NOrder Number: " & orderID & vbNewLine & _
                    "Ticket Number: " & ticketID & vbNewLine & vbNewLine & _
                   "Card Member: " & custName & vbNewLine & _
                   "Card Number: XXXXXXXXXXXX" & cardNum & vbNewLine & _
                   "Trans ID: " & transID & vbNewLine & _
                   "Date/Time: " & Format(Now, "g") & vbNewLine
-        slip = slip & r.Value & "|fP"
+        slip = slip & esc.Value & "|fP"
         Return slip
 
     End Function
