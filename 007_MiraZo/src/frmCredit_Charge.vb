@@ -526,8 +526,8 @@ L0:
 
     Public Function CreateSlipDetailed(ByVal custName As String, ByVal cardNum As String, ByVal authCode As String, ByVal transID As Integer, ByVal orderID As Integer, _
                              ByVal ticketID As Integer, ByVal totalCharged As Decimal, ByVal result As String, ByVal copy As String, ByVal showTip As Boolean)
-        Dim receiptString As New FixedLengthString(1)
-        receiptString.Value = Chr(27)
+        Dim esc As New FixedLengthString(1)
+        esc.Value = Chr(27)
         Dim address1, address2, address3 As String
         Dim orderType As String
         Dim orderInfo As String
@@ -539,25 +539,25 @@ L0:
         Dim customLine As String = mQuery.SelectString(mSQL, 4)
 
         'Header
-        If mQuery.GetSetting("print_address", "settings_pos", False, "") = "Y" Then address3 = receiptString.Value & "|cA" & receiptString.Value & "|bC" & restName & vbNewLine & address1 & vbNewLine & address2 & vbNewLine & mQuery.GetSetting("restPhone", "settings_pos", False, "") & vbNewLine & vbNewLine
+        If mQuery.GetSetting("print_address", "settings_pos", False, "") = "Y" Then address3 = esc.Value & "|cA" & esc.Value & "|bC" & restName & vbNewLine & address1 & vbNewLine & address2 & vbNewLine & mQuery.GetSetting("restPhone", "settings_pos", False, "") & vbNewLine & vbNewLine
 
         Select Case formMain._Method 'Dine-In etc
             Case "D"
                 orderType = "Dine In Order"
             Case "T"
-                orderType = receiptString.Value & "|NTakeout Order" & vbNewLine
+                orderType = esc.Value & "|NTakeout Order" & vbNewLine
             Case "V"
-                orderType = receiptString.Value & "|NDelivery Order" & vbNewLine
+                orderType = esc.Value & "|NDelivery Order" & vbNewLine
             Case "L"
                 orderType = "Table Service Order"
             Case "R"
                 orderType = "Bar Order"
             Case "F"
-                orderType = "For Here" & receiptString.Value & "|N"
+                orderType = "For Here" & esc.Value & "|N"
             Case "G"
-                orderType = "To Go" & receiptString.Value & "|N"
+                orderType = "To Go" & esc.Value & "|N"
             Case "U"
-                orderType = "Drive Thru" & receiptString.Value & "|N"
+                orderType = "Drive Thru" & esc.Value & "|N"
             Case Else
                 orderType = ""
         End Select
@@ -605,14 +605,14 @@ L0:
                 Case Else
             End Select
 
-            orderInfo = MakePrintString(42, "Order #:", receiptString.Value & "|bC" & receiptString.Value & "|4C" & shortOID) & receiptString.Value & "|N" & vbNewLine & vbNewLine
+            orderInfo = MakePrintString(42, "Order #:", esc.Value & "|bC" & esc.Value & "|4C" & shortOID) & esc.Value & "|N" & vbNewLine & vbNewLine
 
         End If
 
-        address3 = address3 & receiptString.Value & "|N" & orderType & vbNewLine & orderInfo
+        address3 = address3 & esc.Value & "|N" & orderType & vbNewLine & orderInfo
 
         If InStr(Security.returnConnStr(""), "melratra_trainer") Then
-            address3 = address3 & vbNewLine & receiptString.Value & "|cA*** TRAINING MODE ***" & vbNewLine & vbNewLine & receiptString.Value & "|N"
+            address3 = address3 & vbNewLine & esc.Value & "|cA*** TRAINING MODE ***" & vbNewLine & vbNewLine & esc.Value & "|N"
         End If
 
         Dim itemCnt As Integer
@@ -664,11 +664,11 @@ L0:
         address3 = address3 & MakePrintString(lRecLineChars, "     Credit Paid:", String.Format("{0:c}", totalCharged)) & vbNewLine
         address3 = address3 & MakePrintString(lRecLineChars, "     Balance:", String.Format("{0:c}", mPreBalance - totalCharged)) & vbNewLine & vbNewLine
 
-        address3 = address3 & receiptString.Value & "|cATotal Items: " & itemCnt & vbNewLine & vbNewLine
+        address3 = address3 & esc.Value & "|cATotal Items: " & itemCnt & vbNewLine & vbNewLine
 
         'Display coupons used
         If Not cart.getDiscount(orderID, ticketID) <= 0 Then
-            Dim couponString As String = receiptString.Value & "|bC" & receiptString.Value & "|uCCoupons Used" & vbNewLine
+            Dim couponString As String = esc.Value & "|bC" & esc.Value & "|uCCoupons Used" & vbNewLine
             mSQL = "SELECT title FROM coupons_advanced WHERE coupon_id IN (SELECT coupon_id FROM orders_coupons WHERE order_id = " & orderID & " AND ticket_id = " & ticketID & ")"
             mConn = New SqlConnection(mConnString)
             Try
@@ -677,7 +677,7 @@ L0:
                 mCommand = New SqlCommand(mSQL, mConn)
                 mReader = mCommand.ExecuteReader()
                 While mReader.Read
-                    couponString = couponString & receiptString.Value & "|N" & mReader.GetString(0) & vbNewLine
+                    couponString = couponString & esc.Value & "|N" & mReader.GetString(0) & vbNewLine
                 End While
                 mReader.Close()
                 mCommand.Dispose()
@@ -705,9 +705,9 @@ L0:
         Catch
         End Try
 
-        If formMain._Method = "V" Then address3 = address3 & receiptString.Value & "|cA" & receiptString.Value & "|4CDELIVERY ORDER" & vbNewLine & vbNewLine
+        If formMain._Method = "V" Then address3 = address3 & esc.Value & "|cA" & esc.Value & "|4CDELIVERY ORDER" & vbNewLine & vbNewLine
 
-        address3 = address3 & receiptString.Value & "|NOrder Number: " & orderID & vbNewLine & _
+        address3 = address3 & esc.Value & "|NOrder Number: " & orderID & vbNewLine & _
         "Ticket Number: " & ticketID & vbNewLine & vbNewLine & _
         "Status: " & result & vbNewLine & _
         "Card Member: " & custName & vbNewLine & _
@@ -732,13 +732,13 @@ L0:
             sigSpace = ""
         End If
 
-        address3 = address3 & receiptString.Value & "|rA" & totStr & ": " & String.Format("{0:c}", totalCharged) & "   " & vbNewLine & vbNewLine
+        address3 = address3 & esc.Value & "|rA" & totStr & ": " & String.Format("{0:c}", totalCharged) & "   " & vbNewLine & vbNewLine
 
         mSQL = "SELECT credit_tip_show FROM settings_pos"
-        If (Not mQuery.SelectString(mSQL, 0) = "N") And showTip Then address3 = address3 & receiptString.Value & "|rATIP: ______________" & vbNewLine & vbNewLine & _
-                                                        receiptString.Value & "|rATOTAL: ______________" & vbNewLine & vbNewLine
-        If mQuery.GetSetting("credit_sig_show", "settings_pos", False, "") = "Y" And showTip Then address3 = address3 & receiptString.Value & "|NSIGNATURE: ______________________" & sigSpace & vbNewLine & vbNewLine
-        address3 = address3 & receiptString.Value & "|cA" & copy & " COPY" & vbNewLine & vbNewLine
+        If (Not mQuery.SelectString(mSQL, 0) = "N") And showTip Then address3 = address3 & esc.Value & "|rATIP: ______________" & vbNewLine & vbNewLine & _
+                                                        esc.Value & "|rATOTAL: ______________" & vbNewLine & vbNewLine
+        If mQuery.GetSetting("credit_sig_show", "settings_pos", False, "") = "Y" And showTip Then address3 = address3 & esc.Value & "|NSIGNATURE: ______________________" & sigSpace & vbNewLine & vbNewLine
+        address3 = address3 & esc.Value & "|cA" & copy & " COPY" & vbNewLine & vbNewLine
 
         Dim termID As String = "Term: " & My.Settings.terminal
         Dim dateDisplay As String = Format(Now, "g")
@@ -747,7 +747,7 @@ L0:
 
         If mQuery.GetSetting("receipt_box", "settings_pos", False, "") = "Y" Then
 
-            address3 = address3 & receiptString.Value & "|N" & "******************************************" & vbNewLine & MakePrintString(lRecLineChars, "*", "*")
+            address3 = address3 & esc.Value & "|N" & "******************************************" & vbNewLine & MakePrintString(lRecLineChars, "*", "*")
             mSQL = "SELECT line_text FROM receipt_lines ORDER BY line_num"
             Try
                 mConn = New SqlConnection(mConnString)
@@ -775,7 +775,7 @@ L0:
             End Try
             address3 = address3 & MakePrintString(lRecLineChars, "*", "*") & vbNewLine & "******************************************" & vbNewLine
         End If
-        address3 = address3 & vbNewLine & receiptString.Value & "|fP" 'Close up the slip 
+        address3 = address3 & vbNewLine & esc.Value & "|fP" 'Close up the slip 
 
         Return address3
 
@@ -784,15 +784,15 @@ L0:
     Private Sub ShowReceiptItems(ByVal orderID As Integer, ByVal ticketID As Integer, ByRef receiptStr As String, ByRef cnt As Integer)
 
         Dim lRecLineChars As Integer = 42
-        Dim receiptString As New FixedLengthString(1)
+        Dim esc As New FixedLengthString(1)
         Dim showOptions As String = mQuery.GetSetting("show_options", "settings_pos", False, "")
 
         Dim itemHdr As String = "QTY  ITEM"
         Dim priceHdr As String = "PRICE"
 
-        receiptString.Value = Chr(27)
+        esc.Value = Chr(27)
 
-        receiptStr = receiptStr & receiptString.Value & "|uC" & receiptString.Value & "|bC" & MakePrintString(lRecLineChars, itemHdr, priceHdr) & receiptString.Value & "|N" & vbNewLine
+        receiptStr = receiptStr & esc.Value & "|uC" & esc.Value & "|bC" & MakePrintString(lRecLineChars, itemHdr, priceHdr) & esc.Value & "|N" & vbNewLine
         Dim prevSpecial As Integer = 0
         Dim whereTicket As String = ""
         If Not ticketID = 0 Then whereTicket = " AND ticket = " & ticketID & ""
@@ -851,7 +851,7 @@ L0:
                     menuName = mQuery.SelectString(mSQL, 0)
 
                     mSQL = "SELECT SUM(price) FROM pending_order WHERE special_id = '" & mReader.GetValue(6) & "'"
-                    receiptStr = receiptStr & receiptString.Value & "|bC" & MakePrintString(lRecLineChars, menuName, Format(mQuery.SelectDecimal(mSQL, 0), "c")) & vbNewLine & receiptString.Value & "|N" 'Put menu name here if it changes
+                    receiptStr = receiptStr & esc.Value & "|bC" & MakePrintString(lRecLineChars, menuName, Format(mQuery.SelectDecimal(mSQL, 0), "c")) & vbNewLine & esc.Value & "|N" 'Put menu name here if it changes
 
 
                 End If
@@ -930,8 +930,8 @@ L0:
 
     Public Function CreateSlip(ByVal custName As String, ByVal cardNum As String, ByVal authCode As String, ByVal transID As Integer, ByVal orderID As Integer, ByVal ticketID As Integer, _
                                ByVal total As Decimal, ByVal result As String, ByVal copy As String, ByVal showTip As Boolean)
-        Dim receiptString As New FixedLengthString(1)
-        receiptString.Value = Chr(27)
+        Dim esc As New FixedLengthString(1)
+        esc.Value = Chr(27)
 
         Dim servName As String
         Dim serverID As Integer
@@ -948,16 +948,16 @@ L0:
         restName = mQuery.SelectString(mSQL, 0)
         address1 = mQuery.SelectString(mSQL, 1)
         address2 = mQuery.SelectString(mSQL, 2)
-        address3 = receiptString.Value & "|cA" & receiptString.Value & "|bC" & restName & vbNewLine & address1 & vbNewLine & address2 & vbNewLine & mQuery.GetSetting("restPhone", "settings_pos", False, "") & vbNewLine & vbNewLine
+        address3 = esc.Value & "|cA" & esc.Value & "|bC" & restName & vbNewLine & address1 & vbNewLine & address2 & vbNewLine & mQuery.GetSetting("restPhone", "settings_pos", False, "") & vbNewLine & vbNewLine
 
         Try
             cardNum = cardNum.Substring(cardNum.Length - 4, 4)
         Catch
         End Try
 
-        If formMain._Method = "V" Then address3 = address3 & receiptString.Value & "|cA" & receiptString.Value & "|4CDELIVERY ORDER" & vbNewLine & vbNewLine
+        If formMain._Method = "V" Then address3 = address3 & esc.Value & "|cA" & esc.Value & "|4CDELIVERY ORDER" & vbNewLine & vbNewLine
 
-        address3 = address3 & receiptString.Value & "|NOrder Number: " & orderID & vbNewLine & _
+        address3 = address3 & esc.Value & "|NOrder Number: " & orderID & vbNewLine & _
         "Ticket Number: " & ticketID & vbNewLine & vbNewLine & _
         "Status: " & result & vbNewLine & _
         "Card Member: " & custName & vbNewLine & _
@@ -980,25 +980,25 @@ L0:
             totStr = "SUBTTL"
             space = ""
         End If
-        address3 = address3 & receiptString.Value & "|rA" & totStr & ": " & String.Format("{0:c}", total) & "   " & vbNewLine & vbNewLine
+        address3 = address3 & esc.Value & "|rA" & totStr & ": " & String.Format("{0:c}", total) & "   " & vbNewLine & vbNewLine
 
         mSQL = "SELECT credit_tip_show FROM settings_pos"
-        If (Not mQuery.SelectString(mSQL, 0) = "N") And showTip Then address3 = address3 & receiptString.Value & "|rATIP: ______________" & vbNewLine & vbNewLine & _
-                                                        receiptString.Value & "|rATOTAL: ______________" & vbNewLine & vbNewLine
-        If mQuery.GetSetting("credit_sig_show", "settings_pos", False, "") = "Y" And showTip Then address3 = address3 & receiptString.Value & "|NSIGNATURE: ______________________" & space & vbNewLine & vbNewLine
-        If mQuery.GetSetting("credit_email", "settings_pos", False, "") = "Y" And showTip Then address3 = address3 & receiptString.Value & "|NEMAIL: ______________________" & space & vbNewLine & vbNewLine
+        If (Not mQuery.SelectString(mSQL, 0) = "N") And showTip Then address3 = address3 & esc.Value & "|rATIP: ______________" & vbNewLine & vbNewLine & _
+                                                        esc.Value & "|rATOTAL: ______________" & vbNewLine & vbNewLine
+        If mQuery.GetSetting("credit_sig_show", "settings_pos", False, "") = "Y" And showTip Then address3 = address3 & esc.Value & "|NSIGNATURE: ______________________" & space & vbNewLine & vbNewLine
+        If mQuery.GetSetting("credit_email", "settings_pos", False, "") = "Y" And showTip Then address3 = address3 & esc.Value & "|NEMAIL: ______________________" & space & vbNewLine & vbNewLine
         If mQuery.GetSetting("suggested_tip", "settings_pos", False, "") = "Y" Then
             Dim tip1 As Decimal = total * mQuery.GetSettingNum("suggested_tip1", "settings_pos")
             Dim tip2 As Decimal = total * mQuery.GetSettingNum("suggested_tip2", "settings_pos")
             Dim tip3 As Decimal = total * mQuery.GetSettingNum("suggested_tip3", "settings_pos")
-            address3 = address3 & receiptString.Value & "|cA* * * * * * Suggested Tips * * * * * *" & vbNewLine
-            address3 = address3 & receiptString.Value & "|N" & MakePrintString(42, mQuery.GetSettingNum("suggested_tip1", "settings_pos") * 100 & "%", Format(tip1, "c")) & vbNewLine
-            address3 = address3 & receiptString.Value & "|N" & MakePrintString(42, mQuery.GetSettingNum("suggested_tip2", "settings_pos") * 100 & "%", Format(tip2, "c")) & vbNewLine
-            address3 = address3 & receiptString.Value & "|N" & MakePrintString(42, mQuery.GetSettingNum("suggested_tip3", "settings_pos") * 100 & "%", Format(tip3, "c")) & vbNewLine & vbNewLine
+            address3 = address3 & esc.Value & "|cA* * * * * * Suggested Tips * * * * * *" & vbNewLine
+            address3 = address3 & esc.Value & "|N" & MakePrintString(42, mQuery.GetSettingNum("suggested_tip1", "settings_pos") * 100 & "%", Format(tip1, "c")) & vbNewLine
+            address3 = address3 & esc.Value & "|N" & MakePrintString(42, mQuery.GetSettingNum("suggested_tip2", "settings_pos") * 100 & "%", Format(tip2, "c")) & vbNewLine
+            address3 = address3 & esc.Value & "|N" & MakePrintString(42, mQuery.GetSettingNum("suggested_tip3", "settings_pos") * 100 & "%", Format(tip3, "c")) & vbNewLine & vbNewLine
         End If
 
-        address3 = address3 & receiptString.Value & "|cA" & copy & " COPY"
-        address3 = address3 & vbNewLine & receiptString.Value & "|fP" 'Close up the slip 
+        address3 = address3 & esc.Value & "|cA" & copy & " COPY"
+        address3 = address3 & vbNewLine & esc.Value & "|fP" 'Close up the slip 
 
         Return address3
 
@@ -1007,15 +1007,15 @@ L0:
     Public Function CreateDeclinedSlip(ByVal custName As String, ByVal cardNum As String, ByVal authCode As String, ByVal transID As Integer, ByVal orderID As Integer, _
                                         ByVal ticketID As Integer, ByVal result As String, ByVal copy As String)
 
-        Dim receiptString As New FixedLengthString(1)
-        receiptString.Value = Chr(27)
+        Dim esc As New FixedLengthString(1)
+        esc.Value = Chr(27)
 
         Dim restName, address1, address2, address3 As String
         mSQL = "SELECT restName, address1 + ' ' + address2 AS address1, city + ', ' + state + ' ' + CONVERT(varchar(5), zipcode) AS address2 FROM settings_pos"
         restName = mQuery.SelectString(mSQL, 0)
         address1 = mQuery.SelectString(mSQL, 1)
         address2 = mQuery.SelectString(mSQL, 2)
-        address3 = receiptString.Value & "|cA" & receiptString.Value & "|bC" & restName & vbNewLine & address1 & vbNewLine & address2 & vbNewLine & mQuery.GetSetting("restPhone", "settings_pos", False, "") & vbNewLine & vbNewLine
+        address3 = esc.Value & "|cA" & esc.Value & "|bC" & restName & vbNewLine & address1 & vbNewLine & address2 & vbNewLine & mQuery.GetSetting("restPhone", "settings_pos", False, "") & vbNewLine & vbNewLine
 
         Try
             cardNum = cardNum.Substring(cardNum.Length - 4, 4)
@@ -1029,8 +1029,8 @@ L0:
             reason = authCode
         End If
 
-        address3 = address3 & receiptString.Value & "|cA" & receiptString.Value & "|4CUNSUCCESSFUL" & vbNewLine & "TRANSACTION" & vbNewLine & vbNewLine
-        address3 = address3 & receiptString.Value & "|N" & receiptString.Value & "|bCStatus: " & result & vbNewLine & "Reason: " & reason & vbNewLine & vbNewLine & receiptString.Value & _
+        address3 = address3 & esc.Value & "|cA" & esc.Value & "|4CUNSUCCESSFUL" & vbNewLine & "TRANSACTION" & vbNewLine & vbNewLine
+        address3 = address3 & esc.Value & "|N" & esc.Value & "|bCStatus: " & result & vbNewLine & "Reason: " & reason & vbNewLine & vbNewLine & esc.Value & _
         "|NOrder Number: " & orderID & vbNewLine & _
         "Ticket Number: " & ticketID & vbNewLine & vbNewLine & _
         "Card Member: " & custName & vbNewLine & _
@@ -1038,7 +1038,7 @@ L0:
         "Trans ID: " & transID & vbNewLine & _
         "Date/Time: " & Format(Now, "g") & vbNewLine
 
-        address3 = address3 & receiptString.Value & "|fP" 'Close up the slip 
+        address3 = address3 & esc.Value & "|fP" 'Close up the slip 
 
         Return address3
 
