@@ -155,7 +155,7 @@ Public Class frmFinger_Capture
     Private Sub _MakeReport(ByVal status)
         ' CR+LF puts each report on its own line. StatusText is hidden by default, so this log is
         ' not visible.
-        Me.StatusText.AppendText(status + Chr(13) + Chr(10))
+        Me.StatusText.AppendText(status + vbCrLf)
     End Sub
 
     Protected Sub DrawPicture(ByVal bmp)
