@@ -24,8 +24,7 @@ Public Class frmKeyboard
         btnQ.Click, btnW.Click, btnE.Click, btnR.Click, btnT.Click, btnY.Click, btnU.Click, btnI.Click, btnO.Click, btnP.Click, _
         btnA.Click, btnS.Click, btnD.Click, btnF.Click, btnG.Click, btnH.Click, btnJ.Click, btnK.Click, btnL.Click, btnQuote.Click, _
         btnZ.Click, btnX.Click, btnC.Click, btnV.Click, btnB.Click, btnN.Click, btnM.Click, btnComma.Click, btnDot.Click, btnDash.Click
-        Dim k As String = CType(sender, Button).Text
-        txtDisplay.Text &= k
+        txtDisplay.Text &= CType(sender, Button).Text
     End Sub
 
     Private Sub btnShift_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnShift.Click
