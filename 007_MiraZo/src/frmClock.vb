@@ -170,13 +170,13 @@ Public Class frmClock
 
                 If notShown = False Then
                     Select Case Date.Now.DayOfWeek
-                        Case 1 : dayVar = 1
-                        Case 2 : dayVar = 2
-                        Case 3 : dayVar = 3
-                        Case 4 : dayVar = 4
-                        Case 5 : dayVar = 5
-                        Case 6 : dayVar = 6
-                        Case 0 : dayVar = 7
+                        Case DayOfWeek.Monday : dayVar = 1
+                        Case DayOfWeek.Tuesday : dayVar = 2
+                        Case DayOfWeek.Wednesday : dayVar = 3
+                        Case DayOfWeek.Thursday : dayVar = 4
+                        Case DayOfWeek.Friday : dayVar = 5
+                        Case DayOfWeek.Saturday : dayVar = 6
+                        Case DayOfWeek.Sunday : dayVar = 7
                     End Select
                     ' dayVar runs Monday=1 through Sunday=7, so this is the Monday of the current
                     ' week. On a Wednesday, dayVar=3 and AddDays(-2) gives Monday; on a Sunday,
