@@ -120,8 +120,8 @@ Public Class frmEmployeeStats
         ' Index 0 is the "All Jobs" entry that PopulateJobs adds first with id 0, so any other
         ' index filters by job id.
         If cmbJobs.SelectedIndex <> 0 Then
-            Dim strCategory As Integer = CType(cmbJobs.SelectedItem, Category)._CatID
-            sqlAdd = "AND emp.employee_id IN (SELECT employee_id FROM employees_employee2job WHERE job_id = " & strCategory & ")"
+            Dim jobID As Integer = CType(cmbJobs.SelectedItem, Category)._CatID
+            sqlAdd = "AND emp.employee_id IN (SELECT employee_id FROM employees_employee2job WHERE job_id = " & jobID & ")"
         End If
         Dim dt As New DataTable
         dgvEmployees.RowTemplate.Height = 40
