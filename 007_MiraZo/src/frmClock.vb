@@ -109,8 +109,7 @@ Public Class frmClock
         Dim payrate As Decimal
         Dim reason As String
 
-        Dim currentTime = System.DateTime.Now
-        Dim today As String = Format(currentTime, "yyyyMMdd")
+        Dim today As String = Format(System.DateTime.Now, "yyyyMMdd")
 
         Dim jobID As Integer = 0
 
