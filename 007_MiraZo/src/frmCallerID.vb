@@ -182,8 +182,7 @@ Public Class frmCallerID
     End Sub
 
     Public Function searchContacts() As Boolean
-        Dim connString As String = MELRATRA.Security.returnConnStr("")
-        Dim conn As New SqlConnection(connString)
+        Dim conn As New SqlConnection(MELRATRA.Security.returnConnStr(""))
         Dim readCmd As SqlCommand
         Dim readData As SqlDataReader
         Dim readSql As String
