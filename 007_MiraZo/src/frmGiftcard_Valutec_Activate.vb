@@ -332,7 +332,7 @@ message:
 
     ''' <returns>Slip as string.</returns>
     Public Function CreateSlip(ByVal custName As String, ByVal cardNum As String, ByVal authCode As String, ByVal transID As Integer, ByVal orderID As Integer, ByVal ticketID As Integer, ByVal total As Decimal, ByVal result As String, ByVal copy As String, ByVal balance As Decimal)
-        Dim busniess As String
+        Dim restName As String
         Dim lineone As String
         Dim linetwo As String
         Dim escape As FixedLengthString = New FixedLengthString(1)
@@ -350,11 +350,11 @@ message:
         Dim mServer As String = mQuery.SelectString(mSQL, 0)
 
         mSQL = "SELECT restName, address1 + ' ' + address2 AS address1, city + ', ' + state + ' ' + CONVERT(varchar(5), zipcode) AS address2 FROM settings_pos"
-        busniess = mQuery.SelectString(mSQL, 0)
+        restName = mQuery.SelectString(mSQL, 0)
         lineone = mQuery.SelectString(mSQL, 1)
         linetwo = mQuery.SelectString(mSQL, 2)
 
-        Dim slip As String = escape.Value & "|cA" & escape.Value & "|bC" & busniess & vbNewLine & lineone & vbNewLine & linetwo & vbNewLine & vbNewLine
+        Dim slip As String = escape.Value & "|cA" & escape.Value & "|bC" & restName & vbNewLine & lineone & vbNewLine & linetwo & vbNewLine & vbNewLine
 
         Try
             cardNum = cardNum.Substring(cardNum.Length - 4, 4)
@@ -389,19 +389,19 @@ message:
     End Function
     ''' <returns>Slip as string.</returns>
     Public Function CreateDeclinedSlip(ByVal custName As String, ByVal cardNum As String, ByVal authCode As String, ByVal transID As Integer, ByVal orderID As Integer, ByVal ticketID As Integer, ByVal result As String, ByVal copy As String)
-        Dim busniess As String
+        Dim restName As String
         Dim lineone As String
         Dim linetwo As String
         Dim escape As FixedLengthString = New FixedLengthString(1)
         escape.Value = Chr(27)
 
         mSQL = "SELECT restName, address1 + ' ' + address2 AS address1, city + ', ' + state + ' ' + CONVERT(varchar(5), zipcode) AS address2 FROM settings_pos"
-        busniess = mQuery.SelectString(mSQL, 0)
+        restName = mQuery.SelectString(mSQL, 0)
         lineone = mQuery.SelectString(mSQL, 1)
         linetwo = mQuery.SelectString(mSQL, 2)
 
         Dim notCaptured As String
-        Dim slip As String = escape.Value & "|cA" & escape.Value & "|bC" & busniess & vbNewLine & lineone & vbNewLine & linetwo & vbNewLine & vbNewLine
+        Dim slip As String = escape.Value & "|cA" & escape.Value & "|bC" & restName & vbNewLine & lineone & vbNewLine & linetwo & vbNewLine & vbNewLine
 
         Try
             cardNum = cardNum.Substring(cardNum.Length - 4, 4)
