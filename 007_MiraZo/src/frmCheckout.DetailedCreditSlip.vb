@@ -37,11 +37,11 @@ Partial Public Class frmCheckout
         '_ - underscores
 
 
-        Dim value As FixedLengthString
-        value = New FixedLengthString(1)
+        Dim esc As FixedLengthString
+        esc = New FixedLengthString(1)
         ' This is the escape character. Every print control code below is this character followed
         ' by "|" and the code letters.
-        value.Value = Chr(27)
+        esc.Value = Chr(27)
 
         Dim itemCount As Integer
         Dim itemcost As Decimal
@@ -64,8 +64,8 @@ Partial Public Class frmCheckout
         ' When the address is not printed, strPrintHeader stays Nothing, and the & operator treats
         ' Nothing as an empty string when lines are appended later.
         If mQuery.GetSetting("print_address", "settings_pos", False, "") = "Y" Then
-            strPrintHeader = value.Value & "|cA" & _
-                             value.Value & "|bC" & _
+            strPrintHeader = esc.Value & "|cA" & _
+                             esc.Value & "|bC" & _
                              restName & vbNewLine & _
                              address1 & vbNewLine & _
                              address2 & vbNewLine & _
@@ -92,7 +92,7 @@ Partial Public Class frmCheckout
                 Dim custName1 As String = mQuery.SelectString(mSQL, 0)
                 Dim custPhone As String = mQuery.SelectString(mSQL, 1)
 
-                orderTypeLine = value.Value & "|NTakeout Order" & vbNewLine & custName1 & vbNewLine & custPhone & vbNewLine & vbNewLine
+                orderTypeLine = esc.Value & "|NTakeout Order" & vbNewLine & custName1 & vbNewLine & custPhone & vbNewLine & vbNewLine
 
             Case "V" 'delivery
                 'get customer info
@@ -113,12 +113,12 @@ Partial Public Class frmCheckout
                 Dim fullAddress1 As String = mQuery.SelectString(mSQL, 0)
                 Dim fullAddress2 As String = mQuery.SelectString(mSQL, 1)
 
-                orderTypeLine = value.Value & "|NDelivery Order" & vbNewLine & _
+                orderTypeLine = esc.Value & "|NDelivery Order" & vbNewLine & _
                     custName1 & vbNewLine & custPhone & vbNewLine & _
                 fullAddress1 & vbNewLine & fullAddress2 & vbNewLine & vbNewLine
 
             Case "D" 'dine in
-                orderTypeLine = value.Value & "|NDine In Order" & vbNewLine & vbNewLine
+                orderTypeLine = esc.Value & "|NDine In Order" & vbNewLine & vbNewLine
 
             Case "F" 'for here
                 orderTypeLine = "For Here"
@@ -207,18 +207,18 @@ Partial Public Class frmCheckout
 
             ' The order number is printed bold and extra large, and "|N" returns to normal text
             ' after it.
-            strTable = MakePrintString(42, "Order #:", value.Value & "|bC" & value.Value & "|4C" & strOrderNum) & value.Value & "|N" & vbNewLine & _
+            strTable = MakePrintString(42, "Order #:", esc.Value & "|bC" & esc.Value & "|4C" & strOrderNum) & esc.Value & "|N" & vbNewLine & _
              vbNewLine
 
         End If
 
         'set the first part of the print string
-        strPrintHeader = strPrintHeader & value.Value & "|N" & orderTypeLine & vbNewLine & strTable
+        strPrintHeader = strPrintHeader & esc.Value & "|N" & orderTypeLine & vbNewLine & strTable
 
 
         ' Training mode is detected only by "melratra_trainer" appearing in the connection string.
         If InStr(CStr(MELRATRA.Security.returnConnStr("")), "melratra_trainer") <> 0 Then
-            strPrintHeader = strPrintHeader & vbNewLine & value.Value & "|cA" & "*** TRAINING MODE ***" & vbNewLine & vbNewLine & value.Value & "|N"
+            strPrintHeader = strPrintHeader & vbNewLine & esc.Value & "|cA" & "*** TRAINING MODE ***" & vbNewLine & vbNewLine & esc.Value & "|N"
         End If
 
         'show order/item detail (qty and options)
@@ -306,14 +306,14 @@ Partial Public Class frmCheckout
 
 
         'add total number of items to receipt
-        strPrintHeader = strPrintHeader & value.Value & "|cA" & "Total Items: " & itemCount & vbNewLine & vbNewLine
+        strPrintHeader = strPrintHeader & esc.Value & "|cA" & "Total Items: " & itemCount & vbNewLine & vbNewLine
 
 
         'add list of discounts applied
         If checkoutCart.getDiscount(orderID, ticketID) > 0 Then
 
             Dim discString As String
-            discString = value.Value & "|bC" & value.Value & "|uCCoupons Used" & vbNewLine
+            discString = esc.Value & "|bC" & esc.Value & "|uCCoupons Used" & vbNewLine
 
             mSQL = "SELECT title FROM coupons_advanced " & _
                    "WHERE coupon_id IN " & _
@@ -330,7 +330,7 @@ Partial Public Class frmCheckout
                 myReader = myCommand.ExecuteReader()
 
                 Do While myReader.Read
-                    discString = discString & value.Value & "|N" & myReader.GetString(0) & vbNewLine
+                    discString = discString & esc.Value & "|N" & myReader.GetString(0) & vbNewLine
 
                 Loop
 
@@ -378,11 +378,11 @@ Partial Public Class frmCheckout
 
 
         If formMain._Method = "V" Then
-            strPrintHeader = strPrintHeader & value.Value & "|cA" & value.Value & "|4CDELIVERY ORDER" & vbNewLine & vbNewLine
+            strPrintHeader = strPrintHeader & esc.Value & "|cA" & esc.Value & "|4CDELIVERY ORDER" & vbNewLine & vbNewLine
         End If
 
         'actually create the slip now
-        strPrintHeader = strPrintHeader & value.Value & "|NOrder Number: " & orderID & vbNewLine & _
+        strPrintHeader = strPrintHeader & esc.Value & "|NOrder Number: " & orderID & vbNewLine & _
             "Ticket Number: " & ticketID & vbNewLine & vbNewLine & _
             "Status: " & result & vbNewLine & _
             "Card Member: " & custName & vbNewLine & _
@@ -412,7 +412,7 @@ Partial Public Class frmCheckout
             underscore = "________"
         End If
 
-        strPrintHeader = strPrintHeader & value.Value & "|rA" & subtotalTitle & ": " & String.Format("{0:c}", totalCharged) & "   " & vbNewLine & vbNewLine
+        strPrintHeader = strPrintHeader & esc.Value & "|rA" & subtotalTitle & ": " & String.Format("{0:c}", totalCharged) & "   " & vbNewLine & vbNewLine
 
     
         'print credit tip/signature and total line  if option is set
@@ -421,16 +421,16 @@ Partial Public Class frmCheckout
         ' signature line below needs exactly "Y". Both also require showTip.
         If mQuery.SelectString(mSQL, 0) <> "N" And showTip = True Then
             'add set signature lines
-            strPrintHeader = strPrintHeader & value.Value & "|rATIP: ______________" & vbNewLine & vbNewLine & _
-            value.Value & "|rATOTAL: ______________" & vbNewLine & vbNewLine
+            strPrintHeader = strPrintHeader & esc.Value & "|rATIP: ______________" & vbNewLine & vbNewLine & _
+            esc.Value & "|rATOTAL: ______________" & vbNewLine & vbNewLine
         End If
 
         If mQuery.GetSetting("credit_sig_show", "settings_pos", False, "") = "Y" And showTip = True Then
-            strPrintHeader = strPrintHeader & value.Value & "|NSIGNATURE: ______________________" & underscore & vbNewLine & vbNewLine
+            strPrintHeader = strPrintHeader & esc.Value & "|NSIGNATURE: ______________________" & underscore & vbNewLine & vbNewLine
         End If
 
         'show if a duplicate copy
-        strPrintHeader = strPrintHeader & value.Value & "|cA" & copy & " COPY" & vbNewLine & vbNewLine
+        strPrintHeader = strPrintHeader & esc.Value & "|cA" & copy & " COPY" & vbNewLine & vbNewLine
 
         'print date and get end point from database
         Dim termLine As String = "Term: " & My.Settings.terminal
@@ -441,7 +441,7 @@ Partial Public Class frmCheckout
         If mQuery.GetSetting("receipt_box", "settings_pos", False, "") = "Y" Then
             ' The box opens with a full row of 42 stars, then a blank line with a star at each
             ' edge. It closes the same way in reverse.
-            strPrintHeader = strPrintHeader & value.Value & "|N" & New String("*"c, 42) & vbNewLine & MakePrintString(maxChars, "*", "*") & vbNewLine
+            strPrintHeader = strPrintHeader & esc.Value & "|N" & New String("*"c, 42) & vbNewLine & MakePrintString(maxChars, "*", "*") & vbNewLine
             mSQL = "SELECT line_text FROM receipt_lines ORDER BY line_num"
 
             Try
@@ -490,7 +490,7 @@ Partial Public Class frmCheckout
 
 
         'reset the printer and eject the form
-        strPrintHeader = strPrintHeader & vbNewLine & value.Value & "|fP"
+        strPrintHeader = strPrintHeader & vbNewLine & esc.Value & "|fP"
 
         'return the results
         CreateSlipDetailed = strPrintHeader
