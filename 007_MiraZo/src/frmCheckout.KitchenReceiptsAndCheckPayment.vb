@@ -86,14 +86,14 @@ Partial Public Class frmCheckout
         Dim nextSeq As Integer
         Dim station As String
 
-        Dim cntrl As Char
+        Dim esc As Char
 
 
         'handle expediter
         If Query.GetSetting("printer_expo", "settings_pos", False, "") <> "" And Query.GetSetting("expo_immediate", "settings_pos", False, "") = "Y" Then
             Dim sOutput As String = Order.CreateKitchenReceiptExpo(Query.GetSetting("restName", "settings_pos", False, ""), chars, orderID, formMain._Method, "Expediter", formMain._UserID, My.Settings.terminal, kitchenID, countParts, invoiceID, 0, False, "", "")
             Dim printer As String = Query.GetSetting("printer_expo", "settings_pos", False, "")
-            cntrl = Chr(27)
+            esc = Chr(27)
 
             ' An empty expo ticket prints nothing and uses up no sequence number.
             If sOutput <> "" Then
@@ -107,7 +107,7 @@ Partial Public Class frmCheckout
                 Query.NonQuery(SQL)
                 ' The escape-prefixed codes format the "#n" header line placed ahead of the ticket
                 ' body.
-                sOutput = cntrl & "|cA" & cntrl & "|bC" & cntrl & "|4C #" & nextSeq & vbCrLf & _
+                sOutput = esc & "|cA" & esc & "|bC" & esc & "|4C #" & nextSeq & vbCrLf & _
                     sOutput
                 Printers.Print(Query.GetSetting("printer_expo", "settings_pos", False, ""), sOutput, My.Settings.terminal, "", "N", kitchenID)
             End If
