@@ -19,7 +19,7 @@ Partial Public Class frmCheckout
         Dim sTemp1 As String
         Dim sQuantity As String, gNetTtl As Double, gSvcChg As Decimal
         Dim lTextCtr As Integer
-        Dim fl As New Microsoft.VisualBasic.Compatibility.VB6.FixedLengthString(1)
+        Dim esc As New Microsoft.VisualBasic.Compatibility.VB6.FixedLengthString(1)
         Dim lRecLineChars As Integer
         Dim showOptions As String
         Dim specialID As Integer, specialName As String
@@ -35,10 +35,10 @@ Partial Public Class frmCheckout
 
         showOptions = mQuery.GetSetting("show_options", "settings_pos", False, "")
 
-        ' ESC followed by a |code is a printer control sequence, not printed text. fl holds that
+        ' ESC followed by a |code is a printer control sequence, not printed text. esc holds that
         ' single ESC character.
-        fl.Value = ChrW(27) 'esc key
-        receiptStr &= fl.Value & "|uC" & fl.Value & "|bC" & MakePrintString(lRecLineChars, "QTY  ITEM", "PRICE") & fl.Value & "|N" & vbNewLine
+        esc.Value = ChrW(27) 'esc key
+        receiptStr &= esc.Value & "|uC" & esc.Value & "|bC" & MakePrintString(lRecLineChars, "QTY  ITEM", "PRICE") & esc.Value & "|N" & vbNewLine
 
         lTextCtr = 0
         pass = ""
@@ -100,7 +100,7 @@ Partial Public Class frmCheckout
 
                     mSQL = "SELECT SUM(price) FROM pending_order WHERE special_id = '" & myReader.GetValue(6) & "'"
 
-                    receiptStr &= fl.Value & "|bC" & MakePrintString(lRecLineChars, specialName, Format(mQuery.SelectDecimal(mSQL, 0), "c")) & vbNewLine & fl.Value & "|N"
+                    receiptStr &= esc.Value & "|bC" & MakePrintString(lRecLineChars, specialName, Format(mQuery.SelectDecimal(mSQL, 0), "c")) & vbNewLine & esc.Value & "|N"
                 End If
                 specialID = myReader.GetValue(6)
                 ' Items inside a special print without a price, because the special's header line
@@ -214,13 +214,13 @@ Partial Public Class frmCheckout
         'creates the signature slip
         '-----------------------------------------------
         Dim server As String, restName As String, address1 As String, address2 As String
-        Dim fl As New Microsoft.VisualBasic.Compatibility.VB6.FixedLengthString(1)
+        Dim esc As New Microsoft.VisualBasic.Compatibility.VB6.FixedLengthString(1)
         Dim custFName As String, custPhone As String, fullAddress1 As String, fullAddress2 As String, orderTypeLine As String
         Dim serverNum As Integer
         Dim receiptStr As String
 
 
-        fl.Value = ChrW(27) 'esc key
+        esc.Value = ChrW(27) 'esc key
 
         'get the server name
         If serverID <> Nothing Then
@@ -237,7 +237,7 @@ Partial Public Class frmCheckout
         address1 = mQuery.SelectString(mSQL, 1)
         address2 = mQuery.SelectString(mSQL, 2)
 
-        receiptStr = fl.Value & "|cA" & fl.Value & "|bC" & restName & vbNewLine & address1 & vbNewLine & address2 & vbNewLine & mQuery.GetSetting("restPhone", "settings_pos", False, "") & vbNewLine & vbNewLine
+        receiptStr = esc.Value & "|cA" & esc.Value & "|bC" & restName & vbNewLine & address1 & vbNewLine & address2 & vbNewLine & mQuery.GetSetting("restPhone", "settings_pos", False, "") & vbNewLine & vbNewLine
 
         'remove all but the last 4 digits of card number
         Try
@@ -257,7 +257,7 @@ Partial Public Class frmCheckout
                 custFName = mQuery.SelectString(mSQL, 0)
                 custPhone = mQuery.SelectString(mSQL, 1)
 
-                orderTypeLine = fl.Value & "|NTakeout Order" & vbNewLine & custFName & vbNewLine & custPhone & vbNewLine & vbNewLine
+                orderTypeLine = esc.Value & "|NTakeout Order" & vbNewLine & custFName & vbNewLine & custPhone & vbNewLine & vbNewLine
             Case "V"
                 mSQL = "SELECT CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',fname)) + ' ' + CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',lname)) AS name, CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',phone)) AS phone FROM customers WHERE customer_id = '" & customerID & "'"
                 custFName = mQuery.SelectString(mSQL, 0)
@@ -267,9 +267,9 @@ Partial Public Class frmCheckout
                 fullAddress1 = mQuery.SelectString(mSQL, 0)
                 fullAddress2 = mQuery.SelectString(mSQL, 1)
 
-                orderTypeLine = fl.Value & "|NDelivery Order" & vbNewLine & custFName & vbNewLine & custPhone & vbNewLine & fullAddress1 & vbNewLine & fullAddress2 & vbNewLine & vbNewLine
+                orderTypeLine = esc.Value & "|NDelivery Order" & vbNewLine & custFName & vbNewLine & custPhone & vbNewLine & fullAddress1 & vbNewLine & fullAddress2 & vbNewLine & vbNewLine
             Case "D"
-                orderTypeLine = fl.Value & "|NDine In Order" & vbNewLine & vbNewLine
+                orderTypeLine = esc.Value & "|NDine In Order" & vbNewLine & vbNewLine
             Case "F"
                 orderTypeLine = "For Here"
             Case "G"
@@ -286,7 +286,7 @@ Partial Public Class frmCheckout
 
         receiptStr &= orderTypeLine
         'order info top
-        receiptStr = receiptStr & fl.Value & "|NOrder Number: " & orderID & vbNewLine & "Ticket Number: " & ticketID & vbNewLine & vbNewLine & "Status: " & result & vbNewLine & "Card Member: " & custName & vbNewLine & "Card Number: XXXXXXXXXXXX" & cardNum & vbNewLine & "Trans ID: " & transID & vbNewLine & "Auth Code: " & authCode & vbNewLine & "Date/Time: " & Format(Now, "g") & vbNewLine & "Server: " & server & vbNewLine & vbNewLine
+        receiptStr = receiptStr & esc.Value & "|NOrder Number: " & orderID & vbNewLine & "Ticket Number: " & ticketID & vbNewLine & vbNewLine & "Status: " & result & vbNewLine & "Card Member: " & custName & vbNewLine & "Card Number: XXXXXXXXXXXX" & cardNum & vbNewLine & "Trans ID: " & transID & vbNewLine & "Auth Code: " & authCode & vbNewLine & "Date/Time: " & Format(Now, "g") & vbNewLine & "Server: " & server & vbNewLine & vbNewLine
 
 
         If gratuity = True Then 'show there was a gratuity added
@@ -308,24 +308,24 @@ Partial Public Class frmCheckout
             wid = ""
         End If
 
-        receiptStr = receiptStr & fl.Value & "|rA" & sig & ": " & String.Format("{0:c}", total) & "   " & vbNewLine & vbNewLine
+        receiptStr = receiptStr & esc.Value & "|rA" & sig & ": " & String.Format("{0:c}", total) & "   " & vbNewLine & vbNewLine
 
         'add the tip section for credit sale if showTip is enabled by user
         mSQL = "SELECT credit_tip_show FROM settings_pos"
         ' Tip lines show unless the setting is exactly "N", so an empty setting shows them. The
         ' signature line below needs exactly "Y".
         If mQuery.SelectString(mSQL, 0) <> "N" And showTip = True Then
-            receiptStr = receiptStr & fl.Value & "|rATIP: ______________" & vbNewLine & vbNewLine & fl.Value & "|rATOTAL: ______________" & vbNewLine & vbNewLine
+            receiptStr = receiptStr & esc.Value & "|rATIP: ______________" & vbNewLine & vbNewLine & esc.Value & "|rATOTAL: ______________" & vbNewLine & vbNewLine
         End If
 
         If mQuery.GetSetting("credit_sig_show", "settings_pos", False, "") = "Y" And showTip = True Then 'only show signature when the initial sale was being made
-            receiptStr = receiptStr & fl.Value & "|NSIGNATURE: ______________________" & wid & vbNewLine & vbNewLine
+            receiptStr = receiptStr & esc.Value & "|NSIGNATURE: ______________________" & wid & vbNewLine & vbNewLine
 
         End If
 
         ' copy names the recipient: "CUSTOMER" prints "CUSTOMER COPY".
-        receiptStr &= fl.Value & "|cA" & copy & " COPY"
-        receiptStr &= vbNewLine & fl.Value & "|fP"
+        receiptStr &= esc.Value & "|cA" & copy & " COPY"
+        receiptStr &= vbNewLine & esc.Value & "|fP"
         Return receiptStr
     End Function
 
@@ -339,11 +339,11 @@ Partial Public Class frmCheckout
         'creates the declined slip
         '-----------------------------------------------
         Dim restName As String, address1 As String, address2 As String
-        Dim fl As New Microsoft.VisualBasic.Compatibility.VB6.FixedLengthString(1)
+        Dim esc As New Microsoft.VisualBasic.Compatibility.VB6.FixedLengthString(1)
         Dim reasonText As String
         Dim receiptStr As String
 
-        fl.Value = ChrW(27) 'esc key
+        esc.Value = ChrW(27) 'esc key
 
         'header info
         mSQL = "SELECT restName, address1 + ' ' + address2 AS address1, city + ', ' + state + ' ' + CONVERT(varchar(5), zipcode) AS address2 FROM settings_pos"
@@ -351,7 +351,7 @@ Partial Public Class frmCheckout
         address1 = mQuery.SelectString(mSQL, 1)
         address2 = mQuery.SelectString(mSQL, 2)
 
-        receiptStr = fl.Value & "|cA" & fl.Value & "|bC" & restName & vbNewLine & address1 & vbNewLine & address2 & vbNewLine & mQuery.GetSetting("restPhone", "settings_pos", False, "") & vbNewLine & vbNewLine
+        receiptStr = esc.Value & "|cA" & esc.Value & "|bC" & restName & vbNewLine & address1 & vbNewLine & address2 & vbNewLine & mQuery.GetSetting("restPhone", "settings_pos", False, "") & vbNewLine & vbNewLine
 
         'remove all but the last 4 digits of card number
         Try
@@ -367,16 +367,16 @@ Partial Public Class frmCheckout
         End If
 
         'order info top
-        receiptStr = receiptStr & fl.Value & "|cA" & fl.Value & "|4CUNSUCCESSFUL" & vbNewLine & "TRANSACTION" & vbNewLine & vbNewLine
-        receiptStr = receiptStr & fl.Value & "|N" & fl.Value & "|bCStatus: " & result & vbNewLine & "Reason: " & reasonText & vbNewLine & vbNewLine _
-                        & fl.Value & "|NOrder Number: " & orderID & vbNewLine _
+        receiptStr = receiptStr & esc.Value & "|cA" & esc.Value & "|4CUNSUCCESSFUL" & vbNewLine & "TRANSACTION" & vbNewLine & vbNewLine
+        receiptStr = receiptStr & esc.Value & "|N" & esc.Value & "|bCStatus: " & result & vbNewLine & "Reason: " & reasonText & vbNewLine & vbNewLine _
+                        & esc.Value & "|NOrder Number: " & orderID & vbNewLine _
                         & "Ticket Number: " & ticketID & vbNewLine & vbNewLine _
                         & "Card Member: " & custName & vbNewLine _
                         & "Card Number: XXXXXXXXXXXX" & cardNum & vbNewLine _
                         & "Trans ID: " & transID & vbNewLine _
                         & "Date/Time: " & Format(Now, "g") & vbNewLine
 
-        receiptStr &= fl.Value & "|fP"
+        receiptStr &= esc.Value & "|fP"
         Return receiptStr
     End Function
 
