@@ -956,8 +956,8 @@ Partial Public Class frmCheckout
                             Dim receiptExpo As String = ""
                             receiptExpo = Order.CreateKitchenReceiptExpo(Query.GetSetting("restName", "settings_pos", False, ""), chars, orderID, formMain._Method, "Expediter", formMain._UserID, My.Settings.terminal, kID, wExpo, invoice, 0, False, "", "")
                             Dim expoPrinter As String = Query.GetSetting("printer_expo", "settings_pos", False, "")
-                            Dim initB As New Microsoft.VisualBasic.Compatibility.VB6.FixedLengthString(1)
-                            initB.Value = Chr(&H1B)
+                            Dim esc As New Microsoft.VisualBasic.Compatibility.VB6.FixedLengthString(1)
+                            esc.Value = Chr(&H1B)
 
                             If receiptExpo <> "" Then
                                 SQL = "SELECT MAX(seq_num) FROM orders_kitchen_sequence WHERE printer_name = '" & Query.EscapeString(expoPrinter) & "'"
@@ -966,7 +966,7 @@ Partial Public Class frmCheckout
                                 seq = seq + 1
                                 SQL = "INSERT INTO orders_kitchen_sequence (printer_name, seq_num) VALUES ('" & Query.EscapeString(expoPrinter) & "'," & seq & ")"
                                 Query.NonQuery(SQL)
-                                receiptExpo = initB.Value & "|cA" & initB.Value & "|bC" & initB.Value & "|4C #" & seq & vbCrLf & receiptExpo
+                                receiptExpo = esc.Value & "|cA" & esc.Value & "|bC" & esc.Value & "|4C #" & seq & vbCrLf & receiptExpo
                                 Printers.Print(Query.GetSetting("printer_expo", "settings_pos", False, ""), receiptExpo, My.Settings.terminal, "", "N", kID)
                             End If
                         End If
@@ -1424,8 +1424,8 @@ Partial Public Class frmCheckout
                             Dim receiptExpo As String = ""
                             receiptExpo = Order.CreateKitchenReceiptExpo(Query.GetSetting("restName", "settings_pos", False, ""), chars, orderID, formMain._Method, "Expediter", formMain._UserID, My.Settings.terminal, kID, wExpo, invoice, 0, False, "", "")
                             Dim expoPrinter As String = Query.GetSetting("printer_expo", "settings_pos", False, "")
-                            Dim initB As New Microsoft.VisualBasic.Compatibility.VB6.FixedLengthString(1)
-                            initB.Value = Chr(&H1B)
+                            Dim esc As New Microsoft.VisualBasic.Compatibility.VB6.FixedLengthString(1)
+                            esc.Value = Chr(&H1B)
 
                             If receiptExpo <> "" Then
                                 SQL = "SELECT MAX(seq_num) FROM orders_kitchen_sequence WHERE printer_name = '" & Query.EscapeString(expoPrinter) & "'"
@@ -1434,7 +1434,7 @@ Partial Public Class frmCheckout
                                 seq = seq + 1
                                 SQL = "INSERT INTO orders_kitchen_sequence (printer_name, seq_num) VALUES ('" & Query.EscapeString(expoPrinter) & "'," & seq & ")"
                                 Query.NonQuery(SQL)
-                                receiptExpo = initB.Value & "|cA" & initB.Value & "|bC" & initB.Value & "|4C #" & seq & vbCrLf & receiptExpo
+                                receiptExpo = esc.Value & "|cA" & esc.Value & "|bC" & esc.Value & "|4C #" & seq & vbCrLf & receiptExpo
                                 Printers.Print(Query.GetSetting("printer_expo", "settings_pos", False, ""), receiptExpo, My.Settings.terminal, "", "N", kID)
                             End If
                         End If
