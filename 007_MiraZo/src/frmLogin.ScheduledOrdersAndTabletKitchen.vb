@@ -180,9 +180,9 @@ Partial Public Class frmLogin
 
             receipt1 = Order.CreateKitchenReceiptExpo(qry.GetSetting("restName", "settings_pos", False, ""), chars, orderID, method, "Expediter", user_id, terminal, autoIncrement, numCents, 0, 0, False, "", "")
             printer = qry.GetSetting("printer_expo", "settings_pos", False, "")
-            ' FL holds a single ESC character. It leads each control code in the header line.
-            Dim FL As New Microsoft.VisualBasic.Compatibility.VB6.FixedLengthString(1)
-            FL.Value = Chr(27)
+            ' esc holds a single ESC character. It leads each control code in the header line.
+            Dim esc As New Microsoft.VisualBasic.Compatibility.VB6.FixedLengthString(1)
+            esc.Value = Chr(27)
 
             'If there is a print job
             If receipt1 <> "" Then
@@ -198,7 +198,7 @@ Partial Public Class frmLogin
                 qry.NonQuery(sql)
 
                 ' The sequence number is printed on a header line placed above the ticket.
-                receipt1 = FL.Value & "|cA" & FL.Value & "|bC" & FL.Value & "|4C #" & sequence & vbNewLine & receipt1
+                receipt1 = esc.Value & "|cA" & esc.Value & "|bC" & esc.Value & "|4C #" & sequence & vbNewLine & receipt1
 
                 Printers.Print(qry.GetSetting("printer_expo", "settings_pos", False, ""), receipt1, My.Settings.terminal, "", "N", autoIncrement)
             End If
