@@ -74,7 +74,7 @@ Partial Public Class frmMenu_Items
                 myConn.Dispose()
             Catch exp As SqlClient.SqlException
                 ' The dialog is shown modeless, and loading continues without the groups.
-                Dim msg As New frmDialog("An error has occured with the database connection." & Chr(13) & Chr(10) & _
+                Dim msg As New frmDialog("An error has occured with the database connection." & vbCrLf & _
                             "Error: " & exp.Message)
                 msg.Show()
                 myConn.Dispose()
@@ -276,7 +276,7 @@ Partial Public Class frmMenu_Items
             NewFile.Write(BinaryArray, 0, BinaryArray.Length)
             NewFile.Close()
         Catch ex As Exception
-            MessageBox.Show(ex.Message & Chr(13) & Chr(10) & DestFilePath)
+            MessageBox.Show(ex.Message & vbCrLf & DestFilePath)
         End Try
     End Sub
 
