@@ -416,7 +416,7 @@ Partial Public Class frmCheckout
                                     ' Only a missing row triggers the lookup. When the earlier
                                     ' charge is already recorded, the duplicate response stays as
                                     ' it is and falls through to the declined branches.
-                                    Dim mSQL As String = "SELECT null FROM [orders_credit] WHERE [trans_id] = '" & mQuery.EscapeString(CStr(mResponse._transID)) & "'"
+                                    Dim mSQL As String = "SELECT null FROM [orders_credit] WHERE [trans_id] = '" & mQuery.EscapeString(mResponse._transID) & "'"
                                     If Query.NumRows(mSQL) = 0 Then
                                         mResponse = m.GetResponseByTransID(mResponse._transID)
                                     End If
