@@ -6,7 +6,7 @@ Partial Public Class frmCheckout
 
     Private Sub Button18_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button18.Click 'Use coupon
         Dim validate As String
-        Dim fMan As frmPassword, dildo As frmDialog
+        Dim fMan As frmPassword, dlg As frmDialog
         ' An empty string means the coupon may be applied. Any other text is shown to the cashier
         ' as the reason it can't be.
         validate = Cart.CanUseCoupon(couponID, orderID, ticketID)
@@ -66,11 +66,11 @@ Partial Public Class frmCheckout
                 If My.Settings.external_display = True Then formMain.formLogin.formDisplay.UpdateDisplay(orderID)
             End If
         Else
-            dildo = New frmDialog(validate)
+            dlg = New frmDialog(validate)
             Try
-                dildo.ShowDialog()
+                dlg.ShowDialog()
             Finally
-                dildo.Dispose()
+                dlg.Dispose()
             End Try
             pnlCoupDetail.Visible = False
         End If
