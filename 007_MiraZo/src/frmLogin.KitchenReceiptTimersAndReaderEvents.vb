@@ -39,7 +39,7 @@ Partial Public Class frmLogin
 
         ' There are ten slots, index 0 to 9, one per kitchen printer. Slot a is printed on
         ' Printer(a+1), so numPrinters must not exceed 10.
-        Dim Str() As String = New String(9) {}
+        Dim receipts() As String = New String(9) {}
 
         'create kitchen id
         sql = "INSERT INTO orders_kitchen_id (terminal) VALUES ('" & My.Settings.terminal & "')"
@@ -127,18 +127,18 @@ Partial Public Class frmLogin
             ' built only when numToPrint > 0; otherwise their slot stays Nothing.
             If stnSeat = "Y" Then
                 If windowSeat = "Y" Then
-                    If numToPrint > 0 Then Str(a) = Order.CreateKitchenReceiptWindowsBySeat(orderID, method, a + 1, station, userID, My.Settings.terminal, kitchenID, numToPrint, 0, 0, False, "")
+                    If numToPrint > 0 Then receipts(a) = Order.CreateKitchenReceiptWindowsBySeat(orderID, method, a + 1, station, userID, My.Settings.terminal, kitchenID, numToPrint, 0, 0, False, "")
                 Else
-                    Str(a) = Order.CreateKitchenReceiptBySeat(qry.GetSetting("restName", "settings_pos", False), chars, orderID, method, a + 1, station, userID, My.Settings.terminal, kitchenID, numToPrint, "0", 0, False, "", "N")
+                    receipts(a) = Order.CreateKitchenReceiptBySeat(qry.GetSetting("restName", "settings_pos", False), chars, orderID, method, a + 1, station, userID, My.Settings.terminal, kitchenID, numToPrint, "0", 0, False, "", "N")
                 End If
             Else
                 If windowSeat = "Y" Then
-                    If numToPrint > 0 Then Str(a) = Order.CreateKitchenReceiptWindows(orderID, method, a + 1, station, userID, My.Settings.terminal, kitchenID, numToPrint, 0, 0, False, "")
+                    If numToPrint > 0 Then receipts(a) = Order.CreateKitchenReceiptWindows(orderID, method, a + 1, station, userID, My.Settings.terminal, kitchenID, numToPrint, 0, 0, False, "")
                 Else
                     If qry.GetSetting("kitchen_group", "settings_pos", False) = "Y" Then
-                        Str(a) = Order.CreateKitchenReceiptByQty(qry.GetSetting("restName", "settings_pos", False), chars, orderID, method, a + 1, station, userID, My.Settings.terminal, kitchenID, numToPrint, "0", 0, False, "")
+                        receipts(a) = Order.CreateKitchenReceiptByQty(qry.GetSetting("restName", "settings_pos", False), chars, orderID, method, a + 1, station, userID, My.Settings.terminal, kitchenID, numToPrint, "0", 0, False, "")
                     Else
-                        Str(a) = Order.CreateKitchenReceipt(qry.GetSetting("restName", "settings_pos", False), chars, orderID, method, a + 1, station, userID, My.Settings.terminal, kitchenID, numToPrint, "0", 0, False, "", "")
+                        receipts(a) = Order.CreateKitchenReceipt(qry.GetSetting("restName", "settings_pos", False), chars, orderID, method, a + 1, station, userID, My.Settings.terminal, kitchenID, numToPrint, "0", 0, False, "", "")
                     End If
                 End If
             End If
@@ -237,7 +237,7 @@ Partial Public Class frmLogin
         End If
         ' The receipts must be assigned before PrintKitchen, which receives only the count and the
         ' printer names.
-        Printers._Receipt = Str
+        Printers._Receipt = receipts
         Printers.PrintKitchen(My.Settings.numPrinters, Printer1, Printer2, Printer3, Printer4, Printer5, Printer6, Printer7, Printer8, Printer9, Printer10, My.Settings.terminal, kitchenID)
 
         ' The order is flagged once its kitchen send has been issued.
