@@ -56,8 +56,8 @@ Partial Public Class frmCheckout
 
         Dim i As Integer = 1
 
-        Dim mono As String
-        Dim window_printer As String
+        Dim printer1 As String
+        Dim printer2 As String
         Dim printer3 As String
         Dim printer4 As String
         Dim printer5 As String
@@ -167,8 +167,8 @@ Partial Public Class frmCheckout
         ' receipts. An order type not listed leaves every name unset.
         Select Case formMain._Method
             Case "D"
-                mono = My.Settings.printer1_dinein
-                window_printer = My.Settings.printer2_dinein
+                printer1 = My.Settings.printer1_dinein
+                printer2 = My.Settings.printer2_dinein
                 printer3 = My.Settings.printer3_dinein
                 printer4 = My.Settings.printer4_dinein
                 printer5 = My.Settings.printer5_dinein
@@ -178,8 +178,8 @@ Partial Public Class frmCheckout
                 printer9 = My.Settings.printer9_dinein
                 printer10 = My.Settings.printer10_dinein
             Case "T"
-                mono = My.Settings.printer1_takeout
-                window_printer = My.Settings.printer2_takeout
+                printer1 = My.Settings.printer1_takeout
+                printer2 = My.Settings.printer2_takeout
                 printer3 = My.Settings.printer3_takeout
                 printer4 = My.Settings.printer4_takeout
                 printer5 = My.Settings.printer5_takeout
@@ -189,8 +189,8 @@ Partial Public Class frmCheckout
                 printer9 = My.Settings.printer9_takeout
                 printer10 = My.Settings.printer10_takeout
             Case "V"
-                mono = My.Settings.printer1_delivery
-                window_printer = My.Settings.printer2_delivery
+                printer1 = My.Settings.printer1_delivery
+                printer2 = My.Settings.printer2_delivery
                 printer3 = My.Settings.printer3_delivery
                 printer4 = My.Settings.printer4_delivery
                 printer5 = My.Settings.printer5_delivery
@@ -200,8 +200,8 @@ Partial Public Class frmCheckout
                 printer9 = My.Settings.printer9_delivery
                 printer10 = My.Settings.printer10_delivery
             Case "L"
-                mono = My.Settings.printer1_table
-                window_printer = My.Settings.printer2_table
+                printer1 = My.Settings.printer1_table
+                printer2 = My.Settings.printer2_table
                 printer3 = My.Settings.printer3_table
                 printer4 = My.Settings.printer4_table
                 printer5 = My.Settings.printer5_table
@@ -211,8 +211,8 @@ Partial Public Class frmCheckout
                 printer9 = My.Settings.printer9_table
                 printer10 = My.Settings.printer10_table
             Case "B"
-                mono = My.Settings.printer1_bar
-                window_printer = My.Settings.printer2_bar
+                printer1 = My.Settings.printer1_bar
+                printer2 = My.Settings.printer2_bar
                 printer3 = My.Settings.printer3_bar
                 printer4 = My.Settings.printer4_bar
                 printer5 = My.Settings.printer5_bar
@@ -222,8 +222,8 @@ Partial Public Class frmCheckout
                 printer9 = My.Settings.printer9_bar
                 printer10 = My.Settings.printer10_bar
             Case "F"
-                mono = My.Settings.printer1_forhere
-                window_printer = My.Settings.printer2_forhere
+                printer1 = My.Settings.printer1_forhere
+                printer2 = My.Settings.printer2_forhere
                 printer3 = My.Settings.printer3_forhere
                 printer4 = My.Settings.printer4_forhere
                 printer5 = My.Settings.printer5_forhere
@@ -233,8 +233,8 @@ Partial Public Class frmCheckout
                 printer9 = My.Settings.printer9_forhere
                 printer10 = My.Settings.printer10_forhere
             Case "G"
-                mono = My.Settings.printer1_togo
-                window_printer = My.Settings.printer2_togo
+                printer1 = My.Settings.printer1_togo
+                printer2 = My.Settings.printer2_togo
                 printer3 = My.Settings.printer3_togo
                 printer4 = My.Settings.printer4_togo
                 printer5 = My.Settings.printer5_togo
@@ -244,8 +244,8 @@ Partial Public Class frmCheckout
                 printer9 = My.Settings.printer9_togo
                 printer10 = My.Settings.printer10_togo
             Case "U"
-                mono = My.Settings.printer1_drivethru
-                window_printer = My.Settings.printer2_drivethru
+                printer1 = My.Settings.printer1_drivethru
+                printer2 = My.Settings.printer2_drivethru
                 printer3 = My.Settings.printer3_drivethru
                 printer4 = My.Settings.printer4_drivethru
                 printer5 = My.Settings.printer5_drivethru
@@ -261,7 +261,7 @@ Partial Public Class frmCheckout
         Printers._Receipt = receiptK
 
         Printers.PrintKitchen(My.Settings.numPrinters, _
-                mono, window_printer, _
+                printer1, printer2, _
                 printer3, printer4, printer5, printer6, _
                 printer7, printer8, printer9, printer10, _
                 My.Settings.terminal, kitchenID, 0)
