@@ -53,47 +53,47 @@ Partial Public Class frmLogin
                 ' receiptK has ten slots (0 to 9), one for each station setting up to 10.
                 Dim receiptK(9) As String
                 Dim station As String
-                Dim windows As String
+                Dim winDrivers As String
 
                 For i As Integer = 0 To My.Settings.numPrinters - 1
                     ' Slot i is station i + 1. For example, slot 0 reads station1 and
                     ' win_drivers_1.
                     Dim s As Integer = (i + 1)
                     ' Reset on every pass so one station's "Y" does not carry over to the next.
-                    windows = "N"
+                    winDrivers = "N"
                     Select Case s
                         Case 1
                             station = qry.GetSetting("station1", "settings_pos", False, "")
-                            windows = qry.GetSetting("win_drivers_1", "settings_pos", False, "")
+                            winDrivers = qry.GetSetting("win_drivers_1", "settings_pos", False, "")
                         Case 2
                             station = qry.GetSetting("station2", "settings_pos", False, "")
-                            windows = qry.GetSetting("win_drivers_2", "settings_pos", False, "")
+                            winDrivers = qry.GetSetting("win_drivers_2", "settings_pos", False, "")
                         Case 3
                             station = qry.GetSetting("station3", "settings_pos", False, "")
-                            windows = qry.GetSetting("win_drivers_3", "settings_pos", False, "")
+                            winDrivers = qry.GetSetting("win_drivers_3", "settings_pos", False, "")
                         Case 4
                             station = qry.GetSetting("station4", "settings_pos", False, "")
-                            windows = qry.GetSetting("win_drivers_4", "settings_pos", False, "")
+                            winDrivers = qry.GetSetting("win_drivers_4", "settings_pos", False, "")
                         Case 5
                             station = qry.GetSetting("station5", "settings_pos", False, "")
-                            windows = qry.GetSetting("win_drivers_5", "settings_pos", False, "")
+                            winDrivers = qry.GetSetting("win_drivers_5", "settings_pos", False, "")
                         Case 6
                             station = qry.GetSetting("station6", "settings_pos", False, "")
-                            windows = qry.GetSetting("win_drivers_6", "settings_pos", False, "")
+                            winDrivers = qry.GetSetting("win_drivers_6", "settings_pos", False, "")
                         Case 7
                             station = qry.GetSetting("station7", "settings_pos", False, "")
-                            windows = qry.GetSetting("win_drivers_7", "settings_pos", False, "")
+                            winDrivers = qry.GetSetting("win_drivers_7", "settings_pos", False, "")
                         Case 8
                             station = qry.GetSetting("station8", "settings_pos", False, "")
-                            windows = qry.GetSetting("win_drivers_8", "settings_pos", False, "")
+                            winDrivers = qry.GetSetting("win_drivers_8", "settings_pos", False, "")
                         Case 9
                             station = qry.GetSetting("station9", "settings_pos", False, "")
-                            windows = qry.GetSetting("win_drivers_9", "settings_pos", False, "")
+                            winDrivers = qry.GetSetting("win_drivers_9", "settings_pos", False, "")
                         Case 10
                             station = qry.GetSetting("station10", "settings_pos", False, "")
-                            windows = qry.GetSetting("win_drivers_10", "settings_pos", False, "")
+                            winDrivers = qry.GetSetting("win_drivers_10", "settings_pos", False, "")
                     End Select
-                    If windows = "Y" Then
+                    If winDrivers = "Y" Then
                         receiptK(i) = Order.CreateKitchenReceiptWindows(oID, rdr.GetString(1), s, station, 0, "Online", kID, itemTotal, "0", 0, False, "")
                     Else
                         receiptK(i) = Order.CreateKitchenReceipt(qry.GetSetting("restName", "settings_pos", False, ""), 32, oID, rdr.GetString(1), s, station, 0, "Online", kID, itemTotal, "0", 0, False, "", "")
