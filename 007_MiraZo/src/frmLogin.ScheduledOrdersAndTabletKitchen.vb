@@ -22,7 +22,7 @@ Partial Public Class frmLogin
         Dim dNow As Date
         Dim sDateString As String
         Dim subTotal As Decimal
-        Dim work As String
+        Dim leadTimeSetting As String
         Dim minsBeforeSched As Integer
 
         ' Only terminal 0001 releases scheduled orders, so one order is not sent to the kitchen by
@@ -52,23 +52,23 @@ Partial Public Class frmLogin
                     ' example, 9.99 uses sched_10, 10.00 uses sched_20, and 100.00 uses
                     ' sched_over.
                     If subTotal < 10 Then
-                        work = "sched_10"
+                        leadTimeSetting = "sched_10"
                     ElseIf subTotal < 20 Then
-                        work = "sched_20"
+                        leadTimeSetting = "sched_20"
                     ElseIf subTotal < 30 Then
-                        work = "sched_30"
+                        leadTimeSetting = "sched_30"
                     ElseIf subTotal < 40 Then
-                        work = "sched_40"
+                        leadTimeSetting = "sched_40"
                     ElseIf subTotal < 50 Then
-                        work = "sched_50"
+                        leadTimeSetting = "sched_50"
                     ElseIf subTotal < 100 Then
-                        work = "sched_100"
+                        leadTimeSetting = "sched_100"
                     Else
-                        work = "sched_over"
+                        leadTimeSetting = "sched_over"
                     End If
 
                     ' Lead time in minutes for this subtotal band, read from settings_pos.
-                    minsBeforeSched = qry.GetSettingNum(work, "settings_pos")
+                    minsBeforeSched = qry.GetSettingNum(leadTimeSetting, "settings_pos")
 
                     ' ready_date must hold at least 12 characters laid out as yyyyMMddHHmm.
                     ' Seconds are dropped. The string is rebuilt as day/month/year hour:minute and
