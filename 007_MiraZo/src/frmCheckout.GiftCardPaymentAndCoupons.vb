@@ -186,8 +186,8 @@ Partial Public Class frmCheckout
                 ' SQL is rebuilt for each coupon row. It checks whether this coupon is already on
                 ' the order and ticket.
                 SQL = "SELECT coupon_id FROM orders_coupons WHERE order_id = '" & orderID & "' AND ticket_id = '" & ticketID & "' AND coupon_id = '" & myReader.GetValue(0) & "'"
-                Dim nmi As New Button
-                With nmi
+                Dim couponButton As New Button
+                With couponButton
                     .Font = New Font("Microsoft Sans Serif", 10, FontStyle.Bold)
                     .ForeColor = Color.White
                     .Text = myReader.GetString(1)
@@ -199,13 +199,13 @@ Partial Public Class frmCheckout
                 ' If the lookup returns this coupon's id, the coupon is already applied. Its
                 ' button then removes the coupon instead of showing details.
                 If Query.SelectInteger(SQL, 0) = myReader.GetValue(0) Then
-                    nmi.BackgroundImage = My.Resources.menu_button_blue_checked
-                    AddHandler nmi.Click, AddressOf RemoveCoupon
+                    couponButton.BackgroundImage = My.Resources.menu_button_blue_checked
+                    AddHandler couponButton.Click, AddressOf RemoveCoupon
                 Else
-                    nmi.BackgroundImage = My.Resources.menu_button_blue
-                    AddHandler nmi.Click, AddressOf CouponClick
+                    couponButton.BackgroundImage = My.Resources.menu_button_blue
+                    AddHandler couponButton.Click, AddressOf CouponClick
                 End If
-                flwCoups.Controls.Add(nmi)
+                flwCoups.Controls.Add(couponButton)
             Loop
             myReader.Close()
             myCommand.Dispose()
