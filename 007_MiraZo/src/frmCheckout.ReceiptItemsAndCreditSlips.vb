@@ -297,18 +297,18 @@ Partial Public Class frmCheckout
             End If
         End If
 
-        Dim sig As String
-        sig = "SUBTOTAL"
-        Dim wid As String
-        wid = "________"
+        Dim subtotalTitle As String
+        subtotalTitle = "SUBTOTAL"
+        Dim underscore As String
+        underscore = "________"
         ' On dot-matrix printers the label is shorter and the signature line drops the extra 8
         ' underscores.
         If My.Settings.dot_matix Then
-            sig = "SUBTTL"
-            wid = ""
+            subtotalTitle = "SUBTTL"
+            underscore = ""
         End If
 
-        receiptStr = receiptStr & esc.Value & "|rA" & sig & ": " & String.Format("{0:c}", total) & "   " & vbNewLine & vbNewLine
+        receiptStr = receiptStr & esc.Value & "|rA" & subtotalTitle & ": " & String.Format("{0:c}", total) & "   " & vbNewLine & vbNewLine
 
         'add the tip section for credit sale if showTip is enabled by user
         mSQL = "SELECT credit_tip_show FROM settings_pos"
@@ -319,7 +319,7 @@ Partial Public Class frmCheckout
         End If
 
         If mQuery.GetSetting("credit_sig_show", "settings_pos", False, "") = "Y" And showTip = True Then 'only show signature when the initial sale was being made
-            receiptStr = receiptStr & esc.Value & "|NSIGNATURE: ______________________" & wid & vbNewLine & vbNewLine
+            receiptStr = receiptStr & esc.Value & "|NSIGNATURE: ______________________" & underscore & vbNewLine & vbNewLine
 
         End If
 
