@@ -271,11 +271,11 @@ Partial Public Class frmCheckout
                                 balance = Format((Cart.GetGrandTotal(orderID, formMain.cartItems, formMain.cartOptions, ticketID) - cash_paid - credit_paid - check_paid - giftcard_paid + gratuityAmt), "c")
                                 mSQL = "SELECT auto_add_multiple FROM coupons_advanced WHERE coupon_id = " & couponID
                                 If mQuery.SelectString(mSQL, 0) = "Y" Then
-                                    Dim mBool As Boolean = True
+                                    Dim applyAgain As Boolean = True
                                     ' This loop stops only when CanUseCoupon returns a non-empty
                                     ' message, so it keeps applying as long as the order still
                                     ' qualifies.
-                                    While mBool = True
+                                    While applyAgain = True
                                         Dim msg_auto As String = Cart.CanUseCoupon(couponID, orderID, ticketID)
                                         If msg_auto = "" Then
                                             Cart.ApplyCoupon(couponID, orderID, ticketID, formMain._UserID, formMain.managerID)
@@ -284,7 +284,7 @@ Partial Public Class frmCheckout
                                             ' as the single apply above.
                                             balance = Format((Cart.GetGrandTotal(orderID, formMain.cartItems, formMain.cartOptions, ticketID) - cash_paid - credit_paid - check_paid - giftcard_paid + gratuityAmt), "c")
                                         Else
-                                            mBool = False
+                                            applyAgain = False
                                         End If
                                     End While
                                 End If
@@ -300,15 +300,15 @@ Partial Public Class frmCheckout
                             balance = Format((Cart.GetGrandTotal(orderID, formMain.cartItems, formMain.cartOptions, ticketID) - cash_paid - credit_paid - check_paid - giftcard_paid + gratuityAmt), "c")
                             mSQL = "SELECT auto_add_multiple FROM coupons_advanced WHERE coupon_id = " & couponID
                             If mQuery.SelectString(mSQL, 0) = "Y" Then
-                                Dim mBool As Boolean = True
-                                While mBool = True
+                                Dim applyAgain As Boolean = True
+                                While applyAgain = True
                                     Dim msg_auto As String = Cart.CanUseCoupon(couponID, orderID, ticketID)
                                     If msg_auto = "" Then
                                         Cart.ApplyCoupon(couponID, orderID, ticketID, formMain._UserID, 0)
                                         Cart.AddRoundOffItem(orderID, formMain.cartItems, formMain.cartOptions, ticketID, Order.GetUniqueID(My.Settings.terminal), My.Settings.terminal)
                                         balance = Format((Cart.GetGrandTotal(orderID, formMain.cartItems, formMain.cartOptions, ticketID) - cash_paid - credit_paid - check_paid - giftcard_paid + gratuityAmt), "c")
                                     Else
-                                        mBool = False
+                                        applyAgain = False
                                     End If
                                 End While
                             End If
