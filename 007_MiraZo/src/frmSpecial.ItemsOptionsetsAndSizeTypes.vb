@@ -210,17 +210,17 @@ Partial Public Class frmSpecial
                 mReader = mCommand.ExecuteReader
 
                 While mReader.Read
-                    Dim mod1 As String = ""
+                    Dim modifierPrefix As String = ""
                     ' A non-empty modifier is put before the option name, so modifier M and option
                     ' N read "-M- N".
                     If mReader.GetString(3) <> "" Then
-                        mod1 = "-" & mReader.GetString(3) & "- "
+                        modifierPrefix = "-" & mReader.GetString(3) & "- "
                     Else
 
                     End If
 
 
-                    dgvCart.Rows.Add(New String() {mReader.GetValue(0), Nothing, Nothing, mod1 & mReader.GetValue(1), mReader.GetValue(2), Nothing, rw(6)})
+                    dgvCart.Rows.Add(New String() {mReader.GetValue(0), Nothing, Nothing, modifierPrefix & mReader.GetValue(1), mReader.GetValue(2), Nothing, rw(6)})
                     dgvCart.Rows(cntRows).DefaultCellStyle.ForeColor = Color.Blue
                     dgvCart.Rows(cntRows).DefaultCellStyle.Font = New Font("Microsoft Sans Serif", 8.0!, FontStyle.Bold, GraphicsUnit.Point, CType(0, Byte))
 
