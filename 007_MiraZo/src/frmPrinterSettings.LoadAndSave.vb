@@ -288,61 +288,60 @@ Partial Public Class frmPrinterSettings
         ' the local settings stay saved and Me.Close is never reached, so the form stays open.
         My.Settings.Save()
 
+        Dim winDrivers1, winDrivers2, winDrivers3, winDrivers4, winDrivers5, winDrivers6, winDrivers7, winDrivers8, winDrivers9, winDrivers10 As String
         Dim seat1, seat2, seat3, seat4, seat5, seat6, seat7, seat8, seat9, seat10 As String
-        Dim x1, x2, x3, x4, x5, x6, x7, x8, x9, x10 As String
 
         ' Only Checked gives "Y". Unchecked and Indeterminate both give "N".
-        If chkSeat1.CheckState = CheckState.Checked Then x1 = "Y" Else x1 = "N"
-        If chkSeat2.CheckState = CheckState.Checked Then x2 = "Y" Else x2 = "N"
-        If chkSeat3.CheckState = CheckState.Checked Then x3 = "Y" Else x3 = "N"
-        If chkSeat4.CheckState = CheckState.Checked Then x4 = "Y" Else x4 = "N"
-        If chkSeat5.CheckState = CheckState.Checked Then x5 = "Y" Else x5 = "N"
-        If chkSeat6.CheckState = CheckState.Checked Then x6 = "Y" Else x6 = "N"
-        If chkSeat7.CheckState = CheckState.Checked Then x7 = "Y" Else x7 = "N"
-        If chkSeat8.CheckState = CheckState.Checked Then x8 = "Y" Else x8 = "N"
-        If chkSeat9.CheckState = CheckState.Checked Then x9 = "Y" Else x9 = "N"
-        If chkSeat10.CheckState = CheckState.Checked Then x10 = "Y" Else x10 = "N"
+        If chkSeat1.CheckState = CheckState.Checked Then seat1 = "Y" Else seat1 = "N"
+        If chkSeat2.CheckState = CheckState.Checked Then seat2 = "Y" Else seat2 = "N"
+        If chkSeat3.CheckState = CheckState.Checked Then seat3 = "Y" Else seat3 = "N"
+        If chkSeat4.CheckState = CheckState.Checked Then seat4 = "Y" Else seat4 = "N"
+        If chkSeat5.CheckState = CheckState.Checked Then seat5 = "Y" Else seat5 = "N"
+        If chkSeat6.CheckState = CheckState.Checked Then seat6 = "Y" Else seat6 = "N"
+        If chkSeat7.CheckState = CheckState.Checked Then seat7 = "Y" Else seat7 = "N"
+        If chkSeat8.CheckState = CheckState.Checked Then seat8 = "Y" Else seat8 = "N"
+        If chkSeat9.CheckState = CheckState.Checked Then seat9 = "Y" Else seat9 = "N"
+        If chkSeat10.CheckState = CheckState.Checked Then seat10 = "Y" Else seat10 = "N"
 
         ' This UPDATE has no WHERE clause, so every row of settings_pos gets the same seat flags.
         ' The values are always the literals "Y" or "N", never free text from the form.
         mSQL = "UPDATE settings_pos SET " & _
-                    "seatNum1 = '" & x1 & "', " & _
-                    "seatNum2 = '" & x2 & "', " & _
-                    "seatNum3 = '" & x3 & "', " & _
-                    "seatNum4 = '" & x4 & "', " & _
-                    "seatNum5 = '" & x5 & "', " & _
-                    "seatNum6 = '" & x6 & "', " & _
-                    "seatNum7 = '" & x7 & "', " & _
-                    "seatNum8 = '" & x8 & "', " & _
-                    "seatNum9 = '" & x9 & "', " & _
-                    "seatNum10 = '" & x10 & "'"
+                    "seatNum1 = '" & seat1 & "', " & _
+                    "seatNum2 = '" & seat2 & "', " & _
+                    "seatNum3 = '" & seat3 & "', " & _
+                    "seatNum4 = '" & seat4 & "', " & _
+                    "seatNum5 = '" & seat5 & "', " & _
+                    "seatNum6 = '" & seat6 & "', " & _
+                    "seatNum7 = '" & seat7 & "', " & _
+                    "seatNum8 = '" & seat8 & "', " & _
+                    "seatNum9 = '" & seat9 & "', " & _
+                    "seatNum10 = '" & seat10 & "'"
         mQuery.NonQuery(mSQL)
 
-        If chkWin1.CheckState = CheckState.Checked Then seat1 = "Y" Else seat1 = "N"
-        If chkWin2.CheckState = CheckState.Checked Then seat2 = "Y" Else seat2 = "N"
-        If chkWin3.CheckState = CheckState.Checked Then seat3 = "Y" Else seat3 = "N"
-        If chkWin4.CheckState = CheckState.Checked Then seat4 = "Y" Else seat4 = "N"
-        If chkWin5.CheckState = CheckState.Checked Then seat5 = "Y" Else seat5 = "N"
-        If chkWin6.CheckState = CheckState.Checked Then seat6 = "Y" Else seat6 = "N"
-        If chkWin7.CheckState = CheckState.Checked Then seat7 = "Y" Else seat7 = "N"
-        If chkWin8.CheckState = CheckState.Checked Then seat8 = "Y" Else seat8 = "N"
-        If chkWin9.CheckState = CheckState.Checked Then seat9 = "Y" Else seat9 = "N"
-        If chkWin10.CheckState = CheckState.Checked Then seat10 = "Y" Else seat10 = "N"
+        If chkWin1.CheckState = CheckState.Checked Then winDrivers1 = "Y" Else winDrivers1 = "N"
+        If chkWin2.CheckState = CheckState.Checked Then winDrivers2 = "Y" Else winDrivers2 = "N"
+        If chkWin3.CheckState = CheckState.Checked Then winDrivers3 = "Y" Else winDrivers3 = "N"
+        If chkWin4.CheckState = CheckState.Checked Then winDrivers4 = "Y" Else winDrivers4 = "N"
+        If chkWin5.CheckState = CheckState.Checked Then winDrivers5 = "Y" Else winDrivers5 = "N"
+        If chkWin6.CheckState = CheckState.Checked Then winDrivers6 = "Y" Else winDrivers6 = "N"
+        If chkWin7.CheckState = CheckState.Checked Then winDrivers7 = "Y" Else winDrivers7 = "N"
+        If chkWin8.CheckState = CheckState.Checked Then winDrivers8 = "Y" Else winDrivers8 = "N"
+        If chkWin9.CheckState = CheckState.Checked Then winDrivers9 = "Y" Else winDrivers9 = "N"
+        If chkWin10.CheckState = CheckState.Checked Then winDrivers10 = "Y" Else winDrivers10 = "N"
 
         ' Also unfiltered, like the seat update, so the Windows-driver flags apply to every row of
-        ' settings_pos. The seat1 to seat10 variables carry the chkWin values here, while x1 to
-        ' x10 carry the seat values.
+        ' settings_pos.
         mSQL = "UPDATE settings_pos SET " & _
-                    "win_drivers_1 = '" & seat1 & "', " & _
-                    "win_drivers_2 = '" & seat2 & "', " & _
-                    "win_drivers_3 = '" & seat3 & "', " & _
-                    "win_drivers_4 = '" & seat4 & "', " & _
-                    "win_drivers_5 = '" & seat5 & "', " & _
-                    "win_drivers_6 = '" & seat6 & "', " & _
-                    "win_drivers_7 = '" & seat7 & "', " & _
-                    "win_drivers_8 = '" & seat8 & "', " & _
-                    "win_drivers_9 = '" & seat9 & "', " & _
-                    "win_drivers_10 = '" & seat10 & "'"
+                    "win_drivers_1 = '" & winDrivers1 & "', " & _
+                    "win_drivers_2 = '" & winDrivers2 & "', " & _
+                    "win_drivers_3 = '" & winDrivers3 & "', " & _
+                    "win_drivers_4 = '" & winDrivers4 & "', " & _
+                    "win_drivers_5 = '" & winDrivers5 & "', " & _
+                    "win_drivers_6 = '" & winDrivers6 & "', " & _
+                    "win_drivers_7 = '" & winDrivers7 & "', " & _
+                    "win_drivers_8 = '" & winDrivers8 & "', " & _
+                    "win_drivers_9 = '" & winDrivers9 & "', " & _
+                    "win_drivers_10 = '" & winDrivers10 & "'"
         mQuery.NonQuery(mSQL)
 
         ' The upload runs last, after the local save and both table updates. Moving it earlier
