@@ -1015,100 +1015,100 @@ Partial Public Class frmCheckout
                             End If
                         Next
 
-                        Dim pSO1, pSO2, pSO3, pSO4, pSO5, pSO6, pSO7, pSO8, pSO9, pSO10 As String
+                        Dim printer1, printer2, printer3, printer4, printer5, printer6, printer7, printer8, printer9, printer10 As String
                         Select Case formMain._Method
                             Case "D"
-                                pSO1 = My.Settings.printer1_dinein
-                                pSO2 = My.Settings.printer2_dinein
-                                pSO3 = My.Settings.printer3_dinein
-                                pSO4 = My.Settings.printer4_dinein
-                                pSO5 = My.Settings.printer5_dinein
-                                pSO6 = My.Settings.printer6_dinein
-                                pSO7 = My.Settings.printer7_dinein
-                                pSO8 = My.Settings.printer8_dinein
-                                pSO9 = My.Settings.printer9_dinein
-                                pSO10 = My.Settings.printer10_dinein
+                                printer1 = My.Settings.printer1_dinein
+                                printer2 = My.Settings.printer2_dinein
+                                printer3 = My.Settings.printer3_dinein
+                                printer4 = My.Settings.printer4_dinein
+                                printer5 = My.Settings.printer5_dinein
+                                printer6 = My.Settings.printer6_dinein
+                                printer7 = My.Settings.printer7_dinein
+                                printer8 = My.Settings.printer8_dinein
+                                printer9 = My.Settings.printer9_dinein
+                                printer10 = My.Settings.printer10_dinein
                             Case "T"
-                                pSO1 = My.Settings.printer1_takeout
-                                pSO2 = My.Settings.printer2_takeout
-                                pSO3 = My.Settings.printer3_takeout
-                                pSO4 = My.Settings.printer4_takeout
-                                pSO5 = My.Settings.printer5_takeout
-                                pSO6 = My.Settings.printer6_takeout
-                                pSO7 = My.Settings.printer7_takeout
-                                pSO8 = My.Settings.printer8_takeout
-                                pSO9 = My.Settings.printer9_takeout
-                                pSO10 = My.Settings.printer10_takeout
+                                printer1 = My.Settings.printer1_takeout
+                                printer2 = My.Settings.printer2_takeout
+                                printer3 = My.Settings.printer3_takeout
+                                printer4 = My.Settings.printer4_takeout
+                                printer5 = My.Settings.printer5_takeout
+                                printer6 = My.Settings.printer6_takeout
+                                printer7 = My.Settings.printer7_takeout
+                                printer8 = My.Settings.printer8_takeout
+                                printer9 = My.Settings.printer9_takeout
+                                printer10 = My.Settings.printer10_takeout
                             Case "V"
-                                pSO1 = My.Settings.printer1_delivery
-                                pSO2 = My.Settings.printer2_delivery
-                                pSO3 = My.Settings.printer3_delivery
-                                pSO4 = My.Settings.printer4_delivery
-                                pSO5 = My.Settings.printer5_delivery
-                                pSO6 = My.Settings.printer6_delivery
-                                pSO7 = My.Settings.printer7_delivery
-                                pSO8 = My.Settings.printer8_delivery
-                                pSO9 = My.Settings.printer9_delivery
-                                pSO10 = My.Settings.printer10_delivery
+                                printer1 = My.Settings.printer1_delivery
+                                printer2 = My.Settings.printer2_delivery
+                                printer3 = My.Settings.printer3_delivery
+                                printer4 = My.Settings.printer4_delivery
+                                printer5 = My.Settings.printer5_delivery
+                                printer6 = My.Settings.printer6_delivery
+                                printer7 = My.Settings.printer7_delivery
+                                printer8 = My.Settings.printer8_delivery
+                                printer9 = My.Settings.printer9_delivery
+                                printer10 = My.Settings.printer10_delivery
                             Case "L"
-                                pSO1 = My.Settings.printer1_table
-                                pSO2 = My.Settings.printer2_table
-                                pSO3 = My.Settings.printer3_table
-                                pSO4 = My.Settings.printer4_table
-                                pSO5 = My.Settings.printer5_table
-                                pSO6 = My.Settings.printer6_table
-                                pSO7 = My.Settings.printer7_table
-                                pSO8 = My.Settings.printer8_table
-                                pSO9 = My.Settings.printer9_table
-                                pSO10 = My.Settings.printer10_table
+                                printer1 = My.Settings.printer1_table
+                                printer2 = My.Settings.printer2_table
+                                printer3 = My.Settings.printer3_table
+                                printer4 = My.Settings.printer4_table
+                                printer5 = My.Settings.printer5_table
+                                printer6 = My.Settings.printer6_table
+                                printer7 = My.Settings.printer7_table
+                                printer8 = My.Settings.printer8_table
+                                printer9 = My.Settings.printer9_table
+                                printer10 = My.Settings.printer10_table
                             Case "B"
-                                pSO1 = My.Settings.printer1_bar
-                                pSO2 = My.Settings.printer2_bar
-                                pSO3 = My.Settings.printer3_bar
-                                pSO4 = My.Settings.printer4_bar
-                                pSO5 = My.Settings.printer5_bar
-                                pSO6 = My.Settings.printer6_bar
-                                pSO7 = My.Settings.printer7_bar
-                                pSO8 = My.Settings.printer8_bar
-                                pSO9 = My.Settings.printer9_bar
-                                pSO10 = My.Settings.printer10_bar
+                                printer1 = My.Settings.printer1_bar
+                                printer2 = My.Settings.printer2_bar
+                                printer3 = My.Settings.printer3_bar
+                                printer4 = My.Settings.printer4_bar
+                                printer5 = My.Settings.printer5_bar
+                                printer6 = My.Settings.printer6_bar
+                                printer7 = My.Settings.printer7_bar
+                                printer8 = My.Settings.printer8_bar
+                                printer9 = My.Settings.printer9_bar
+                                printer10 = My.Settings.printer10_bar
                             Case "F"
-                                pSO1 = My.Settings.printer1_forhere
-                                pSO2 = My.Settings.printer2_forhere
-                                pSO3 = My.Settings.printer3_forhere
-                                pSO4 = My.Settings.printer4_forhere
-                                pSO5 = My.Settings.printer5_forhere
-                                pSO6 = My.Settings.printer6_forhere
-                                pSO7 = My.Settings.printer7_forhere
-                                pSO8 = My.Settings.printer8_forhere
-                                pSO9 = My.Settings.printer9_forhere
-                                pSO10 = My.Settings.printer10_forhere
+                                printer1 = My.Settings.printer1_forhere
+                                printer2 = My.Settings.printer2_forhere
+                                printer3 = My.Settings.printer3_forhere
+                                printer4 = My.Settings.printer4_forhere
+                                printer5 = My.Settings.printer5_forhere
+                                printer6 = My.Settings.printer6_forhere
+                                printer7 = My.Settings.printer7_forhere
+                                printer8 = My.Settings.printer8_forhere
+                                printer9 = My.Settings.printer9_forhere
+                                printer10 = My.Settings.printer10_forhere
                             Case "G"
-                                pSO1 = My.Settings.printer1_togo
-                                pSO2 = My.Settings.printer2_togo
-                                pSO3 = My.Settings.printer3_togo
-                                pSO4 = My.Settings.printer4_togo
-                                pSO5 = My.Settings.printer5_togo
-                                pSO6 = My.Settings.printer6_togo
-                                pSO7 = My.Settings.printer7_togo
-                                pSO8 = My.Settings.printer8_togo
-                                pSO9 = My.Settings.printer9_togo
-                                pSO10 = My.Settings.printer10_togo
+                                printer1 = My.Settings.printer1_togo
+                                printer2 = My.Settings.printer2_togo
+                                printer3 = My.Settings.printer3_togo
+                                printer4 = My.Settings.printer4_togo
+                                printer5 = My.Settings.printer5_togo
+                                printer6 = My.Settings.printer6_togo
+                                printer7 = My.Settings.printer7_togo
+                                printer8 = My.Settings.printer8_togo
+                                printer9 = My.Settings.printer9_togo
+                                printer10 = My.Settings.printer10_togo
                             Case "U"
-                                pSO1 = My.Settings.printer1_drivethru
-                                pSO2 = My.Settings.printer2_drivethru
-                                pSO3 = My.Settings.printer3_drivethru
-                                pSO4 = My.Settings.printer4_drivethru
-                                pSO5 = My.Settings.printer5_drivethru
-                                pSO6 = My.Settings.printer6_drivethru
-                                pSO7 = My.Settings.printer7_drivethru
-                                pSO8 = My.Settings.printer8_drivethru
-                                pSO9 = My.Settings.printer9_drivethru
-                                pSO10 = My.Settings.printer10_drivethru
+                                printer1 = My.Settings.printer1_drivethru
+                                printer2 = My.Settings.printer2_drivethru
+                                printer3 = My.Settings.printer3_drivethru
+                                printer4 = My.Settings.printer4_drivethru
+                                printer5 = My.Settings.printer5_drivethru
+                                printer6 = My.Settings.printer6_drivethru
+                                printer7 = My.Settings.printer7_drivethru
+                                printer8 = My.Settings.printer8_drivethru
+                                printer9 = My.Settings.printer9_drivethru
+                                printer10 = My.Settings.printer10_drivethru
                         End Select
 
                         Printers._Receipt = receiptK
-                        Printers.PrintKitchen(My.Settings.numPrinters, pSO1, pSO2, pSO3, pSO4, pSO5, pSO6, pSO7, pSO8, pSO9, pSO10, My.Settings.terminal, kID, 0)
+                        Printers.PrintKitchen(My.Settings.numPrinters, printer1, printer2, printer3, printer4, printer5, printer6, printer7, printer8, printer9, printer10, My.Settings.terminal, kID, 0)
 
                         SQL = "UPDATE orders_pending SET sched_print = 'Y' WHERE id = " & orderID
                         Query.NonQuery(SQL)
@@ -1485,100 +1485,100 @@ Partial Public Class frmCheckout
                             End If
                         Next
 
-                        Dim pSO1, pSO2, pSO3, pSO4, pSO5, pSO6, pSO7, pSO8, pSO9, pSO10 As String
+                        Dim printer1, printer2, printer3, printer4, printer5, printer6, printer7, printer8, printer9, printer10 As String
                         Select Case formMain._Method.trim 'sales have to deal with key "RA-STOPSALE"
                             Case "D"
-                                pSO1 = My.Settings.printer1_dinein
-                                pSO2 = My.Settings.printer2_dinein
-                                pSO3 = My.Settings.printer3_dinein
-                                pSO4 = My.Settings.printer4_dinein
-                                pSO5 = My.Settings.printer5_dinein
-                                pSO6 = My.Settings.printer6_dinein
-                                pSO7 = My.Settings.printer7_dinein
-                                pSO8 = My.Settings.printer8_dinein
-                                pSO9 = My.Settings.printer9_dinein
-                                pSO10 = My.Settings.printer10_dinein
+                                printer1 = My.Settings.printer1_dinein
+                                printer2 = My.Settings.printer2_dinein
+                                printer3 = My.Settings.printer3_dinein
+                                printer4 = My.Settings.printer4_dinein
+                                printer5 = My.Settings.printer5_dinein
+                                printer6 = My.Settings.printer6_dinein
+                                printer7 = My.Settings.printer7_dinein
+                                printer8 = My.Settings.printer8_dinein
+                                printer9 = My.Settings.printer9_dinein
+                                printer10 = My.Settings.printer10_dinein
                             Case "T"
-                                pSO1 = My.Settings.printer1_takeout
-                                pSO2 = My.Settings.printer2_takeout
-                                pSO3 = My.Settings.printer3_takeout
-                                pSO4 = My.Settings.printer4_takeout
-                                pSO5 = My.Settings.printer5_takeout
-                                pSO6 = My.Settings.printer6_takeout
-                                pSO7 = My.Settings.printer7_takeout
-                                pSO8 = My.Settings.printer8_takeout
-                                pSO9 = My.Settings.printer9_takeout
-                                pSO10 = My.Settings.printer10_takeout
+                                printer1 = My.Settings.printer1_takeout
+                                printer2 = My.Settings.printer2_takeout
+                                printer3 = My.Settings.printer3_takeout
+                                printer4 = My.Settings.printer4_takeout
+                                printer5 = My.Settings.printer5_takeout
+                                printer6 = My.Settings.printer6_takeout
+                                printer7 = My.Settings.printer7_takeout
+                                printer8 = My.Settings.printer8_takeout
+                                printer9 = My.Settings.printer9_takeout
+                                printer10 = My.Settings.printer10_takeout
                             Case "V"
-                                pSO1 = My.Settings.printer1_delivery
-                                pSO2 = My.Settings.printer2_delivery
-                                pSO3 = My.Settings.printer3_delivery
-                                pSO4 = My.Settings.printer4_delivery
-                                pSO5 = My.Settings.printer5_delivery
-                                pSO6 = My.Settings.printer6_delivery
-                                pSO7 = My.Settings.printer7_delivery
-                                pSO8 = My.Settings.printer8_delivery
-                                pSO9 = My.Settings.printer9_delivery
-                                pSO10 = My.Settings.printer10_delivery
+                                printer1 = My.Settings.printer1_delivery
+                                printer2 = My.Settings.printer2_delivery
+                                printer3 = My.Settings.printer3_delivery
+                                printer4 = My.Settings.printer4_delivery
+                                printer5 = My.Settings.printer5_delivery
+                                printer6 = My.Settings.printer6_delivery
+                                printer7 = My.Settings.printer7_delivery
+                                printer8 = My.Settings.printer8_delivery
+                                printer9 = My.Settings.printer9_delivery
+                                printer10 = My.Settings.printer10_delivery
                             Case "L"
-                                pSO1 = My.Settings.printer1_table
-                                pSO2 = My.Settings.printer2_table
-                                pSO3 = My.Settings.printer3_table
-                                pSO4 = My.Settings.printer4_table
-                                pSO5 = My.Settings.printer5_table
-                                pSO6 = My.Settings.printer6_table
-                                pSO7 = My.Settings.printer7_table
-                                pSO8 = My.Settings.printer8_table
-                                pSO9 = My.Settings.printer9_table
-                                pSO10 = My.Settings.printer10_table
+                                printer1 = My.Settings.printer1_table
+                                printer2 = My.Settings.printer2_table
+                                printer3 = My.Settings.printer3_table
+                                printer4 = My.Settings.printer4_table
+                                printer5 = My.Settings.printer5_table
+                                printer6 = My.Settings.printer6_table
+                                printer7 = My.Settings.printer7_table
+                                printer8 = My.Settings.printer8_table
+                                printer9 = My.Settings.printer9_table
+                                printer10 = My.Settings.printer10_table
                             Case "B"
-                                pSO1 = My.Settings.printer1_bar
-                                pSO2 = My.Settings.printer2_bar
-                                pSO3 = My.Settings.printer3_bar
-                                pSO4 = My.Settings.printer4_bar
-                                pSO5 = My.Settings.printer5_bar
-                                pSO6 = My.Settings.printer6_bar
-                                pSO7 = My.Settings.printer7_bar
-                                pSO8 = My.Settings.printer8_bar
-                                pSO9 = My.Settings.printer9_bar
-                                pSO10 = My.Settings.printer10_bar
+                                printer1 = My.Settings.printer1_bar
+                                printer2 = My.Settings.printer2_bar
+                                printer3 = My.Settings.printer3_bar
+                                printer4 = My.Settings.printer4_bar
+                                printer5 = My.Settings.printer5_bar
+                                printer6 = My.Settings.printer6_bar
+                                printer7 = My.Settings.printer7_bar
+                                printer8 = My.Settings.printer8_bar
+                                printer9 = My.Settings.printer9_bar
+                                printer10 = My.Settings.printer10_bar
                             Case "F"
-                                pSO1 = My.Settings.printer1_forhere
-                                pSO2 = My.Settings.printer2_forhere
-                                pSO3 = My.Settings.printer3_forhere
-                                pSO4 = My.Settings.printer4_forhere
-                                pSO5 = My.Settings.printer5_forhere
-                                pSO6 = My.Settings.printer6_forhere
-                                pSO7 = My.Settings.printer7_forhere
-                                pSO8 = My.Settings.printer8_forhere
-                                pSO9 = My.Settings.printer9_forhere
-                                pSO10 = My.Settings.printer10_forhere
+                                printer1 = My.Settings.printer1_forhere
+                                printer2 = My.Settings.printer2_forhere
+                                printer3 = My.Settings.printer3_forhere
+                                printer4 = My.Settings.printer4_forhere
+                                printer5 = My.Settings.printer5_forhere
+                                printer6 = My.Settings.printer6_forhere
+                                printer7 = My.Settings.printer7_forhere
+                                printer8 = My.Settings.printer8_forhere
+                                printer9 = My.Settings.printer9_forhere
+                                printer10 = My.Settings.printer10_forhere
                             Case "G"
-                                pSO1 = My.Settings.printer1_togo
-                                pSO2 = My.Settings.printer2_togo
-                                pSO3 = My.Settings.printer3_togo
-                                pSO4 = My.Settings.printer4_togo
-                                pSO5 = My.Settings.printer5_togo
-                                pSO6 = My.Settings.printer6_togo
-                                pSO7 = My.Settings.printer7_togo
-                                pSO8 = My.Settings.printer8_togo
-                                pSO9 = My.Settings.printer9_togo
-                                pSO10 = My.Settings.printer10_togo
+                                printer1 = My.Settings.printer1_togo
+                                printer2 = My.Settings.printer2_togo
+                                printer3 = My.Settings.printer3_togo
+                                printer4 = My.Settings.printer4_togo
+                                printer5 = My.Settings.printer5_togo
+                                printer6 = My.Settings.printer6_togo
+                                printer7 = My.Settings.printer7_togo
+                                printer8 = My.Settings.printer8_togo
+                                printer9 = My.Settings.printer9_togo
+                                printer10 = My.Settings.printer10_togo
                             Case "U"
-                                pSO1 = My.Settings.printer1_drivethru
-                                pSO2 = My.Settings.printer2_drivethru
-                                pSO3 = My.Settings.printer3_drivethru
-                                pSO4 = My.Settings.printer4_drivethru
-                                pSO5 = My.Settings.printer5_drivethru
-                                pSO6 = My.Settings.printer6_drivethru
-                                pSO7 = My.Settings.printer7_drivethru
-                                pSO8 = My.Settings.printer8_drivethru
-                                pSO9 = My.Settings.printer9_drivethru
-                                pSO10 = My.Settings.printer10_drivethru
+                                printer1 = My.Settings.printer1_drivethru
+                                printer2 = My.Settings.printer2_drivethru
+                                printer3 = My.Settings.printer3_drivethru
+                                printer4 = My.Settings.printer4_drivethru
+                                printer5 = My.Settings.printer5_drivethru
+                                printer6 = My.Settings.printer6_drivethru
+                                printer7 = My.Settings.printer7_drivethru
+                                printer8 = My.Settings.printer8_drivethru
+                                printer9 = My.Settings.printer9_drivethru
+                                printer10 = My.Settings.printer10_drivethru
                         End Select
 
                         Printers._Receipt = receiptK
-                        Printers.PrintKitchen(My.Settings.numPrinters, pSO1, pSO2, pSO3, pSO4, pSO5, pSO6, pSO7, pSO8, pSO9, pSO10, My.Settings.terminal, kID, 0)
+                        Printers.PrintKitchen(My.Settings.numPrinters, printer1, printer2, printer3, printer4, printer5, printer6, printer7, printer8, printer9, printer10, My.Settings.terminal, kID, 0)
 
                         SQL = "UPDATE orders_pending SET sched_print = 'Y' WHERE id = " & orderID
                         Query.NonQuery(SQL)
