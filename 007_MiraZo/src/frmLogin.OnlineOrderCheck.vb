@@ -73,8 +73,8 @@ Partial Public Class frmLogin
                 Dim CustLocalID As Integer
                 Dim Method, Paid, sendEmail, SchedOrder As String
                 Dim strTMP As String
-                Dim sched1 As String
-                Dim Uni_id_int As Integer
+                Dim readyDate As String
+                Dim uniqueID As Integer
                 Dim TipDesc As String
                 Dim TipID As Integer
                 Dim invoice_id As Integer
@@ -92,7 +92,7 @@ Partial Public Class frmLogin
                     SoftID = My_DataReader.GetValue(0)
                     Method = My_DataReader.GetString(1)
                     Paid = My_DataReader.GetString(2)
-                    sched1 = My_DataReader.GetString(3)
+                    readyDate = My_DataReader.GetString(3)
                     CustID = My_DataReader.GetValue(4)
                     AddrID = My_DataReader.GetValue(5)
                     SchedOrder = My_DataReader.GetString(6)
@@ -198,7 +198,7 @@ Partial Public Class frmLogin
 
                     End Select
 
-                    SQL4 = "INSERT INTO orders_pending (id, terminal, method, paid, status, online, ready_date, customer_id, address_id, sched_print, scheduled) VALUES (" & order_id & "," & "'Online','" & Query.EscapeString(Method) & "','" & Query.EscapeString(Paid) & "','W','Y','" & Query.EscapeString(sched1) & "'," & CustLocalID & "," & AddrID & ",'" & sendEmail & "','" & Query.EscapeString(SchedOrder) & "')"
+                    SQL4 = "INSERT INTO orders_pending (id, terminal, method, paid, status, online, ready_date, customer_id, address_id, sched_print, scheduled) VALUES (" & order_id & "," & "'Online','" & Query.EscapeString(Method) & "','" & Query.EscapeString(Paid) & "','W','Y','" & Query.EscapeString(readyDate) & "'," & CustLocalID & "," & AddrID & ",'" & sendEmail & "','" & Query.EscapeString(SchedOrder) & "')"
                     Query.NonQuery(SQL4)
                     SQL4 = "INSERT INTO orders_tickets (order_id, ticket, paid) VALUES (" & order_id & ",1,'" & Query.EscapeString(Paid) & "')"
                     Query.NonQuery(SQL4)
@@ -210,7 +210,7 @@ Partial Public Class frmLogin
 
                         SQL = "SELECT invoice_id, order_id, terminal, billing_fname, billing_lname, order_address, order_city, order_state, order_zipcode, order_phone, order_date, ready_date, method, subtotal, taxtotal, grand_total, customer_id, status, credit_paid, online_invoice, notes FROM orders_pos WHERE order_id = " & SoftID
 
-                        SQL4 = "INSERT INTO orders (invoice_id, order_id, terminal, billing_fname, billing_lname, order_address, order_city, order_state, order_zipcode, order_phone, order_date, ready_date, method, subtotal, taxtotal, grand_total, customer_id, status, credit_paid, online_invoice, notes, order_datetime) VALUES (" & invoice_id & "," & order_id & "," & "'Online','" & Query.EscapeString(My_Query.SelectString(SQL, 3)) & "','" & Query.EscapeString(My_Query.SelectString(SQL, 4)) & "','" & Query.EscapeString(My_Query.SelectString(SQL, 5)) & "','" & Query.EscapeString(My_Query.SelectString(SQL, 6)) & "','" & Query.EscapeString(My_Query.SelectString(SQL, 7)) & "','" & Query.EscapeString(My_Query.SelectString(SQL, 8)) & "','" & Query.EscapeString(My_Query.SelectString(SQL, 9)) & "','" & Query.EscapeString(My_Query.SelectString(SQL, 10)) & "','" & Query.EscapeString(sched1) & "','" & Query.EscapeString(Method) & "'," & My_Query.SelectDecimal(SQL, 13) & "," & My_Query.SelectDecimal(SQL, 14) & "," & My_Query.SelectDecimal(SQL, 15) & "," & CustLocalID & "," & "'C'," & My_Query.SelectDecimal(SQL, 18) & "," & Convert.ToInt64(My_Query.SelectString(SQL, 0)) & ",'" & Query.EscapeString(My_Query.SelectString(SQL, 20)) & "',CURRENT_TIMESTAMP)"
+                        SQL4 = "INSERT INTO orders (invoice_id, order_id, terminal, billing_fname, billing_lname, order_address, order_city, order_state, order_zipcode, order_phone, order_date, ready_date, method, subtotal, taxtotal, grand_total, customer_id, status, credit_paid, online_invoice, notes, order_datetime) VALUES (" & invoice_id & "," & order_id & "," & "'Online','" & Query.EscapeString(My_Query.SelectString(SQL, 3)) & "','" & Query.EscapeString(My_Query.SelectString(SQL, 4)) & "','" & Query.EscapeString(My_Query.SelectString(SQL, 5)) & "','" & Query.EscapeString(My_Query.SelectString(SQL, 6)) & "','" & Query.EscapeString(My_Query.SelectString(SQL, 7)) & "','" & Query.EscapeString(My_Query.SelectString(SQL, 8)) & "','" & Query.EscapeString(My_Query.SelectString(SQL, 9)) & "','" & Query.EscapeString(My_Query.SelectString(SQL, 10)) & "','" & Query.EscapeString(readyDate) & "','" & Query.EscapeString(Method) & "'," & My_Query.SelectDecimal(SQL, 13) & "," & My_Query.SelectDecimal(SQL, 14) & "," & My_Query.SelectDecimal(SQL, 15) & "," & CustLocalID & "," & "'C'," & My_Query.SelectDecimal(SQL, 18) & "," & Convert.ToInt64(My_Query.SelectString(SQL, 0)) & ",'" & Query.EscapeString(My_Query.SelectString(SQL, 20)) & "',CURRENT_TIMESTAMP)"
 
                         Query.NonQuery(SQL4)
 
@@ -234,10 +234,10 @@ Partial Public Class frmLogin
                             Special_Note = Query.SelectString(SQL3, 1)
 
                             ' Get next uniqueID from MELRATRA
-                            Uni_id_int = Order.GetUniqueID("Online")
+                            uniqueID = Order.GetUniqueID("Online")
 
                             ' Insert into pending_order
-                            SQL3 = "INSERT INTO pending_order (unique_id, id, terminal, timestamp, itemID, price, quantity, item_name, special_id, print_priority, printer1, printer2, taxcode, datetime_inserted, printer3) VALUES (" & Uni_id_int & "," & order_id & "," & "'Online'," & Time.returnTimeStamp(Now) & "," & Convert.ToInt64(My_DataReader3.GetValue(2)) & "," & Query.SelectDecimal(SQL3, 0) & "," & Convert.ToDecimal(My_DataReader3.GetValue(3)) & ",'" & Query.EscapeString(Special_Note) & "'," & Convert.ToInt64(My_DataReader3.GetValue(4)) & "," & Query.SelectInteger(SQL3, 3) & "," & Query.SelectInteger(SQL3, 4) & "," & Query.SelectInteger(SQL3, 5) & "," & Query.SelectInteger(SQL3, 6) & "," & " CURRENT_TIMESTAMP," & Query.SelectInteger(SQL3, 7) & ")"
+                            SQL3 = "INSERT INTO pending_order (unique_id, id, terminal, timestamp, itemID, price, quantity, item_name, special_id, print_priority, printer1, printer2, taxcode, datetime_inserted, printer3) VALUES (" & uniqueID & "," & order_id & "," & "'Online'," & Time.returnTimeStamp(Now) & "," & Convert.ToInt64(My_DataReader3.GetValue(2)) & "," & Query.SelectDecimal(SQL3, 0) & "," & Convert.ToDecimal(My_DataReader3.GetValue(3)) & ",'" & Query.EscapeString(Special_Note) & "'," & Convert.ToInt64(My_DataReader3.GetValue(4)) & "," & Query.SelectInteger(SQL3, 3) & "," & Query.SelectInteger(SQL3, 4) & "," & Query.SelectInteger(SQL3, 5) & "," & Query.SelectInteger(SQL3, 6) & "," & " CURRENT_TIMESTAMP," & Query.SelectInteger(SQL3, 7) & ")"
 
                             Query.NonQuery(SQL3)
 
@@ -262,7 +262,7 @@ Partial Public Class frmLogin
 
                                     End If
 
-                                    SQL2 = "INSERT INTO pending_options (unique_id, id, terminal, timestamp, optionID, price, option_name, qty_mod, datetime_inserted) VALUES (" & Uni_id_int & "," & order_id & "," & "'Online'," & Time.returnTimeStamp(Now) & "," & Convert.ToInt64(My_DataReader2.GetValue(2)) & "," & my_price2 & ",'" & Query.EscapeString(Special_Note2) & "'," & Convert.ToDecimal(My_DataReader2.GetValue(4)) & "," & "CURRENT_TIMESTAMP)"
+                                    SQL2 = "INSERT INTO pending_options (unique_id, id, terminal, timestamp, optionID, price, option_name, qty_mod, datetime_inserted) VALUES (" & uniqueID & "," & order_id & "," & "'Online'," & Time.returnTimeStamp(Now) & "," & Convert.ToInt64(My_DataReader2.GetValue(2)) & "," & my_price2 & ",'" & Query.EscapeString(Special_Note2) & "'," & Convert.ToDecimal(My_DataReader2.GetValue(4)) & "," & "CURRENT_TIMESTAMP)"
                                     Query.NonQuery(SQL2)
 
                                     ' Update online option as Complete
