@@ -3,7 +3,7 @@ Imports MELRATRA
 Partial Public Class frmCheckout
     Inherits System.Windows.Forms.Form
 
-    Dim vipCarDID As Object
+    Dim vipCardID As Object
 
     Private Sub frmCheckout_Load(sender As Object, e As System.EventArgs) Handles MyBase.Load
         formMain.tmrSignOff.Enabled = False
@@ -19,7 +19,7 @@ Partial Public Class frmCheckout
 
         loadButtons()
 
-        ' Customer IDs 0 through 3 get no VIP handling, and vipCarDID is left at 0.
+        ' Customer IDs 0 through 3 get no VIP handling, and vipCardID is left at 0.
         If formMain._CustID <> 0 And formMain._CustID <> 1 And formMain._CustID <> 2 And formMain._CustID <> 3 Then
             If Query.GetSetting("hosted_vip", "settings_vip", False, "") = "Y" Then
                 SQL = "SELECT vip_customer_id FROM customers WHERE customer_id = " & formMain._CustID
@@ -33,7 +33,7 @@ Partial Public Class frmCheckout
             Else
                 SQL = "SELECT vip_card_id FROM customers WHERE customer_id = " & formMain._CustID
                 If Query.SelectInteger(SQL, 0) <> 0 Then
-                    vipCarDID = Query.SelectInteger(SQL, 0)
+                    vipCardID = Query.SelectInteger(SQL, 0)
 
                     ' Only one coupon_id 0 row is kept per order and ticket, so opening checkout
                     ' again does not insert a duplicate.
@@ -45,7 +45,7 @@ Partial Public Class frmCheckout
                 End If
             End If
         Else
-            vipCarDID = 0
+            vipCardID = 0
         End If
 
 
