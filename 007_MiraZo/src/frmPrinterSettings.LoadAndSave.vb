@@ -346,8 +346,7 @@ Partial Public Class frmPrinterSettings
 
         ' The upload runs last, after the local save and both table updates. Moving it earlier
         ' would run it before this screen's new values are stored.
-        Dim r As Integer = mQuery.GetTerminalID(My.Settings.terminal)
-        MiraZo.Settings.UploadSettings(r)
+        MiraZo.Settings.UploadSettings(mQuery.GetTerminalID(My.Settings.terminal))
         Me.Close()
 
     End Sub
