@@ -204,8 +204,7 @@ Partial Public Class frmLogin
                 ' ...140509.
                 timestamp = Format(Now, "yyyyMMddHHmmss")
                 Dim type As String = "K"
-                Dim terminal As String = My.Settings.terminal
-                sql = "INSERT INTO printer_receipts (time, printer_name, receipt, type, terminal) VALUES ('" & timestamp & "','" & reader.GetString(0) & "','" & qry.EscapeString(printString) & "','" & type & "','" & terminal & "')"
+                sql = "INSERT INTO printer_receipts (time, printer_name, receipt, type, terminal) VALUES ('" & timestamp & "','" & reader.GetString(0) & "','" & qry.EscapeString(printString) & "','" & type & "','" & My.Settings.terminal & "')"
                 qry.NonQuery(sql)
             End While
 
