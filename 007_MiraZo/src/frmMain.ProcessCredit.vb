@@ -168,15 +168,15 @@ Partial Public Class frmMain
 
     Function CreateSlip(ByVal custName As String, ByVal cardNum As String, ByVal authCode As String, ByVal transID As Integer, ByVal orderID As Integer, ByVal ticketID As Integer, ByVal total As Decimal, ByVal result As String, ByVal copy As String)
 
-        Dim CRT As New Compatibility.VB6.FixedLengthString(1)
-        CRT.Value = Chr(27)
+        Dim esc As New Compatibility.VB6.FixedLengthString(1)
+        esc.Value = Chr(27)
 
         SQL = "SELECT restName, address1 + ' ' + address2 AS address1, city + ', ' + state + ' ' + CONVERT(varchar(5), zipcode) AS address2 FROM settings_pos"
         Dim business_name As String = Query.SelectString(SQL, 0)
         Dim address1 As String = Query.SelectString(SQL, 1)
         Dim address2 As String = Query.SelectString(SQL, 2)
 
-        Dim ticket As String = CRT.Value & "|cA" & CRT.Value & "|bC" & business_name & vbCrLf & address1 & vbCrLf & address2 & vbCrLf & vbCrLf
+        Dim ticket As String = esc.Value & "|cA" & esc.Value & "|bC" & business_name & vbCrLf & address1 & vbCrLf & address2 & vbCrLf & vbCrLf
 
         Try
             cardNum = cardNum.Substring(cardNum.Length - 4, 4)
@@ -185,11 +185,11 @@ Partial Public Class frmMain
         End Try
 
 
-        ticket = ticket & CRT.Value & "|NOrder: REFUND" & vbCrLf & "Status: " & result & vbCrLf & "Card Member: " & custName _
+        ticket = ticket & esc.Value & "|NOrder: REFUND" & vbCrLf & "Status: " & result & vbCrLf & "Card Member: " & custName _
         & vbCrLf & "Card Number: XXXXXXXXXXXX" & cardNum & vbCrLf & "Trans ID: " & transID _
          & vbCrLf & "Amount: " & Format(total, "c") & vbCrLf & vbCrLf
 
-        ticket = ticket & CRT.Value & "|fP"
+        ticket = ticket & esc.Value & "|fP"
         Return ticket
     End Function
 
