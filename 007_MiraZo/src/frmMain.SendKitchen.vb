@@ -81,8 +81,8 @@ Partial Public Class frmMain
                 Dim rec As String = Order.CreateKitchenReceiptExpo(Query.GetSetting("restName", "settings_pos", False, ""), chars, orderid, method, "Expediter", userID, My.Settings.terminal, kitchenID, printed, editInvoiceID, tableID, False, "", "")
                 Dim name As String = Query.GetSetting("printer_expo", "settings_pos", False, "")
                 ' ESC starts each "|.." formatting code in the ticket text.
-                Dim c As New Compatibility.VB6.FixedLengthString(1)
-                c.Value = Chr(27)
+                Dim esc As New Compatibility.VB6.FixedLengthString(1)
+                esc.Value = Chr(27)
                 If rec <> "" Then
                     ' Each expo printer name keeps its own running number, printed as "#n" in the
                     ' header. If the last number for that printer was 41, this ticket shows #42.
@@ -91,7 +91,7 @@ Partial Public Class frmMain
                     seqNum = seqNum + 1
                     SQL = "INSERT INTO orders_kitchen_sequence (printer_name, seq_num) VALUES ('" & name & "'," & seqNum & ")"
                     Query.NonQuery(SQL)
-                    Dim head As String = c.Value & "|cA" & c.Value & "|bC" & c.Value & "|4C #" & seqNum & ControlChars.CrLf
+                    Dim head As String = esc.Value & "|cA" & esc.Value & "|bC" & esc.Value & "|4C #" & seqNum & ControlChars.CrLf
                     rec = head & rec
                     Printers.Print(Query.GetSetting("printer_expo", "settings_pos", False, ""), rec, My.Settings.terminal, "", "N", kitchenID)
                 End If
@@ -289,8 +289,8 @@ Partial Public Class frmMain
     ''' and orderID are parameters that hide the form fields of the same names.
     ''' </summary>
     Public Function CreateAuthSlip(ByVal custName As String, ByVal cardNum As String, ByVal authCode As String, ByVal transID As Integer, ByVal orderID As Integer, ByVal ticketID As Integer, ByVal total As Decimal, ByVal result As String, ByVal copy As String)
-        Dim c As New Compatibility.VB6.FixedLengthString(1)
-        c.Value = Chr(27)
+        Dim esc As New Compatibility.VB6.FixedLengthString(1)
+        esc.Value = Chr(27)
 
         Dim empName As String
         ' The server shown is the user logged in at this form, not whoever opened the order.
@@ -308,7 +308,7 @@ Partial Public Class frmMain
         Dim address1 As String = Query.SelectString(SQL, 1)
         Dim address2 As String = Query.SelectString(SQL, 2)
         Dim receiptLine As String = Query.SelectString(SQL, 3)
-        Dim header As String = c.Value & "|cA" & c.Value & "|bC" & restName & ControlChars.CrLf & address1 & ControlChars.CrLf & address2 & ControlChars.CrLf & ControlChars.CrLf
+        Dim header As String = esc.Value & "|cA" & esc.Value & "|bC" & restName & ControlChars.CrLf & address1 & ControlChars.CrLf & address2 & ControlChars.CrLf & ControlChars.CrLf
 
         Try
             ' Keeps everything from the twelfth character on, printed after eleven X's. A 16-digit
@@ -318,12 +318,12 @@ Partial Public Class frmMain
         End Try
 
         ' "g" gives the short date and time in the current culture's format.
-        Dim receipt As String = header & c.Value & "|NOrder Number: " & orderID & ControlChars.CrLf & "Ticket Number: " & ticketID & ControlChars.CrLf & ControlChars.CrLf & "Status: " & result & ControlChars.CrLf & "Card Member: " & custName & ControlChars.CrLf & "Card Number: XXXXXXXXXXX" & cardNum & ControlChars.CrLf & "Trans ID: " & transID & ControlChars.CrLf & "Auth Code: " & authCode & ControlChars.CrLf & "Date/Time: " & Format(Now, "g") & ControlChars.CrLf & "Server: " & empName & ControlChars.CrLf & ControlChars.CrLf
+        Dim receipt As String = header & esc.Value & "|NOrder Number: " & orderID & ControlChars.CrLf & "Ticket Number: " & ticketID & ControlChars.CrLf & ControlChars.CrLf & "Status: " & result & ControlChars.CrLf & "Card Member: " & custName & ControlChars.CrLf & "Card Number: XXXXXXXXXXX" & cardNum & ControlChars.CrLf & "Trans ID: " & transID & ControlChars.CrLf & "Auth Code: " & authCode & ControlChars.CrLf & "Date/Time: " & Format(Now, "g") & ControlChars.CrLf & "Server: " & empName & ControlChars.CrLf & ControlChars.CrLf
 
         ' "c" formats the total in the current culture's currency.
-        receipt = receipt & c.Value & "|rAAUTHORIZED TOTAL: " & String.Format("{0:c}", total) & ControlChars.CrLf & ControlChars.CrLf
-        receipt = receipt & c.Value & "|NSIGNATURE: ______________________________" & ControlChars.CrLf & ControlChars.CrLf & c.Value & "|cA" & copy & " COPY"
-        receipt = receipt & c.Value & "|fP"
+        receipt = receipt & esc.Value & "|rAAUTHORIZED TOTAL: " & String.Format("{0:c}", total) & ControlChars.CrLf & ControlChars.CrLf
+        receipt = receipt & esc.Value & "|NSIGNATURE: ______________________________" & ControlChars.CrLf & ControlChars.CrLf & esc.Value & "|cA" & copy & " COPY"
+        receipt = receipt & esc.Value & "|fP"
 
         Return receipt
 
