@@ -585,11 +585,11 @@ Public Class Cart
 
     Public Function CanUseCoupon(ByVal couponID, ByVal orderID, ByVal ticketID) As String
         Dim query As String
-        Dim curentDay As String = ""
-        Dim dayEnd As String = ""
-        Dim resultString As String
-        Dim typeCoup As String = ""
-        Dim valueCoup As String = ""
+        Dim startTime As String = ""
+        Dim endTime As String = ""
+        Dim vip As String
+        Dim typeVar As String = ""
+        Dim cond As String = ""
         Dim numUses As Integer = 0
         Dim numUsed As Integer = 0
         query = "SELECT multiple FROM coupons_advanced WHERE coupon_id = " & couponID
@@ -613,28 +613,28 @@ Public Class Cart
         End If
         Select Case Now.DayOfWeek
             Case 0
-                curentDay = "sun_start"
-                dayEnd = "sun_end"
+                startTime = "sun_start"
+                endTime = "sun_end"
             Case 1
-                curentDay = "mon_start"
-                dayEnd = "mon_end"
+                startTime = "mon_start"
+                endTime = "mon_end"
             Case 2
-                curentDay = "tues_start"
-                dayEnd = "tues_end"
+                startTime = "tues_start"
+                endTime = "tues_end"
             Case 3
-                curentDay = "wed_start"
-                dayEnd = "wed_end"
+                startTime = "wed_start"
+                endTime = "wed_end"
             Case 4
-                curentDay = "thur_start"
-                dayEnd = "thur_end"
+                startTime = "thur_start"
+                endTime = "thur_end"
             Case 5
-                curentDay = "fri_start"
-                dayEnd = "fri_end"
+                startTime = "fri_start"
+                endTime = "fri_end"
             Case 6
-                curentDay = "sat_start"
-                dayEnd = "sat_end"
+                startTime = "sat_start"
+                endTime = "sat_end"
         End Select
-        query = "SELECT " & curentDay & "," & dayEnd & " FROM coupon_hours WHERE coupon_id = " & couponID
+        query = "SELECT " & startTime & "," & endTime & " FROM coupon_hours WHERE coupon_id = " & couponID
         Dim nowTime As String = Format(Now, "HHmm")
         If mQuery.SelectString(query, 0) < nowTime And nowTime < mQuery.SelectString(query, 1) Then
         Else
@@ -642,7 +642,7 @@ Public Class Cart
         End If
 
         Dim couponType As String = ""
-        Dim maxValue As String = ""
+        Dim condVar As String = ""
         query = "SELECT type, type_variable, condition_coup, condition_variable, num_uses, num_used, vip FROM coupons_advanced WHERE coupon_id = '" & couponID & "'"
         Dim mConn As New SqlConnection(mConnString)
         Try
@@ -652,12 +652,12 @@ Public Class Cart
             mReader = mComm.ExecuteReader()
             While mReader.Read()
                 couponType = mReader.GetString(0)
-                typeCoup = mReader.GetString(1)
-                valueCoup = mReader.GetString(2)
-                maxValue = mReader.GetString(3)
+                typeVar = mReader.GetString(1)
+                cond = mReader.GetString(2)
+                condVar = mReader.GetString(3)
                 numUses = mReader.GetValue(4)
                 numUsed = mReader.GetValue(5)
-                resultString = mReader.GetString(6)
+                vip = mReader.GetString(6)
             End While
             mReader.Close()
             mComm.Dispose()
@@ -668,24 +668,24 @@ Public Class Cart
             ErrorLog.AppEventLog(ex, "")
         End Try
 
-        If resultString.Trim = "P" Then
+        If vip.Trim = "P" Then
             Return ""
         End If
 
-        valueCoup = valueCoup.Trim
-        Select Case valueCoup
+        cond = cond.Trim
+        Select Case cond
             Case "A"
                 Dim pendingTable As DataTable
                 Dim pendingOptionsTable As DataTable
                 LoadCart(pendingTable, pendingOptionsTable, orderID)
-                If (GetSubTotal(orderID, pendingTable, pendingOptionsTable, ticketID) - Me.getDiscount(orderID, ticketID)) >= maxValue Then
+                If (GetSubTotal(orderID, pendingTable, pendingOptionsTable, ticketID) - Me.getDiscount(orderID, ticketID)) >= condVar Then
                     Return ""
                 Else
                     Return "Minimum purchase has not been reached."
                 End If
             Case "I1"
                 query = "SELECT condition_amount FROM coupons_advanced WHERE coupon_id = '" & couponID & "'"
-                Dim amount As Integer = mQuery.SelectInteger(query, 0)
+                Dim condAmount As Integer = mQuery.SelectInteger(query, 0)
                 Dim countFound As Integer = 0
                 query = "SELECT unique_id FROM pending_order WHERE id = " & orderID & " AND ticket = " & ticketID & " AND coup_used = 'N' AND discounted = 'N' AND itemID IN (SELECT item_id FROM coupons_condition_items WHERE coupon_id = '" & couponID & "') ORDER BY price DESC"
                 Dim mConn02 As New SqlConnection(mConnString)
@@ -696,7 +696,7 @@ Public Class Cart
                     mReader02 = mComm02.ExecuteReader
                     While mReader02.Read()
                         countFound = countFound + 1
-                        If countFound <= amount Then
+                        If countFound <= condAmount Then
                             query = "UPDATE pending_order SET coup_used = 'Y' WHERE unique_id = " & mReader02.GetValue(0)
                             mQuery.NonQuery(query)
                         End If
@@ -709,7 +709,7 @@ Public Class Cart
                     Call mConn02.Dispose()
                     ErrorLog.AppEventLog(ex, "")
                 End Try
-                If countFound >= amount Then
+                If countFound >= condAmount Then
                     Return ""
                 Else
                     Return "The minimum number of required items was not purchased!"
