@@ -1153,10 +1153,10 @@ Public Class Cart
                 Case 6
                     query = "SELECT sat_start_hour + sat_start_min AS start, sat_end_hour + sat_end_min AS 'end' FROM menu_times WHERE timeset_id = '" & timeset & "'"
             End Select
-            Dim endTime As Integer = mQuery.SelectInteger(query, 0)
-            Dim strtTime As Integer = mQuery.SelectInteger(query, 1)
+            Dim startTime As Integer = mQuery.SelectInteger(query, 0)
+            Dim endTime As Integer = mQuery.SelectInteger(query, 1)
             Dim myTime As Integer = Format(Now, "Hmm")
-            If endTime < myTime And myTime < strtTime Then
+            If startTime < myTime And myTime < endTime Then
                 Return True
             Else
                 Return False
@@ -1198,10 +1198,10 @@ Public Class Cart
                     Case 6
                         query = "SELECT REPLICATE('0', 2 - DATALENGTH(sat_start_hour)) + sat_start_hour + REPLICATE('0', 2 - DATALENGTH(sat_start_min)) + sat_start_min AS start, REPLICATE('0', 2 - DATALENGTH(sat_end_hour)) + sat_end_hour + REPLICATE('0', 2 - DATALENGTH(sat_end_min)) + sat_end_min AS 'end' FROM menu_times WHERE timeset_id = '" & timeset & "'"
                 End Select
-                Dim endTime As Integer = mQuery.SelectInteger(query, 0)
-                Dim strtTime As Integer = mQuery.SelectInteger(query, 1)
+                Dim startTime As Integer = mQuery.SelectInteger(query, 0)
+                Dim endTime As Integer = mQuery.SelectInteger(query, 1)
                 Dim myTime As Integer = Format(Now, "Hmm")
-                If endTime < myTime And myTime < strtTime Then
+                If startTime < myTime And myTime < endTime Then
                     mReader.Close()
                     mConn.Close()
                     Return True
@@ -1249,10 +1249,10 @@ Public Class Cart
                     Case 6
                         query = "SELECT REPLICATE('0', 2 - DATALENGTH(sat_start_hour)) + sat_start_hour + REPLICATE('0', 2 - DATALENGTH(sat_start_min)) + sat_start_min AS start, REPLICATE('0', 2 - DATALENGTH(sat_end_hour)) + sat_end_hour + REPLICATE('0', 2 - DATALENGTH(sat_end_min)) + sat_end_min AS 'end' FROM menu_times WHERE timeset_id = '" & timeset & "'"
                 End Select
-                Dim endTime As Integer = mQuery.SelectInteger(query, 0)
-                Dim strtTime As Integer = mQuery.SelectInteger(query, 1)
+                Dim startTime As Integer = mQuery.SelectInteger(query, 0)
+                Dim endTime As Integer = mQuery.SelectInteger(query, 1)
                 Dim myTime As Integer = Format(Now, "Hmm")
-                If endTime < myTime And myTime < strtTime Then
+                If startTime < myTime And myTime < endTime Then
                     mReader.Close()
                     mConn.Close()
                     Return True
