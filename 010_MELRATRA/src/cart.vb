@@ -486,15 +486,15 @@ Public Class Cart
 
     Public Sub AddOptionTypes(ByVal orderID As Integer, ByVal optionID As Integer, ByVal price As Decimal, ByVal uniqueID As Integer, ByVal terminal As String, ByVal modifier As String)
         Dim query As String = "SELECT TOP 1 option_name, optionset_id, print_priority FROM menu_options WHERE option_id = '" & optionID & "'"
-        Dim optionsetID As Integer
+        Dim resultID As Integer
         Dim optionName As String = mQuery.SelectString(query, 0)
-        Dim optionSet As Integer = mQuery.SelectInteger(query, 1)
+        Dim optionsetID As Integer = mQuery.SelectInteger(query, 1)
         Dim print_priority As Integer = mQuery.SelectInteger(query, 2)
         If modifier <> "" Then
             query = "SELECT print_priority FROM menu_modifiers WHERE modifier_abb = '" & mQuery.EscapeString(modifier) & "'"
             print_priority = mQuery.SelectInteger(query, 0)
         End If
-        query = "SELECT optionID FROM pending_options WHERE optionID IN (SELECT option_id FROM menu_options WHERE optionset_id = '" & optionSet & "') AND unique_id = '" & uniqueID & "'"
+        query = "SELECT optionID FROM pending_options WHERE optionID IN (SELECT option_id FROM menu_options WHERE optionset_id = '" & optionsetID & "') AND unique_id = '" & uniqueID & "'"
         Dim mConn As SqlConnection
         Try
             mConn = New SqlConnection(mConnString)
@@ -504,8 +504,8 @@ Public Class Cart
             mReader = mComm.ExecuteReader()
             If mReader.HasRows Then
                 mReader.Read()
-                optionsetID = mReader.GetValue(0)
-                query = "UPDATE pending_options SET optionID = '" & optionID & "', option_name = '" & mQuery.EscapeString(optionName) & "', price = '" & price & "', modifier = '" & mQuery.EscapeString(modifier) & "', print_priority = '" & print_priority & "' WHERE optionID = '" & optionsetID & "' AND unique_id = '" & uniqueID & "'"
+                resultID = mReader.GetValue(0)
+                query = "UPDATE pending_options SET optionID = '" & optionID & "', option_name = '" & mQuery.EscapeString(optionName) & "', price = '" & price & "', modifier = '" & mQuery.EscapeString(modifier) & "', print_priority = '" & print_priority & "' WHERE optionID = '" & resultID & "' AND unique_id = '" & uniqueID & "'"
                 mQuery.NonQuery(query)
             Else
                 query = "INSERT INTO pending_options (unique_id, id, terminal, timestamp, optionID, price, option_name, modifier, print_priority, datetime_inserted) VALUES ('" & uniqueID & "','" & orderID & "','" & mQuery.EscapeString(terminal) & "'," & Time.returnTimeStamp(Now) & ",'" & optionID & "','" & price & "','" & mQuery.EscapeString(optionName) & "','" & mQuery.EscapeString(modifier) & "','" & print_priority & "',CURRENT_TIMESTAMP)"
