@@ -474,7 +474,7 @@ Public Class Cart
 
     Public Sub AddIngredient(ByVal orderID As Integer, ByVal ingredientID As Integer, ByVal price As Decimal, ByVal uniqueID As Integer, ByVal modifier As String, ByVal terminal As String, ByVal pizzaModifier As String, Optional ByVal prefix As String = "menu_")
         Dim query As String = "SELECT TOP 1 ingredient_name FROM [" & prefix.Replace("]", "]]") & "ingredients] WHERE ingredient_id = '" & ingredientID & "'"
-        Dim Ingrediantname As String = mQuery.SelectString(query, 0)
+        Dim ingredientName As String = mQuery.SelectString(query, 0)
         Dim printed As String
         query = "SELECT printed FROM pending_order WHERE unique_id = '" & uniqueID & "'"
         printed = mQuery.SelectString(query, 0)
@@ -1101,8 +1101,8 @@ Public Class Cart
         Dim itemID As Integer = mQuery.SelectInteger(query, 1)
         Dim newPrice As Decimal = (origPrice - (origPrice * (percentage / 100)))
         Dim priceDifference As Decimal = newPrice - origPrice
-        Dim nObj As New Notifications(mConnString)
-        nObj.SendNotification("comp", priceDifference, managerID, 0, 0D)
+        Dim notifyObj As New Notifications(mConnString)
+        notifyObj.SendNotification("comp", priceDifference, managerID, 0, 0D)
         query = "UPDATE pending_order SET price = '" & newPrice & "', isComped = 'Y' WHERE unique_id = '" & uniqueID & "'"
         mQuery.NonQuery(query)
         query = "SELECT price, optionID FROM pending_options WHERE unique_id = '" & uniqueID & "'"
