@@ -745,7 +745,6 @@ Public Class Cart
         total = GetSubTotalDiscountable(orderid, ticketID)
         Dim finalDiscount As Decimal = 0
 
-        Dim discount As Decimal
         'This will set the free item id used on the order to 'N' meaning it is avaible to be applied
         'We are doing this since 1 Item can only get 1 free item
         mSQL = "UPDATE pending_order SET discounted = 'N' WHERE id = " & orderid & " AND ticket = " & ticketID
@@ -757,15 +756,12 @@ Public Class Cart
         mSQL = "SELECT coupon_id, customer_id FROM orders_coupons WHERE order_id = '" & orderid & "' AND ticket_id = '" & ticketID & "'"
 
         Dim percent As Decimal
-        Dim rate As Decimal
-        Dim amount As Decimal
         Dim couponType As String
         Dim promo_type As Integer
         Dim amtUsed As Decimal
         Dim maxValue As Decimal
         Dim typeVar As String
 
-        Dim freeItem As Decimal
         Dim freeItemID As Integer
         Try
             mConn = New MySqlConnection(mConnString)
@@ -784,8 +780,7 @@ Public Class Cart
                     Dim percentOff As Integer = mQuery.SelectInteger(mSQL, 0)
                     amtUsed = percentOff / 100 * total
                     finalDiscount += amtUsed
-                    discount = amtUsed
-                    mSQL = "UPDATE orders_coupons SET amount = '" & discount & "' WHERE coupon_id = '0' AND order_id = '" & orderid & "' AND ticket_id = '" & ticketID & "'"
+                    mSQL = "UPDATE orders_coupons SET amount = '" & amtUsed & "' WHERE coupon_id = '0' AND order_id = '" & orderid & "' AND ticket_id = '" & ticketID & "'"
                     mQuery.NonQuery(mSQL)
                 Else
                     'lets calculate the discount
@@ -804,8 +799,7 @@ Public Class Cart
                             amtUsed = maxValue
                         End If
                         finalDiscount += amtUsed
-                        rate = amtUsed
-                        mSQL = "UPDATE orders_coupons SET amount = '" & rate & "' WHERE coupon_id = '" & mReader.GetValue(0) & "' AND order_id = '" & orderid & "' AND ticket_id = '" & ticketID & "'"
+                        mSQL = "UPDATE orders_coupons SET amount = '" & amtUsed & "' WHERE coupon_id = '" & mReader.GetValue(0) & "' AND order_id = '" & orderid & "' AND ticket_id = '" & ticketID & "'"
                         mQuery.NonQuery(mSQL)
                     ElseIf couponType = "A" Then
                         ' An empty type_variable counts as 0 for fixed-amount coupons only; the
@@ -818,8 +812,7 @@ Public Class Cart
                             amtUsed = maxValue
                         End If
                         finalDiscount += amtUsed
-                        amount = amtUsed
-                        mSQL = "UPDATE orders_coupons SET amount = '" & amount & "' WHERE coupon_id = '" & mReader.GetValue(0) & "' AND order_id = '" & orderid & "' AND ticket_id = '" & ticketID & "'"
+                        mSQL = "UPDATE orders_coupons SET amount = '" & amtUsed & "' WHERE coupon_id = '" & mReader.GetValue(0) & "' AND order_id = '" & orderid & "' AND ticket_id = '" & ticketID & "'"
                         mQuery.NonQuery(mSQL)
                     ElseIf couponType = "F1" Then 'This is where we get a percentage off a item
                         Dim itemPrice As Decimal = 0
@@ -846,8 +839,7 @@ Public Class Cart
 
 
                         finalDiscount += amtUsed
-                        freeItem = amtUsed
-                        mSQL = "UPDATE orders_coupons SET amount = '" & freeItem & "' WHERE coupon_id = '" & mReader.GetValue(0) & "' AND order_id = '" & orderid & "' AND ticket_id = '" & ticketID & "'"
+                        mSQL = "UPDATE orders_coupons SET amount = '" & amtUsed & "' WHERE coupon_id = '" & mReader.GetValue(0) & "' AND order_id = '" & orderid & "' AND ticket_id = '" & ticketID & "'"
                         mQuery.NonQuery(mSQL)
                     ElseIf couponType = "FA" Then  'This is where we give them a free item
                         ' FA values the free item from the prices of the coupon's receive items
@@ -885,8 +877,7 @@ Public Class Cart
                             amtUsed = maxValue
                         End If
                         finalDiscount += amtUsed
-                        freeItem = amtUsed
-                        mSQL = "UPDATE orders_coupons SET amount = '" & freeItem & "' WHERE coupon_id = '" & mReader.GetValue(0) & "' AND order_id = '" & orderid & "' AND ticket_id = '" & ticketID & "'"
+                        mSQL = "UPDATE orders_coupons SET amount = '" & amtUsed & "' WHERE coupon_id = '" & mReader.GetValue(0) & "' AND order_id = '" & orderid & "' AND ticket_id = '" & ticketID & "'"
                         mQuery.NonQuery(mSQL)
                     End If
                 End If
