@@ -745,7 +745,6 @@ Public Class Cart
     Public Function getDiscount(ByVal orderid As Integer, ByVal ticketID As Integer) As Decimal
         Dim totalDiscount As Decimal = GetSubTotalDiscountable(orderid, ticketID)
         Dim couponTotal As Decimal = 0D
-        Dim amount_saved As Decimal
         Dim query As String
         query = "UPDATE pending_order SET discounted = 'N' WHERE id = " & orderid & " AND ticket = " & ticketID
         mQuery.NonQuery(query)
@@ -765,8 +764,7 @@ Public Class Cart
                     Dim discountHolder As Integer = mQuery.SelectInteger(query, 0)
                     Dim dollarValue As Decimal = (discountHolder / 100) * (totalDiscount - getDiscountNonPercentage(orderid, ticketID))
                     couponTotal = couponTotal + dollarValue
-                    amount_saved = dollarValue
-                    query = "UPDATE orders_coupons SET amount = '" & amount_saved & "' WHERE coupon_id = '0' AND order_id = '" & orderid & "' AND ticket_id = '" & ticketID & "'"
+                    query = "UPDATE orders_coupons SET amount = '" & dollarValue & "' WHERE coupon_id = '0' AND order_id = '" & orderid & "' AND ticket_id = '" & ticketID & "'"
                     mQuery.NonQuery(query)
                 Else
                     Dim couponType As String = ""
@@ -783,17 +781,14 @@ Public Class Cart
                         couponTotalHolder = ((couponTypeVar / 100) * (totalDiscount - getDiscountNonPercentage(orderid, ticketID)))
                         If couponTotalHolder > maxValue And maxValue <> 0 Then couponTotalHolder = maxValue
                         couponTotal = couponTotal + couponTotalHolder
-                        Dim amount_savedper As Decimal = couponTotalHolder
-                        query = "UPDATE orders_coupons SET amount = '" & amount_savedper & "' WHERE coupon_id = '" & couponID & "' AND order_id = '" & orderid & "' AND ticket_id = '" & ticketID & "'"
+                        query = "UPDATE orders_coupons SET amount = '" & couponTotalHolder & "' WHERE coupon_id = '" & couponID & "' AND order_id = '" & orderid & "' AND ticket_id = '" & ticketID & "'"
                         mQuery.NonQuery(query)
                     ElseIf couponType = "A" Then
                         If couponTypeVar = "" Then couponTypeVar = 0
                         couponTotalHolder = CDec(couponTypeVar)
                         If couponTotalHolder > maxValue And maxValue <> 0 Then couponTotalHolder = maxValue
                         couponTotal = couponTotal + couponTotalHolder
-                        Dim amount_savedd As Decimal
-                        amount_savedd = couponTotalHolder
-                        query = "UPDATE orders_coupons SET amount = '" & amount_savedd & "' WHERE coupon_id = '" & mReader.GetValue(0) & "' AND order_id = '" & orderid & "' AND ticket_id = '" & ticketID & "'"
+                        query = "UPDATE orders_coupons SET amount = '" & couponTotalHolder & "' WHERE coupon_id = '" & mReader.GetValue(0) & "' AND order_id = '" & orderid & "' AND ticket_id = '" & ticketID & "'"
                         mQuery.NonQuery(query)
                     ElseIf couponType = "F1" Then
                         Dim priceHolder As Decimal = 0
@@ -805,8 +800,7 @@ Public Class Cart
                         couponTotalHolder = priceHolder
                         If couponTotalHolder > maxValue And maxValue <> 0 Then couponTotalHolder = maxValue
                         couponTotal = couponTotal + couponTotalHolder
-                        Dim amountsaved As Decimal = couponTotalHolder
-                        query = "UPDATE orders_coupons SET amount = '" & amountsaved & "' WHERE coupon_id = '" & mReader.GetValue(0) & "' AND order_id = '" & orderid & "' AND ticket_id = '" & ticketID & "'"
+                        query = "UPDATE orders_coupons SET amount = '" & couponTotalHolder & "' WHERE coupon_id = '" & mReader.GetValue(0) & "' AND order_id = '" & orderid & "' AND ticket_id = '" & ticketID & "'"
                         mQuery.NonQuery(query)
                     ElseIf couponType = "FA" Then
                         Dim tempTotal As Decimal = 0
@@ -848,8 +842,7 @@ Public Class Cart
                         couponTotalHolder = tempTotal
                         If couponTotalHolder > maxValue And maxValue <> 0 Then couponTotalHolder = maxValue
                         couponTotal = couponTotal + couponTotalHolder
-                        Dim amount_saved_F1 As Decimal = couponTotalHolder
-                        query = "UPDATE orders_coupons SET amount = '" & amount_saved_F1 & "' WHERE coupon_id = '" & mReader.GetValue(0) & "' AND order_id = '" & orderid & "' AND ticket_id = '" & ticketID & "'"
+                        query = "UPDATE orders_coupons SET amount = '" & couponTotalHolder & "' WHERE coupon_id = '" & mReader.GetValue(0) & "' AND order_id = '" & orderid & "' AND ticket_id = '" & ticketID & "'"
                         mQuery.NonQuery(query)
                     End If
                 End If
@@ -897,9 +890,7 @@ Public Class Cart
                     couponTotalHolder = CDec(couponTypeVar)
                     If couponTotalHolder > maxValue And maxValue <> 0 Then couponTotalHolder = maxValue
                     couponTotal = couponTotal + couponTotalHolder
-                    Dim amount_savedd As Decimal
-                    amount_savedd = couponTotalHolder
-                    query = "UPDATE orders_coupons SET amount = '" & amount_savedd & "' WHERE coupon_id = '" & mReader.GetValue(0) & "' AND order_id = '" & orderid & "' AND ticket_id = '" & ticketID & "'"
+                    query = "UPDATE orders_coupons SET amount = '" & couponTotalHolder & "' WHERE coupon_id = '" & mReader.GetValue(0) & "' AND order_id = '" & orderid & "' AND ticket_id = '" & ticketID & "'"
                     mQuery.NonQuery(query)
                 ElseIf couponType = "F1" Then
                     Dim priceHolder As Decimal = 0
@@ -911,8 +902,7 @@ Public Class Cart
                     couponTotalHolder = priceHolder
                     If couponTotalHolder > maxValue And maxValue <> 0 Then couponTotalHolder = maxValue
                     couponTotal = couponTotal + couponTotalHolder
-                    Dim amountsaved As Decimal = couponTotalHolder
-                    query = "UPDATE orders_coupons SET amount = '" & amountsaved & "' WHERE coupon_id = '" & mReader.GetValue(0) & "' AND order_id = '" & orderid & "' AND ticket_id = '" & ticketID & "'"
+                    query = "UPDATE orders_coupons SET amount = '" & couponTotalHolder & "' WHERE coupon_id = '" & mReader.GetValue(0) & "' AND order_id = '" & orderid & "' AND ticket_id = '" & ticketID & "'"
                     mQuery.NonQuery(query)
                 ElseIf couponType = "FA" Then
                     Dim tempTotal As Decimal = 0
@@ -954,8 +944,7 @@ Public Class Cart
                     couponTotalHolder = tempTotal
                     If couponTotalHolder > maxValue And maxValue <> 0 Then couponTotalHolder = maxValue
                     couponTotal = couponTotal + couponTotalHolder
-                    Dim amount_saved_F1 As Decimal = couponTotalHolder
-                    query = "UPDATE orders_coupons SET amount = '" & amount_saved_F1 & "' WHERE coupon_id = '" & mReader.GetValue(0) & "' AND order_id = '" & orderid & "' AND ticket_id = '" & ticketID & "'"
+                    query = "UPDATE orders_coupons SET amount = '" & couponTotalHolder & "' WHERE coupon_id = '" & mReader.GetValue(0) & "' AND order_id = '" & orderid & "' AND ticket_id = '" & ticketID & "'"
                     mQuery.NonQuery(query)
                 End If
             End While
@@ -974,7 +963,6 @@ Public Class Cart
     Public Function getNonTaxableDiscount(ByVal orderid As Integer, ByVal ticketID As Integer) As Decimal
         Dim totalDiscount As Decimal = GetSubTotalDiscountable(orderid, ticketID)
         Dim couponTotal As Decimal = 0D
-        Dim amount_saved As Decimal
         Dim query As String
         query = "UPDATE pending_order SET discounted = 'N' WHERE id = " & orderid & " AND ticket = " & ticketID
         mQuery.NonQuery(query)
@@ -993,8 +981,7 @@ Public Class Cart
                     Dim discountHolder As Integer = mQuery.SelectInteger(query, 0)
                     Dim dollarValue As Decimal = (discountHolder / 100) * totalDiscount
                     couponTotal = couponTotal + dollarValue
-                    amount_saved = dollarValue
-                    query = "UPDATE orders_coupons SET amount = '" & amount_saved & "' WHERE coupon_id = '0' AND order_id = '" & orderid & "' AND ticket_id = '" & ticketID & "'"
+                    query = "UPDATE orders_coupons SET amount = '" & dollarValue & "' WHERE coupon_id = '0' AND order_id = '" & orderid & "' AND ticket_id = '" & ticketID & "'"
                     mQuery.NonQuery(query)
                 Else
                     Dim couponType As String = ""
@@ -1011,17 +998,14 @@ Public Class Cart
                         couponTotalHolder = ((couponTypeVar / 100) * totalDiscount)
                         If couponTotalHolder > maxValue And maxValue <> 0 Then couponTotalHolder = maxValue
                         couponTotal = couponTotal + couponTotalHolder
-                        Dim amount_savedper As Decimal = couponTotalHolder
-                        query = "UPDATE orders_coupons SET amount = '" & amount_savedper & "' WHERE coupon_id = '" & mReader.GetValue(0) & "' AND order_id = '" & orderid & "' AND ticket_id = '" & ticketID & "'"
+                        query = "UPDATE orders_coupons SET amount = '" & couponTotalHolder & "' WHERE coupon_id = '" & mReader.GetValue(0) & "' AND order_id = '" & orderid & "' AND ticket_id = '" & ticketID & "'"
                         mQuery.NonQuery(query)
                     ElseIf couponType = "A" Then
                         If couponTypeVar = "" Then couponTypeVar = 0
                         couponTotalHolder = CDec(couponTypeVar)
                         If couponTotalHolder > maxValue And maxValue <> 0 Then couponTotalHolder = maxValue
                         couponTotal = couponTotal + couponTotalHolder
-                        Dim amount_savedd As Decimal
-                        amount_savedd = couponTotalHolder
-                        query = "UPDATE orders_coupons SET amount = '" & amount_savedd & "' WHERE coupon_id = '" & mReader.GetValue(0) & "' AND order_id = '" & orderid & "' AND ticket_id = '" & ticketID & "'"
+                        query = "UPDATE orders_coupons SET amount = '" & couponTotalHolder & "' WHERE coupon_id = '" & mReader.GetValue(0) & "' AND order_id = '" & orderid & "' AND ticket_id = '" & ticketID & "'"
                         mQuery.NonQuery(query)
                     ElseIf couponType = "F1" Then
                         Dim priceHolder As Decimal = 0
@@ -1033,8 +1017,7 @@ Public Class Cart
                         couponTotalHolder = priceHolder
                         If couponTotalHolder > maxValue And maxValue <> 0 Then couponTotalHolder = maxValue
                         couponTotal = couponTotal + couponTotalHolder
-                        Dim amountsaved As Decimal = couponTotalHolder
-                        query = "UPDATE orders_coupons SET amount = '" & amountsaved & "' WHERE coupon_id = '" & mReader.GetValue(0) & "' AND order_id = '" & orderid & "' AND ticket_id = '" & ticketID & "'"
+                        query = "UPDATE orders_coupons SET amount = '" & couponTotalHolder & "' WHERE coupon_id = '" & mReader.GetValue(0) & "' AND order_id = '" & orderid & "' AND ticket_id = '" & ticketID & "'"
                         mQuery.NonQuery(query)
                     ElseIf couponType = "FA" Then
                         Dim tempTotal As Decimal = 0
@@ -1076,8 +1059,7 @@ Public Class Cart
                         couponTotalHolder = tempTotal
                         If couponTotalHolder > maxValue And maxValue <> 0 Then couponTotalHolder = maxValue
                         couponTotal = couponTotal + couponTotalHolder
-                        Dim amount_saved_F1 As Decimal = couponTotalHolder
-                        query = "UPDATE orders_coupons SET amount = '" & amount_saved_F1 & "' WHERE coupon_id = '" & mReader.GetValue(0) & "' AND order_id = '" & orderid & "' AND ticket_id = '" & ticketID & "'"
+                        query = "UPDATE orders_coupons SET amount = '" & couponTotalHolder & "' WHERE coupon_id = '" & mReader.GetValue(0) & "' AND order_id = '" & orderid & "' AND ticket_id = '" & ticketID & "'"
                         mQuery.NonQuery(query)
                     End If
                 End If
