@@ -227,11 +227,11 @@ Public Class Tills
     ''' the read and act columns.
     ''' </summary>
     Public Sub CloseTill(ByVal tillID As Integer)
-        Dim readTotal As Decimal
+        Dim cash As Decimal
 
-        Dim actCredit As Decimal
-        Dim actCheck As Decimal
-        Dim actGC As Decimal
+        Dim credit As Decimal
+        Dim check As Decimal
+        Dim giftcard As Decimal
 
         Dim employeeID As Integer
 
@@ -245,16 +245,16 @@ Public Class Tills
         ' adds its own tips back. For example, cash 500, credit tips 40 and gift card tips 10 give
         ' 450 read cash.
         mSQL = "SELECT SUM(cash_paid - credit_tips - check_tips - giftcard_tips), SUM(credit_paid + credit_tips), SUM(check_paid + check_tips), SUM(giftcard_paid + giftcard_tips) FROM tills_register_trans WHERE till_id = " & tillID
-        readTotal = mQuery.SelectDecimal(mSQL, 0)
-        actCredit = mQuery.SelectDecimal(mSQL, 1)
-        actCheck = mQuery.SelectDecimal(mSQL, 2)
-        actGC = mQuery.SelectDecimal(mSQL, 3)
+        cash = mQuery.SelectDecimal(mSQL, 0)
+        credit = mQuery.SelectDecimal(mSQL, 1)
+        check = mQuery.SelectDecimal(mSQL, 2)
+        giftcard = mQuery.SelectDecimal(mSQL, 3)
 
         mSQL = "SELECT employee_id FROM tills_register WHERE till_id = " & tillID
         employeeID = mQuery.SelectInteger(mSQL, 0)
 
         mSQL = "INSERT INTO tills_register_log (till_id, employee_id, date, cash_read, credit_read, check_read, giftcard_read, cash_act, credit_act, check_act, giftcard_act) VALUES (" & tillID & "," & employeeID & "," & _
-                Format(Now, "yyyyMMddHHmmss") & "," & readTotal & "," & actCredit & "," & actCheck & "," & actGC & "," & readTotal & "," & actCredit & "," & actCheck & "," & actGC & ")"
+                Format(Now, "yyyyMMddHHmmss") & "," & cash & "," & credit & "," & check & "," & giftcard & "," & cash & "," & credit & "," & check & "," & giftcard & ")"
         mQuery.NonQuery(mSQL)
     End Sub
 
