@@ -170,8 +170,8 @@ Public Class Tills
     ''' </summary>
     Public Function CheckTillOpen(ByVal registerID As Integer, ByVal terminal As String)
         mSQL = "SELECT till_terminal FROM settings_terminals WHERE terminal = '" & Replace(terminal, "'", "''") & "'"
-        Dim tempTerminal As String = mQuery.SelectString(mSQL, 0)
-        If tempTerminal <> "" Then terminal = tempTerminal
+        Dim tillTerminal As String = mQuery.SelectString(mSQL, 0)
+        If tillTerminal <> "" Then terminal = tillTerminal
         mSQL = "SELECT till_id FROM tills_register WHERE terminal = '" & Replace(terminal, "'", "''") & "' AND register_id = '" & registerID & "' and STATUS = 'O'"
         If mQuery.SelectInteger(mSQL, 0) <> Nothing Then
             Return mQuery.SelectInteger(mSQL, 0)
@@ -195,8 +195,8 @@ Public Class Tills
     ''' </summary>
     Public Function GetTillUser(ByVal employeeID As Integer, ByVal terminal As String)
         mSQL = "SELECT till_terminal FROM settings_terminals WHERE terminal = '" & Replace(terminal, "'", "''") & "'"
-        Dim tempTerminal As String = mQuery.SelectString(mSQL, 0)
-        If tempTerminal <> "" Then terminal = tempTerminal
+        Dim tillTerminal As String = mQuery.SelectString(mSQL, 0)
+        If tillTerminal <> "" Then terminal = tillTerminal
         If mQuery.GetSetting("group_till", "settings_pos", False, "") = "Y" Then
             mSQL = "SELECT till_id FROM tills_register WHERE status = 'O' AND terminal = '" & Replace(terminal, "'", "''") & "'"
             Return mQuery.SelectInteger(mSQL, 0)
@@ -212,8 +212,8 @@ Public Class Tills
     ''' </summary>
     Public Function OpenTill(ByVal terminal As String, ByVal registerID As Integer, ByVal employeeID As Integer, ByVal startingFunds As Decimal)
         mSQL = "SELECT till_terminal FROM settings_terminals WHERE terminal = '" & Replace(terminal, "'", "''") & "'"
-        Dim tempTerminal As String = mQuery.SelectString(mSQL, 0)
-        If tempTerminal <> "" Then terminal = tempTerminal
+        Dim tillTerminal As String = mQuery.SelectString(mSQL, 0)
+        If tillTerminal <> "" Then terminal = tillTerminal
 
         Dim tDate As String = Format(Now, "yyyyMMddHHmmss")
         mSQL = "INSERT INTO tills_register (terminal, register_id, employee_id, open_date, starting_funds) VALUES ('" & Replace(terminal, "'", "''") & "','" & registerID & "','" & employeeID & "','" & tDate & "','" & startingFunds & "')"
