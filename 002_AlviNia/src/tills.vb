@@ -355,7 +355,7 @@ Public Class Tills
         Dim tipsCheck As Decimal
         Dim tipsGiftcard As Decimal
 
-        Dim counted As Integer
+        Dim ctCash As Integer
 
         Dim esc As New FixedLengthString(1)
         Dim windowsDate As String = Microsoft.VisualBasic.Format(Microsoft.VisualBasic.Now, "g")
@@ -415,7 +415,7 @@ Public Class Tills
             "' AND invoice_id <> 0 AND cash_paid > 0"
         ' Rows with invoice_id 0 (plain tip rows) and zero or negative cash (voids, refunds) are
         ' not counted.
-        counted = mQuery.SelectInteger(mSQL, 0)
+        ctCash = mQuery.SelectInteger(mSQL, 0)
 
         'credit additional transactions are any more than one credit transaction per order
         Dim ctCred As Integer
@@ -490,7 +490,7 @@ Public Class Tills
         ' The same 42 is passed for every line of the slip, so all lines change together if it
         ' changes.
         receipt = receipt & esc.Value & "|N" & mOrder.MakePrintString(42, "Starting Funds", Microsoft.VisualBasic.Format(startingFunds, "c")) & vbCrLf
-        receipt = receipt & mOrder.MakePrintString(42, "Cash Transactions (" & counted & ")", Microsoft.VisualBasic.Format(cash, "c")) & vbCrLf
+        receipt = receipt & mOrder.MakePrintString(42, "Cash Transactions (" & ctCash & ")", Microsoft.VisualBasic.Format(cash, "c")) & vbCrLf
         receipt = receipt & mOrder.MakePrintString(42, "Credit Transactions (" & ctCred & ")", Microsoft.VisualBasic.Format(credit, "c")) & vbCrLf
         receipt = receipt & mOrder.MakePrintString(42, "Check Transactions (" & ctCheck & ")", Microsoft.VisualBasic.Format([check], "c")) & vbCrLf
         receipt = receipt & mOrder.MakePrintString(42, "Giftcard Transactions (" & ctGiftCard & ")", Microsoft.VisualBasic.Format(giftcard, "c")) & vbCrLf & vbCrLf
@@ -755,7 +755,7 @@ Public Class Tills
         Dim tipsCheck As Decimal
         Dim tipsGiftcard As Decimal
 
-        Dim counted As Integer
+        Dim ctCash As Integer
 
         Dim esc As New FixedLengthString(1)
         Dim windowsDate As String = Microsoft.VisualBasic.Format(Microsoft.VisualBasic.Now, "g")
@@ -800,7 +800,7 @@ Public Class Tills
         'get total transactions
         mSQL = "SELECT COUNT(*) AS count FROM tills_register_trans WHERE till_id = '" & tillID & _
             "' AND invoice_id <> 0 AND cash_paid > 0"
-        counted = mQuery.SelectInteger(mSQL, 0)
+        ctCash = mQuery.SelectInteger(mSQL, 0)
 
         'credit additional transactions are any more than one credit transaction per order
         Dim ctCred As Integer
@@ -860,7 +860,7 @@ Public Class Tills
             "Register " & registerID & vbCrLf & "Till Reference # " & tillID & vbCrLf & vbCrLf
 
         receipt = receipt & esc.Value & "|N" & mOrder.MakePrintString(42, "Starting Funds", Microsoft.VisualBasic.Format(startingFunds, "c")) & vbCrLf
-        receipt = receipt & mOrder.MakePrintString(42, "Cash Transactions (" & counted & ")", Microsoft.VisualBasic.Format(cash, "c")) & vbCrLf
+        receipt = receipt & mOrder.MakePrintString(42, "Cash Transactions (" & ctCash & ")", Microsoft.VisualBasic.Format(cash, "c")) & vbCrLf
         receipt = receipt & mOrder.MakePrintString(42, "Credit Transactions (" & ctCred & ")", Microsoft.VisualBasic.Format(credit, "c")) & vbCrLf
         receipt = receipt & mOrder.MakePrintString(42, "Check Transactions (" & ctCheck & ")", Microsoft.VisualBasic.Format([check], "c")) & vbCrLf
         receipt = receipt & mOrder.MakePrintString(42, "Giftcard Transactions (" & ctGiftCard & ")", Microsoft.VisualBasic.Format(giftcard, "c")) & vbCrLf & vbCrLf
