@@ -612,25 +612,25 @@ Public Class Cart
             End If
         End If
         Select Case Now.DayOfWeek
-            Case 0
+            Case DayOfWeek.Sunday
                 startTime = "sun_start"
                 endTime = "sun_end"
-            Case 1
+            Case DayOfWeek.Monday
                 startTime = "mon_start"
                 endTime = "mon_end"
-            Case 2
+            Case DayOfWeek.Tuesday
                 startTime = "tues_start"
                 endTime = "tues_end"
-            Case 3
+            Case DayOfWeek.Wednesday
                 startTime = "wed_start"
                 endTime = "wed_end"
-            Case 4
+            Case DayOfWeek.Thursday
                 startTime = "thur_start"
                 endTime = "thur_end"
-            Case 5
+            Case DayOfWeek.Friday
                 startTime = "fri_start"
                 endTime = "fri_end"
-            Case 6
+            Case DayOfWeek.Saturday
                 startTime = "sat_start"
                 endTime = "sat_end"
         End Select
