@@ -79,17 +79,17 @@ Partial Public Class frmMain
             ' is Y.
             If Query.GetSetting("printer_expo", "settings_pos", False, "") <> "" And Query.GetSetting("expo_immediate", "settings_pos", False, "") = "Y" Then
                 Dim rec As String = Order.CreateKitchenReceiptExpo(Query.GetSetting("restName", "settings_pos", False, ""), chars, orderid, method, "Expediter", userID, My.Settings.terminal, kitchenID, printed, editInvoiceID, tableID, False, "", "")
-                Dim name As String = Query.GetSetting("printer_expo", "settings_pos", False, "")
+                Dim expoPrinter As String = Query.GetSetting("printer_expo", "settings_pos", False, "")
                 ' ESC starts each "|.." formatting code in the ticket text.
                 Dim esc As New Compatibility.VB6.FixedLengthString(1)
                 esc.Value = Chr(27)
                 If rec <> "" Then
                     ' Each expo printer name keeps its own running number, printed as "#n" in the
                     ' header. If the last number for that printer was 41, this ticket shows #42.
-                    SQL = "SELECT MAX(seq_num) FROM orders_kitchen_sequence WHERE printer_name = '" & name & "'"
+                    SQL = "SELECT MAX(seq_num) FROM orders_kitchen_sequence WHERE printer_name = '" & expoPrinter & "'"
                     Dim seqNum As Integer = Query.SelectInteger(SQL, 0)
                     seqNum = seqNum + 1
-                    SQL = "INSERT INTO orders_kitchen_sequence (printer_name, seq_num) VALUES ('" & name & "'," & seqNum & ")"
+                    SQL = "INSERT INTO orders_kitchen_sequence (printer_name, seq_num) VALUES ('" & expoPrinter & "'," & seqNum & ")"
                     Query.NonQuery(SQL)
                     Dim head As String = esc.Value & "|cA" & esc.Value & "|bC" & esc.Value & "|4C #" & seqNum & ControlChars.CrLf
                     rec = head & rec
