@@ -337,24 +337,24 @@ Partial Public Class frmMain
         tabID = Nothing
 
         Dim DT As DataTable
-        Dim emp As String = ""
+        Dim empFilter As String = ""
         ' Users without the all_tabs privilege see only their own tabs.
         If Not User.HasPrivaledge("all_tabs", userID) Then
-            emp = "AND employee_id = " & userID
+            empFilter = "AND employee_id = " & userID
         End If
         ' RowTemplate applies only to rows created later, so it is set before binding.
         dgvTabs.RowTemplate.Height = 40
 
-        Dim add As String = ""
+        Dim terminalFilter As String = ""
         ' The terminal filter applies only when the setting is on and "show all" has not been
         ' chosen.
         If My.Settings.tabs_only_terminal And Not tabsShowAll Then
-            add = "AND terminal = '" & My.Settings.terminal & "'"
+            terminalFilter = "AND terminal = '" & My.Settings.terminal & "'"
         End If
 
         ' Both filter fragments start with AND, so they must follow the status condition. The
         ' column order fixes the indices used below.
-        SQL = "SELECT tab_id, order_id AS 'Order ID', customer_fname + ' ' + customer_lname AS 'Customer Name', date AS 'Date Opened', terminal AS 'Terminal', employee_id AS 'Employee', total AS 'Total' FROM orders_tabs WHERE status = 'O' " & emp & " " & add
+        SQL = "SELECT tab_id, order_id AS 'Order ID', customer_fname + ' ' + customer_lname AS 'Customer Name', date AS 'Date Opened', terminal AS 'Terminal', employee_id AS 'Employee', total AS 'Total' FROM orders_tabs WHERE status = 'O' " & empFilter & " " & terminalFilter
         DT = New DataTable
         DT = Query.SelectAll(SQL)
         dgvTabs.DataSource = DT
