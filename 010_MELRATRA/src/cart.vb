@@ -474,7 +474,7 @@ Public Class Cart
 
     Public Sub AddIngredient(ByVal orderID As Integer, ByVal ingredientID As Integer, ByVal price As Decimal, ByVal uniqueID As Integer, ByVal modifier As String, ByVal terminal As String, ByVal pizzaModifier As String, Optional ByVal prefix As String = "menu_")
         Dim query As String = "SELECT TOP 1 ingredient_name FROM [" & prefix.Replace("]", "]]") & "ingredients] WHERE ingredient_id = '" & ingredientID & "'"
-        Dim Ingrediantname As String = mQuery.SelectString(query, 0)
+        Dim ingredientName As String = mQuery.SelectString(query, 0)
         Dim printed As String
         query = "SELECT printed FROM pending_order WHERE unique_id = '" & uniqueID & "'"
         printed = mQuery.SelectString(query, 0)
@@ -486,15 +486,15 @@ Public Class Cart
 
     Public Sub AddOptionTypes(ByVal orderID As Integer, ByVal optionID As Integer, ByVal price As Decimal, ByVal uniqueID As Integer, ByVal terminal As String, ByVal modifier As String)
         Dim query As String = "SELECT TOP 1 option_name, optionset_id, print_priority FROM menu_options WHERE option_id = '" & optionID & "'"
-        Dim optionsetID As Integer
+        Dim resultID As Integer
         Dim optionName As String = mQuery.SelectString(query, 0)
-        Dim optionSet As Integer = mQuery.SelectInteger(query, 1)
+        Dim optionsetID As Integer = mQuery.SelectInteger(query, 1)
         Dim print_priority As Integer = mQuery.SelectInteger(query, 2)
         If modifier <> "" Then
             query = "SELECT print_priority FROM menu_modifiers WHERE modifier_abb = '" & mQuery.EscapeString(modifier) & "'"
             print_priority = mQuery.SelectInteger(query, 0)
         End If
-        query = "SELECT optionID FROM pending_options WHERE optionID IN (SELECT option_id FROM menu_options WHERE optionset_id = '" & optionSet & "') AND unique_id = '" & uniqueID & "'"
+        query = "SELECT optionID FROM pending_options WHERE optionID IN (SELECT option_id FROM menu_options WHERE optionset_id = '" & optionsetID & "') AND unique_id = '" & uniqueID & "'"
         Dim mConn As SqlConnection
         Try
             mConn = New SqlConnection(mConnString)
@@ -504,8 +504,8 @@ Public Class Cart
             mReader = mComm.ExecuteReader()
             If mReader.HasRows Then
                 mReader.Read()
-                optionsetID = mReader.GetValue(0)
-                query = "UPDATE pending_options SET optionID = '" & optionID & "', option_name = '" & mQuery.EscapeString(optionName) & "', price = '" & price & "', modifier = '" & mQuery.EscapeString(modifier) & "', print_priority = '" & print_priority & "' WHERE optionID = '" & optionsetID & "' AND unique_id = '" & uniqueID & "'"
+                resultID = mReader.GetValue(0)
+                query = "UPDATE pending_options SET optionID = '" & optionID & "', option_name = '" & mQuery.EscapeString(optionName) & "', price = '" & price & "', modifier = '" & mQuery.EscapeString(modifier) & "', print_priority = '" & print_priority & "' WHERE optionID = '" & resultID & "' AND unique_id = '" & uniqueID & "'"
                 mQuery.NonQuery(query)
             Else
                 query = "INSERT INTO pending_options (unique_id, id, terminal, timestamp, optionID, price, option_name, modifier, print_priority, datetime_inserted) VALUES ('" & uniqueID & "','" & orderID & "','" & mQuery.EscapeString(terminal) & "'," & Time.returnTimeStamp(Now) & ",'" & optionID & "','" & price & "','" & mQuery.EscapeString(optionName) & "','" & mQuery.EscapeString(modifier) & "','" & print_priority & "',CURRENT_TIMESTAMP)"
@@ -585,11 +585,11 @@ Public Class Cart
 
     Public Function CanUseCoupon(ByVal couponID, ByVal orderID, ByVal ticketID) As String
         Dim query As String
-        Dim curentDay As String = ""
-        Dim dayEnd As String = ""
-        Dim resultString As String
-        Dim typeCoup As String = ""
-        Dim valueCoup As String = ""
+        Dim startTime As String = ""
+        Dim endTime As String = ""
+        Dim vip As String
+        Dim typeVar As String = ""
+        Dim cond As String = ""
         Dim numUses As Integer = 0
         Dim numUsed As Integer = 0
         query = "SELECT multiple FROM coupons_advanced WHERE coupon_id = " & couponID
@@ -612,29 +612,29 @@ Public Class Cart
             End If
         End If
         Select Case Now.DayOfWeek
-            Case 0
-                curentDay = "sun_start"
-                dayEnd = "sun_end"
-            Case 1
-                curentDay = "mon_start"
-                dayEnd = "mon_end"
-            Case 2
-                curentDay = "tues_start"
-                dayEnd = "tues_end"
-            Case 3
-                curentDay = "wed_start"
-                dayEnd = "wed_end"
-            Case 4
-                curentDay = "thur_start"
-                dayEnd = "thur_end"
-            Case 5
-                curentDay = "fri_start"
-                dayEnd = "fri_end"
-            Case 6
-                curentDay = "sat_start"
-                dayEnd = "sat_end"
+            Case DayOfWeek.Sunday
+                startTime = "sun_start"
+                endTime = "sun_end"
+            Case DayOfWeek.Monday
+                startTime = "mon_start"
+                endTime = "mon_end"
+            Case DayOfWeek.Tuesday
+                startTime = "tues_start"
+                endTime = "tues_end"
+            Case DayOfWeek.Wednesday
+                startTime = "wed_start"
+                endTime = "wed_end"
+            Case DayOfWeek.Thursday
+                startTime = "thur_start"
+                endTime = "thur_end"
+            Case DayOfWeek.Friday
+                startTime = "fri_start"
+                endTime = "fri_end"
+            Case DayOfWeek.Saturday
+                startTime = "sat_start"
+                endTime = "sat_end"
         End Select
-        query = "SELECT " & curentDay & "," & dayEnd & " FROM coupon_hours WHERE coupon_id = " & couponID
+        query = "SELECT " & startTime & "," & endTime & " FROM coupon_hours WHERE coupon_id = " & couponID
         Dim nowTime As String = Format(Now, "HHmm")
         If mQuery.SelectString(query, 0) < nowTime And nowTime < mQuery.SelectString(query, 1) Then
         Else
@@ -642,7 +642,7 @@ Public Class Cart
         End If
 
         Dim couponType As String = ""
-        Dim maxValue As String = ""
+        Dim condVar As String = ""
         query = "SELECT type, type_variable, condition_coup, condition_variable, num_uses, num_used, vip FROM coupons_advanced WHERE coupon_id = '" & couponID & "'"
         Dim mConn As New SqlConnection(mConnString)
         Try
@@ -652,12 +652,12 @@ Public Class Cart
             mReader = mComm.ExecuteReader()
             While mReader.Read()
                 couponType = mReader.GetString(0)
-                typeCoup = mReader.GetString(1)
-                valueCoup = mReader.GetString(2)
-                maxValue = mReader.GetString(3)
+                typeVar = mReader.GetString(1)
+                cond = mReader.GetString(2)
+                condVar = mReader.GetString(3)
                 numUses = mReader.GetValue(4)
                 numUsed = mReader.GetValue(5)
-                resultString = mReader.GetString(6)
+                vip = mReader.GetString(6)
             End While
             mReader.Close()
             mComm.Dispose()
@@ -668,24 +668,24 @@ Public Class Cart
             ErrorLog.AppEventLog(ex, "")
         End Try
 
-        If resultString.Trim = "P" Then
+        If vip.Trim = "P" Then
             Return ""
         End If
 
-        valueCoup = valueCoup.Trim
-        Select Case valueCoup
+        cond = cond.Trim
+        Select Case cond
             Case "A"
                 Dim pendingTable As DataTable
                 Dim pendingOptionsTable As DataTable
                 LoadCart(pendingTable, pendingOptionsTable, orderID)
-                If (GetSubTotal(orderID, pendingTable, pendingOptionsTable, ticketID) - Me.getDiscount(orderID, ticketID)) >= maxValue Then
+                If (GetSubTotal(orderID, pendingTable, pendingOptionsTable, ticketID) - Me.getDiscount(orderID, ticketID)) >= condVar Then
                     Return ""
                 Else
                     Return "Minimum purchase has not been reached."
                 End If
             Case "I1"
                 query = "SELECT condition_amount FROM coupons_advanced WHERE coupon_id = '" & couponID & "'"
-                Dim amount As Integer = mQuery.SelectInteger(query, 0)
+                Dim condAmount As Integer = mQuery.SelectInteger(query, 0)
                 Dim countFound As Integer = 0
                 query = "SELECT unique_id FROM pending_order WHERE id = " & orderID & " AND ticket = " & ticketID & " AND coup_used = 'N' AND discounted = 'N' AND itemID IN (SELECT item_id FROM coupons_condition_items WHERE coupon_id = '" & couponID & "') ORDER BY price DESC"
                 Dim mConn02 As New SqlConnection(mConnString)
@@ -696,7 +696,7 @@ Public Class Cart
                     mReader02 = mComm02.ExecuteReader
                     While mReader02.Read()
                         countFound = countFound + 1
-                        If countFound <= amount Then
+                        If countFound <= condAmount Then
                             query = "UPDATE pending_order SET coup_used = 'Y' WHERE unique_id = " & mReader02.GetValue(0)
                             mQuery.NonQuery(query)
                         End If
@@ -709,7 +709,7 @@ Public Class Cart
                     Call mConn02.Dispose()
                     ErrorLog.AppEventLog(ex, "")
                 End Try
-                If countFound >= amount Then
+                If countFound >= condAmount Then
                     Return ""
                 Else
                     Return "The minimum number of required items was not purchased!"
@@ -745,7 +745,6 @@ Public Class Cart
     Public Function getDiscount(ByVal orderid As Integer, ByVal ticketID As Integer) As Decimal
         Dim totalDiscount As Decimal = GetSubTotalDiscountable(orderid, ticketID)
         Dim couponTotal As Decimal = 0D
-        Dim amount_saved As Decimal
         Dim query As String
         query = "UPDATE pending_order SET discounted = 'N' WHERE id = " & orderid & " AND ticket = " & ticketID
         mQuery.NonQuery(query)
@@ -765,8 +764,7 @@ Public Class Cart
                     Dim discountHolder As Integer = mQuery.SelectInteger(query, 0)
                     Dim dollarValue As Decimal = (discountHolder / 100) * (totalDiscount - getDiscountNonPercentage(orderid, ticketID))
                     couponTotal = couponTotal + dollarValue
-                    amount_saved = dollarValue
-                    query = "UPDATE orders_coupons SET amount = '" & amount_saved & "' WHERE coupon_id = '0' AND order_id = '" & orderid & "' AND ticket_id = '" & ticketID & "'"
+                    query = "UPDATE orders_coupons SET amount = '" & dollarValue & "' WHERE coupon_id = '0' AND order_id = '" & orderid & "' AND ticket_id = '" & ticketID & "'"
                     mQuery.NonQuery(query)
                 Else
                     Dim couponType As String = ""
@@ -783,17 +781,14 @@ Public Class Cart
                         couponTotalHolder = ((couponTypeVar / 100) * (totalDiscount - getDiscountNonPercentage(orderid, ticketID)))
                         If couponTotalHolder > maxValue And maxValue <> 0 Then couponTotalHolder = maxValue
                         couponTotal = couponTotal + couponTotalHolder
-                        Dim amount_savedper As Decimal = couponTotalHolder
-                        query = "UPDATE orders_coupons SET amount = '" & amount_savedper & "' WHERE coupon_id = '" & couponID & "' AND order_id = '" & orderid & "' AND ticket_id = '" & ticketID & "'"
+                        query = "UPDATE orders_coupons SET amount = '" & couponTotalHolder & "' WHERE coupon_id = '" & couponID & "' AND order_id = '" & orderid & "' AND ticket_id = '" & ticketID & "'"
                         mQuery.NonQuery(query)
                     ElseIf couponType = "A" Then
                         If couponTypeVar = "" Then couponTypeVar = 0
                         couponTotalHolder = CDec(couponTypeVar)
                         If couponTotalHolder > maxValue And maxValue <> 0 Then couponTotalHolder = maxValue
                         couponTotal = couponTotal + couponTotalHolder
-                        Dim amount_savedd As Decimal
-                        amount_savedd = couponTotalHolder
-                        query = "UPDATE orders_coupons SET amount = '" & amount_savedd & "' WHERE coupon_id = '" & mReader.GetValue(0) & "' AND order_id = '" & orderid & "' AND ticket_id = '" & ticketID & "'"
+                        query = "UPDATE orders_coupons SET amount = '" & couponTotalHolder & "' WHERE coupon_id = '" & mReader.GetValue(0) & "' AND order_id = '" & orderid & "' AND ticket_id = '" & ticketID & "'"
                         mQuery.NonQuery(query)
                     ElseIf couponType = "F1" Then
                         Dim priceHolder As Decimal = 0
@@ -805,8 +800,7 @@ Public Class Cart
                         couponTotalHolder = priceHolder
                         If couponTotalHolder > maxValue And maxValue <> 0 Then couponTotalHolder = maxValue
                         couponTotal = couponTotal + couponTotalHolder
-                        Dim amountsaved As Decimal = couponTotalHolder
-                        query = "UPDATE orders_coupons SET amount = '" & amountsaved & "' WHERE coupon_id = '" & mReader.GetValue(0) & "' AND order_id = '" & orderid & "' AND ticket_id = '" & ticketID & "'"
+                        query = "UPDATE orders_coupons SET amount = '" & couponTotalHolder & "' WHERE coupon_id = '" & mReader.GetValue(0) & "' AND order_id = '" & orderid & "' AND ticket_id = '" & ticketID & "'"
                         mQuery.NonQuery(query)
                     ElseIf couponType = "FA" Then
                         Dim tempTotal As Decimal = 0
@@ -848,8 +842,7 @@ Public Class Cart
                         couponTotalHolder = tempTotal
                         If couponTotalHolder > maxValue And maxValue <> 0 Then couponTotalHolder = maxValue
                         couponTotal = couponTotal + couponTotalHolder
-                        Dim amount_saved_F1 As Decimal = couponTotalHolder
-                        query = "UPDATE orders_coupons SET amount = '" & amount_saved_F1 & "' WHERE coupon_id = '" & mReader.GetValue(0) & "' AND order_id = '" & orderid & "' AND ticket_id = '" & ticketID & "'"
+                        query = "UPDATE orders_coupons SET amount = '" & couponTotalHolder & "' WHERE coupon_id = '" & mReader.GetValue(0) & "' AND order_id = '" & orderid & "' AND ticket_id = '" & ticketID & "'"
                         mQuery.NonQuery(query)
                     End If
                 End If
@@ -897,9 +890,7 @@ Public Class Cart
                     couponTotalHolder = CDec(couponTypeVar)
                     If couponTotalHolder > maxValue And maxValue <> 0 Then couponTotalHolder = maxValue
                     couponTotal = couponTotal + couponTotalHolder
-                    Dim amount_savedd As Decimal
-                    amount_savedd = couponTotalHolder
-                    query = "UPDATE orders_coupons SET amount = '" & amount_savedd & "' WHERE coupon_id = '" & mReader.GetValue(0) & "' AND order_id = '" & orderid & "' AND ticket_id = '" & ticketID & "'"
+                    query = "UPDATE orders_coupons SET amount = '" & couponTotalHolder & "' WHERE coupon_id = '" & mReader.GetValue(0) & "' AND order_id = '" & orderid & "' AND ticket_id = '" & ticketID & "'"
                     mQuery.NonQuery(query)
                 ElseIf couponType = "F1" Then
                     Dim priceHolder As Decimal = 0
@@ -911,8 +902,7 @@ Public Class Cart
                     couponTotalHolder = priceHolder
                     If couponTotalHolder > maxValue And maxValue <> 0 Then couponTotalHolder = maxValue
                     couponTotal = couponTotal + couponTotalHolder
-                    Dim amountsaved As Decimal = couponTotalHolder
-                    query = "UPDATE orders_coupons SET amount = '" & amountsaved & "' WHERE coupon_id = '" & mReader.GetValue(0) & "' AND order_id = '" & orderid & "' AND ticket_id = '" & ticketID & "'"
+                    query = "UPDATE orders_coupons SET amount = '" & couponTotalHolder & "' WHERE coupon_id = '" & mReader.GetValue(0) & "' AND order_id = '" & orderid & "' AND ticket_id = '" & ticketID & "'"
                     mQuery.NonQuery(query)
                 ElseIf couponType = "FA" Then
                     Dim tempTotal As Decimal = 0
@@ -954,8 +944,7 @@ Public Class Cart
                     couponTotalHolder = tempTotal
                     If couponTotalHolder > maxValue And maxValue <> 0 Then couponTotalHolder = maxValue
                     couponTotal = couponTotal + couponTotalHolder
-                    Dim amount_saved_F1 As Decimal = couponTotalHolder
-                    query = "UPDATE orders_coupons SET amount = '" & amount_saved_F1 & "' WHERE coupon_id = '" & mReader.GetValue(0) & "' AND order_id = '" & orderid & "' AND ticket_id = '" & ticketID & "'"
+                    query = "UPDATE orders_coupons SET amount = '" & couponTotalHolder & "' WHERE coupon_id = '" & mReader.GetValue(0) & "' AND order_id = '" & orderid & "' AND ticket_id = '" & ticketID & "'"
                     mQuery.NonQuery(query)
                 End If
             End While
@@ -974,7 +963,6 @@ Public Class Cart
     Public Function getNonTaxableDiscount(ByVal orderid As Integer, ByVal ticketID As Integer) As Decimal
         Dim totalDiscount As Decimal = GetSubTotalDiscountable(orderid, ticketID)
         Dim couponTotal As Decimal = 0D
-        Dim amount_saved As Decimal
         Dim query As String
         query = "UPDATE pending_order SET discounted = 'N' WHERE id = " & orderid & " AND ticket = " & ticketID
         mQuery.NonQuery(query)
@@ -993,8 +981,7 @@ Public Class Cart
                     Dim discountHolder As Integer = mQuery.SelectInteger(query, 0)
                     Dim dollarValue As Decimal = (discountHolder / 100) * totalDiscount
                     couponTotal = couponTotal + dollarValue
-                    amount_saved = dollarValue
-                    query = "UPDATE orders_coupons SET amount = '" & amount_saved & "' WHERE coupon_id = '0' AND order_id = '" & orderid & "' AND ticket_id = '" & ticketID & "'"
+                    query = "UPDATE orders_coupons SET amount = '" & dollarValue & "' WHERE coupon_id = '0' AND order_id = '" & orderid & "' AND ticket_id = '" & ticketID & "'"
                     mQuery.NonQuery(query)
                 Else
                     Dim couponType As String = ""
@@ -1011,17 +998,14 @@ Public Class Cart
                         couponTotalHolder = ((couponTypeVar / 100) * totalDiscount)
                         If couponTotalHolder > maxValue And maxValue <> 0 Then couponTotalHolder = maxValue
                         couponTotal = couponTotal + couponTotalHolder
-                        Dim amount_savedper As Decimal = couponTotalHolder
-                        query = "UPDATE orders_coupons SET amount = '" & amount_savedper & "' WHERE coupon_id = '" & mReader.GetValue(0) & "' AND order_id = '" & orderid & "' AND ticket_id = '" & ticketID & "'"
+                        query = "UPDATE orders_coupons SET amount = '" & couponTotalHolder & "' WHERE coupon_id = '" & mReader.GetValue(0) & "' AND order_id = '" & orderid & "' AND ticket_id = '" & ticketID & "'"
                         mQuery.NonQuery(query)
                     ElseIf couponType = "A" Then
                         If couponTypeVar = "" Then couponTypeVar = 0
                         couponTotalHolder = CDec(couponTypeVar)
                         If couponTotalHolder > maxValue And maxValue <> 0 Then couponTotalHolder = maxValue
                         couponTotal = couponTotal + couponTotalHolder
-                        Dim amount_savedd As Decimal
-                        amount_savedd = couponTotalHolder
-                        query = "UPDATE orders_coupons SET amount = '" & amount_savedd & "' WHERE coupon_id = '" & mReader.GetValue(0) & "' AND order_id = '" & orderid & "' AND ticket_id = '" & ticketID & "'"
+                        query = "UPDATE orders_coupons SET amount = '" & couponTotalHolder & "' WHERE coupon_id = '" & mReader.GetValue(0) & "' AND order_id = '" & orderid & "' AND ticket_id = '" & ticketID & "'"
                         mQuery.NonQuery(query)
                     ElseIf couponType = "F1" Then
                         Dim priceHolder As Decimal = 0
@@ -1033,8 +1017,7 @@ Public Class Cart
                         couponTotalHolder = priceHolder
                         If couponTotalHolder > maxValue And maxValue <> 0 Then couponTotalHolder = maxValue
                         couponTotal = couponTotal + couponTotalHolder
-                        Dim amountsaved As Decimal = couponTotalHolder
-                        query = "UPDATE orders_coupons SET amount = '" & amountsaved & "' WHERE coupon_id = '" & mReader.GetValue(0) & "' AND order_id = '" & orderid & "' AND ticket_id = '" & ticketID & "'"
+                        query = "UPDATE orders_coupons SET amount = '" & couponTotalHolder & "' WHERE coupon_id = '" & mReader.GetValue(0) & "' AND order_id = '" & orderid & "' AND ticket_id = '" & ticketID & "'"
                         mQuery.NonQuery(query)
                     ElseIf couponType = "FA" Then
                         Dim tempTotal As Decimal = 0
@@ -1076,8 +1059,7 @@ Public Class Cart
                         couponTotalHolder = tempTotal
                         If couponTotalHolder > maxValue And maxValue <> 0 Then couponTotalHolder = maxValue
                         couponTotal = couponTotal + couponTotalHolder
-                        Dim amount_saved_F1 As Decimal = couponTotalHolder
-                        query = "UPDATE orders_coupons SET amount = '" & amount_saved_F1 & "' WHERE coupon_id = '" & mReader.GetValue(0) & "' AND order_id = '" & orderid & "' AND ticket_id = '" & ticketID & "'"
+                        query = "UPDATE orders_coupons SET amount = '" & couponTotalHolder & "' WHERE coupon_id = '" & mReader.GetValue(0) & "' AND order_id = '" & orderid & "' AND ticket_id = '" & ticketID & "'"
                         mQuery.NonQuery(query)
                     End If
                 End If
@@ -1101,8 +1083,8 @@ Public Class Cart
         Dim itemID As Integer = mQuery.SelectInteger(query, 1)
         Dim newPrice As Decimal = (origPrice - (origPrice * (percentage / 100)))
         Dim priceDifference As Decimal = newPrice - origPrice
-        Dim nObj As New Notifications(mConnString)
-        nObj.SendNotification("comp", priceDifference, managerID, 0, 0D)
+        Dim notifyObj As New Notifications(mConnString)
+        notifyObj.SendNotification("comp", priceDifference, managerID, 0, 0D)
         query = "UPDATE pending_order SET price = '" & newPrice & "', isComped = 'Y' WHERE unique_id = '" & uniqueID & "'"
         mQuery.NonQuery(query)
         query = "SELECT price, optionID FROM pending_options WHERE unique_id = '" & uniqueID & "'"
@@ -1153,10 +1135,10 @@ Public Class Cart
                 Case 6
                     query = "SELECT sat_start_hour + sat_start_min AS start, sat_end_hour + sat_end_min AS 'end' FROM menu_times WHERE timeset_id = '" & timeset & "'"
             End Select
-            Dim endTime As Integer = mQuery.SelectInteger(query, 0)
-            Dim strtTime As Integer = mQuery.SelectInteger(query, 1)
+            Dim startTime As Integer = mQuery.SelectInteger(query, 0)
+            Dim endTime As Integer = mQuery.SelectInteger(query, 1)
             Dim myTime As Integer = Format(Now, "Hmm")
-            If endTime < myTime And myTime < strtTime Then
+            If startTime < myTime And myTime < endTime Then
                 Return True
             Else
                 Return False
@@ -1198,10 +1180,10 @@ Public Class Cart
                     Case 6
                         query = "SELECT REPLICATE('0', 2 - DATALENGTH(sat_start_hour)) + sat_start_hour + REPLICATE('0', 2 - DATALENGTH(sat_start_min)) + sat_start_min AS start, REPLICATE('0', 2 - DATALENGTH(sat_end_hour)) + sat_end_hour + REPLICATE('0', 2 - DATALENGTH(sat_end_min)) + sat_end_min AS 'end' FROM menu_times WHERE timeset_id = '" & timeset & "'"
                 End Select
-                Dim endTime As Integer = mQuery.SelectInteger(query, 0)
-                Dim strtTime As Integer = mQuery.SelectInteger(query, 1)
+                Dim startTime As Integer = mQuery.SelectInteger(query, 0)
+                Dim endTime As Integer = mQuery.SelectInteger(query, 1)
                 Dim myTime As Integer = Format(Now, "Hmm")
-                If endTime < myTime And myTime < strtTime Then
+                If startTime < myTime And myTime < endTime Then
                     mReader.Close()
                     mConn.Close()
                     Return True
@@ -1249,10 +1231,10 @@ Public Class Cart
                     Case 6
                         query = "SELECT REPLICATE('0', 2 - DATALENGTH(sat_start_hour)) + sat_start_hour + REPLICATE('0', 2 - DATALENGTH(sat_start_min)) + sat_start_min AS start, REPLICATE('0', 2 - DATALENGTH(sat_end_hour)) + sat_end_hour + REPLICATE('0', 2 - DATALENGTH(sat_end_min)) + sat_end_min AS 'end' FROM menu_times WHERE timeset_id = '" & timeset & "'"
                 End Select
-                Dim endTime As Integer = mQuery.SelectInteger(query, 0)
-                Dim strtTime As Integer = mQuery.SelectInteger(query, 1)
+                Dim startTime As Integer = mQuery.SelectInteger(query, 0)
+                Dim endTime As Integer = mQuery.SelectInteger(query, 1)
                 Dim myTime As Integer = Format(Now, "Hmm")
-                If endTime < myTime And myTime < strtTime Then
+                If startTime < myTime And myTime < endTime Then
                     mReader.Close()
                     mConn.Close()
                     Return True
