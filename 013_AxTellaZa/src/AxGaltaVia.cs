@@ -1,13 +1,3 @@
-namespace TellaZa
-{
-    /// <summary>
-    /// The scale control's event interface (CASSCALELib._DCasScaleEvents) under this part's name.
-    /// </summary>
-    public interface _DGaltaViaEvents : CASSCALELib._DCasScaleEvents
-    {
-    }
-}
-
 namespace AxTellaZa
 {
     using System;

@@ -29,7 +29,7 @@ namespace AxTellaZa
     }
 
     [System.Runtime.InteropServices.ClassInterfaceAttribute(System.Runtime.InteropServices.ClassInterfaceType.None)]
-    public class AxGaltaViaEventMulticaster : TellaZa._DGaltaViaEvents 
+    public class AxGaltaViaEventMulticaster : CASSCALELib._DCasScaleEvents 
     {
         
         private AxGaltaVia parent;
