@@ -1,6 +1,5 @@
 Imports Xunit
 Imports MiraZo
-Imports FormDriver
 
 ' MiraZo's till, end-of-day, menu, backup, settings and background jobs, opened from frmMain's control
 ' panel or frmLogin as a user opens them and checked in the rows they write on the SQL Server stand-in.

@@ -2,7 +2,6 @@ Imports System.IO
 Imports System.Reflection
 Imports Xunit
 Imports MiraZo
-Imports FormDriver
 
 ' Payments at MiraZo's checkout, tips, refunds and the batch: cash, EBT and cards through the PCCharge
 ' stand-in (stubs/CardProcessor) or the card-payment queue, driven on MiraZo's own forms as a cashier does.

@@ -3,7 +3,6 @@ Imports System.IO
 Imports System.Reflection
 Imports Xunit
 Imports MiraZo
-Imports FormDriver
 
 ' Gift cards on the card processor through PCGift (003's AxOCXGiftCard over the gift card stand-in,
 ' stubs/GiftCardOcx), sold, charged and read with MiraZo's own forms, keyed in by hand as a cashier does when a
