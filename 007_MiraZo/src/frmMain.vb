@@ -159,6 +159,12 @@ Partial Class frmMain
     Dim SQL As String
 
 
+    'Shortcut for míQuery
+
+    'Shortcut for í_Cart
+    'Shortcut for í_Credit
+    'Shortcut for í_Till
+    'Shortcut for í_Order
     Public VFDDisplay As VFDDisplay
 
     Private userID As Integer
