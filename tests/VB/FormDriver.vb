@@ -9,7 +9,7 @@ Public Module FormDriver
     Public ReadOnly Messages As New List(Of String)
 
     Public Function Drive(ByVal f As Form, ParamArray steps() As Action) As DialogResult
-        Dim i As Integer = 0, idle As Integer = 0
+        Dim i As Integer = 0, idle As Integer = 0, retries As Integer = 0
         Dim t As New Timer With {.Interval = 60}
         AddHandler t.Tick, Sub()
                                If CloseDialogs() Then Return
@@ -24,9 +24,15 @@ Public Module FormDriver
                                Else
                                    Dim s As Action = steps(i)
                                    i += 1
+                                   Dim mine As Integer = i
                                    f.BeginInvoke(New Action(Sub()
                                                                 Try
                                                                     s()
+                                                                    retries = 0
+                                                                Catch ex As InvalidOperationException When i = mine AndAlso retries < 80 AndAlso ex.TargetSite.DeclaringType Is GetType(Linq.Enumerable)
+                                                                    ' The step's form is not open yet (its opener still runs): the same step is tried again on the next tick.
+                                                                    i -= 1
+                                                                    retries += 1
                                                                 Catch ex As Exception
                                                                     Messages.Add("! " & ex.Message)
                                                                 End Try

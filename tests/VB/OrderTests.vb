@@ -60,7 +60,7 @@ Public Class OrderTests
 
     ''' <summary>Runs the action with the dialog answering timer going, then closes any leftovers.</summary>
     Private Sub Run(ByVal action As Action)
-        Dim t As New Timer With {.Interval = 30}
+        Dim t As New Timer With {.Interval = 30}, pending As Boolean = False
         AddHandler t.Tick, Sub()
                                Dim open As List(Of Form) = Application.OpenForms.Cast(Of Form)().ToList()
                                Dim d As frmDialog = open.OfType(Of frmDialog)().FirstOrDefault()
@@ -70,9 +70,11 @@ Public Class OrderTests
                                    Return
                                End If
                                Dim top As Form = open.LastOrDefault(Function(f) f IsNot main AndAlso f.Modal)
-                               If top IsNot Nothing AndAlso answers.Count > 0 Then
+                               If top IsNot Nothing AndAlso answers.Count > 0 AndAlso Not pending Then ' one answer at a time: the next goes to the form the last one opened
                                    Dim name As String = answers.Dequeue()
+                                   pending = True
                                    top.BeginInvoke(New Action(Sub()
+                                                                  pending = False
                                                                   Try
                                                                       Press(top, name)
                                                                   Catch ex As Exception ' recorded, and the dialogs closed, so the test fails rather than hangs
