@@ -377,16 +377,10 @@ Partial Public Class frmMain
 
             ' This gives 14 digits, year down to second, so the values sort as text in time order.
             regDate = Format(Now, "yyyyMMddHHmmss")
-            ' ENCRYPTBYPASSPHRASE gives different bytes on every call, so a saved name can't be
-            ' found by comparing ciphertext. The lookup below decrypts each row instead, and both
-            ' statements must use the same passphrase.
-            SQL = "INSERT INTO customers (fname, lname, phone, active, regdate, discard) VALUES(ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE',@p0),ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE',@p1),ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE',@p2),'Y',@p3,@p4)"
-            NonQueryWithParameters(SQL, txtAddFName.Text, txtAddLName.Text, txtPhone.Text, regDate, discard)
-            ' The decrypted bytes are turned back into varchar. This only matches because
-            ' AddParameters sends strings as VarChar; sending them as NVarChar would change the
-            ' encrypted bytes and this lookup would find nothing.
-            SQL = "SELECT customer_id FROM customers WHERE CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',fname)) = @p0 AND CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',lname)) = @p1 AND CONVERT(varchar(max),DECRYPTBYPASSPHRASE('YOUR_PASSPHRASE',phone)) = @p2"
-            newCustomerID = SelectIntegerWithParameters(SQL, txtAddFName.Text, txtAddLName.Text, txtPhone.Text)
+            ' The new customer's ID is read back in the same command as the insert, so an older
+            ' customer with the same name and phone is never taken for it.
+            SQL = "INSERT INTO customers (fname, lname, phone, active, regdate, discard) VALUES(ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE',@p0),ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE',@p1),ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE',@p2),'Y',@p3,@p4); SELECT CAST(SCOPE_IDENTITY() AS int)"
+            newCustomerID = SelectIntegerWithParameters(SQL, txtAddFName.Text, txtAddLName.Text, txtPhone.Text, regDate, discard)
 
             ' An address is saved only when all four fields are filled. Otherwise newAddressID
             ' stays 0, and for method "V" addressID becomes 0.
