@@ -73,7 +73,7 @@ Partial Public Class frmMain
                 ' check address against list and return answer
                 Dim address As String = CheckAddress(addressID)
                 If address = "N" Then
-                    Dim num As String = Mid(Trim(txtInfoAdd1.Text), 1, InStr(Trim(txtInfoAdd1.Text), " ") - 1)
+                    Dim num As String = Mid(Trim(txtInfoAdd1.Text), 1, Math.Max(InStr(Trim(txtInfoAdd1.Text), " ") - 1, 0))
                     Dim st_dir As String = Mid(txtInfoAdd1.Text, (InStr(Trim(txtInfoAdd1.Text), " ") + 1), txtInfoAdd1.Text.Length)
                     SQL = "SELECT address_id FROM delivery_addresses WHERE no_start <= '" & Query.EscapeString(num) & "' AND no_end >= '" & Query.EscapeString(num) & "' AND street LIKE '%" & Query.EscapeString(st_dir) & "%'"
                     If Query.SelectInteger(SQL, 0) = 0 Then
@@ -98,7 +98,7 @@ Partial Public Class frmMain
                     End If
                 End If
                 If address = "E" Then
-                    Dim num As String = Mid(Trim(txtInfoAdd1.Text), 1, InStr(Trim(txtInfoAdd1.Text), " ") - 1)
+                    Dim num As String = Mid(Trim(txtInfoAdd1.Text), 1, Math.Max(InStr(Trim(txtInfoAdd1.Text), " ") - 1, 0))
                     Dim st_dir As String = Mid(txtInfoAdd1.Text, (InStr(Trim(txtInfoAdd1.Text), " ") + 1), txtInfoAdd1.Text.Length)
                     SQL = "SELECT address_id FROM delivery_addresses WHERE no_start <= '" & Query.EscapeString(num) & "' AND no_end >= '" & Query.EscapeString(num) & "' AND street LIKE '%" & Query.EscapeString(st_dir) & "%'"
                     If Query.SelectInteger(SQL, 0) = 0 Then
