@@ -373,7 +373,7 @@ Partial Public Class frmMain
                             If Query.SelectString(SQL, 0) = "I" Then
                                 SQL = "INSERT INTO employees_clock (employee_id, timestamp, type, datetime_punch) VALUES ('" & myReader.GetValue(0) & "'," & Time.returnTimeStamp(Now) & ",'O', CURRENT_TIMESTAMP)"
                                 Query.NonQuery(SQL)
-                                SQL = "DELETE FROM employees_overtime WHERE employee_id = " & userID
+                                SQL = "DELETE FROM employees_overtime WHERE employee_id = " & myReader.GetValue(0)
                                 Query.NonQuery(SQL)
                             End If
                         End While
