@@ -423,9 +423,8 @@ Partial Public Class frmMain
     End Sub
 
     ''' <summary>
-    ''' Returns False only on a decline, a processor error or a Retry from the card form. Every
-    ''' other path ends by writing a row to orders_credit_auth, including when no OCPP server could
-    ''' be reached.
+    ''' Returns False only on a decline, a processor error, no OCPP server reached or a Retry from
+    ''' the card form. Every other path ends by writing a row to orders_credit_auth.
     ''' </summary>
     Private Function AuthCard() As Boolean
         Dim authSlip As String
@@ -527,6 +526,7 @@ Partial Public Class frmMain
                 End Select
             Else
                 MessageBox.Show("Can't connect to any OCPP Servers.")
+                Return False
             End If
         ElseIf My.Settings.credit_processor = "PCCharge" Then
             Using frmcardauth As New frmCreditAuth(False) With {.formMain = Me, .formLogin = formLogin}
