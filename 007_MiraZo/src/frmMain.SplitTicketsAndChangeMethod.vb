@@ -649,7 +649,7 @@ Partial Public Class frmMain
                 pnlTickets.Visible = False
             Case "B"
 
-                pnlBarTabs.Visible = False
+                pnlBarTabs.Visible = True
                 PopulateTabs()
                 pnlTickets.Visible = False
             Case Else
