@@ -582,4 +582,98 @@ Public Class OrderTests
         Click("btnSendKit")
         Assert.Equal(1, Rows("SELECT null FROM printer_receipts WHERE type = 'K' AND printer_name = 'Kitchen' AND receipt LIKE '%Burger%'"))
     End Sub
+
+    <Fact>
+    Public Sub NewCustomerNamedAsAnEarlierOneGetsTheirOwnID()
+        ' Pat Pickup 5550100 is already customer 2; a second one of that name and phone is customer 3.
+        Click("btnTakeout")
+        Ctl(Of TextBox)("txtAddFName").Text = "Pat"
+        Ctl(Of TextBox)("txtAddLName").Text = "Pickup"
+        Ctl(Of TextBox)("txtPhone").Text = "5550100"
+        Click("Button145")
+        Assert.Equal(3, main.customerID)
+    End Sub
+
+    ''' <summary>The delivery-area service, answering "N" (not in the area) for any address.</summary>
+    Private Class AreaService
+        Inherits Net.WebRequest
+        Implements Net.IWebRequestCreate
+        Public Function Create(ByVal uri As Uri) As Net.WebRequest Implements Net.IWebRequestCreate.Create
+            Return Me
+        End Function
+        Public Overrides Function GetResponse() As Net.WebResponse
+            Return New Answer()
+        End Function
+        Private Class Answer
+            Inherits Net.WebResponse
+            Public Overrides Function GetResponseStream() As IO.Stream
+                Return New IO.MemoryStream(Text.Encoding.UTF8.GetBytes("<a><b><c>N</c></b></a>"))
+            End Function
+        End Class
+    End Class
+
+    <Fact>
+    Public Sub DeliveryToAStreetWithNoNumberIsCheckedAgainstTheArea()
+        Net.WebRequest.RegisterPrefix("http://address-service.example/", New AreaService())
+        For Each sql As String In {
+            "UPDATE settings_pos SET smart_map = 'Y', restaurant_id = '1'",
+            "INSERT INTO customers_addresses (customer_id, address1, address2, city, state, zipcode, phone) VALUES (2, ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE','Broadway'), ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE',''), 'Town', 'NY', '10001', ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE','5550100'))"}
+            Assert.True(q.NonQuery(sql), sql)
+        Next
+        Click("btnDelivery")
+        Ctl(Of TextBox)("txtInputPhone").Text = "0100"
+        Click("btnSearchPhone")
+        Click("Pat Pickup")
+        Click("1") ' the address button, named by its id
+        ' Out of the area, the user is asked whether to deliver anyway.
+        Click("Button146", "btnYes")
+        Assert.Equal("Broadway ", Ctl(Of Label)("lblAddress1").Text)
+        Assert.True(Ctl(Of Panel)("pnlOrder").Visible)
+    End Sub
+
+    <Fact>
+    Public Sub EndOfDayClockOutClearsTheOvertimeOfThoseClockedOut()
+        For Each sql As String In {
+            "UPDATE settings_pos SET eod_clock = 'Y'",
+            "INSERT INTO employees_clock (employee_id, type, timestamp, datetime_punch) VALUES (2, 'I', 1577869200, '2020-01-01 09:00:00')",
+            "INSERT INTO employees_overtime (employee_id) VALUES (2)"}
+            Assert.True(q.NonQuery(sql), sql)
+        Next
+        ' frmEndofDay closes itself, so each confirm is answered Yes as it opens rather than from the queue.
+        Dim yes As New Timer With {.Interval = 30}
+        AddHandler yes.Tick, Sub() Application.OpenForms.OfType(Of frmConfirm)().Where(Function(f) f.DialogResult = DialogResult.None).ToList().ForEach(Sub(f) Press(f, "btnYes"))
+        yes.Start()
+        Try
+            Click("btnEOD")
+        Finally
+            yes.Dispose()
+        End Try
+        Assert.Equal(1, Rows("SELECT null FROM employees_clock WHERE employee_id = 2 AND type = 'O'"))
+        Assert.Equal(0, Rows("SELECT null FROM employees_overtime WHERE employee_id = 2"))
+    End Sub
+
+    <Fact>
+    Public Sub BarTabIsNotHeldWhenNoCardServerAnswers()
+        ' With no payment server to reach, the card is not held and the user is asked to skip it.
+        Assert.True(q.NonQuery("UPDATE settings_pos SET credit_auth = 'Y'"))
+        settings("credit_processor") = "OCPayment"
+        Try
+            Click("btnBarTab")
+            Dim orderID As Integer = CInt(main.orderID)
+            Click("btnCat1")
+            Click("btnMenu1")
+            Click("btnSaveOrder", "OK", "btnNo")
+            Assert.Equal(0, Rows("SELECT null FROM orders_credit_auth"))
+            Assert.Equal("N", q.SelectString("SELECT saved FROM orders_tabs WHERE order_id = " & orderID))
+        Finally
+            settings("credit_processor") = "PCCharge"
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub CurrentOrdersOfABarTabShowTheTabs()
+        Click("btnBarTab")
+        Run(Sub() main.GetType().GetMethod("Button102_Click", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(main, {main, EventArgs.Empty}))
+        Assert.True(Ctl(Of Panel)("pnlBarTabs").Visible)
+    End Sub
 End Class
