@@ -106,10 +106,10 @@ Partial Public Class Orders
 
                 If mQuery.SelectInteger(sql, 0) <> 0 Then
                     sql = "INSERT INTO sales_items (date, item_id, qty, price, options, employee_id, invoice_id, timestamp_sold) VALUES ('" & saleTime & "','" & mQuery.SelectInteger(sql, 0) & "','" & mReader.GetValue(2) & "','" & mReader.GetDecimal(1) & "','" & price & "','" & userID & "'," & invoiceID & "," & mReader.GetValue(4) & ")"
-                    mQuery.NonQuery(sql)
+                    If Not mQuery.NonQuery(sql) Then Return
                 Else
                     sql = "INSERT INTO sales_items (date, item_id, qty, price, options, employee_id, invoice_id, timestamp_sold) VALUES ('" & saleTime & "','" & mReader.GetValue(0) & "','" & mReader.GetValue(2) & "','" & mReader.GetDecimal(1) & "','" & price & "','" & userID & "'," & invoiceID & "," & mReader.GetValue(4) & ")"
-                    mQuery.NonQuery(sql)
+                    If Not mQuery.NonQuery(sql) Then Return
                 End If
 
             End While

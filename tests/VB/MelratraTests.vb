@@ -112,6 +112,20 @@ Public Class MelratraTests
         Assert.EndsWith(slip, printed)
     End Sub
 
+    ' A paid ticket whose line cannot be copied to sales_items (the table is gone) is left open and unpaid,
+    ' not closed with its sale lost.
+    <Fact>
+    Public Sub CloseOrderLeavesTheTicketOpenWhenItsLinesAreNotCopiedToSales()
+        Dim cs As String = PosDatabase.Create("melratra_close")
+        Dim q As New MELRATRA.Query(cs)
+        For Each s As String In {"INSERT INTO pending_order (id, itemid, price, quantity, ticket, unique_id, status) VALUES (88, 5, 9.5, 1, 1, 601, 'O')",
+                                 "INSERT INTO orders_tickets (order_id, ticket) VALUES (88, 1)", "DROP TABLE sales_items"}
+            Assert.True(q.NonQuery(s), s)
+        Next
+        Call New MELRATRA.Orders(cs).CloseOrder(88, 1, 1, 7)
+        Assert.Equal("O|N", q.SelectString("SELECT p.status + '|' + t.paid FROM pending_order p, orders_tickets t WHERE p.id = 88 AND t.order_id = 88", 0))
+    End Sub
+
     <Fact>
     Public Sub TillOpensAndClosesWithItsTotals()
         Dim tills As New MELRATRA.Tills(connStr)
