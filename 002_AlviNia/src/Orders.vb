@@ -68,10 +68,10 @@ Partial Public Class Orders
                 ' sold one.
                 If mQuery.SelectInteger(mSQL, 0) <> 0 Then
                     mSQL = "INSERT INTO sales_items (date, item_id, qty, price, options, employee_id, invoice_id) VALUES ('" & saleDate & "','" & mQuery.SelectInteger(mSQL, 0) & "','" & mReader.GetValue(2) & "','" & mReader.GetDecimal(1) & "','" & paid & "','" & userID & "'," & invoiceID & ")"
-                    mQuery.NonQuery(mSQL)
+                    If Not mQuery.NonQuery(mSQL) Then Return
                 Else
                     mSQL = "INSERT INTO sales_items (date, item_id, qty, price, options, employee_id, invoice_id) VALUES ('" & saleDate & "','" & mReader.GetValue(0) & "','" & mReader.GetValue(2) & "','" & mReader.GetDecimal(1) & "','" & paid & "','" & userID & "'," & invoiceID & ")"
-                    mQuery.NonQuery(mSQL)
+                    If Not mQuery.NonQuery(mSQL) Then Return
                 End If
 
             End While
@@ -90,7 +90,7 @@ Partial Public Class Orders
         End Try
 
         ' These updates sit after the Try and are skipped when copying lines to sales_items
-        ' threw a MySqlException. They also close every line of the ticket, including those with
+        ' failed. They also close every line of the ticket, including those with
         ' itemID <= 0.
         mSQL = "UPDATE pending_order SET status = 'C' WHERE id = '" & orderID & "' AND ticket = '" & ticketID & "'"
         mQuery.NonQuery(mSQL)

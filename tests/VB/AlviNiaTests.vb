@@ -66,6 +66,20 @@ Public Class AlviNiaTests
         End Try
     End Sub
 
+    ' A paid ticket whose line cannot be copied to sales_items (the table is not there) is left open and unpaid,
+    ' not closed with its sale lost.
+    <Fact>
+    Public Sub CloseOrderLeavesTheTicketOpenWhenItsLinesAreNotCopiedToSales()
+        Dim q As New AlviNia.Query(cs)
+        For Each s As String In {"CREATE TABLE pending_order (id INT, itemID INT, price DECIMAL(18,2), quantity DECIMAL(18,2), unique_id INT, ticket INT, status VARCHAR(1))",
+                                 "CREATE TABLE pending_options (unique_id INT, price DECIMAL(18,2))", "CREATE TABLE orders_tickets (order_id INT, ticket INT, paid VARCHAR(1))",
+                                 "INSERT INTO pending_order VALUES (88, 5, 9.5, 1, 601, 1, 'O')", "INSERT INTO orders_tickets VALUES (88, 1, 'N')"}
+            Assert.True(q.NonQuery(s), s)
+        Next
+        Call New AlviNia.Orders(cs).CloseOrder(88, 1, 1, 7)
+        Assert.Equal("O|N", q.SelectString("SELECT CONCAT(p.status, '|', t.paid) FROM pending_order p, orders_tickets t WHERE p.id = 88 AND t.order_id = 88", 0))
+    End Sub
+
     ' Sold, charged on an order (open until checkout closes it), balance and printed history.
     <Fact>
     Public Sub OnlineGiftcardSoldChargedAndBalanceRead()
