@@ -1517,6 +1517,7 @@ Reprint:
         ' together.
         mSQL = "SELECT unique_id, quantity, item_name, price, itemid, printed, print_priority, printer1, printer2, special_id, isApp FROM pending_order WHERE id = '" & orderID & "' AND " & printFilter & " AND (printer1 = '" & stationID & "' OR printer2 = '" & stationID & "') ORDER BY special_id, print_priority"
 
+        mConn = New SqlClient.SqlConnection(mConnString)
         Try
             mConn.Open()
             mCommand = New System.Data.SqlClient.SqlCommand(mSQL, mConn)
@@ -1884,7 +1885,7 @@ Reprint:
 
                     mSQL = "SELECT null, SUM(quantity), item_name, price, itemID, printed, print_priority, printer1, printer2, special_id, seat FROM pending_order WHERE id = '" & orderID & "' AND " & printFilter & " AND (printer1 = '" & stationID & "' OR printer2 = '" & stationID & "') AND seat = " & sReader.GetValue(0) & " GROUP BY itemID ORDER BY print_priority"
 
-
+                    mConn = New SqlClient.SqlConnection(mConnString)
                     Try
                         mConn.Open()
                         mCommand = New System.Data.SqlClient.SqlCommand(mSQL, mConn)
@@ -2071,6 +2072,7 @@ Reprint:
             ' isApp DESC puts "Y" rows first, so the APPETISERS and ENTREES headers each appear at
             ' most once. Seat then orders the rows within each group.
             mSQL = "SELECT unique_id, quantity, item_name, price, itemid, printed, print_priority, printer1, printer2, special_id, seat, isApp FROM pending_order WHERE id = '" & orderID & "' AND " & printFilter & " AND (printer1 = '" & stationID & "' OR printer2 = '" & stationID & "') ORDER BY isApp DESC, seat"
+            mConn = New SqlClient.SqlConnection(mConnString)
             Try
                 mConn.Open()
                 mCommand = New System.Data.SqlClient.SqlCommand(mSQL, mConn)

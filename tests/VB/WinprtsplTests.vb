@@ -152,4 +152,39 @@ Public Class WinprtsplTests
             Assert.StartsWith("%!PS", File.ReadAllText(page))
         End Using
     End Sub
+
+    ''' <summary>The tables of the POS's Windows-printed kitchen tickets (printer_receipts_driver) and of the order lines they are built from.</summary>
+    Private Sub DriverTables()
+        db.NonQuery("IF OBJECT_ID('printer_receipts_driver') IS NULL CREATE TABLE printer_receipts_driver (row_id INT IDENTITY(1,1) PRIMARY KEY, printer_name VARCHAR(50), order_id INT, method VARCHAR(1), station_id INT, station_name VARCHAR(50), employee_id INT, terminal VARCHAR(10), kitchen_id INT, total_items INT, invoice_id VARCHAR(10), table_id INT, seat_num VARCHAR(1), kitchen_out VARCHAR(1), status VARCHAR(1))")
+        db.NonQuery("IF OBJECT_ID('pending_order') IS NULL CREATE TABLE pending_order (unique_id INT, id INT, quantity DECIMAL(18,2), item_name VARCHAR(50), price DECIMAL(18,2), itemid INT, printed VARCHAR(1), print_priority INT, printer1 INT, printer2 INT, special_id INT, isApp VARCHAR(1), seat INT)")
+        db.NonQuery("IF OBJECT_ID('pending_options') IS NULL CREATE TABLE pending_options (unique_id INT, option_name VARCHAR(50), modifier VARCHAR(50), optionID INT, qty_mod VARCHAR(10), price DECIMAL(18,2))")
+        db.NonQuery("IF OBJECT_ID('settings_pos') IS NULL CREATE TABLE settings_pos (kitchen_group VARCHAR(1))")
+    End Sub
+
+    Private Function AddDriverRow(ByVal orderID As Integer, ByVal bySeat As String) As Integer
+        db.NonQuery("INSERT INTO printer_receipts_driver (printer_name, order_id, method, station_id, station_name, employee_id, terminal, kitchen_id, total_items, invoice_id, table_id, seat_num, kitchen_out, status) " &
+                    "VALUES ('Kitchen', " & orderID & ", 'D', 0, 'Grill', 1, 'T1', 3, 2, '0', 0, '" & bySeat & "', 'N', 'O')")
+        Return db.SelectInteger("SELECT MAX(row_id) FROM printer_receipts_driver", 0)
+    End Function
+
+    ' After a polling pass, a flat ticket and a ticket by seat (kitchen_group on, two seats) are built from their
+    ' order's lines on station 1 and printed; their lines are marked printed and their rows done.
+    <Fact>
+    Public Sub DriverTicketsAreBuiltAfterAPollingPass()
+        DriverTables()
+        db.NonQuery("DELETE FROM settings_pos")
+        db.NonQuery("INSERT INTO settings_pos (kitchen_group) VALUES ('Y')")
+        db.NonQuery("INSERT INTO pending_order (unique_id, id, quantity, item_name, price, itemid, printed, print_priority, printer1, printer2, special_id, isApp, seat) VALUES " &
+                    "(7101, 71, 1, 'Soup', 4, 5, 'N', 1, 1, 0, 0, 'N', 1), (7201, 72, 1, 'Steak', 20, 6, 'N', 1, 1, 0, 0, 'N', 1), (7202, 72, 2, 'Fries', 3, 7, 'N', 1, 1, 0, 0, 'N', 2)")
+        Using form As winprtspl.Form1 = StartSpooler({"Kitchen"}, "")
+            Dim doc As PrintDocument = GetType(winprtspl.Form1).GetProperty("PrintDocument1", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(form)
+            doc.PrinterSettings.PrintToFile = True
+            doc.PrinterSettings.PrintFileName = Path.Combine(devices, "Kitchen.ps")
+            Tick(form, "tmrPrinters_Tick")
+            Dim flat As Integer = AddDriverRow(71, "N"), bySeat As Integer = AddDriverRow(72, "Y")
+            form.LoadReceipt()
+            Assert.Equal("C|C", db.SelectString("SELECT MIN(status) + '|' + MAX(status) FROM printer_receipts_driver WHERE row_id IN (" & flat & ", " & bySeat & ")", 0))
+            Assert.Equal(0, db.SelectInteger("SELECT COUNT(*) FROM pending_order WHERE id IN (71, 72) AND printed <> 'Y'", 0))
+        End Using
+    End Sub
 End Class
