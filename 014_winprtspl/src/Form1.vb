@@ -1883,7 +1883,7 @@ Reprint:
                 Do While sReader.Read()
 
 
-                    mSQL = "SELECT null, SUM(quantity), item_name, price, itemID, printed, print_priority, printer1, printer2, special_id, seat FROM pending_order WHERE id = '" & orderID & "' AND " & printFilter & " AND (printer1 = '" & stationID & "' OR printer2 = '" & stationID & "') AND seat = " & sReader.GetValue(0) & " GROUP BY itemID ORDER BY print_priority"
+                    mSQL = "SELECT null, SUM(quantity), MAX(item_name), MAX(price), itemID, MIN(CASE WHEN printed = 'E' OR printed = 'X' THEN 'E' ELSE printed END), MIN(print_priority), MAX(printer1), MAX(printer2), MAX(special_id), seat FROM pending_order WHERE id = '" & orderID & "' AND " & printFilter & " AND (printer1 = '" & stationID & "' OR printer2 = '" & stationID & "') AND seat = " & sReader.GetValue(0) & " GROUP BY itemID, seat ORDER BY MIN(print_priority)"
 
                     mConn = New SqlClient.SqlConnection(mConnString)
                     Try
