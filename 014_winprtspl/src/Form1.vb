@@ -1596,7 +1596,7 @@ Reprint:
                         receiptStr &= "\par" & vbCrLf
                     End If
 
-                    mSQL = "SELECT special_id FROM orders_special_id WHERE special_uid = '" & mReader.GetValue(8) & "'"
+                    mSQL = "SELECT special_id FROM orders_special_id WHERE special_uid = '" & mReader.GetValue(9) & "'"
                     Dim specialId As Integer = mQuery.SelectInteger(mSQL, 0)
 
                     mSQL = "SELECT menu_name FROM menu_menus WHERE menu_id = '" & specialId & "'"
@@ -1605,7 +1605,7 @@ Reprint:
                     mSQL = "SELECT SUM(price) FROM pending_order WHERE special_id = '" & mReader.GetValue(6) & "'"
                     receiptStr &= specialName & "\par" & vbCrLf
                 End If
-                specId = mReader.GetValue(8)
+                specId = mReader.GetValue(9)
 
                 ' A printed value of 'E' or 'X' adds the EDITTED banner above the item.
                 If mReader.GetString(5) = "E" Or mReader.GetString(5) = "X" Then

@@ -187,4 +187,27 @@ Public Class WinprtsplTests
             Assert.Equal(0, db.SelectInteger("SELECT COUNT(*) FROM pending_order WHERE id IN (71, 72) AND printed <> 'Y'", 0))
         End Using
     End Sub
+
+    ' The two lines of one special (a combo) print under the special's menu name, once.
+    <Fact>
+    Public Sub DriverTicketPrintsTheNameOfASpecialOnce()
+        DriverTables()
+        db.NonQuery("DELETE FROM settings_pos")
+        db.NonQuery("IF OBJECT_ID('orders_special_id') IS NULL CREATE TABLE orders_special_id (special_uid INT, special_id INT)")
+        db.NonQuery("IF OBJECT_ID('menu_menus') IS NULL CREATE TABLE menu_menus (menu_id INT, menu_name VARCHAR(50))")
+        db.NonQuery("INSERT INTO orders_special_id VALUES (740, 3)")
+        db.NonQuery("INSERT INTO menu_menus VALUES (3, 'Lunch Combo')")
+        db.NonQuery("INSERT INTO pending_order (unique_id, id, quantity, item_name, price, itemid, printed, print_priority, printer1, printer2, special_id, isApp, seat) VALUES " &
+                    "(7401, 74, 1, 'Burger', 0, 8, 'N', 1, 1, 0, 740, 'N', 1), (7402, 74, 1, 'Cola', 0, 9, 'N', 1, 1, 0, 740, 'N', 1)")
+        Using form As winprtspl.Form1 = StartSpooler({"Kitchen"}, "")
+            Dim doc As PrintDocument = GetType(winprtspl.Form1).GetProperty("PrintDocument1", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(form)
+            doc.PrinterSettings.PrintToFile = True
+            doc.PrinterSettings.PrintFileName = Path.Combine(devices, "Kitchen.ps")
+            AddDriverRow(74, "N")
+            form.LoadReceipt()
+        End Using
+        ' The ticket's copy in printer_receipts.
+        Dim ticket As String = db.SelectString("SELECT receipt FROM printer_receipts WHERE receipt_id = (SELECT MAX(receipt_id) FROM printer_receipts)", 0)
+        Assert.Matches("^(?s)(?!.*Lunch Combo.*Lunch Combo).*Lunch Combo\\par\r\n.*Burger.*Cola", ticket)
+    End Sub
 End Class
