@@ -1517,6 +1517,7 @@ Reprint:
         ' together.
         mSQL = "SELECT unique_id, quantity, item_name, price, itemid, printed, print_priority, printer1, printer2, special_id, isApp FROM pending_order WHERE id = '" & orderID & "' AND " & printFilter & " AND (printer1 = '" & stationID & "' OR printer2 = '" & stationID & "') ORDER BY special_id, print_priority"
 
+        mConn = New SqlClient.SqlConnection(mConnString)
         Try
             mConn.Open()
             mCommand = New System.Data.SqlClient.SqlCommand(mSQL, mConn)
@@ -1595,7 +1596,7 @@ Reprint:
                         receiptStr &= "\par" & vbCrLf
                     End If
 
-                    mSQL = "SELECT special_id FROM orders_special_id WHERE special_uid = '" & mReader.GetValue(8) & "'"
+                    mSQL = "SELECT special_id FROM orders_special_id WHERE special_uid = '" & mReader.GetValue(9) & "'"
                     Dim specialId As Integer = mQuery.SelectInteger(mSQL, 0)
 
                     mSQL = "SELECT menu_name FROM menu_menus WHERE menu_id = '" & specialId & "'"
@@ -1604,7 +1605,7 @@ Reprint:
                     mSQL = "SELECT SUM(price) FROM pending_order WHERE special_id = '" & mReader.GetValue(6) & "'"
                     receiptStr &= specialName & "\par" & vbCrLf
                 End If
-                specId = mReader.GetValue(8)
+                specId = mReader.GetValue(9)
 
                 ' A printed value of 'E' or 'X' adds the EDITTED banner above the item.
                 If mReader.GetString(5) = "E" Or mReader.GetString(5) = "X" Then
@@ -1882,9 +1883,9 @@ Reprint:
                 Do While sReader.Read()
 
 
-                    mSQL = "SELECT null, SUM(quantity), item_name, price, itemID, printed, print_priority, printer1, printer2, special_id, seat FROM pending_order WHERE id = '" & orderID & "' AND " & printFilter & " AND (printer1 = '" & stationID & "' OR printer2 = '" & stationID & "') AND seat = " & sReader.GetValue(0) & " GROUP BY itemID ORDER BY print_priority"
+                    mSQL = "SELECT null, SUM(quantity), MAX(item_name), MAX(price), itemID, MIN(CASE WHEN printed = 'E' OR printed = 'X' THEN 'E' ELSE printed END), MIN(print_priority), MAX(printer1), MAX(printer2), MAX(special_id), seat FROM pending_order WHERE id = '" & orderID & "' AND " & printFilter & " AND (printer1 = '" & stationID & "' OR printer2 = '" & stationID & "') AND seat = " & sReader.GetValue(0) & " GROUP BY itemID, seat ORDER BY MIN(print_priority)"
 
-
+                    mConn = New SqlClient.SqlConnection(mConnString)
                     Try
                         mConn.Open()
                         mCommand = New System.Data.SqlClient.SqlCommand(mSQL, mConn)
@@ -2071,6 +2072,7 @@ Reprint:
             ' isApp DESC puts "Y" rows first, so the APPETISERS and ENTREES headers each appear at
             ' most once. Seat then orders the rows within each group.
             mSQL = "SELECT unique_id, quantity, item_name, price, itemid, printed, print_priority, printer1, printer2, special_id, seat, isApp FROM pending_order WHERE id = '" & orderID & "' AND " & printFilter & " AND (printer1 = '" & stationID & "' OR printer2 = '" & stationID & "') ORDER BY isApp DESC, seat"
+            mConn = New SqlClient.SqlConnection(mConnString)
             Try
                 mConn.Open()
                 mCommand = New System.Data.SqlClient.SqlCommand(mSQL, mConn)
