@@ -1627,7 +1627,7 @@ CREATE TABLE [sales_items] (
     [item_id] int NOT NULL DEFAULT 0,
     [options] decimal(18,2) NOT NULL DEFAULT 0,
     [price] decimal(18,2) NOT NULL DEFAULT 0,
-    [qty] int NOT NULL DEFAULT 0,
+    [qty] decimal(18,2) NOT NULL DEFAULT 0,
     [timestamp_sold] bigint NOT NULL DEFAULT 0
 );
 
