@@ -365,15 +365,19 @@ Partial Public Class frmMain
             If method = "L" Or method = "B" Then
                 If My.Settings.kitchen_selection = "A" Then
                     Dim requiredMessage As String = CheckRequired(False)
-                    ' If required selections are missing, sign-off is skipped. mbIsIdle stays
-                    ' True, so the next tick shows the message again.
+                    ' If required selections are missing, sign-off is skipped. The timer is
+                    ' stopped while the message is open, so no tick opens another one over it,
+                    ' and started again once it closes, so the next idle tick shows it again.
                     If requiredMessage <> "" Then
+                        tmrSignOff.Enabled = False
+                        mbIsIdle = False
                         Dim formDialog As New frmDialog(requiredMessage)
                         Try
                             formDialog.ShowDialog()
                         Finally
                             formDialog.Dispose()
                         End Try
+                        tmrSignOff.Enabled = True
                         Exit Sub
                     End If
                     SendKitchen(orderID, "")
