@@ -189,7 +189,7 @@ Partial Public Class frmMain
         method = If(sender Is btnPayOut, "T", "U")
         ' Nothing assigned to an Integer sets it to 0.
         tabID = Nothing
-        If (grid.SelectedRows(0).Index >= 0) Then
+        If grid.SelectedRows.Count > 0 Then
             orderID = grid.SelectedRows(0).Cells(0).Value
             'Mark any active tickets as paid = N
             Cart.UpdateTickets(orderID)
