@@ -51,8 +51,8 @@ Partial Public Class frmMain
     Private Sub btnCheckDine_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCheckDine.Click
         method = "D"
         tabID = 0
-        ' Runs only with a row selected; SelectedRows(0) throws when the grid has no selection.
-        If dgvDineIn.SelectedRows(0).Index >= 0 Then
+        ' Runs only with a row selected.
+        If dgvDineIn.SelectedRows.Count > 0 Then
             orderID = dgvDineIn.SelectedRows(0).Cells(0).Value
             Cart.UpdateTickets(orderID)
 
