@@ -362,7 +362,7 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub dgvCredit_CellClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvCredit.CellClick
-        If dgvCredit.SelectedRows(0).Index >= 0 Then
+        If dgvCredit.SelectedRows.Count > 0 Then
             btnReprintCredit.Visible = True
         End If
     End Sub
@@ -381,7 +381,7 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub Button16_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnTransferTab.Click
-        If dgvTabs.SelectedRows(0).Index > -1 Then
+        If dgvTabs.SelectedRows.Count > 0 Then
             tabID = dgvTabs.SelectedRows(0).Cells(0).Value
 
             Using confirm As New frmConfirm("Are you sure you wish to transfer this tab?", False, "", "")
