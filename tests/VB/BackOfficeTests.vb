@@ -275,4 +275,79 @@ Public Class BackOfficeTests
         Assert.Equal("2|1|Y", q.SelectString("SELECT CONVERT(varchar(9), COUNT(*)) + '|' + CONVERT(varchar(9), COUNT(DISTINCT receipt)) + '|' + MAX(CASE WHEN receipt = (SELECT receiptR FROM orders_receipts WHERE invoice_id = '1001') THEN 'Y' ELSE 'N' END) FROM printer_receipts WHERE printer_name = 'Receipt'", 0))
         Assert.Equal("Burger|10.00", q.SelectString("SELECT item_name + '|' + CONVERT(varchar(20), price) FROM pending_order WHERE id <> 5", 0))
     End Sub
+
+    ' The pending lists reloaded after their orders were cancelled elsewhere: the buttons the list's
+    ' selection left shown, the bar tab transfer with no tab listed, and a tap on the header of a cash
+    ' sale's empty credit list do nothing with no row chosen.
+    <Fact>
+    Public Sub PendingButtonsWithNoRowChosenDoNothing()
+        Dim q = Db("backoffice_no_row", "UPDATE settings_pos SET bank_takeout = 'Y', bank_dinein = 'Y'",
+                   "INSERT INTO orders_pending (id, terminal, method, paid, status, picked_up, ready_date) VALUES (7, '0001', 'U', 'N', 'P', 'N', '20260101120000'), (8, '0001', 'T', 'N', 'P', 'N', '20260101120000'), (9, '0001', 'D', 'N', 'P', 'N', '20260101120000')",
+                   "INSERT INTO orders (invoice_id, order_id, ticket, employee_id, terminal, method, grand_total, order_date, status, eod_status) VALUES (1001, 5, 1, 1, '0001', 'T', 10, '" & Format(Now, "yyyyMMddHHmmss") & "', 'C', 'O')")
+        Dim main As New frmMain With {.formLogin = Login()}
+        main._UserID = 1
+        Dim shown As New List(Of Boolean)
+        Dim look = Function(name As String) New Action(Sub() shown.Add(Find(Of frmMain)(name).Visible))
+        FormDriver.Drive(main, Tap(Of frmMain)("btnDriveThruOrders"), Tap(Of frmMain)("btnPendTakeout"), Tap(Of frmMain)("btnPendDineIn"),
+                         Sub() q.NonQuery("UPDATE orders_pending SET status = 'X'"),
+                         Tap(Of frmMain)("btnDriveThruOrders"), look("btnDrivePayout"), Tap(Of frmMain)("btnDrivePayout"), Tap(Of frmMain)("btnPendTakeout"), look("btnPayOut"), Tap(Of frmMain)("btnPayOut"),
+                         Tap(Of frmMain)("btnPendDineIn"), look("btnCheckDine"), Tap(Of frmMain)("btnCheckDine"), Tap(Of frmMain)("btnTransferTab"),
+                         Tap(Of frmMain)("btnViewTrans"), Sub() CType(Find(Of frmMain)("dgvVoid"), DataGridView).Rows(0).Selected = True, Tap(Of frmMain)("btnViewTransaction"),
+                         Sub() GetType(frmMain).GetMethod("dgvCredit_CellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(main, {Find(Of frmMain)("dgvCredit"), New DataGridViewCellEventArgs(0, -1)}),
+                         CloseForm(Of frmMain)())
+
+        Assert.Empty(FormDriver.Messages)
+        Assert.Equal({True, True, True}, shown.ToArray())
+    End Sub
+
+    ' An idle bar order still missing a required choice: while the reminder is open the sign-off timer
+    ' opens no second one over it, and it runs again once the reminder is closed.
+    <Fact>
+    Public Sub IdleOrderMissingARequiredChoiceRemindsOneAtATime()
+        Dim q = Db("backoffice_idle_required", "INSERT INTO settings_terminals (terminal, time_out, kitchen_selection) VALUES ('0001', '1', 'A')",
+                   "INSERT INTO menu_items (menu_id, active, item_name, item_price) VALUES (1, 'Y', 'Burger', 10)",
+                   "INSERT INTO menu_optionsets (optionset_name, type, required, has_bar) VALUES ('Size', 'S', 'Y', 'Y')",
+                   "INSERT INTO menu_item2optionset (item_id, optionset_id) VALUES (1, 1)",
+                   "INSERT INTO pending_order (unique_id, id, terminal, itemID, price, quantity, item_name, ticket) VALUES (71, 7, '0001', 1, 10, 1, 'Burger', 1)")
+        Dim settings = CType(GetType(frmMain).Assembly.GetType("MiraZo.My.MySettings").GetProperty("Default", Reflection.BindingFlags.Static Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic).GetValue(Nothing), Configuration.ApplicationSettingsBase)
+        Dim kept As Object() = {settings("time_out"), settings("kitchen_selection")}
+        settings("terminal") = "0001"
+        MiraZo.Settings.DownloadSettings(q.GetTerminalID("0001"))
+        Dim main As New frmMain With {.formLogin = Login(), .orderID = 7}
+        main._UserID = 1
+        main._Method = "B"
+        main.Show()
+        main.StartNewOrder()
+        Dim timer As Timer = CType(GetType(frmMain).GetProperty("tmrSignOff", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(main), Timer)
+        Dim tick As Reflection.MethodInfo = GetType(Timer).GetMethod("OnTick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        Cursor.Position = New Drawing.Point(10, 10)
+        tick.Invoke(timer, {EventArgs.Empty})
+        Threading.Thread.Sleep(1100)
+        ' Reminders open at once, seen from a watch that closes them after a second.
+        Dim most As Integer = 0, seen As Integer = 0
+        Dim watch As New Timer With {.Interval = 50}
+        AddHandler watch.Tick, Sub()
+                                   Dim open As List(Of frmDialog) = Application.OpenForms.OfType(Of frmDialog)().ToList()
+                                   most = Math.Max(most, open.Count)
+                                   If open.Count > 1 Then timer.Enabled = False
+                                   If open.Count > 0 Then seen += 1
+                                   If open.Count > 1 OrElse seen >= 20 Then open.AsEnumerable().Reverse().ToList().ForEach(Sub(d) d.Close())
+                               End Sub
+        watch.Start()
+        ' Running as frmLogin starts it, with ticks a tenth of a second apart in place of five.
+        timer.Interval = 100
+        timer.Enabled = True
+        tick.Invoke(timer, {EventArgs.Empty})
+        watch.Dispose()
+        ' Later tests' forms are made with the time-out and kitchen send as they were.
+        settings("time_out") = kept(0)
+        settings("kitchen_selection") = kept(1)
+
+        Assert.Equal(1, most)
+        Assert.True(timer.Enabled)
+        Assert.False(main.IsDisposed)
+        timer.Enabled = False
+        main.Close()
+        main.Dispose()
+    End Sub
 End Class
