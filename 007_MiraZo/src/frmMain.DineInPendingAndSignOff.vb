@@ -51,8 +51,8 @@ Partial Public Class frmMain
     Private Sub btnCheckDine_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCheckDine.Click
         method = "D"
         tabID = 0
-        ' Runs only with a row selected; SelectedRows(0) throws when the grid has no selection.
-        If dgvDineIn.SelectedRows(0).Index >= 0 Then
+        ' Runs only with a row selected.
+        If dgvDineIn.SelectedRows.Count > 0 Then
             orderID = dgvDineIn.SelectedRows(0).Cells(0).Value
             Cart.UpdateTickets(orderID)
 
@@ -365,15 +365,19 @@ Partial Public Class frmMain
             If method = "L" Or method = "B" Then
                 If My.Settings.kitchen_selection = "A" Then
                     Dim requiredMessage As String = CheckRequired(False)
-                    ' If required selections are missing, sign-off is skipped. mbIsIdle stays
-                    ' True, so the next tick shows the message again.
+                    ' If required selections are missing, sign-off is skipped. The timer is
+                    ' stopped while the message is open, so no tick opens another one over it,
+                    ' and started again once it closes, so the next idle tick shows it again.
                     If requiredMessage <> "" Then
+                        tmrSignOff.Enabled = False
+                        mbIsIdle = False
                         Dim formDialog As New frmDialog(requiredMessage)
                         Try
                             formDialog.ShowDialog()
                         Finally
                             formDialog.Dispose()
                         End Try
+                        tmrSignOff.Enabled = True
                         Exit Sub
                     End If
                     SendKitchen(orderID, "")
