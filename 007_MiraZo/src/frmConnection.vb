@@ -108,6 +108,11 @@ Public Class frmConnection
     End Sub
 
     Private Sub bgwDatabases_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bgwDatabases.RunWorkerCompleted
+        ' A server picked while this ran is read now, so the list is that of the server picked last.
+        If server.Name <> serverName Then
+            bgwDatabases.RunWorkerAsync()
+            Exit Sub
+        End If
         cmbDatabase.Items.Clear()
         Try
             cmbDatabase.Items.Add("Select a Database")
@@ -134,10 +139,10 @@ Public Class frmConnection
         If cmbServer.SelectedIndex = 0 Then Exit Sub
         serverName = cmbServer.SelectedItem.ToString
         cmbDatabase.Items.Add("Loading...")
-        ' bgwDatabases must not be busy here, because RunWorkerAsync throws
-        ' InvalidOperationException when it is. The "Loading..." item stays until the completed
+        ' RunWorkerAsync throws InvalidOperationException while bgwDatabases is busy; its completed
+        ' handler then reads serverName again. The "Loading..." item stays until the completed
         ' handler clears the list.
-        bgwDatabases.RunWorkerAsync()
+        If Not bgwDatabases.IsBusy Then bgwDatabases.RunWorkerAsync()
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
@@ -150,7 +155,8 @@ Public Class frmConnection
         cmbServer.Items.Clear()
         cmbServer.Items.Add("Loading...")
         cmbServer.SelectedIndex = 0
-        bgwServerList.RunWorkerAsync()
+        ' A list still being fetched fills the combo box when it completes.
+        If Not bgwServerList.IsBusy Then bgwServerList.RunWorkerAsync()
     End Sub
 
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
@@ -329,6 +335,6 @@ Public Class frmConnection
         ' The database list is reloaded so the new database can be picked.
         serverName = cmbServer.SelectedItem.ToString
         cmbDatabase.Items.Add("Loading...")
-        bgwDatabases.RunWorkerAsync()
+        If Not bgwDatabases.IsBusy Then bgwDatabases.RunWorkerAsync()
     End Sub
 End Class

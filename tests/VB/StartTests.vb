@@ -127,6 +127,40 @@ Public Class StartTests
     End Sub
 
     <Fact>
+    Public Sub ConnectionTakesARefreshAndASecondServerPickedWhileTheListsLoad()
+        Dim boxes As Integer = 0
+        Dim closer As New Timer With {.Interval = 100}
+        AddHandler closer.Tick, Sub()
+                                    For Each box As Form In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.GetType().Name = "MessageBoxForm").ToList()
+                                        boxes += 1
+                                        box.Close()
+                                    Next
+                                End Sub
+        closer.Start()
+        Dim f As New frmConnection With {.byPass = True}
+        Try
+            f.Show()
+            Dim servers As ComboBox = CType(f.Controls.Find("cmbServer", True)(0), ComboBox)
+            Dim databases As ComboBox = CType(f.Controls.Find("cmbDatabase", True)(0), ComboBox)
+            ' Refresh while the servers listed at load are still being fetched.
+            Click(f, "Button5")
+            Assert.True(WaitFor(Function() servers.Text = "Select a Server", 10))
+            ' A server with nothing listening, then the stand-in, picked once the worker has taken the first one and
+            ' before its databases are read.
+            servers.Items.AddRange({"127.0.0.1,1", SqlStandIn.ServerName})
+            servers.SelectedIndex = 1
+            Threading.Thread.Sleep(500)
+            servers.SelectedIndex = 2
+            Assert.True(WaitFor(Function() databases.Items.Contains("Create a New Database"), 10))
+            Assert.DoesNotContain("Connection Error", databases.Items.Cast(Of String)())
+            Assert.Equal(0, boxes)
+        Finally
+            closer.Dispose()
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub PinLoginReachesMainForAClockedInEmployeeOnly()
         Dim login As frmLogin = StartToLogin("mirazo_start_pin", ClockedIn)
         Dim input As Control = login.Controls.Find("txtInput", True)(0)
