@@ -7,7 +7,7 @@ Public Class frmConnectionBackup
     Dim sourceConnStr As String = MELRATRA.Security.returnConnStr("")
     Dim targetConnStr As String = MELRATRA.Security.returnConnStr("database=melratra_copy")
 
-    Private Sub CopyDB()
+    Private Function CopyDB() As Boolean
         Try
             Dim source As New SqlConnectionStringBuilder(sourceConnStr)
             Dim sc As New ServerConnection()
@@ -20,8 +20,8 @@ Public Class frmConnectionBackup
             Dim srv As New Server(sc)
             Dim srcdb As Database = srv.Databases(source.InitialCatalog)
             Dim destdb As New Database(srv, "melratra_copy")
-            ' This throws if melratra_copy already exists. The catch below then logs the error,
-            ' and no schema is transferred.
+            ' This throws if melratra_copy already exists. The catch below then logs and shows the
+            ' error, and no schema is transferred.
             destdb.Create()
 
             Dim transfer As New Transfer(srcdb)
@@ -48,8 +48,11 @@ Public Class frmConnectionBackup
             transfer.TransferData()
         Catch ex As Exception
             ErrorLog.AppEventLog(ex, "")
+            MessageBox.Show(ex.ToString(), "Backup Database Error")
+            Return False
         End Try
-    End Sub
+        Return True
+    End Function
 
     Private Sub CopyData(ByVal TargetConnection As SqlClient.SqlConnection, ByVal SourceConnection As SqlClient.SqlConnection)
         Dim TargetServer As New Server(SourceConnection.DataSource)
@@ -136,7 +139,11 @@ Public Class frmConnectionBackup
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        CopyDB()
+        ' Without the schema no data is copied, and the form closes without its complete panel.
+        If Not CopyDB() Then
+            Me.Close()
+            Exit Sub
+        End If
         Button2_Click(sender, e)
 
     End Sub

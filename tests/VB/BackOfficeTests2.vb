@@ -387,6 +387,27 @@ Public Class BackOfficeTests2
     End Sub
 
     <Fact>
+    Public Sub BackupServerOverAnEarlierCopyIsNotShownAsConfigured()
+        Db("backoffice2_backup_again")
+        ' The copy an earlier switch to the backup server left (pooled sessions would keep a copy dropped before).
+        SqlClient.SqlConnection.ClearAllPools()
+        SqlStandIn.CreateDatabase("melratra_copy", PosDatabase.Script)
+        Dim complete As Boolean = False
+        Try
+            Using backup As New frmConnectionBackup()
+                AddHandler backup.Controls.Find("pnlComplete", True)(0).VisibleChanged, Sub(sender, e) complete = complete OrElse CType(sender, Control).Visible
+                Play(Sub() backup.ShowDialog())
+            End Using
+            Assert.False(complete)
+            Assert.Equal(0, New MELRATRA.Query(SqlStandIn.ConnectionString("melratra_copy")).SelectInteger("SELECT COUNT(*) FROM employees", 0))
+        Finally
+            ' BackupWritesTheDatabaseFile makes the copy anew.
+            SqlClient.SqlConnection.ClearAllPools()
+            Call New MELRATRA.Query(SqlStandIn.ConnectionString("master")).NonQuery("DROP DATABASE [melratra_copy]")
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub TabletPastTheLimitIsRefused()
         ' frmLogin reads the site's tablet limit on start, from the maker's server: unreachable here, the limit is 0.
         Dim q = Db("backoffice2_tablets", "UPDATE settings_tablet SET tablets = 'Y', online_id = '41'",
