@@ -335,6 +335,15 @@ Private Sub Button3_Click(sender As System.Object, e As System.EventArgs) Handle
 		End Try
 		Exit Sub
 	End If
+	If Not IsNumeric(txtPayment.Text) Then
+		Dim dialogBox2 As New frmDialog("Please enter an amount.")
+		Try
+			dialogBox2.ShowDialog()
+		Finally
+			dialogBox2.Dispose()
+		End Try
+		Exit Sub
+	End If
 
 
 	' make sure employee wants to add item to account

@@ -408,6 +408,14 @@ Public Class BackOfficeTests2
     End Sub
 
     <Fact>
+    Public Sub AccountPaymentWithNoAmountAsksForIt()
+        Db("backoffice2_account_amount", "INSERT INTO accounts (account_name, account_balance) VALUES ('Smith Co', 100)")
+        Drive(New frmAccountPayment With {.formMain = Main()}, Pick(Of frmAccountPayment)("lbxAccounts", 0), Press(Of frmAccountPayment)("Button3"),
+              Key(Of frmAccountPayment)("txtPayment", "ten"), Press(Of frmAccountPayment)("Button3"), Press(Of frmAccountPayment)("Button1"))
+        Assert.Equal({"Please enter an amount.", "Please enter an amount."}, Messages.ToArray())
+    End Sub
+
+    <Fact>
     Public Sub TabletPastTheLimitIsRefused()
         ' frmLogin reads the site's tablet limit on start, from the maker's server: unreachable here, the limit is 0.
         Dim q = Db("backoffice2_tablets", "UPDATE settings_tablet SET tablets = 'Y', online_id = '41'",
