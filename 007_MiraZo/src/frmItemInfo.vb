@@ -418,11 +418,11 @@ Public Class frmItemInfo
     End Sub
 
     ''' <summary>
-    ''' Each press scrolls down two steps of 10 pixels. Example: 30 becomes 50.
+    ''' Each press scrolls down two steps of 10 pixels, up to the maximum. Example: 30 becomes 50.
     ''' </summary>
     Private Sub Button204_Click(sender As Object, e As EventArgs) Handles Button204.Click
-        flwIngredients.VerticalScroll.Value = flwIngredients.VerticalScroll.Value + 10
-        flwIngredients.VerticalScroll.Value = flwIngredients.VerticalScroll.Value + 10
+        flwIngredients.VerticalScroll.Value = Math.Min(flwIngredients.VerticalScroll.Maximum, flwIngredients.VerticalScroll.Value + 10)
+        flwIngredients.VerticalScroll.Value = Math.Min(flwIngredients.VerticalScroll.Maximum, flwIngredients.VerticalScroll.Value + 10)
     End Sub
 #End Region
 

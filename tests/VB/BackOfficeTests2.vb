@@ -416,6 +416,13 @@ Public Class BackOfficeTests2
     End Sub
 
     <Fact>
+    Public Sub ItemInfoScrollsDownToTheEndOfItsList()
+        Db("backoffice2_iteminfo", "INSERT INTO menu_items (item_name, item_price) VALUES ('Calzone', 9.5)")
+        Drive(New frmItemInfo(1) With {.formMain = Main()}, Enumerable.Repeat(Press(Of frmItemInfo)("Button204"), 8).Concat({Press(Of frmItemInfo)("Button6")}).ToArray())
+        Assert.Empty(Messages)
+    End Sub
+
+    <Fact>
     Public Sub TabletPastTheLimitIsRefused()
         ' frmLogin reads the site's tablet limit on start, from the maker's server: unreachable here, the limit is 0.
         Dim q = Db("backoffice2_tablets", "UPDATE settings_tablet SET tablets = 'Y', online_id = '41'",
