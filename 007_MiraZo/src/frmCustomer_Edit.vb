@@ -234,9 +234,9 @@ Public Class frmCustomer_Edit
 
     ''' <summary>
     ''' Each call opens and disposes its own connection. Failures are shown in a message box and not
-    ''' rethrown, so callers carry on to their "saved" dialog.
+    ''' rethrown; False tells callers to skip their "saved" dialog.
     ''' </summary>
-    Private Sub ExecuteWithParameters(ByVal sql As String, ByVal ParamArray values() As SqlParameter)
+    Private Function ExecuteWithParameters(ByVal sql As String, ByVal ParamArray values() As SqlParameter) As Boolean
         Using conn As New SqlConnection(Security.returnConnStr(""))
             Using cmd As New SqlCommand(sql, conn)
                 cmd.Parameters.AddRange(values)
@@ -245,10 +245,12 @@ Public Class frmCustomer_Edit
                     cmd.ExecuteNonQuery()
                 Catch ex As Exception
                     MessageBox.Show(ex.Message)
+                    Return False
                 End Try
             End Using
         End Using
-    End Sub
+        Return True
+    End Function
 
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
         If mCustomerID <> Nothing Then
@@ -259,7 +261,7 @@ Public Class frmCustomer_Edit
             mSQL = mSQL & ", phone = ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE',@phone)"
             mSQL = mSQL & ", email = ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE',@email)"
             mSQL = mSQL & " WHERE customer_id = '" & mCustomerID & "'"
-            ExecuteWithParameters(mSQL, TextParam("@fname", txtFName.Text), TextParam("@lname", txtLName.Text), TextParam("@phone", txtPhone.Text), TextParam("@email", txtEmail.Text))
+            If Not ExecuteWithParameters(mSQL, TextParam("@fname", txtFName.Text), TextParam("@lname", txtLName.Text), TextParam("@phone", txtPhone.Text), TextParam("@email", txtEmail.Text)) Then Exit Sub
             Using frmDialog As New frmDialog("Customer has been saved!")
                 frmDialog.ShowDialog()
             End Using
@@ -274,6 +276,7 @@ Public Class frmCustomer_Edit
                         newID = cmd.ExecuteScalar()
                     Catch ex As Exception
                         MessageBox.Show(ex.Message)
+                        Exit Sub
                     End Try
                 End Using
             End Using
@@ -314,7 +317,7 @@ Public Class frmCustomer_Edit
         mSQL = mSQL & ", zipcode = @zipcode"
         mSQL = mSQL & ", notes = @notes"
         mSQL = mSQL & " WHERE address_id = '" & mAddressID & "'"
-        ExecuteWithParameters(mSQL, TextParam("@address1", txtAdd1.Text), TextParam("@address2", txtAdd2.Text), TextParam("@city", txtCity.Text), TextParam("@state", Convert.ToString(cmbState.SelectedItem)), TextParam("@zipcode", txtZip.Text), TextParam("@notes", txtNotes.Text))
+        If Not ExecuteWithParameters(mSQL, TextParam("@address1", txtAdd1.Text), TextParam("@address2", txtAdd2.Text), TextParam("@city", txtCity.Text), TextParam("@state", Convert.ToString(cmbState.SelectedItem)), TextParam("@zipcode", txtZip.Text), TextParam("@notes", txtNotes.Text)) Then Exit Sub
         Using frmDialog As New frmDialog("Address has been saved!")
             frmDialog.ShowDialog()
         End Using
@@ -358,7 +361,7 @@ Public Class frmCustomer_Edit
         mSQL = mSQL & ",@notes"
         mSQL = mSQL & ",'" & mCustomerID
         mSQL = mSQL & "')"
-        ExecuteWithParameters(mSQL, TextParam("@address1", txtAdd1.Text), TextParam("@address2", txtAdd2.Text), TextParam("@city", txtCity.Text), TextParam("@state", Convert.ToString(cmbState.SelectedItem)), TextParam("@zipcode", txtZip.Text), TextParam("@notes", txtNotes.Text))
+        If Not ExecuteWithParameters(mSQL, TextParam("@address1", txtAdd1.Text), TextParam("@address2", txtAdd2.Text), TextParam("@city", txtCity.Text), TextParam("@state", Convert.ToString(cmbState.SelectedItem)), TextParam("@zipcode", txtZip.Text), TextParam("@notes", txtNotes.Text)) Then Exit Sub
         Using frmDialog As New frmDialog("Address has been saved!")
             frmDialog.ShowDialog()
         End Using

@@ -423,6 +423,24 @@ Public Class BackOfficeTests2
     End Sub
 
     <Fact>
+    Public Sub CustomerNotSavedWhileTheServerIsDownIsNotShownAsSaved()
+        Db("backoffice2_customer_down", "INSERT INTO customers (fname) VALUES (ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE', 'Ann'))")
+        Dim reg As New MELRATRA.RegistryReader()
+        Dim server As String = reg.ReadValue("server")
+        Using known As New frmCustomer_Edit(1), fresh As New frmCustomer_Edit(0)
+            ' The server stops answering while the forms are open.
+            reg.SetValue("server", "127.0.0.1,1")
+            Try
+                Play(Sub() known.ShowDialog(), S(Of frmCustomer_Edit)("Button4"), S(Of frmCustomer_Edit)("Button1"), S(Of frmCustomer_Edit)("Button2"))
+                Play(Sub() fresh.ShowDialog(), S(Of frmCustomer_Edit)("Button4"), S(Of frmCustomer_Edit)("Button1"), S(Of frmCustomer_Edit)("Button2"))
+            Finally
+                reg.SetValue("server", server)
+            End Try
+        End Using
+        Assert.Equal({"Must save customer first!"}, Messages.ToArray())
+    End Sub
+
+    <Fact>
     Public Sub TabletPastTheLimitIsRefused()
         ' frmLogin reads the site's tablet limit on start, from the maker's server: unreachable here, the limit is 0.
         Dim q = Db("backoffice2_tablets", "UPDATE settings_tablet SET tablets = 'Y', online_id = '41'",
