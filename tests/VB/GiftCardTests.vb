@@ -47,6 +47,23 @@ Public Class GiftCardTests
     End Sub
 
     <Fact>
+    Public Sub BalanceReadFromASwipeWithNoExpiry()
+        Const card As String = "6010567085883946"
+        Assert.Equal(DialogResult.OK, KeyIn(New frmGiftcard_Valutec_Activate(12D, 10, 1, 1) With {.formMain = main, .formCheckout = checkout}, card))
+        ' The reader types the track as keys: ";", the number with no "=" and expiry, then the end sentinel.
+        Dim swipe As Action = Sub()
+                                  Dim box As TextBox = CType(Find(Of frmGiftcard_Valutec_Balance)("txtCard"), TextBox)
+                                  For Each c As Char In ";" & card & "?"
+                                      Dim e As New KeyPressEventArgs(c)
+                                      GetType(Control).GetMethod("OnKeyPress", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(box, {e})
+                                      If Not e.Handled Then box.AppendText(c)
+                                  Next
+                              End Sub
+        Assert.Equal(DialogResult.OK, Drive(New frmGiftcard_Valutec_Balance With {.formCheckout = checkout}, swipe))
+        Assert.Contains("Remaining Balance: " & Format(12D, "c"), q.SelectString("SELECT TOP 1 receipt FROM printer_receipts ORDER BY receipt_id DESC", 0))
+    End Sub
+
+    <Fact>
     Public Sub ChargeDeclinedWhenTheBalanceIsShort()
         Const card As String = "6010567085883920"
         Assert.Equal(DialogResult.OK, KeyIn(New frmGiftcard_Valutec_Activate(5D, 8, 1, 1) With {.formMain = main, .formCheckout = checkout}, card))
