@@ -387,6 +387,60 @@ Public Class BackOfficeTests2
     End Sub
 
     <Fact>
+    Public Sub BackupServerOverAnEarlierCopyIsNotShownAsConfigured()
+        Db("backoffice2_backup_again")
+        ' The copy an earlier switch to the backup server left (pooled sessions would keep a copy dropped before).
+        SqlClient.SqlConnection.ClearAllPools()
+        SqlStandIn.CreateDatabase("melratra_copy", PosDatabase.Script)
+        Dim complete As Boolean = False
+        Try
+            Using backup As New frmConnectionBackup()
+                AddHandler backup.Controls.Find("pnlComplete", True)(0).VisibleChanged, Sub(sender, e) complete = complete OrElse CType(sender, Control).Visible
+                Play(Sub() backup.ShowDialog())
+            End Using
+            Assert.False(complete)
+            Assert.Equal(0, New MELRATRA.Query(SqlStandIn.ConnectionString("melratra_copy")).SelectInteger("SELECT COUNT(*) FROM employees", 0))
+        Finally
+            ' BackupWritesTheDatabaseFile makes the copy anew.
+            SqlClient.SqlConnection.ClearAllPools()
+            Call New MELRATRA.Query(SqlStandIn.ConnectionString("master")).NonQuery("DROP DATABASE [melratra_copy]")
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub AccountPaymentWithNoAmountAsksForIt()
+        Db("backoffice2_account_amount", "INSERT INTO accounts (account_name, account_balance) VALUES ('Smith Co', 100)")
+        Drive(New frmAccountPayment With {.formMain = Main()}, Pick(Of frmAccountPayment)("lbxAccounts", 0), Press(Of frmAccountPayment)("Button3"),
+              Key(Of frmAccountPayment)("txtPayment", "ten"), Press(Of frmAccountPayment)("Button3"), Press(Of frmAccountPayment)("Button1"))
+        Assert.Equal({"Please enter an amount.", "Please enter an amount."}, Messages.ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub ItemInfoScrollsDownToTheEndOfItsList()
+        Db("backoffice2_iteminfo", "INSERT INTO menu_items (item_name, item_price) VALUES ('Calzone', 9.5)")
+        Drive(New frmItemInfo(1) With {.formMain = Main()}, Enumerable.Repeat(Press(Of frmItemInfo)("Button204"), 8).Concat({Press(Of frmItemInfo)("Button6")}).ToArray())
+        Assert.Empty(Messages)
+    End Sub
+
+    <Fact>
+    Public Sub CustomerNotSavedWhileTheServerIsDownIsNotShownAsSaved()
+        Db("backoffice2_customer_down", "INSERT INTO customers (fname) VALUES (ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE', 'Ann'))")
+        Dim reg As New MELRATRA.RegistryReader()
+        Dim server As String = reg.ReadValue("server")
+        Using known As New frmCustomer_Edit(1), fresh As New frmCustomer_Edit(0)
+            ' The server stops answering while the forms are open.
+            reg.SetValue("server", "127.0.0.1,1")
+            Try
+                Play(Sub() known.ShowDialog(), S(Of frmCustomer_Edit)("Button4"), S(Of frmCustomer_Edit)("Button1"), S(Of frmCustomer_Edit)("Button2"))
+                Play(Sub() fresh.ShowDialog(), S(Of frmCustomer_Edit)("Button4"), S(Of frmCustomer_Edit)("Button1"), S(Of frmCustomer_Edit)("Button2"))
+            Finally
+                reg.SetValue("server", server)
+            End Try
+        End Using
+        Assert.Equal({"Must save customer first!"}, Messages.ToArray())
+    End Sub
+
+    <Fact>
     Public Sub TabletPastTheLimitIsRefused()
         ' frmLogin reads the site's tablet limit on start, from the maker's server: unreachable here, the limit is 0.
         Dim q = Db("backoffice2_tablets", "UPDATE settings_tablet SET tablets = 'Y', online_id = '41'",
