@@ -126,9 +126,10 @@ Public Class StartTests
         Assert.Equal(0, q.SelectInteger("SELECT COUNT(*) FROM INFORMATION_SCHEMA.COLUMNS WHERE TABLE_NAME = 'settings_pos' AND COLUMN_NAME = 'db_version'", 0))
     End Sub
 
-    <Fact>
-    Public Sub ConnectionTakesARefreshAndASecondServerPickedWhileTheListsLoad()
-        Dim boxes As Integer = 0
+    Private boxes As Integer
+
+    ''' <summary>Closes each message box as it opens, counting them in boxes.</summary>
+    Private Function BoxCloser() As Timer
         Dim closer As New Timer With {.Interval = 100}
         AddHandler closer.Tick, Sub()
                                     For Each box As Form In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.GetType().Name = "MessageBoxForm").ToList()
@@ -137,6 +138,12 @@ Public Class StartTests
                                     Next
                                 End Sub
         closer.Start()
+        Return closer
+    End Function
+
+    <Fact>
+    Public Sub ConnectionTakesARefreshAndASecondServerPickedWhileTheListsLoad()
+        Dim closer As Timer = BoxCloser()
         Dim f As New frmConnection With {.byPass = True}
         Try
             f.Show()
@@ -202,15 +209,7 @@ Public Class StartTests
         Dim reg As New MELRATRA.RegistryReader()
         reg.SetValue("serial", "")
         reg.SetValue("require_activation", "Y")
-        Dim boxes As Integer = 0
-        Dim closer As New Timer With {.Interval = 100}
-        AddHandler closer.Tick, Sub()
-                                    For Each box As Form In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.GetType().Name = "MessageBoxForm").ToList()
-                                        boxes += 1
-                                        box.Close()
-                                    Next
-                                End Sub
-        closer.Start()
+        Dim closer As Timer = BoxCloser()
         Using f As New frmActivation
             f.Show()
             f.Controls.Find("txtSerial", True)(0).Text = "1234-5678"

@@ -52,6 +52,13 @@ Public Class WinprtsplTests
         Return form
     End Function
 
+    ''' <summary>Sends the spooler's Windows-printed pages to a file.</summary>
+    Private Shared Sub PrintToFile(ByVal form As winprtspl.Form1, ByVal page As String)
+        Dim doc As PrintDocument = GetType(winprtspl.Form1).GetProperty("PrintDocument1", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(form)
+        doc.PrinterSettings.PrintToFile = True
+        doc.PrinterSettings.PrintFileName = page
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         Directory.Delete(devices, True)
     End Sub
@@ -143,9 +150,7 @@ Public Class WinprtsplTests
     Public Sub RtfRowIsPrintedOnAWindowsPrinter()
         Using form As winprtspl.Form1 = StartSpooler({"Kitchen"}, "")
             Dim page As String = Path.Combine(devices, "Kitchen.ps")
-            Dim doc As PrintDocument = GetType(winprtspl.Form1).GetProperty("PrintDocument1", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(form)
-            doc.PrinterSettings.PrintToFile = True
-            doc.PrinterSettings.PrintFileName = page
+            PrintToFile(form, page)
             Dim id As Integer = AddRow("Kitchen", "W", "{\rtf1\ansi{\fonttbl{\f0 Arial;}}\f0\fs28 Table 7\par 1 Soup\par}")
             Tick(form, "tmrPrinters_Tick")
             Assert.Equal("C", Status(id))
@@ -177,9 +182,7 @@ Public Class WinprtsplTests
         db.NonQuery("INSERT INTO pending_order (unique_id, id, quantity, item_name, price, itemid, printed, print_priority, printer1, printer2, special_id, isApp, seat) VALUES " &
                     "(7101, 71, 1, 'Soup', 4, 5, 'N', 1, 1, 0, 0, 'N', 1), (7201, 72, 1, 'Steak', 20, 6, 'N', 1, 1, 0, 0, 'N', 1), (7202, 72, 2, 'Fries', 3, 7, 'N', 1, 1, 0, 0, 'N', 2)")
         Using form As winprtspl.Form1 = StartSpooler({"Kitchen"}, "")
-            Dim doc As PrintDocument = GetType(winprtspl.Form1).GetProperty("PrintDocument1", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(form)
-            doc.PrinterSettings.PrintToFile = True
-            doc.PrinterSettings.PrintFileName = Path.Combine(devices, "Kitchen.ps")
+            PrintToFile(form, Path.Combine(devices, "Kitchen.ps"))
             Tick(form, "tmrPrinters_Tick")
             Dim flat As Integer = AddDriverRow(71, "N"), bySeat As Integer = AddDriverRow(72, "Y")
             form.LoadReceipt()
@@ -200,9 +203,7 @@ Public Class WinprtsplTests
         db.NonQuery("INSERT INTO pending_order (unique_id, id, quantity, item_name, price, itemid, printed, print_priority, printer1, printer2, special_id, isApp, seat) VALUES " &
                     "(7401, 74, 1, 'Burger', 0, 8, 'N', 1, 1, 0, 740, 'N', 1), (7402, 74, 1, 'Cola', 0, 9, 'N', 1, 1, 0, 740, 'N', 1)")
         Using form As winprtspl.Form1 = StartSpooler({"Kitchen"}, "")
-            Dim doc As PrintDocument = GetType(winprtspl.Form1).GetProperty("PrintDocument1", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(form)
-            doc.PrinterSettings.PrintToFile = True
-            doc.PrinterSettings.PrintFileName = Path.Combine(devices, "Kitchen.ps")
+            PrintToFile(form, Path.Combine(devices, "Kitchen.ps"))
             AddDriverRow(74, "N")
             form.LoadReceipt()
         End Using
