@@ -8,7 +8,7 @@ Partial Public Class frmMain
     Private Sub Button190_Click(sender As System.Object, e As System.EventArgs) Handles btnEdit2.Click
         ' Opens the selected bar tab with its order and customer, then moves to the order screen
         ' on that tab's current ticket.
-        If dgvTabs.SelectedRows(0).Index > -1 Then
+        If dgvTabs.SelectedRows.Count > 0 Then
             btnCurrentOrder.Enabled = True
             ' Single quotes in the tab ID are doubled so the value stays inside the quoted SQL
             ' string literal.

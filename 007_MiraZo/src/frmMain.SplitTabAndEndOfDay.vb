@@ -13,7 +13,7 @@ Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
 
     Private Sub Button263_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSplitTab.Click
-        If dgvTabs.SelectedRows(0).Index > -1 Then
+        If dgvTabs.SelectedRows.Count > 0 Then
 
             tabID = dgvTabs.SelectedRows(0).Cells(0).Value
             SQL = "SELECT order_id FROM orders_tabs WHERE tab_id = '" & dgvTabs.SelectedRows(0).Cells(0).Value & "'"

@@ -282,7 +282,7 @@ Partial Public Class frmMain
         End If
     End Sub
     Private Sub Button204_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        If dgvTabs.SelectedRows(0).Index > -1 Then
+        If dgvTabs.SelectedRows.Count > 0 Then
             Dim ticket As String
             Dim printResult
             Dim ticketPrinter As Printer
