@@ -127,7 +127,7 @@ Public Class frmConnectionBackup
         CopyTable("pending_order", TargetConnection, SourceConnection, "SELECT * FROM", "WHERE status = 'O' AND (eod_status = 'O' OR id IN (SELECT order_id FROM orders_tabs WHERE status = 'O'))")
         ' This subquery, like the one for tills_register_trans, runs against the source database,
         ' not against the rows already copied.
-        CopyTable("pending_options", TargetConnection, SourceConnection, "SELECT * FROM", "WHERE unique_id IN (SELECT unique_id FROM pending_order WHERE status = 'O' AND eod_status = 'O')")
+        CopyTable("pending_options", TargetConnection, SourceConnection, "SELECT * FROM", "WHERE unique_id IN (SELECT unique_id FROM pending_order WHERE status = 'O' AND (eod_status = 'O' OR id IN (SELECT order_id FROM orders_tabs WHERE status = 'O')))")
 
         CopyTable("tables_orders", TargetConnection, SourceConnection, "SELECT * FROM", "")
 
