@@ -203,9 +203,9 @@ Public Class VIPCard
 
         ' The card goes to whichever customer is currently loaded.
         mSQL = "INSERT INTO customers_vip (customer_id, card_num, percent_off) VALUES (" & vipCustID & ", '" & mQuery.EscapeString(cardNum) & "'," & percentOff & ")"
-        mQuery.NonQuery(mSQL)
 
-        mSQL = "SELECT MAX(vip_card_id) FROM customers_vip"
+        ' The vip_card_id is the one this insert generated.
+        mSQL = mSQL & "; SELECT LAST_INSERT_ID()"
         vipCardID = mQuery.SelectInteger(mSQL, 0)
 
         Return vipCardID
