@@ -401,8 +401,8 @@ End Sub
 		With dgvAccounts
 			.DataSource = dt
 		End With
-		' No invoice is highlighted after binding. View and Print read SelectedRows(0), so the
-		' user must pick a row first.
+		' No invoice is highlighted after binding. View and Print do nothing until the user picks a
+		' row.
 		dgvAccounts.ClearSelection()
 
 	End Sub
@@ -422,6 +422,7 @@ End Sub
 	End Sub
 
 	Private Sub Button6_Click(sender As System.Object, e As System.EventArgs) Handles Button6.Click
+		If dgvAccounts.SelectedRows.Count = 0 Then Exit Sub
 		' The host is the server setting up to its first comma, so "host,1433" gives "host". A
 		' setting with no comma makes IndexOf return -1 and Substring throw.
 		System.Diagnostics.Process.Start("http://" & My.Settings.server.Substring(0, My.Settings.server.IndexOf(",")) & "/MELRATRA/reports_transaction_detail.php?invoice_id=" & dgvAccounts.SelectedRows(0).Cells(0).Value)
@@ -433,8 +434,8 @@ End Sub
 
 	Private Sub Button7_Click(sender As System.Object, e As System.EventArgs) Handles Button7.Click
 
-		' Printing is skipped when no station printer is configured.
-		If Not My.Settings.station_printer = "" Then
+		' Printing is skipped when no station printer is configured or no invoice is picked.
+		If Not My.Settings.station_printer = "" And dgvAccounts.SelectedRows.Count > 0 Then
 
 			mSQL = "SELECT receiptR FROM orders_receipts WHERE invoice_id = '" & dgvAccounts.SelectedRows(0).Cells(0).Value & "'"
 
