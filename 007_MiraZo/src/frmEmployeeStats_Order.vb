@@ -251,8 +251,8 @@ Public Class frmEmployeeStats_Order
             'get item name from unique id
             sql = "SELECT item_name FROM menu_items WHERE item_id = " & unique_id
             itemName = mQuery.SelectString(sql, 0)
-            'get emp and manager id from unique id
-            sql = "SELECT employee_id, manager_id, price FROM orders_removals WHERE order_id = " & mOrderID & " AND item_id = " & unique_id
+            'get emp and manager id from this removal's item and time
+            sql = "SELECT employee_id, manager_id, price FROM orders_removals WHERE order_id = " & mOrderID & " AND item_id = " & unique_id & " AND date = '" & row.Cells(5).Value & "'"
             empID = mQuery.SelectInteger(sql, 0)
             managerID = mQuery.SelectInteger(sql, 1)
             comp = mQuery.SelectDecimal(sql, 2)
