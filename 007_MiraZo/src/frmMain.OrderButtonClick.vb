@@ -58,6 +58,37 @@ Partial Public Class frmMain
         ' "no default order type".
         condition = My.Settings.start_order <> "" And My.Settings.start_order <> "B"
         If condition Then
+            ' Personal banks on this order type are only allowed when the bank_dinein setting is on
+            If My.Settings.has_till = True Then
+                ' A zero result is treated as the user not being assigned to this till, which the
+                ' message states.
+                If Till.GetTillUser(userID, My.Settings.terminal) = 0 Then
+                    If Query.GetSetting("bank_dinein", "settings_pos", False, "") <> "Y" Then
+                        Dim dialog As New frmDialog("You are not assigned to this till and personal banks are not allowed on this order type.")
+                        Try
+                            dialog.ShowDialog()
+                        Finally
+                            dialog.Dispose()
+                        End Try
+                        ' Exiting here happens before the old order is flagged, voided, cancelled
+                        ' or logged, so it stays as it was.
+                        Exit Sub
+                    End If
+                End If
+            Else
+                ' With no till on this terminal, a new order can only start when bank_dinein is
+                ' "Y".
+                If Query.GetSetting("bank_dinein", "settings_pos", False, "") <> "Y" Then
+                    Dim dialog As New frmDialog("Till not configured on this terminal and personal banks are not allowed on this order type.")
+                    Try
+                        dialog.ShowDialog()
+                    Finally
+                        dialog.Dispose()
+                    End Try
+                    Exit Sub
+                End If
+            End If
+
             ' When either override is on, the whole old order is flagged for removal before any of
             ' its charges or items are processed.
             removeItems = My.Settings.remove_override = True Or Query.GetSetting("override_remove_item", "settings_pos", False, "") = "I"
@@ -257,39 +288,7 @@ Partial Public Class frmMain
                 End Try
                 'End of update manager on duty
             End If
-            ' Cleared before the till checks, so it stays cleared even when a check exits below.
             editOrder = False
-
-            ' Personal banks on this order type are only allowed when the bank_dinein setting is on
-            If My.Settings.has_till = True Then
-                ' A zero result is treated as the user not being assigned to this till, which the
-                ' message states.
-                If Till.GetTillUser(userID, My.Settings.terminal) = 0 Then
-                    If Query.GetSetting("bank_dinein", "settings_pos", False, "") <> "Y" Then
-                        Dim dialog As New frmDialog("You are not assigned to this till and personal banks are not allowed on this order type.")
-                        Try
-                            dialog.ShowDialog()
-                        Finally
-                            dialog.Dispose()
-                        End Try
-                        ' Exiting here happens after the old order was flagged, voided, cancelled
-                        ' and logged. orderID still holds the old order's id.
-                        Exit Sub
-                    End If
-                End If
-            Else
-                ' With no till on this terminal, a new order can only start when bank_dinein is
-                ' "Y".
-                If Query.GetSetting("bank_dinein", "settings_pos", False, "") <> "Y" Then
-                    Dim dialog As New frmDialog("Till not configured on this terminal and personal banks are not allowed on this order type.")
-                    Try
-                        dialog.ShowDialog()
-                    Finally
-                        dialog.Dispose()
-                    End Try
-                    Exit Sub
-                End If
-            End If
 
             readyDate = ""
 
