@@ -164,7 +164,8 @@ Public Class frmConnection
             MessageBox.Show("You must select a server!", "Error", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Sub
         End If
-        If cmbDatabase.SelectedIndex = 0 Then
+        ' The list's own entries (and no selection at all) are not database names.
+        If cmbDatabase.SelectedIndex <= 0 OrElse {"Connection Error", "Create a New Database", "Loading..."}.Contains(cmbDatabase.SelectedItem.ToString) Then
             MessageBox.Show("You must select a database!", "Error", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Sub
         End If
