@@ -17,6 +17,7 @@ Public Class Credit
     ''' For each approved, unbatched credit row with a tip, shares the tip among clocked-in staff by
     ''' the fee group's job percentages. The card's own user_id gets whatever is left. Nothing here
     ''' marks rows batched, so each call inserts paycheck rows again for the same transactions.
+    ''' Returns False when a row or query fails, which leaves the remaining rows without tips.
     ''' </summary>
     Function EnterPaycheckTips()
         Dim mUser As New User(mConnString)
@@ -55,7 +56,7 @@ Public Class Credit
                 ' Expects the date column as yyyyMMddHHmm... with at least 12 characters and turns
                 ' it into "MM/dd/yyyy HH:mm" for DateTime.Parse under the invariant culture. Seconds
                 ' are dropped. A shorter string throws here, and the outer Catch then stops every
-                ' remaining row.
+                ' remaining row and returns False.
                 myDateStr = myDateStr.ToString.Substring(4, 2) & "/" & myDateStr.ToString.Substring(6, 2) & "/" & myDateStr.ToString.Substring(0, 4) & " " & _
                     myDateStr.ToString.Substring(8, 2) & ":" & myDateStr.ToString.Substring(10, 2)
                 myDateCredit = DateTime.Parse(myDateStr, System.Globalization.CultureInfo.InvariantCulture)
@@ -165,9 +166,10 @@ Public Class Credit
         Catch ex As Exception
             ErrorLog.AppEventLog(ex, mSQL)
             myConnection.Dispose()
+            Return False
         End Try
 
-
+        Return True
     End Function
 
     ''' <summary>
