@@ -172,7 +172,7 @@ Public Class Transactions
 
     End Function
 
-    Public Sub insertKey(ByVal tID As Integer, ByVal key As String)
+    Public Function insertKey(ByVal tID As Integer, ByVal key As String) As Boolean
         Dim objConn As New SqlConnection(DBConnStr)
 
         Try
@@ -180,21 +180,23 @@ Public Class Transactions
 
 
             ' The key is encrypted the same way as skey in Queue_Charge before it is stored
-            ' against tID. Errors are only logged, so the caller gets no sign of failure.
+            ' against tID. Errors are logged and False is returned.
             sql = "INSERT INTO trans_sk (trans_id, sk) VALUES (@trans_id, @sk)"
 
             Dim objCmd As New SqlCommand(sql, objConn)
             objCmd.Parameters.AddWithValue("@trans_id", tID)
             objCmd.Parameters.AddWithValue("@sk", Sec.AES_Encrypt(key, "<ENCRYPTION_KEY>"))
             objCmd.ExecuteNonQuery()
+            Return True
 
         Catch ex As Exception
             ErrorLog.AppEventLog(ex, sql)
+            Return False
 
         Finally
             objConn.Close()
         End Try
-    End Sub
+    End Function
 
 
     Public Function Queue_Call(ByVal terminal_num As String, ByVal amount As Decimal, ByVal invoice As String, ByVal autoOffline As Boolean) As Integer
