@@ -1677,7 +1677,7 @@ Reprint:
                             Dim langOptAscii As String = ""
                             langOptAscii = AsciiEncode(langOpt)
 
-                            itemInfo &= "\par" & vbCrLf & "\f1\fs40  " & itemArraySpaces & langOptAscii & " \f0\fs20"
+                            priceDisplay &= "\par" & vbCrLf & "\f1\fs40  " & itemArraySpaces & langOptAscii & " \f0\fs20"
                         End If
 
                         receiptStr &= "\fs24 " & qtyDisplay & modDisplay & " " & sReader.GetString(0) & " " & priceDisplay & "\fs20\par" & vbCrLf
@@ -1825,7 +1825,7 @@ Reprint:
             tableInfoStr &= "Employee: " & employeeName & "\par" & vbCrLf & "\par" & vbCrLf
         End If
 
-        rtfString = "{\rtf1\ansi\ansicpg1252\deff0\deflang1033{\fonttbl{\f0\fmodern\fprq1\fcharset0 Courier New;}{\f1\fswiss\fcharset222 Cordia New;}{\f2\fswiss\fcharset0 Cordia New;}}{\*\generator Msftedit 5.41.21.2508;}\viewkind4\uc1\pard\f0\fs20 "
+        rtfString = "{\rtf1\ansi\ansicpg936\deff0\deflang1033{\fonttbl{\f0\fmodern\fprq1\fcharset0 Courier New;}{\f1\fmodern\fprq6\fcharset134 SimSun;}{\f2\fswiss\fcharset0 Cordia New;}}{\*\generator Msftedit 5.41.21.2508;}\viewkind4\uc1\pard\f0\fs20 "
 
         receiptStr = rtfString & "Station: " & "\b " & stationName & "\b0" & "\par" & vbCrLf & "\pard\qc\b\fs48 #" & kitchenID & "\b0\fs20" & "\par" & vbCrLf & "\pard\par" & vbCrLf & paidStatus & orderDisplay & "\b\fs30 " & headerStr & "\fs20\b0\par" & vbCrLf & tableInfoStr
 
@@ -2013,7 +2013,7 @@ Reprint:
                                                 Dim langOptAscii As String = ""
                                                 langOptAscii = AsciiEncode(langOpt)
 
-                                                itemInfo &= "\par" & vbCrLf & "\f1\fs40  " & itemArraySpaces & langOptAscii & " \f0\fs20"
+                                                priceDisplay &= "\par" & vbCrLf & "\f1\fs40  " & itemArraySpaces & langOptAscii & " \f0\fs20"
                                             End If
 
                                             receiptStr &= "\fs24 " & qtyDisplay & modDisplay & " " & sreader2.GetString(0) & " " & priceDisplay & "\fs20\par" & vbCrLf
@@ -2194,7 +2194,7 @@ Reprint:
                                 Dim langOptAscii As String = ""
                                 langOptAscii = AsciiEncode(langOpt)
 
-                                itemInfo &= "\par" & vbCrLf & "\f1\fs40  " & itemArraySpaces & langOptAscii & " \f0\fs20"
+                                priceDisplay &= "\par" & vbCrLf & "\f1\fs40  " & itemArraySpaces & langOptAscii & " \f0\fs20"
                             End If
 
                             receiptStr &= "\fs24 " & qtyDisplay & modDisplay & " " & sReader.GetString(0) & " " & priceDisplay & "\fs20\par" & vbCrLf
