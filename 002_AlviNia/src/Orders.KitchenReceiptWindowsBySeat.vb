@@ -109,7 +109,7 @@ Partial Public Class Orders
         Dim kitchen_rtf As String
         ' \fs is in half-points, so \fs20 is 10 pt and \fs48 is 24 pt. f0 is monospaced for column
         ' alignment, and f1 is the font switched to for translated lines.
-        kitchen_rtf = "{\rtf1\ansi\ansicpg1252\deff0\deflang1033{\fonttbl{\f0\fmodern\fprq1\fcharset0 Courier New;}{\f1\fswiss\fcharset222 Cordia New;}{\f2\fswiss\fcharset0 Cordia New;}}{\*\generator Msftedit 5.41.21.2508;}\viewkind4\uc1\pard\f0\fs20 "
+        kitchen_rtf = "{\rtf1\ansi\ansicpg936\deff0\deflang1033{\fonttbl{\f0\fmodern\fprq1\fcharset0 Courier New;}{\f1\fmodern\fprq6\fcharset134 SimSun;}{\f2\fswiss\fcharset0 Cordia New;}}{\*\generator Msftedit 5.41.21.2508;}\viewkind4\uc1\pard\f0\fs20 "
         kitchen_rtf = kitchen_rtf & "Station: \b " & stationName & "\b0\par" & vbCrLf & "\pard\qc\b\fs48 #" & kitchenID & "\b0\fs20\par" & vbCrLf & "\pard\par" & vbCrLf & paidText & orderNumLine & "\b\fs30 " & orderType & "\fs20\b0\par" & vbCrLf & tableInfo
         ' A connection string naming the training database adds a banner so test tickets stand
         ' out.

@@ -131,8 +131,8 @@ Partial Public Class Orders
 
         Dim mytext1 As String
         ' Font f0 is fixed-width Courier New, which keeps the quantity padding aligned. Font f1
-        ' (Cordia New) is the one used for translated item and option text.
-        mytext1 = "{\rtf1\ansi\ansicpg1252\deff0\deflang1033{\fonttbl{\f0\fmodern\fprq1\fcharset0 Courier New;}{\f1\fswiss\fcharset222 Cordia New;}{\f2\fswiss\fcharset0 Cordia New;}}{\*\generator Msftedit 5.41.21.2508;}\viewkind4\uc1\pard\f0\fs20 "
+        ' (SimSun) is the one used for translated item and option text.
+        mytext1 = "{\rtf1\ansi\ansicpg936\deff0\deflang1033{\fonttbl{\f0\fmodern\fprq1\fcharset0 Courier New;}{\f1\fmodern\fprq6\fcharset134 SimSun;}{\f2\fswiss\fcharset0 Cordia New;}}{\*\generator Msftedit 5.41.21.2508;}\viewkind4\uc1\pard\f0\fs20 "
         mytext1 = mytext1 & "Station: \b " & stationName & "\b0\par" & vbNewLine & _
                     "\pard\qc\b\fs48 Order ID: " & DisplayOrderID(orderID) & "\b0\fs20\par" & vbNewLine & _
                     "\pard\par" & vbNewLine & paidStr & orderStr & "\b\fs30 " & sMethod & "\fs20\b0\par" & vbNewLine & gName
