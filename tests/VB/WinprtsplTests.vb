@@ -211,4 +211,24 @@ Public Class WinprtsplTests
         Dim ticket As String = db.SelectString("SELECT receipt FROM printer_receipts WHERE receipt_id = (SELECT MAX(receipt_id) FROM printer_receipts)", 0)
         Assert.Matches("^(?s)(?!.*Lunch Combo.*Lunch Combo).*Lunch Combo\\par\r\n.*Burger.*Cola", ticket)
     End Sub
+
+    ' An option with a translation in lang_options prints it (code page 936 bytes as \'hh escapes) on the
+    ' line under the option's own.
+    <Fact>
+    Public Sub DriverTicketPrintsAnOptionsTranslation()
+        DriverTables()
+        db.NonQuery("DELETE FROM settings_pos")
+        db.NonQuery("IF OBJECT_ID('lang_options') IS NULL CREATE TABLE lang_options (option_id INT, text NVARCHAR(50))")
+        db.NonQuery("INSERT INTO lang_options VALUES (31, N'" & ChrW(&H725B) & ChrW(&H8089) & "')")
+        db.NonQuery("INSERT INTO pending_order (unique_id, id, quantity, item_name, price, itemid, printed, print_priority, printer1, printer2, special_id, isApp, seat) VALUES " &
+                    "(7501, 75, 1, 'Noodle Soup', 9, 10, 'N', 1, 1, 0, 0, 'N', 1)")
+        db.NonQuery("INSERT INTO pending_options (unique_id, option_name, modifier, optionID, qty_mod, price) VALUES (7501, 'Beef', '', 31, '0', 0)")
+        Using form As winprtspl.Form1 = StartSpooler({"Kitchen"}, "")
+            PrintToFile(form, Path.Combine(devices, "Kitchen.ps"))
+            AddDriverRow(75, "N")
+            form.LoadReceipt()
+        End Using
+        Dim ticket As String = db.SelectString("SELECT receipt FROM printer_receipts WHERE receipt_id = (SELECT MAX(receipt_id) FROM printer_receipts)", 0)
+        Assert.Contains(" Beef \par" & vbCrLf & "\f1\fs40    \'c5\'a3\'c8\'e2 \f0", ticket)
+    End Sub
 End Class
