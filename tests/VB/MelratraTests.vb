@@ -126,6 +126,19 @@ Public Class MelratraTests
         Assert.Equal("O|N", q.SelectString("SELECT p.status + '|' + t.paid FROM pending_order p, orders_tickets t WHERE p.id = 88 AND t.order_id = 88", 0))
     End Sub
 
+    ' A tipped credit row whose date is too short to read stops the tip run, and the caller is told so.
+    <Fact>
+    Public Sub PaycheckTipsReportARowThatStopsThem()
+        Dim cs As String = PosDatabase.Create("melratra_tips")
+        Dim q As New MELRATRA.Query(cs)
+        Assert.True(q.NonQuery("INSERT INTO orders_credit (tip, batched, approved, date, trans_id, user_id) VALUES (4, 'N', 'A', '202612171230', '71', 5)"))
+        Dim credit As New MELRATRA.Credit(cs)
+        Assert.Equal(Of Object)(True, credit.EnterPaycheckTips())
+        Assert.Equal("5|4.00", q.SelectString("SELECT CONVERT(varchar(5), employee_id) + '|' + CONVERT(varchar(20), tip_amount) FROM employees_tips_paycheck WHERE credit_trans = 71", 0))
+        Assert.True(q.NonQuery("INSERT INTO orders_credit (tip, batched, approved, date, trans_id, user_id) VALUES (3, 'N', 'A', '20261217', '72', 5)"))
+        Assert.Equal(Of Object)(False, credit.EnterPaycheckTips())
+    End Sub
+
     <Fact>
     Public Sub TillOpensAndClosesWithItsTotals()
         Dim tills As New MELRATRA.Tills(connStr)
