@@ -38,10 +38,10 @@ Public Class ObtaDorTests
         Assert.True(id > 0)
         Assert.Equal("Y||PCC7", db.SelectString("SELECT manual + '|' + acct_num + '|' + pcc_trans_id FROM trans WHERE trans_id = " & id, 0))
         Assert.Equal(14, db.SelectString("SELECT [date] FROM trans WHERE trans_id = " & id, 0).Length)
-        tr.insertKey(id, "k3y")
+        Assert.True(tr.insertKey(id, "k3y"))
         Assert.Equal("k3y", sec.AES_Decrypt(db.SelectString("SELECT sk FROM trans_sk WHERE trans_id = " & id, 0), RowKey))
-        ' One key per transaction: a second insert is refused by the key, and insertKey only logs it.
-        tr.insertKey(id, "other")
+        ' One key per transaction: a second insert is refused by the key, and insertKey logs it and returns False.
+        Assert.False(tr.insertKey(id, "other"))
         Assert.Equal("1", db.SelectString("SELECT COUNT(*) FROM trans_sk WHERE trans_id = " & id, 0))
     End Sub
 
