@@ -676,4 +676,31 @@ Public Class OrderTests
         Run(Sub() main.GetType().GetMethod("Button102_Click", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(main, {main, EventArgs.Empty}))
         Assert.True(Ctl(Of Panel)("pnlBarTabs").Visible)
     End Sub
+
+    ' Close/Split Tab and Edit, pressed with no tab row chosen, do nothing.
+    <Fact>
+    Public Sub TabButtonsWithNoTabChosenDoNothing()
+        Click("btnPendBarTab")
+        Assert.Equal(0, Ctl(Of DataGridView)("dgvTabs").SelectedRows.Count)
+        Click("btnSplitTab")
+        Click("btnEdit2")
+        Assert.True(Ctl(Of Panel)("pnlBarTabs").Visible)
+        Assert.Empty(messages)
+    End Sub
+
+    ' A new order refused by the till leaves the order being worked on as it was.
+    <Fact>
+    Public Sub NewOrderRefusedByTheTillKeepsTheCurrentOrder()
+        Click("btnTakeout")
+        Click("btnDefault")
+        Dim orderID As Integer = CInt(main.orderID)
+        Click("btnCat1")
+        Click("btnMenu1")
+        Assert.True(q.NonQuery("UPDATE settings_pos SET bank_dinein = 'N', override_remove_item = 'I'"))
+        settings("has_till") = True
+        settings("start_order") = "T"
+        Click("btnOrder")
+        Assert.Equal({"You are not assigned to this till and personal banks are not allowed on this order type."}, messages.ToArray())
+        Assert.Equal("N", q.SelectString("SELECT remove FROM pending_order WHERE id = " & orderID))
+    End Sub
 End Class
