@@ -127,13 +127,15 @@ Public Class StartTests
     End Sub
 
     Private boxes As Integer
+    Private ReadOnly boxTexts As New List(Of String)
 
-    ''' <summary>Closes each message box as it opens, counting them in boxes.</summary>
+    ''' <summary>Closes each message box as it opens, counting them in boxes and keeping their text.</summary>
     Private Function BoxCloser() As Timer
         Dim closer As New Timer With {.Interval = 100}
         AddHandler closer.Tick, Sub()
                                     For Each box As Form In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.GetType().Name = "MessageBoxForm").ToList()
                                         boxes += 1
+                                        boxTexts.Add(CStr(box.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(box)))
                                         box.Close()
                                     Next
                                 End Sub
@@ -165,6 +167,32 @@ Public Class StartTests
             closer.Dispose()
             f.Close()
         End Try
+    End Sub
+
+    ' Back from the new-database panel, the list still shows "Create a New Database": Save refuses it.
+    <Fact>
+    Public Sub ConnectionSaveRefusesTheListsOwnEntryAsTheDatabase()
+        Dim reg As New MELRATRA.RegistryReader()
+        Dim kept As String = CStr(reg.ReadValue("database"))
+        Dim closer As Timer = BoxCloser()
+        Dim f As New frmConnection With {.byPass = True}
+        Try
+            f.Show()
+            Dim servers As ComboBox = CType(f.Controls.Find("cmbServer", True)(0), ComboBox)
+            Dim databases As ComboBox = CType(f.Controls.Find("cmbDatabase", True)(0), ComboBox)
+            Assert.True(WaitFor(Function() servers.Items.Count = 1 AndAlso servers.Text = "Select a Server", 10))
+            servers.SelectedIndex = servers.Items.Add(SqlStandIn.ServerName)
+            Assert.True(WaitFor(Function() databases.Items.Contains("Create a New Database"), 10))
+            databases.SelectedItem = "Create a New Database"
+            Click(f, "Button6")
+            f.Controls.Find("txtTerminal", True)(0).Text = "2"
+            Click(f, "Button4")
+        Finally
+            closer.Dispose()
+            f.Close()
+        End Try
+        Assert.Equal({"You must select a database!"}, boxTexts.ToArray())
+        Assert.Equal(kept, CStr(reg.ReadValue("database")))
     End Sub
 
     <Fact>
