@@ -337,6 +337,28 @@ Public Class BackOfficeTests2
     End Sub
 
     <Fact>
+    Public Sub OrderRemovalsOfOneItemShowEachRemovalsOwnEmployeeAndAmount()
+        Db("backoffice2_stats_removals", "INSERT INTO employees_privaledges (employee_id, employee_control) VALUES (1, 'Y')",
+           "INSERT INTO employees (active, fname, lname) VALUES ('Y', ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE', 'Bob'), ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE', 'Ray'))",
+           "INSERT INTO employees_clock (employee_id, type, datetime_punch) VALUES (2, 'I', '2026-12-15 08:00')",
+           "INSERT INTO orders_pending (id, status, method) VALUES (7, 'P', 'T')",
+           "INSERT INTO menu_items (item_name, item_price) VALUES ('Calzone', 9.5)",
+           "INSERT INTO orders_removals (order_id, item_id, employee_id, price, date) VALUES (7, 1, 1, 9.5, '20261215101500')",
+           "INSERT INTO orders_removals (order_id, item_id, employee_id, price, date) VALUES (7, 1, 2, 12.25, '20261215114000')")
+        Dim removals As String = Nothing
+        ' frmEmployeeStats opens the order of the open-orders row the user enters.
+        Drive(Main(), Tap(Of frmMain)("btnEmployeeCP"), Key(Of frmPassword)("txtPassword", "1234"), Press(Of frmPassword)("btnOK"),
+              Sub()
+                  Dim grid As DataGridView = CType(Find(Of frmEmployeeStats)("dgvOpen"), DataGridView)
+                  grid.CurrentCell = grid.Rows(0).Cells(1)
+              End Sub,
+              Sub() removals = String.Join(",", CType(Find(Of frmEmployeeStats_Order)("dgvRemovals"), DataGridView).Rows.Cast(Of DataGridViewRow)().Select(Function(r) r.Cells(5).Value & "|" & r.Cells(1).Value & "|" & r.Cells(4).Value)),
+              Press(Of frmEmployeeStats_Order)("Button1"), Press(Of frmEmployeeStats)("Button1"), CloseForm(Of frmMain)())
+        Assert.Empty(Messages)
+        Assert.Equal("10:15|Ann Lee|" & Format(9.5D, "c") & ",11:40|Bob Ray|" & Format(12.25D, "c"), removals)
+    End Sub
+
+    <Fact>
     Public Sub PrintSpoolerIsStartedAgainOnceItHasEnded()
         Db("backoffice2_spooler", "UPDATE settings_pos SET prt_server_restart = 'Y'")
         Dim flags As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
@@ -369,7 +391,9 @@ Public Class BackOfficeTests2
         IO.File.Delete(file)
         Dim q = Db(CStr(Settings()("database")), "INSERT INTO employees_privaledges (employee_id, backup_system) VALUES (1, 'Y')",
                    "INSERT INTO tills_register (status, starting_funds) VALUES ('O', 100.25)", "INSERT INTO tills_register (status, starting_funds) VALUES ('C', 50)",
-                   "INSERT INTO employees (active) VALUES ('Y')", "INSERT INTO employees_passwords VALUES (2, ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE', '5555'))")
+                   "INSERT INTO employees (active) VALUES ('Y')", "INSERT INTO employees_passwords VALUES (2, ENCRYPTBYPASSPHRASE('YOUR_PASSPHRASE', '5555'))",
+                   "INSERT INTO orders_tabs (order_id, status) VALUES (5, 'O')", "INSERT INTO pending_order (id, unique_id, status, eod_status, item_name) VALUES (5, 9, 'O', 'C', 'Ale')",
+                   "INSERT INTO pending_options (id, unique_id, option_name) VALUES (5, 9, 'Lime')")
         ClickOn(Main(), "btnBackup", Password("5555").Concat({S(Of frmPassword)("btnCancel")}).ToArray())
         Assert.False(IO.File.Exists(file))
         ClickOn(Main(), "btnBackup", Password("1234").Concat({Folder(dir)}).ToArray())
@@ -384,6 +408,8 @@ Public Class BackOfficeTests2
         Dim copy As New MELRATRA.Query(SqlStandIn.ConnectionString("melratra_copy"))
         Assert.Equal(2, copy.SelectInteger("SELECT COUNT(*) FROM employees", 0))
         Assert.Equal(100.25D, copy.SelectDecimal("SELECT SUM(starting_funds) FROM tills_register", 0))
+        ' An open tab's item from before the end of day, with its option.
+        Assert.Equal("Ale|Lime", copy.SelectString("SELECT item_name + '|' + option_name FROM pending_order JOIN pending_options ON pending_options.unique_id = pending_order.unique_id", 0))
     End Sub
 
     <Fact>
@@ -413,6 +439,32 @@ Public Class BackOfficeTests2
         Drive(New frmAccountPayment With {.formMain = Main()}, Pick(Of frmAccountPayment)("lbxAccounts", 0), Press(Of frmAccountPayment)("Button3"),
               Key(Of frmAccountPayment)("txtPayment", "ten"), Press(Of frmAccountPayment)("Button3"), Press(Of frmAccountPayment)("Button1"))
         Assert.Equal({"Please enter an amount.", "Please enter an amount."}, Messages.ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub AccountPaymentViewAndPrintWithNoInvoicePickedDoNothing()
+        Db("backoffice2_account_invoice", "INSERT INTO accounts (account_name, account_balance) VALUES ('Smith Co', 100)",
+           "INSERT INTO orders (invoice_id, grand_total, order_date) VALUES ('41', 12.5, '202612151200')",
+           "INSERT INTO accounts_order2account (account_id, invoice_id) VALUES (1, 41)")
+        Dim invoices As Integer = -1, open As Boolean = False
+        ' The account's invoice is listed with no row picked; the station printer (Receipt) and the
+        ' server as installed ("host,port", which View reads the report host from) are set.
+        Dim server As Object = Settings()("server")
+        Settings()("server") = Settings().Properties("server").DefaultValue
+        Try
+            Drive(New frmAccountPayment With {.formMain = Main()}, Pick(Of frmAccountPayment)("lbxAccounts", 0),
+                  Press(Of frmAccountPayment)("Button6"), Press(Of frmAccountPayment)("Button7"),
+                  Sub()
+                      invoices = CType(Find(Of frmAccountPayment)("dgvAccounts"), DataGridView).Rows.Count
+                      open = Application.OpenForms.OfType(Of frmAccountPayment)().Any()
+                  End Sub, Press(Of frmAccountPayment)("Button1"))
+        Finally
+            Settings()("server") = server
+        End Try
+        Assert.Equal("Receipt", CStr(Settings()("station_printer")))
+        Assert.Equal(1, invoices)
+        Assert.True(open)
+        Assert.Empty(Messages)
     End Sub
 
     <Fact>
