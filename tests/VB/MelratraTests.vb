@@ -165,16 +165,9 @@ Public Class MelratraTests
         probe.Stop()
         Dim dataFile As String = IO.Path.GetTempFileName()
         IO.File.WriteAllText(dataFile, heldJson)
-        Process.Start(New ProcessStartInfo("dotnet", """" & dll & """ --port " & port & " --data """ & dataFile & """ --parent " & Process.GetCurrentProcess().Id) With {.UseShellExecute = False})
-        For i As Integer = 1 To 100
-            Try
-                Using c As New Net.Sockets.TcpClient("127.0.0.1", port)
-                End Using
-                Return port
-            Catch ex As Net.Sockets.SocketException
-                Threading.Thread.Sleep(100)
-            End Try
-        Next
+        ' It says when it listens; a connection made while its HttpListener starts can crash it, so none is tried.
+        Dim standIn As Process = Process.Start(New ProcessStartInfo("dotnet", """" & dll & """ --port " & port & " --data """ & dataFile & """ --parent " & Process.GetCurrentProcess().Id) With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        If standIn.StandardOutput.ReadLine() IsNot Nothing Then Return port
         Throw New InvalidOperationException("web API stand-in did not start: " & dll)
     End Function
 
